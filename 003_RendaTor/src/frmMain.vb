@@ -1,0 +1,46 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' These arrays are declared without bounds, so each stays Nothing until an array is assigned,
+    ''' and indexing one before then throws a NullReferenceException. Each is a separate array, so
+    ''' code that resizes or refills one does not change the length or contents of the others.
+    ''' </summary>
+    Private pGroupBox() As GroupBox
+    Private pCheckBox() As CheckBox
+    Private tTextBoxDist() As TextBox
+    Private tLabelDev() As Label
+    Private tTextBoxID() As TextBox
+
+    ''' <summary>
+    ''' tDist is an Integer array kept apart from tTextBoxDist, so editing a text box leaves tDist
+    ''' unchanged unless code copies the parsed value across.
+    ''' </summary>
+    Private tDist() As Integer
+    Private tLabelLimit() As Label
+    Private tLabelFreeHold() As Label
+    Private tLabelSpeed() As Label
+    Private tLabelPos() As Label
+    Private tLabelSpeed_Unit() As Label
+    Private tLabelCurPos() As Label
+    Private tLabelDist() As Label
+
+    ''' <summary>
+    ''' These fields start as False, False and 0 when the form is created. Any code that reads them
+    ''' before setting them sees those defaults.
+    ''' </summary>
+    Private Actflg As Boolean
+    Private LoadFlg As Boolean
+    Private ModeFlg As Integer
+
+    ''' <summary>
+    ''' Each Friend WithEvents field is a property, so assigning a different control to it detaches
+    ''' the Handles-clause handlers from the old control and attaches them to the new one.
+    ''' TextBox_Dist has no axis suffix and is a different field from TextBox_Dist_0 to
+    ''' TextBox_Dist_7.
+    ''' </summary>
+    Friend WithEvents TextBox_Dist As System.Windows.Forms.TextBox
+    Private components As System.ComponentModel.IContainer
+
+End Class

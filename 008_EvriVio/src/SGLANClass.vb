@@ -1,0 +1,447 @@
+Imports System
+Imports System.Net.Sockets
+Imports System.Text
+Imports System.Threading.Thread
+Imports System.Windows.Forms.Timer
+
+''' <summary>
+''' Line-based TCP client for one connection. A read ends on Delimiter, on Rnum characters or after
+''' TimeOut seconds. Each function reports errors through IO_Error and a Boolean result, not through
+''' exceptions.
+''' </summary>
+Public Class SGLANClass
+    'TCP Class
+    Private TcpLan As New TcpClient
+    Private d_Host As String = "localhost"
+    Private d_PortNum As Integer = 80
+    Private d_Delimiter As String = vbCrLf
+    Private d_TimeOut As Integer = 10
+    Private IO_d_WrtAddDelimiter As Boolean = True
+    Private IO_d_Open_State As Boolean = False
+    Private IO_d_Read_Stop As Boolean
+    Private IO_d_Error As Integer = 0
+    Private IO_d_Busy As Boolean = False
+    Private IO_d_Read_DoEvents As Boolean = True
+    Public Msg_Show As Boolean = True
+    'Timer
+    Private WithEvents TimerTrack As New System.Windows.Forms.Timer     '1000/1 sec
+    Private Timer_Flag As Boolean
+
+    '#### External variable #############################################################
+    'private Library 
+    'IO_d_Open_State
+    'IO_d_Busy
+    'IO_d_Read_Stop
+    'IO_d_Error
+    'Msg_Show
+    '**********************************************************************************
+
+#Region "Standard property define"
+    Property Host() As String
+        Get
+            Return d_Host
+        End Get
+        Set(ByVal Value As String)
+            d_Host = Value
+        End Set
+    End Property
+
+    Property PortNum() As Integer
+        Get
+            Return d_PortNum
+        End Get
+        Set(ByVal Value As Integer)
+            d_PortNum = Value
+        End Set
+    End Property
+
+    'Get the number of bytes that have arrived and are available to be read.
+    ReadOnly Property Available() As Integer
+        Get
+            Available = TcpLan.Available
+        End Get
+    End Property
+
+    Property Socket() As Socket
+        Get
+            Socket = TcpLan.Client
+        End Get
+        Set(ByVal Value As Socket)
+            TcpLan.Client = Value
+        End Set
+    End Property
+
+    'Get whether a connection was successfully made on the last Connect.
+    ReadOnly Property Connected() As Boolean
+        Get
+            Connected = TcpLan.Connected
+        End Get
+    End Property
+
+    'Whether the Socket allows only one client to use a port.
+    Property ExclusiveAddressUse() As Boolean
+        Get
+            ExclusiveAddressUse = TcpLan.ExclusiveAddressUse
+        End Get
+        Set(ByVal Value As Boolean)
+            ' Set this before SGIOOpen; it cannot change once Connect has bound the socket.
+            TcpLan.ExclusiveAddressUse = Value
+        End Set
+    End Property
+
+    Property LingerState() As LingerOption
+        Get
+            LingerState = TcpLan.LingerState
+        End Get
+        Set(ByVal Value As LingerOption)
+            TcpLan.LingerState = Value
+        End Set
+    End Property
+
+    'Get and set the option that disables a delay when sending or receiving buffers that are not full.
+    Property NoDelay() As Boolean
+        Get
+            NoDelay = TcpLan.NoDelay
+        End Get
+        Set(ByVal Value As Boolean)
+            TcpLan.NoDelay = Value
+        End Set
+    End Property
+
+    'The size of the receive buffer.
+    Property ReceiveBufferSize() As Integer
+        Get
+            Return TcpLan.ReceiveBufferSize
+        End Get
+        Set(ByVal Value As Integer)
+            TcpLan.ReceiveBufferSize = Value
+        End Set
+    End Property
+
+    Property ReceiveTimeout() As Integer
+        Get
+            Return TcpLan.ReceiveTimeout
+        End Get
+        Set(ByVal Value As Integer)
+            TcpLan.ReceiveTimeout = Value
+        End Set
+    End Property
+
+    'The Size Of The Send Buffer.
+    Property SendBufferSize() As Integer
+        Get
+            Return TcpLan.SendBufferSize
+        End Get
+        Set(ByVal Value As Integer)
+            TcpLan.SendBufferSize = Value
+        End Set
+    End Property
+
+    Property SendTimeout() As Integer
+        Get
+            Return TcpLan.SendTimeout
+        End Get
+        Set(ByVal Value As Integer)
+            TcpLan.SendTimeout = Value
+        End Set
+    End Property
+
+    Property Delimiter() As String
+        Get
+            Delimiter = d_Delimiter
+        End Get
+        Set(ByVal Value As String)
+            d_Delimiter = Value
+        End Set
+    End Property
+
+    Property IO_WrtAddDelimiter() As Boolean
+        Get
+            Return IO_d_WrtAddDelimiter
+        End Get
+        Set(ByVal Value As Boolean)
+            IO_d_WrtAddDelimiter = Value
+        End Set
+    End Property
+
+    'between 0~+600 sec; when 0 , no timeout
+    Property TimeOut() As Integer
+        Get
+            Return d_TimeOut
+        End Get
+        Set(ByVal Value As Integer)
+            ' Values outside 0 to 600 are dropped and the previous timeout stays.
+            If Value >= 0 And Value <= 600 Then
+                d_TimeOut = Value
+            End If
+        End Set
+    End Property
+
+    Property IO_Read_DoEvents() As Boolean
+        Get
+            Return IO_d_Read_DoEvents
+        End Get
+        Set(ByVal Value As Boolean)
+            IO_d_Read_DoEvents = Value
+        End Set
+    End Property
+
+    Property IO_Read_Stop() As Boolean
+        Get
+            Return IO_d_Read_Stop
+        End Get
+        Set(ByVal Value As Boolean)
+            IO_d_Read_Stop = Value
+        End Set
+    End Property
+
+    Property IO_Open_State() As Boolean
+        Get
+            Return IO_d_Open_State
+        End Get
+        Set(ByVal Value As Boolean)
+            IO_d_Open_State = Value
+        End Set
+    End Property
+
+    Property IO_Error() As Integer
+        Get
+            Return IO_d_Error
+        End Get
+        Set(ByVal Value As Integer)
+            IO_d_Error = Value
+        End Set
+    End Property
+
+    Property IO_Busy() As Boolean
+        Get
+            Return IO_d_Busy
+        End Get
+        Set(ByVal Value As Boolean)
+            IO_d_Busy = Value
+        End Set
+    End Property
+#End Region
+
+#Region "Standard SGIO function define"
+    Function SGIOOpen() As Boolean
+        On Error GoTo S_ERR
+
+        ' Each SGIO function clears IO_Error on entry and sets its own code on failure: -1 open,
+        ' -2 close, -3 write, -4 read.
+        IO_Error = 0
+
+        TcpLan.Connect(Host, PortNum)
+
+        IO_Open_State = True
+
+        Return True
+
+S_ERR:
+        IO_Error = -1
+        ' The message box is modal and blocks the caller until it is dismissed. IO_Error is set
+        ' either way.
+        If Msg_Show Then
+            MessageBox.Show("Error occured in SGIOOpen(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+        Return False
+    End Function
+
+    Function SGIOClose() As Boolean
+        On Error GoTo S_ERR
+
+        IO_Error = 0
+
+        ' Connect on a closed TcpLan throws, so calling SGIOOpen on this object afterwards returns
+        ' False with -1.
+        TcpLan.Close()
+        IO_Open_State = False
+
+        Return True
+
+S_ERR:
+        IO_Error = -2
+        If Msg_Show Then
+            MessageBox.Show("Error occured in SGIOClose(TCP/IP) !", "TCP/IP" & vbCrLf, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+        Return False
+    End Function
+
+    Function SGIOWrite(ByVal Wcmd) As Boolean
+        On Error GoTo S_ERR
+
+        IO_Error = 0
+
+        Dim Wdata() As Byte
+        Dim Finalcmd
+        Dim Wdelimiter As String
+        Dim LAN_Stream As NetworkStream
+
+        Wdelimiter = Delimiter
+        If IO_WrtAddDelimiter = True Then
+            Finalcmd = Wcmd + Wdelimiter
+        Else
+            Finalcmd = Wcmd
+        End If
+
+        LAN_Stream = TcpLan.GetStream
+        ' Encoding.ASCII turns every character above 127 into "?".
+        Wdata = System.Text.Encoding.ASCII.GetBytes(Finalcmd)
+        If LAN_Stream.CanWrite Then
+            LAN_Stream.Write(Wdata, 0, Wdata.Length)
+        Else
+            GoTo S_ERR
+        End If
+
+        Return True
+S_ERR:
+        IO_Error = -3
+        If Msg_Show Then
+            MessageBox.Show("Error occured in SGIOWrite(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+        Return False
+    End Function
+
+    Function SGIORead(ByRef Rcmd As Object, Optional ByVal Rnum As Integer = 0) As Boolean
+        On Error GoTo S_ERR
+
+        IO_Busy = True
+        IO_Error = 0
+
+        Dim Di As Long
+        Dim Total As Integer
+        Dim Rdelimiter As String
+        Dim Tcommand As String
+        Dim RData() As Byte
+        Dim LAN_Stream As NetworkStream
+        Dim TimeOutFlag As Boolean = False
+
+        Tcommand = ""
+
+        Rdelimiter = Delimiter
+        LAN_Stream = TcpLan.GetStream
+        ReDim RData(1024 * 3)
+        Tcommand = Nothing
+        ' Nothing waiting means no wait at all: the result is True with Rcmd empty.
+        If Not (LAN_Stream.DataAvailable) Then
+            IO_Busy = False
+            Rcmd = ""
+            Return True
+        End If
+        Start_Timer(TimeOut * 10)
+
+        Do
+            If IO_Read_DoEvents = True Then
+                ' The Tick that sets Timer_Flag is delivered through the message loop. This
+                ' DoEvents is also what lets the timeout be seen while the loop runs on the UI
+                ' thread.
+                System.Windows.Forms.Application.DoEvents()
+            End If
+
+            ' Read waits until bytes arrive, so TimeOut is checked only between reads. Only
+            ' ReceiveTimeout limits this wait; when it runs out, Read throws and S_ERR reports -4.
+            Total = LAN_Stream.Read(RData, 0, RData.Length)
+            If Rnum = 0 Then    'a character to end
+                Tcommand = Tcommand & System.Text.Encoding.ASCII.GetString(RData, 0, Total)
+            Else                'a length to end
+                ' Rnum must not exceed 3073, the length set by ReDim RData(1024 * 3). Bytes
+                ' outside 32 to 127, including CR and LF, become spaces. Because of that, a
+                ' control-character delimiter such as vbCrLf is never found in this mode, and only
+                ' the length ends the read.
+                For Di = 0 To Rnum - 1
+                    If RData(Di) >= 32 And RData(Di) <= 127 Then
+                        Tcommand = Tcommand + Chr(RData(Di))
+                    Else
+                        Tcommand = Tcommand + " "
+                    End If
+                Next Di
+            End If
+
+            ' IO_Read_Stop is never cleared in this class, so every later read returns False until
+            ' the caller resets it. Rcmd keeps its old value on this path.
+            If IO_Read_Stop = True Then 'User cancel
+                IO_Busy = False
+                Stop_Timer()
+                Return False
+            End If
+
+            ' An empty Delimiter turns this end condition off. It is checked before the length, so
+            ' when both are set, a delimiter ends the read first.
+            If Rdelimiter <> "" Then    'a character to end
+                Di = InStr(1, Tcommand, Rdelimiter)
+                If Di Then
+                    ' The reply keeps the delimiter, and any text after it is dropped. For "OK" &
+                    ' vbCrLf & "XY", Di is 3 and Mid takes 3 - 1 + 2 = 4 characters.
+                    Rcmd = Mid(Tcommand, 1, Di - 1 + Len(Rdelimiter))
+                    Exit Do
+                End If
+            End If
+
+            If Rnum Then                'a length to end
+                ' Rcmd gets all collected text, which can be longer than Rnum.
+                If Len(Tcommand) >= Rnum Then
+                    Rcmd = Tcommand
+                    Exit Do
+                End If
+            End If
+
+            If TimeOut Then
+                If Check_Timer() Then
+                    Stop_Timer()
+                    TimeOutFlag = True
+                End If
+                If TimeOutFlag Then
+                    If Msg_Show Then
+                        MessageBox.Show("Comunnication is TimeOut in SGIORead(TCP/IP) !", "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    End If
+                    ' On timeout, the partial text is still handed back.
+                    Rcmd = Tcommand
+                    IO_Busy = False
+                    ' A timeout uses the same code as an exception during the read.
+                    IO_Error = -4
+                    Return False
+                End If
+            End If
+        Loop
+        IO_Busy = False
+        Stop_Timer()
+
+        If IO_Read_Stop = True Then
+            Return False
+        Else
+            Return True
+        End If
+S_ERR:
+        Stop_Timer()
+        IO_Busy = False
+        IO_Error = -4
+        If Msg_Show Then
+            MessageBox.Show("Error occured in SGIORead(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+        Return False
+    End Function
+#End Region
+
+#Region "Timer function for Timer Track"
+    Private Sub Start_Timer(ByVal Interval As Double)
+        Timer_Flag = False
+        ' Start_Timer receives TimeOut * 10, so this gives milliseconds. TimeOut 10 gives 100 *
+        ' 100 = 10000 ms.
+        TimerTrack.Interval = Interval * 100
+        TimerTrack.Enabled = True
+    End Sub
+
+    Private Sub Stop_Timer()
+        TimerTrack.Enabled = False
+    End Sub
+
+    Private Function Check_Timer() As Boolean
+        ' Only Start_Timer resets Timer_Flag; Stop_Timer leaves it as it was.
+        Return Timer_Flag
+    End Function
+
+    Private Sub TimerTrack_Tick(ByVal Sender As Object, ByVal e As System.EventArgs) Handles TimerTrack.Tick
+        Timer_Flag = True
+    End Sub
+#End Region
+End Class

@@ -1,0 +1,98 @@
+Partial Class frmMain
+	Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+	<System.Diagnostics.DebuggerNonUserCode()>
+	Public Sub New()
+		MyBase.New()
+		'This call is required by the Windows Form Designer.
+		InitializeComponent()
+	End Sub
+	'Form overrides dispose to clean up the component list.
+	<System.Diagnostics.DebuggerNonUserCode()>
+	Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
+		If Disposing Then
+			If Not components Is Nothing Then
+				components.Dispose()
+			End If
+		End If
+		MyBase.Dispose(Disposing)
+	End Sub
+	Private ObjShapeAlarm(7) As System.Windows.Forms.Label
+	Private ObjShapeBusy(7) As System.Windows.Forms.Label
+	Private ObjShapeReady(7) As System.Windows.Forms.Label
+	Private ObjShapeLimitM(7) As System.Windows.Forms.Label
+	Private ObjShapeLimitP(7) As System.Windows.Forms.Label
+	Private ObjShapeIN(3) As System.Windows.Forms.Label
+	Private ObjShapeOUT(3) As System.Windows.Forms.Label
+	Private ObjLabelSlaveSpeedF(7) As System.Windows.Forms.Label
+	Private ObjLabelSlaveDivide(7) As System.Windows.Forms.Label
+	Public WithEvents MnuInputOn As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents MnuInputOff As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents MnuInput As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents MnuOutput As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents MnuIO As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+	Public WithEvents TimerPosition As System.Windows.Forms.Timer
+	Public WithEvents ComboMove_0 As System.Windows.Forms.ComboBox
+	Public WithEvents LabelMode As System.Windows.Forms.Label
+	Public WithEvents FrameMode As System.Windows.Forms.GroupBox
+	Public WithEvents TimerTerminal As System.Windows.Forms.Timer
+	Public WithEvents TimerIO As System.Windows.Forms.Timer
+	Public WithEvents CommandDivide As System.Windows.Forms.Button
+	Public WithEvents ComboDivide As System.Windows.Forms.ComboBox
+	Public WithEvents FrameDivide As System.Windows.Forms.GroupBox
+	Public WithEvents TextSpeedS As System.Windows.Forms.TextBox
+	Public WithEvents TextSpeedF As System.Windows.Forms.TextBox
+	Public WithEvents TextSpeedR As System.Windows.Forms.TextBox
+	Public WithEvents CommandSpeed As System.Windows.Forms.Button
+	Public WithEvents _OptionSpeed_3 As System.Windows.Forms.RadioButton
+	Public WithEvents _OptionSpeed_2 As System.Windows.Forms.RadioButton
+	Public WithEvents _OptionSpeed_1 As System.Windows.Forms.RadioButton
+	Public WithEvents _OptionSpeed_0 As System.Windows.Forms.RadioButton
+	Public WithEvents LabelSpeedS As System.Windows.Forms.Label
+	Public WithEvents LabelSpeedF As System.Windows.Forms.Label
+	Public WithEvents LabelSpeedR As System.Windows.Forms.Label
+	Public WithEvents FrameSpeed As System.Windows.Forms.GroupBox
+	Public WithEvents Timer2 As System.Windows.Forms.Timer
+	Public WithEvents _Label2_3 As System.Windows.Forms.Label
+	Public WithEvents _Label2_2 As System.Windows.Forms.Label
+	Public WithEvents _Label2_1 As System.Windows.Forms.Label
+	Public WithEvents _Label2_0 As System.Windows.Forms.Label
+	Public WithEvents _Label1_3 As System.Windows.Forms.Label
+	Public WithEvents _Label1_2 As System.Windows.Forms.Label
+	Public WithEvents _Label1_1 As System.Windows.Forms.Label
+	Public WithEvents _Label1_0 As System.Windows.Forms.Label
+	Public WithEvents FrameIO As System.Windows.Forms.GroupBox
+	Public WithEvents _CommandJogR_0_0 As System.Windows.Forms.Button
+	Public WithEvents _CommandJogR_1_0 As System.Windows.Forms.Button
+	Public WithEvents _CommandJogR_2_0 As System.Windows.Forms.Button
+	Public WithEvents _CommandJogR_3_0 As System.Windows.Forms.Button
+	Public WithEvents _CommandJogL_3_0 As System.Windows.Forms.Button
+	Public WithEvents _CommandJogL_2_0 As System.Windows.Forms.Button
+	Public WithEvents _CommandJogL_1_0 As System.Windows.Forms.Button
+	Public WithEvents _CommandJogL_0_0 As System.Windows.Forms.Button
+	Public WithEvents _CommandMoveR_0_0 As System.Windows.Forms.Button
+	Public WithEvents _CommandMoveR_1_0 As System.Windows.Forms.Button
+	Public WithEvents _CommandMoveR_2_0 As System.Windows.Forms.Button
+	Public WithEvents _CommandMoveR_3_0 As System.Windows.Forms.Button
+	Public WithEvents _CommandMoveL_3_0 As System.Windows.Forms.Button
+	Public WithEvents _CommandMoveL_2_0 As System.Windows.Forms.Button
+	Public WithEvents _CommandMoveL_1_0 As System.Windows.Forms.Button
+	Public WithEvents _CommandMoveL_0_0 As System.Windows.Forms.Button
+	Public WithEvents TextMove_0 As System.Windows.Forms.TextBox
+	Public WithEvents _Option_CH_7 As System.Windows.Forms.RadioButton
+	Public WithEvents _Option_CH_6 As System.Windows.Forms.RadioButton
+	Public WithEvents _Option_CH_5 As System.Windows.Forms.RadioButton
+	Public WithEvents _Option_CH_4 As System.Windows.Forms.RadioButton
+	Public WithEvents _Option_CH_3 As System.Windows.Forms.RadioButton
+	Public WithEvents _Option_CH_2 As System.Windows.Forms.RadioButton
+	Public WithEvents _Option_CH_1 As System.Windows.Forms.RadioButton
+	Public WithEvents _Option_CH_0 As System.Windows.Forms.RadioButton
+	Public WithEvents FrameCH As System.Windows.Forms.GroupBox
+	Public WithEvents Label_Position_0 As System.Windows.Forms.Label
+	Public WithEvents LabelJog_0 As System.Windows.Forms.Label
+	Public WithEvents CommandJogL As Microsoft.VisualBasic.Compatibility.VB6.ButtonArray
+	Public WithEvents CommandJogR As Microsoft.VisualBasic.Compatibility.VB6.ButtonArray
+	Public WithEvents CommandMoveL As Microsoft.VisualBasic.Compatibility.VB6.ButtonArray
+#End Region
+End Class
