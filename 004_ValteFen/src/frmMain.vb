@@ -182,7 +182,7 @@ Public Class frmMain
             ElseIf MachinID = 44 Then
                 Prg = My.Application.Info.DirectoryPath & "\OBDETO_Sample.exe"
             ElseIf MachinID = 45 Then
-                Prg = My.Application.Info.DirectoryPath & "\TORVORIO-02A_Sample.exe"
+                Prg = My.Application.Info.DirectoryPath & "\BelmeZo.exe"
             ElseIf MachinID = 46 Then
                 Prg = My.Application.Info.DirectoryPath & "\TORVORIO-02C_Sample.exe"
             ElseIf MachinID = 47 Then

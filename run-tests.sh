@@ -1,0 +1,29 @@
+#!/usr/bin/env bash
+# Builds every project of MotionStages.sln and runs every part's tests under Mono (inside xvfb-run when there is no display).
+#   ./run-tests.sh            all parts
+#   ./run-tests.sh 003 010    only those parts' tests (the build is always whole)
+set -uo pipefail
+cd "$(dirname "$0")"
+mkdir -p bin
+gcc -shared -fPIC -o bin/libserialshim.so stubs/SerialShim/serialshim.c -ldl || exit 1
+dotnet build MotionStages.sln -nologo -v q -clp:ErrorsOnly || exit 1
+export MONO_IOMAP=all LD_PRELOAD="$PWD/bin/libserialshim.so"
+runner=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+wrap=(); [ -n "${DISPLAY:-}" ] || wrap=(xvfb-run -a -s "-screen 0 1280x1024x24")
+parts=("$@"); [ ${#parts[@]} -gt 0 ] || parts=("")
+passed=0; failed=0; status=0
+for p in "${parts[@]}"; do
+  for proj in ${p}*/tests/*.Tests.*proj; do
+    [ -f "$proj" ] || continue
+    grep -q "$(basename "$proj")" MotionStages.sln || continue
+    dll="$(dirname "$proj")/bin/Debug/net48/$(basename "${proj%.*}").dll"
+    out=$("${wrap[@]}" mono "$runner" "$dll" -noshadow -parallel none 2>&1); rc=$?
+    echo "$out"
+    line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
+    t=$(echo "$line" | sed -E 's/.*Total: ([0-9]+).*/\1/'); f=$(echo "$line" | sed -E 's/.*Failed: ([0-9]+).*/\1/'); e=$(echo "$line" | sed -E 's/.*Errors: ([0-9]+).*/\1/')
+    if [ -z "$line" ] || [ $rc -ne 0 ]; then status=1; fi
+    passed=$((passed + ${t:-0} - ${f:-0})); failed=$((failed + ${f:-0} + ${e:-0}))
+  done
+done
+echo "$passed passed, $failed failed"
+[ $failed -eq 0 ] && exit $status || exit 1
