@@ -53,12 +53,31 @@ Public Class LauncherTests
         Dim form As New ValteFen.frmMain
         form.Show()
         Control(Of RadioButton)(form, "_OptionMark_45").PerformClick()
+        Dim shown = TextOfBoxShownBy(Sub() Control(Of Button)(form, "ButtonNext").PerformClick())
+        Assert.Contains("Can not start the application !", shown)
+        Assert.True(form.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub VersionShowsTheBoxAndEndCloses()
+        Dim form As New ValteFen.frmMain
+        form.Show()
+        Dim menu = CType(form.Controls.Find("MenuStrip1", True)(0), MenuStrip)
+        Assert.Contains("ValteFen Version", TextOfBoxShownBy(Sub() menu.Items("MnuVersion").PerformClick()))
+        Control(Of Button)(form, "ButtonEnd").PerformClick()
+        Assert.True(form.IsDisposed)
+    End Sub
+
+    ' Runs action, and returns the title and texts of the message box it shows (closed by a timer).
+    Private Function TextOfBoxShownBy(action As Action) As String
         Dim shown As String = Nothing
+        Dim owner = Application.OpenForms.Cast(Of Form).ToList()
         Dim closer As New Timer With {.Interval = 200}
         AddHandler closer.Tick, Sub()
                                     For Each open As Form In Application.OpenForms
-                                        If open IsNot form Then
-                                            shown = String.Join(" ", open.Controls.Cast(Of Control).Select(Function(c) c.Text)) & open.Text
+                                        If Not owner.Contains(open) Then
+                                            shown = open.Text & " " & String.Join(" ", open.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                                                Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) f.GetValue(open)))
                                             open.Close()
                                             closer.Stop()
                                             Exit For
@@ -66,11 +85,10 @@ Public Class LauncherTests
                                     Next
                                 End Sub
         closer.Start()
-        Control(Of Button)(form, "ButtonNext").PerformClick()
+        action()
         closer.Dispose()
-        Assert.NotNull(shown)
-        Assert.True(form.IsDisposed)
-    End Sub
+        Return shown
+    End Function
 
     <Fact>
     Public Sub CommandLineChoosesModelAndLanguage()
