@@ -17,7 +17,7 @@ for p in "${parts[@]}"; do
     [ -f "$proj" ] || continue
     grep -q "$(basename "$proj")" MotionStages.sln || continue
     dll="$(dirname "$proj")/bin/Debug/net48/$(basename "${proj%.*}").dll"
-    out=$("${wrap[@]}" mono "$runner" "$dll" -noshadow -parallel none 2>&1); rc=$?
+    out=$(timeout -k 10 900 "${wrap[@]}" mono "$runner" "$dll" -noshadow -parallel none 2>&1); rc=$?
     echo "$out"
     line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
     t=$(echo "$line" | sed -E 's/.*Total: ([0-9]+).*/\1/'); f=$(echo "$line" | sed -E 's/.*Failed: ([0-9]+).*/\1/'); e=$(echo "$line" | sed -E 's/.*Errors: ([0-9]+).*/\1/')

@@ -216,10 +216,10 @@ namespace GIP101Sample
 
         private void EndCmd_Click(object sender, EventArgs e)
         {
-            // The flag is cleared before disposing, since the form is disposed directly instead of
-            // being closed.
+            // Closing (not disposing) ends the dialog so that Mono enables the main window again;
+            // FormClosing clears the flag too.
             CtlClass.AxisCtl_Flg = false;
-            base.Dispose();
+            Close();
         }
 
         private void Button_Stop_0_Click(object sender, EventArgs e)

@@ -571,6 +571,9 @@ namespace GIP101Sample
             // Excel is told to quit first. Then each COM wrapper held by this form is released,
             // child before parent, so none of them keeps the Excel process alive.
             xlApp.Quit();
+            // Where Excel is no COM object (the stand-in under Mono), ReleaseComObject refuses it:
+            // there is nothing to release then.
+            try {
             if (xlRange != null) System.Runtime.InteropServices.Marshal.ReleaseComObject(xlRange);
             if (xlCells != null) System.Runtime.InteropServices.Marshal.ReleaseComObject(xlCells);
             if (xlSheet != null) System.Runtime.InteropServices.Marshal.ReleaseComObject(xlSheet);
@@ -578,6 +581,7 @@ namespace GIP101Sample
             if (xlBook != null) System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook);
             if (xlBooks != null) System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBooks);
             System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp);
+            } catch (ArgumentException) { }
 
         }
 

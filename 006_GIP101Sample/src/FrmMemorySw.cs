@@ -1229,7 +1229,7 @@ namespace GIP101Sample
             // ﾍｯﾀﾞ高さ取得
             CmbInput.Left = _DGV_1.Left + _DGV_1.Columns[0].Width + _DGV_1.Columns[1].Width + 2;
             CmbInput.Width = _DGV_1.Columns[2].Width -2;
-            CmbInput.Height = _DGV_1.CurrentCell.Size.Height + 2;
+            CmbInput.Height = _DGV_1.Rows[0].Height + 2;
 
             // ﾊﾟﾗﾒｰﾀ設定画面の設定セル幅を500に収めるための対応
             foreach (DataGridViewColumn column in _DGV_1.Columns)
@@ -1298,7 +1298,7 @@ namespace GIP101Sample
             // ﾍｯﾀﾞ高さ取得
             CmbInput.Left = _DGV_2.Left + _DGV_2.Columns[0].Width + _DGV_2.Columns[1].Width + 2;
             CmbInput.Width = _DGV_2.Columns[2].Width - 2;
-            CmbInput.Height = _DGV_2.CurrentCell.Size.Height + 2;
+            CmbInput.Height = _DGV_2.Rows[0].Height + 2;
 
             // ﾊﾟﾗﾒｰﾀ設定画面の設定セル幅を500に収めるための対応
             foreach (DataGridViewColumn column in _DGV_2.Columns)
@@ -1367,7 +1367,7 @@ namespace GIP101Sample
             // ﾍｯﾀﾞ高さ取得
             CmbInput.Left = _DGV_3.Left + _DGV_3.Columns[0].Width + _DGV_3.Columns[1].Width + 2;
             CmbInput.Width = _DGV_3.Columns[2].Width - 2;
-            CmbInput.Height = _DGV_3.CurrentCell.Size.Height + 2;
+            CmbInput.Height = _DGV_3.Rows[0].Height + 2;
 
             // ﾊﾟﾗﾒｰﾀ設定画面の設定セル幅を500に収めるための対応
             foreach (DataGridViewColumn column in _DGV_3.Columns)
@@ -1432,7 +1432,7 @@ namespace GIP101Sample
             _DGV_4[1, 0].Selected = true;
             CmbInput.Left = _DGV_4.Left + _DGV_4.Columns[0].Width + _DGV_4.Columns[1].Width + 2;
             CmbInput.Width = _DGV_4.Columns[2].Width -2;
-            CmbInput.Height = _DGV_4.CurrentCell.Size.Height + 2;
+            CmbInput.Height = _DGV_4.Rows[0].Height + 2;
 
             // ﾊﾟﾗﾒｰﾀ設定画面の設定セル幅を500に収めるための対応
             foreach (DataGridViewColumn column in _DGV_4.Columns)
@@ -1499,7 +1499,7 @@ namespace GIP101Sample
             // ﾍｯﾀﾞ高さ取得
             CmbInput.Left = _DGV_5.Left + _DGV_5.Columns[0].Width + _DGV_5.Columns[1].Width + 2;
             CmbInput.Width = _DGV_5.Columns[2].Width - 2;
-            CmbInput.Height = _DGV_5.CurrentCell.Size.Height + 2;
+            CmbInput.Height = _DGV_5.Rows[0].Height + 2;
 
             // ﾊﾟﾗﾒｰﾀ設定画面の設定セル幅を500に収めるための対応
             foreach (DataGridViewColumn column in _DGV_5.Columns)

@@ -104,7 +104,7 @@ namespace GIP101Sample
         private void ButtonCancel_Click(object sender, System.EventArgs e)
         {
             // This closes without writing to StdClass; only ButtonOK_Click stores results.
-            this.Dispose();
+            Close();
         }
 
         // 設定ボタンクリック
@@ -137,7 +137,7 @@ namespace GIP101Sample
             StdClass.MovePerPulse = double.Parse(TextMovePerPulse.Text);
 
             // No DialogResult is set, so the caller reads the outcome from StdClass.
-            this.Dispose();
+            Close();
         }
 
         // 分割数指定オプションクリック

@@ -120,7 +120,7 @@ namespace GIP101Sample
 		private void ButtonCancel_Click(object sender, EventArgs e)
 		{
 			d_Answer = false;
-			this.Dispose();
+			Close();
 		}
 
 		private void TextSpeed_Validating(object sender, System.ComponentModel.CancelEventArgs e)

@@ -21,7 +21,7 @@ namespace GIP101Sample
         /// </summary>
         private void ButtonCancel_Click(object sender, EventArgs e)
         {
-            base.Dispose();
+            Close();
         }
         /// <summary>
         /// Maps the checked radio to its stage code. The codes are not sequential by name: B_2 is
@@ -155,7 +155,7 @@ namespace GIP101Sample
             {
                 StdClass.StageType = 94;
             }
-            base.Dispose();
+            Close();
         }
 		/// <summary>
 		/// Sets the labels for the chosen language, then checks the radio that matches the stored

@@ -30,13 +30,13 @@ namespace GIP101Sample
 		private void CancelButton_Renamed_Click(Object eventSender, EventArgs eventArgs)
 		{
 			// 画面を閉じる
-			this.Dispose();
+			Close();
 		}
 
 		private void OKButton_Click(Object eventSender, EventArgs eventArgs)
 		{
 			// 画面を閉じる
-			this.Dispose();
+			Close();
 		}
 
 		private void TestCommand_Click(Object eventSender, EventArgs eventArgs)

@@ -151,7 +151,7 @@ Friend Class CommDialog
 
         ' The chosen values already live in the shared Comm_ fields, so they survive disposing the
         ' form before the next wizard dialog opens.
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
 
 
         If Wiz_Flg = True Then
@@ -251,7 +251,7 @@ Friend Class CommDialog
     End Sub
 
     Private Sub CancelButton_Renamed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton_Renamed.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub Chg_Port_Data()
@@ -263,7 +263,7 @@ Friend Class CommDialog
             cheql = 0
             GetDetal = False
             For Each s As String In ComList.Items
-                If Int(s.Replace("COM", "")) = Comm_Port Then
+                If Val(s.Replace("COM", "")) = Comm_Port Then
                     ComList.SelectedIndex = cheql
                     GetDetal = True
                 End If

@@ -549,7 +549,7 @@ Module StdModule
         Do While (isRead)
             readstr = ""
             'データを読み取る
-            readstr = MainForm.SerialPort1.ReadExisting()
+            If MainForm.SerialPort1.BytesToRead > 0 Then readstr = MainForm.SerialPort1.ReadExisting()
             '読み込み文字数が0以外なら保存
             If readstr <> "" Then
                 bufstr = bufstr & readstr
@@ -575,7 +575,7 @@ Module StdModule
                 ' Timer counts seconds since midnight and Comm_Timeout is in seconds. A timeout of
                 ' 5 ends the loop once Timer passes the start by more than 5. On timeout Rcmd
                 ' still gets the partial data and the result is False.
-                If Timer > (Timekeep + Comm_Timeout) Then
+                If DateAndTime.Timer > (Timekeep + Comm_Timeout) Then
                     If tmmsg Then
                         Title = My.Resources.ResourceManager.GetString("str" & Trim(GlobalVariables.ResId + 904)) 'times不足
                         res = My.Resources.ResourceManager.GetString("str" & Trim(GlobalVariables.ResId + 910)) '操作ステージ通信
@@ -751,7 +751,7 @@ Label_Error:
         TimerOK = False
         TargetTime = CDec(StartTime)
         CountTime = CDec(Interval)
-        CheckSingle = CSng(Timer)
+        CheckSingle = CSng(DateAndTime.Timer)
         CheckDate = Today
         CheckTime = CDec(CheckSingle)
         ' Timer restarts at 0 each midnight, so one day (86400 s) is added when the date differs

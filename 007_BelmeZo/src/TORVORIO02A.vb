@@ -21,6 +21,8 @@ Friend Class TORVORIO02A
         iSettingK = 8
         iSettingE = 9
         iMemSwich = 10
+        xI_SLOWCurrentDriveRateStartandEndRate = 11
+        TORVORIO02A_SoftRevision = 1
     End Enum
 
     Public Enum xInsideInformation2
@@ -108,6 +110,7 @@ Friend Class TORVORIO02A
         AxisC3 = 3
         AxisC4 = 4
         AxisCW = 0
+        TORVORIO02A_Axis1 = 1
     End Enum
 
     Public Const System_type_A As Short = 0
@@ -582,7 +585,7 @@ Friend Class TORVORIO02A
     ''' </summary>
     Public Function SetTo_System_type_by_command() As String
 
-        Const xDeviseNamePosision As Short = 7
+        Const xDeviseNamePosision As Short = 11
         Const xSystemTypePosision As Short = 6
 
         SetTo_System_type_by_command = CStr(0)
@@ -603,7 +606,7 @@ Friend Class TORVORIO02A
                 rBuff = ""
                 If SGRead(rBuff) Then
                     ' Substring is zero-based, so this reads the seventh character and then falls
-                    ' back to the eighth. A reply shorter than seven or eight characters makes
+                    ' back to the twelfth, the type letter of "TORVORIO-02A". A shorter reply makes
                     ' Substring throw ArgumentOutOfRangeException.
                     ibuff = rBuff.Substring(xSystemTypePosision, 1)
 

@@ -139,7 +139,7 @@ ErrorHandler:
             ' This is checked right after DoEvents so a close handled there stops the loop before
             ' the port is read again.
             If Rcv_Loop = False Then Return True     'ユーザーがメニューボタンを押した
-            Dim s As String = MainForm.SerialPort1.ReadExisting()
+            Dim s As String = If(MainForm.SerialPort1.BytesToRead > 0, MainForm.SerialPort1.ReadExisting(), "")
             If s <> "" Then '何か受信した
                 '---------テキスト表示ボックスにシリアル入力データを表示
                 TemTextBox.Text = TemTextBox.Text & s              '受信データ追加

@@ -15,7 +15,7 @@ Friend Class TestDialog
 
     'フォームの終了ボタン
     Private Sub CancelButton_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CancelButton_Renamed.Click
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
         If (Wiz_Flg) Then
             Call Dsp_CommDialog()
         End If
@@ -207,8 +207,8 @@ Friend Class TestDialog
             Exit Sub
         End If
 
-        ixInsideInformation = xInsideInformation.TORVORIO02A_SoftRevision
-        ixAxisNumber = AxisNumber4W.TORVORIO02A_Axis1
+        ixInsideInformation = TORVORIO02A.xInsideInformation.TORVORIO02A_SoftRevision
+        ixAxisNumber = TORVORIO02A.AxisNumber4W.TORVORIO02A_Axis1
         lAxisCount = 1
         Cmd = std_InsideInformation(ixInsideInformation, ixAxisNumber, lAxisCount)
         If Cmd = "NG" Then Exit Sub

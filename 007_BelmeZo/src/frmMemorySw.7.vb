@@ -105,16 +105,16 @@ Partial Friend Class frmMemorySw
                 If SGRead(StrTemp, 0, False) = False Then GoTo L99
 
                 ' Mid is one-based and returns a shorter string instead of throwing when the reply
-                ' has fewer than 7 characters. A reply matching neither model name leaves
+                ' has fewer than 12 characters. A reply matching neither model name leaves
                 ' Setup_value_1, the model cell and DataGridViewCellChangeEventEnable as they
                 ' were.
-                If Mid(StrTemp, 1, 7) = "TORVORIO-02A" Then
+                If Mid(StrTemp, 1, 12) = "TORVORIO-02A" Then
                     Setup_value_1 = 0
                     DGVMem.Item(2, 0).Value = "A"
                     DataGridViewCellChangeEventEnable = False
                 End If
 
-                If Mid(StrTemp, 1, 7) = "TORVORIO-02B" Then
+                If Mid(StrTemp, 1, 12) = "TORVORIO-02B" Then
                     Setup_value_1 = 1
                     DGVMem.Item(2, 0).Value = "B"
                     DataGridViewCellChangeEventEnable = True

@@ -74,7 +74,7 @@ Partial Friend Class frmMemorySw
                     GoTo ERR_THROUGH
                 End If
                 ''2014.11.06 機種の選択ミスを警告
-                If Mid(Retorce, 1, 7) = "TORVORIO-02A" Then
+                If Mid(Retorce, 1, 12) = "TORVORIO-02A" Then
                     If t_systype = 0 Then
                         flgSysTypeChg = False
                     Else
@@ -82,7 +82,7 @@ Partial Friend Class frmMemorySw
                     End If
                 End If
 
-                If Mid(Retorce, 1, 7) = "TORVORIO-02B" Then
+                If Mid(Retorce, 1, 12) = "TORVORIO-02B" Then
                     If t_systype = 1 Then
                         flgSysTypeChg = False
                     Else

@@ -1,4 +1,4 @@
-Partial Public Class frmMemorySw
+Partial Friend Class frmMemorySw
     Inherits System.Windows.Forms.Form
 
     ''' <summary>

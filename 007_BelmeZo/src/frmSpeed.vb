@@ -204,7 +204,7 @@ Public Class frmSpeed
         d_Answer = False
         ' Cancel does not restore FastS, SlowS or RateS, which Validating or the slider may
         ' already have changed, so callers must check Answer before using them.
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
 
     End Sub
 

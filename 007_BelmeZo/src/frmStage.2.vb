@@ -9,7 +9,7 @@ Partial Public Class frmStage
     Private Sub ButtonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
         ' Closes the form without writing StageType, so all four axes keep the codes they had
         ' before the dialog opened.
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
     ''' <summary>
     ''' Reads each axis's checked button and writes its stage code into StageType(1) through
@@ -445,7 +445,7 @@ Partial Public Class frmStage
 
         ' Dispose must stay after every axis has been read, because the radio buttons belong to
         ' the form and are disposed with it. StageType entries already written stay written.
-        Me.Dispose()
+        Me.Close() : Me.Dispose()
     End Sub
 
 End Class

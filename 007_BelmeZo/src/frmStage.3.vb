@@ -4,7 +4,7 @@ Partial Public Class frmStage
     '--------------------------------------------------
     ' フォームロード
     '--------------------------------------------------
-    Private Overloads Sub frmStage_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Overloads Sub frmStage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' True selects the Japanese labels. In the English branch, the form title and the "none"
         ' and "other" buttons keep their designer text.

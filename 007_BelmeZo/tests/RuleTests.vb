@@ -1,0 +1,95 @@
+' The rules and error paths the jobs rest on: a reply the code rejects, a timeout, entries out of range, a type A device.
+Imports System.ComponentModel
+
+Public Class RuleTests
+    Inherits Session
+
+    <Fact>
+    Public Sub LinkTest_FailsWhenNoPortAnswers_AndKeepsTheFunctionsClosed()
+        File.Delete(Path.Combine(Dev.Dir, "COM1"))
+        Assert.False(LinkTest())
+        Assert.True(Main.ButtonSetPC.Enabled)
+        Main.TabControl1.SelectedIndex = 1
+        Assert.Equal(0, Main.TabControl1.SelectedIndex)
+        Assert.Contains(Messages, Function(m) m.Contains("Connect communication."))
+    End Sub
+
+    <Fact>
+    Public Sub Entries_OutOfRangeAreRefused()
+        Dim moveCancel, timeoutCancel As Boolean, moveText As String = ""
+        [When](Of CommDialog)(Sub(f)
+                                  f.TxtCmdTimeout.Text = "0"
+                                  Dim e As New CancelEventArgs()
+                                  Raise(f, "TxtCmdTimeout_Validating", f.TxtCmdTimeout, e)
+                                  timeoutCancel = e.Cancel
+                                  f.TxtCmdTimeout.Text = "30"
+                                  f.OKButton.PerformClick()
+                              End Sub)
+        Main.ButtonSetPC.PerformClick()
+        Assert.True(timeoutCancel)
+        Assert.Contains(Messages, Function(m) m.Contains("Command Timeout (1->600)"))
+
+        Assert.True(LinkTest())
+        [When](Of AxisCtlForm)(Sub(f)
+                                   f.TextBox_Move_0.Text = "abc"
+                                   Dim e As New CancelEventArgs()
+                                   Raise(f, "TextBox_Move_Validating", f.TextBox_Move_0, e)
+                                   moveCancel = e.Cancel
+                                   moveText = f.TextBox_Move_0.Text
+                                   f.EndCmd.PerformClick()
+                               End Sub)
+        Main.ButtonControl.PerformClick()
+        Assert.True(moveCancel)
+        Assert.Equal("100", moveText)
+        Assert.Contains(Messages, Function(m) m.Contains("The value is out of range."))
+    End Sub
+
+    <Fact>
+    Public Sub Move_TimesOutAfterTheCommandTimeout()
+        Assert.True(LinkTest())
+        CmdTimOut = 1
+        Dim result As Boolean, busy As String = ""
+        [When](Of AxisCtlForm)(Sub(f)
+                                   f.TextBox_Move_0.Text = "100000"
+                                   Raise(f, "TextBox_Move_Validating", f.TextBox_Move_0, New CancelEventArgs())
+                                   Fire(f.Button_Right_0)
+                                   busy = Dev.Ask("!:")
+                                   Dev.Ask("L:E")
+                                   f.EndCmd.PerformClick()
+                               End Sub)
+        Main.ButtonControl.PerformClick()
+        Assert.Equal("B", busy)
+        Assert.Contains(Messages, Function(m) m.Contains("Command is timeout."))
+    End Sub
+
+    <Fact>
+    Public Sub Setup_OriginSpeedWithFBelowSIsNotWritten()
+        Assert.True(LinkTest())
+        [When](Of frmMemorySw)(Sub(f)
+                                   f.CmdLoadMemorySw.PerformClick()
+                                   f.DGVMem.CurrentCell = f.DGVMem(2, 1)
+                                   Raise(f, "DGVMem_CellClick", f.DGVMem, New DataGridViewCellEventArgs(2, 1))
+                                   f.DGVMem(2, 15).Value = "100"          ' ORG F of axis 1 below its S of 500
+                                   f.CmdSaveMemorySw.PerformClick()
+                                   f.Close()
+                               End Sub)
+        Main.ButtonMemory.PerformClick()
+        Assert.Contains(Messages, Function(m) m.Contains("Input error !") AndAlso m.Contains("F < S"))
+        Assert.Equal("S500F5000R200", Dev.Ask("?:B1"))
+    End Sub
+
+    <Fact>
+    Public Sub Setup_OnATypeADeviceOnlyTheSystemTypeIsRead()
+        Dev.Ask("SYS:0")
+        Assert.True(LinkTest())
+        Dim cells As String = ""
+        [When](Of frmMemorySw)(Sub(f)
+                                   f.CmdLoadMemorySw.PerformClick()
+                                   cells = f.DGVMem(2, 0).Value & "|" & f.DGVMem(2, 1).Value & "|" & f.DGVMem(2, 14).Value
+                                   f.Close()
+                               End Sub)
+        Main.ButtonMemory.PerformClick()
+        Assert.Equal(0S, GlobalVariables.System_type)
+        Assert.Equal("A||", cells)
+    End Sub
+End Class
