@@ -1,5 +1,5 @@
 #!/usr/bin/env bash
-# Builds every project of MotionStages.sln and runs every part's tests under Mono (inside xvfb-run when there is no display).
+# Builds every project of MotionStages.sln and runs every part's tests under Mono (on an Xvfb of its own when there is no display).
 #   ./run-tests.sh            all parts
 #   ./run-tests.sh 003 010    only those parts' tests (the build is always whole)
 set -uo pipefail
@@ -9,7 +9,15 @@ gcc -shared -fPIC -o bin/libserialshim.so stubs/SerialShim/serialshim.c -ldl || 
 dotnet build MotionStages.sln -nologo -v q -clp:ErrorsOnly || exit 1
 export MONO_IOMAP=all LD_PRELOAD="$PWD/bin/libserialshim.so"
 runner=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
-wrap=(); [ -n "${DISPLAY:-}" ] || wrap=(xvfb-run -a -s "-screen 0 1280x1024x24")
+if [ -z "${DISPLAY:-}" ]; then
+  # One X server for the whole run; Xvfb picks a free display number itself and writes it to fd 9 once ready.
+  dfile=$(mktemp)
+  Xvfb -displayfd 9 -screen 0 1280x1024x24 -nolisten tcp 9>"$dfile" 2>/dev/null &
+  xvfb=$!
+  trap 'kill $xvfb 2>/dev/null; rm -f "$dfile"' EXIT
+  for _ in $(seq 100); do [ -s "$dfile" ] && break; sleep 0.1; done
+  export DISPLAY=":$(head -1 "$dfile")"
+fi
 parts=("$@"); [ ${#parts[@]} -gt 0 ] || parts=("")
 passed=0; failed=0; status=0
 for p in "${parts[@]}"; do
@@ -17,7 +25,7 @@ for p in "${parts[@]}"; do
     [ -f "$proj" ] || continue
     grep -q "$(basename "$proj")" MotionStages.sln || continue
     dll="$(dirname "$proj")/bin/Debug/net48/$(basename "${proj%.*}").dll"
-    out=$(timeout -k 10 900 "${wrap[@]}" mono "$runner" "$dll" -noshadow -parallel none 2>&1); rc=$?
+    out=$(timeout -k 10 900 mono "$runner" "$dll" -noshadow -parallel none 2>&1); rc=$?
     echo "$out"
     line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
     t=$(echo "$line" | sed -E 's/.*Total: ([0-9]+).*/\1/'); f=$(echo "$line" | sed -E 's/.*Failed: ([0-9]+).*/\1/'); e=$(echo "$line" | sed -E 's/.*Errors: ([0-9]+).*/\1/')
