@@ -492,7 +492,7 @@ TxtRead:
             ' be set and how the timer can tick.
             If (IO_Read_DoEvents) Then Application.DoEvents()
             tmp1 = ""
-            tmp1 = RSPort.ReadExisting()
+            If RSPort.BytesToRead > 0 Then tmp1 = RSPort.ReadExisting() ' Mono's ReadExisting waits for data when none is there
             If tmp1 <> "" Then
                 strBuf = strBuf + tmp1
                 tmp1 = ""

@@ -26,7 +26,7 @@ Friend Class TerminalForm
         TerminalEnd_Flg = True
         ' MultiRecive checks this after each DoEvents, so clearing it ends its loop.
         Rcv_Loop = False
-        Me.Dispose()
+        Me.Close() ' Mono's ShowDialog never returns once the dialog disposes itself
     End Sub
 
     Private Sub TerminalForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -90,8 +90,8 @@ L0:
     End Function
 
     ''' <summary>
-    ''' Returns True when polling ends through Rcv_Loop, False when SGRead returns -1 or an error is
-    ''' raised.
+    ''' Returns True when polling ends through Rcv_Loop, False when SGRead fails or times out (0) or an
+    ''' error is raised.
     ''' </summary>
     Function MultiRecive() As Boolean
         On Error GoTo L1
@@ -119,7 +119,7 @@ L0:
 
             RecStr = ""
             RetFlg = SGRead(RecStr, 0, Cplt)
-            If RetFlg = -1 Then GoTo L1
+            If RetFlg = 0 Then GoTo L1
             If RecStr <> "" Then
                 ' Only the text before the first delimiter is logged. For example, "1.23" & vbCrLf
                 ' & "X" gives EndPos 5 and logs "1.23".

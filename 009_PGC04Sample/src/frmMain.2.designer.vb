@@ -15,6 +15,7 @@ Partial Class frmMain
         Me.MnuInputOn = New System.Windows.Forms.ToolStripMenuItem()
         Me.MnuInputOff = New System.Windows.Forms.ToolStripMenuItem()
         Me.MnuOutput = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MnuTerminal = New System.Windows.Forms.ToolStripMenuItem()
         Me.TimerPosition = New System.Windows.Forms.Timer(Me.components)
         Me.ComboMove_0 = New System.Windows.Forms.ComboBox()
         Me.FrameMode = New System.Windows.Forms.GroupBox()
@@ -255,7 +256,7 @@ Partial Class frmMain
         '
         'MainMenu1
         '
-        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MnuIO})
+        Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MnuIO, Me.MnuTerminal})
         Me.MainMenu1.Location = New System.Drawing.Point(0, 0)
         Me.MainMenu1.Name = "MainMenu1"
         Me.MainMenu1.Size = New System.Drawing.Size(781, 26)
@@ -294,6 +295,8 @@ Partial Class frmMain
         Me.MnuOutput.Name = "MnuOutput"
         Me.MnuOutput.Size = New System.Drawing.Size(100, 22)
         Me.MnuOutput.Text = "出力"
+        Me.MnuTerminal.Name = "MnuTerminal"
+        Me.MnuTerminal.Text = "ターミナル"
         '
         'TimerPosition
         '

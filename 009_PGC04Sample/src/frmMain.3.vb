@@ -556,13 +556,12 @@ Partial Friend Class frmMain
             DispMode()
 
             ' All four axes are read once at connect time, whether or not their channel is
-            ' enabled. Here the Hit position is shown without the /100000 scaling the timer
-            ' applies.
+            ' enabled. The Hit position is scaled by /100000 as the timer does.
             For i = 1 To 4
                 If Mode_Ctl = True Then
                     Label_Position(i - 1).Text = AxesCtl(i).GetPosition()
                 Else
-                    Label_Position(i - 1).Text = AxesHit(i).GetPosition()
+                    Label_Position(i - 1).Text = AxesHit(i).GetPosition() / 100000
                 End If
             Next
 

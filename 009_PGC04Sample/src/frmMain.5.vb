@@ -316,7 +316,7 @@ Partial Friend Class frmMain
 	''' Opens the terminal modally with position and I/O polling stopped. Polling resumes only after
 	''' the dialog closes.
 	''' </summary>
-	Private Sub MnuTerminal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub MnuTerminal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuTerminal.Click
 		Call TimerIOEnable(False)
 		Call TimerPositionEnable(False)
 		' DoEvents keeps messages flowing so a running jog handler can finish and clear Actflg.

@@ -41,6 +41,7 @@ Partial Class frmMain
 	Public WithEvents LabelMode As System.Windows.Forms.Label
 	Public WithEvents FrameMode As System.Windows.Forms.GroupBox
 	Public WithEvents TimerTerminal As System.Windows.Forms.Timer
+	Public WithEvents MnuTerminal As System.Windows.Forms.ToolStripMenuItem
 	Public WithEvents TimerIO As System.Windows.Forms.Timer
 	Public WithEvents CommandDivide As System.Windows.Forms.Button
 	Public WithEvents ComboDivide As System.Windows.Forms.ComboBox

@@ -4,16 +4,15 @@ Imports Mark204
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub OptionSpeed_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OptionSpeed_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _OptionSpeed_0.CheckedChanged, _OptionSpeed_1.CheckedChanged, _OptionSpeed_2.CheckedChanged, _OptionSpeed_3.CheckedChanged
 
         ' Unchecking the previous button also raises this event. Only the newly checked one loads
         ' values.
         If eventSender.Checked Then
 
             Dim Button As System.Windows.Forms.RadioButton = CType(eventSender, System.Windows.Forms.RadioButton)
-            ' The speed table index is taken from the button's TabIndex, so the four radio buttons
-            ' must keep tab indices 0 to 3 in table order.
-            Dim Index As Short = CShort(Button.TabIndex)
+            ' The speed table index is the button's place in OptionSpeed (0 to 3).
+            Dim Index As Short = CShort(Array.IndexOf(OptionSpeed, Button))
 
             SpeedNo = Index
 
@@ -652,7 +651,7 @@ ObjLabelSet:
 
     Private Sub TimerIOEnable(ByRef Mode As Boolean)
 
-        TimerIO.Enabled = False
+        TimerIO.Enabled = Mode And IOInputFlg
 
         Exit Sub
 
@@ -830,6 +829,7 @@ ObjLabelSet:
         MnuInputOn.Text = "On"
         MnuInputOff.Text = "Off"
         MnuOutput.Text = "Output"
+        MnuTerminal.Text = "Terminal"
 
 
         For ent = 0 To 3

@@ -467,8 +467,8 @@ EventErrorTrap:
 	End Sub
 	
 	Private Sub frmProgram_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' CtsHoldingChkFlg is False while this form is loaded and is set back to True on close.
-        CtsHoldingChkFlg = True
+        ' CtsHoldingChkFlg is False while this form is loaded and stays False after it closes.
+        CtsHoldingChkFlg = False
         MyBase.Dispose()
 	End Sub
 	

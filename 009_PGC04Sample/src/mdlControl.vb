@@ -954,9 +954,9 @@ ErrTrap:
             LAN_Delimiter = DcmtCode
             LANobj.Delimiter = LAN_Delimiter
         End If
-        Time1 = Timer
+        Time1 = VB.Timer
 
-        Do While (Timer < Time1 + 1)
+        Do While (VB.Timer < Time1 + 1)
         Loop
 
         System.Windows.Forms.Application.DoEvents()
@@ -1140,8 +1140,8 @@ ErrTrap:
 
         ' Busy-waits about one second of Timer (seconds since midnight) before reading the
         ' completion text. No messages are pumped during this wait.
-        Time1 = Timer
-        Do While (Timer < Time1 + 1)
+        Time1 = VB.Timer
+        Do While (VB.Timer < Time1 + 1)
         Loop
 
         System.Windows.Forms.Application.DoEvents()

@@ -28,6 +28,17 @@ Friend Class Mark204
         PgCompYes
         TrgNo
         TrgYes
+        ' Names the EVNODOR-103 and HIT-8 command builders use for the same numbers.
+        xPlay = 3
+        xSpeedPlay = 4
+        xPlayStop = 5
+        xUnitL = 6
+        xUnitH = 7
+        Program = 3
+        StartMark = 4
+        Emergency = 5
+        U_0 = 6
+        U_1 = 7
     End Enum
     Public Enum ProgramNo
         Number1 = 1
@@ -66,6 +77,7 @@ Friend Class Mark204
         ''' digit.
         ''' </summary>
         AxisCW = 0
+        Axis1 = 1
     End Enum
     Public Enum xInsideInformation
         iVersion = 1
@@ -75,10 +87,41 @@ Friend Class Mark204
         iOrgSpeed
         iName
         iMode
+        ' Names the EVNODOR-103 and HIT-8 command builders use for the same numbers.
+        xVersion = 1
+        xClearError = 2
+        xGetCurPosition = 3
+        xEchoRequest = 4
+        xGetdiv = 5
+        xGetBackLash = 6
+        xGetLSfunc = 7
+        xGetElectronicGear = 8
+        xGetLSlevel = 9
+        Divide = 4
+        SpeedFast = 5
+        Ch_Divide = 7
+        Ch_Mode = 8
+        FirmVersion = 1
+        FirmRevision = 2
+        Version = 3
+        System = 4
+        Dpp = 5
+        Bpp = 6
+        Divnum = 7
+        Zmode = 8
+        EndLengthNo = 9
+        xDivide = 4
+        xFnowSpeed = 5
+        xManumode1 = 8
+        stMemortSelect = 7
+        stPrgStatus = 9
     End Enum
     Public Enum FcmdFunction
         Program = 1
         MemorySW
+        xProgramAll = 1
+        xMachineData = 2
+        Param = 2
     End Enum
     Private Sub Class_Initialize_Renamed()
         MarkKind = Mark204Type.Shot204MS
@@ -348,6 +391,13 @@ Friend Class Mark204
     End Function
     Public Function Get_Stage_Status(Qstatus As String, ACKNumber As Short) As String
         Get_Stage_Status = In4Get_Stage_Status(Qstatus, ACKNumber)
+    End Function
+    ' The "!:" reply: comma-separated ready/busy values, one per axis ("0" = ready).
+    Public Function Get_Stage_ReadyBusy(Status As String, Axis As Short) As String
+        ' Same reading as in8Get_HITStage_ReadyBusy; kept here so every part that links this file builds.
+        Dim Fields() As String = Split(Replace(Replace(Status, vbCr, ""), vbLf, ""), ",")
+        If UBound(Fields) <> 3 OrElse Fields(Axis - 1) = "" Then Return "0"
+        Return Fields(Axis - 1)
     End Function
     Public Function ChangeMode(ByRef Mode As Short) As String
         Select Case Mode
