@@ -1126,6 +1126,7 @@ Friend Class AxisCtlForm
                     Else
                         MsgBox("Set step error", MsgBoxStyle.Critical, "Error")
                     End If
+                    EnableControl(Me)
                     Actflg = False
                     Exit Sub
                 End If

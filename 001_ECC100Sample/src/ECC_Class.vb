@@ -255,12 +255,12 @@ Err:
             If ECC_Function.ECC_getPosition(ECC_Handle, Axis, ECC_Position(Axis)) Then GoTo Err
             ' The raw position is divided by 1000 for display, e.g. 12345 shows as 12.345.
             AxisCtlForm.Label_Position(Axis).Text = ECC_Position(Axis) / 1000
-            ' 0 stops once the position lies within the window set by ECC_Move. 1 stops on
+            ' 0 stops once a target move's position lies within the window set by ECC_Move. 1 stops on
             ' timeout. 2 adds no condition, so only status, end of travel or a stop request
             ' end the loop.
             Select Case WaitStopType
                 Case 0
-                    If ECC_Position(Axis) >= ECC_d_InposiMin And ECC_Position(Axis) <= ECC_d_InposiMax Then Exit While
+                    If ECC_MoveType = 1 And ECC_Position(Axis) >= ECC_d_InposiMin And ECC_Position(Axis) <= ECC_d_InposiMax Then Exit While
                 Case 1
                     ' The timeout message is shown only when ECC_DispMsg is set. The wait
                     ' still ends and, if the stop succeeds, returns True.

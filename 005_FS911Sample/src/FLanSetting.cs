@@ -38,6 +38,7 @@ namespace FS_911Sample
 			// and the dialog stays open.
 			SGLANC.LAN_RemotePort = System.Convert.ToInt32(TextPort.Text);
 			SGLANC.LAN_TimeOut = System.Convert.ToInt32(TextTimOut.Text);
+			SGLANC.TimeOut = SGLANC.LAN_TimeOut;
 			// Host and PortNum are kept equal to the LAN values just stored.
 			SGLANC.Host = SGLANC.LAN_RemoteHost;
 			SGLANC.PortNum = SGLANC.LAN_RemotePort;

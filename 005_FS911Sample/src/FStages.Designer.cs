@@ -21,7 +21,22 @@ namespace FS_911Sample
             this.comboBox1 = new System.Windows.Forms.ComboBox();
             this.Unit = new System.Windows.Forms.Label();
             this.Label_MSG = new System.Windows.Forms.Label();
+            this.ButtonSetmpp_Ax1 = new System.Windows.Forms.Button();
+            this.ButtonSetmpp_Ax2 = new System.Windows.Forms.Button();
             this.SuspendLayout();
+            // 
+            // ButtonSetmpp_Ax1, ButtonSetmpp_Ax2: the quantity per pulse of each axis
+            // 
+            this.ButtonSetmpp_Ax1.Location = new System.Drawing.Point(196, 40);
+            this.ButtonSetmpp_Ax1.Name = "ButtonSetmpp_Ax1";
+            this.ButtonSetmpp_Ax1.Size = new System.Drawing.Size(140, 25);
+            this.ButtonSetmpp_Ax1.Text = "Axis 1 per pulse";
+            this.ButtonSetmpp_Ax1.Click += new System.EventHandler(this.ButtonSetmpp_Ax1_Click);
+            this.ButtonSetmpp_Ax2.Location = new System.Drawing.Point(349, 40);
+            this.ButtonSetmpp_Ax2.Name = "ButtonSetmpp_Ax2";
+            this.ButtonSetmpp_Ax2.Size = new System.Drawing.Size(140, 25);
+            this.ButtonSetmpp_Ax2.Text = "Axis 2 per pulse";
+            this.ButtonSetmpp_Ax2.Click += new System.EventHandler(this.ButtonSetmpp_Ax2_Click);
             // 
             // CancelBOfutton
             // 
@@ -91,6 +106,8 @@ namespace FS_911Sample
             this.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font;
             this.ClientSize = new System.Drawing.Size(507, 124);
             this.Controls.Add(this.Label_MSG);
+            this.Controls.Add(this.ButtonSetmpp_Ax1);
+            this.Controls.Add(this.ButtonSetmpp_Ax2);
             this.Controls.Add(this.Unit);
             this.Controls.Add(this.comboBox1);
             this.Controls.Add(this.CancelBOfutton);
@@ -112,5 +129,7 @@ namespace FS_911Sample
         private System.Windows.Forms.ComboBox comboBox1;
         private System.Windows.Forms.Label Unit;
         private System.Windows.Forms.Label Label_MSG;
+        public System.Windows.Forms.Button ButtonSetmpp_Ax1;
+        public System.Windows.Forms.Button ButtonSetmpp_Ax2;
     }
 }

@@ -69,6 +69,7 @@ namespace FS_911Sample
         {
             FPulseSetting frm = new FPulseSetting();
             frm.ShowDialog(this);
+            this.Enabled = true;    // Mono leaves this window disabled when the dialog disposes itself
         }
 
         private void ButtonSetmpp_Ax2_Click(object sender, EventArgs e)
@@ -76,6 +77,7 @@ namespace FS_911Sample
             // TempPulseType is left at 0 here, so the divide option stays available.
             FPulseSetting1 frm = new FPulseSetting1();
             frm.ShowDialog(this);
+            this.Enabled = true;    // Mono leaves this window disabled when the dialog disposes itself
         }
 
         private void RadioStage_Ax1_G_CheckedChanged(object sender, EventArgs e)

@@ -251,7 +251,7 @@ namespace FS_911Sample
 					// A value of 1 selects the serial port. Any other value reads through SGLANC.
 					if (SGRS232C.Interface_Renamed == 1) { //RS-232C
 						//受信バッファを読み出し
-						ReciveStr = SGRS232C.SerialPort1.ReadExisting();
+						ReciveStr = SGRS232C.SerialPort1.BytesToRead > 0 ? SGRS232C.SerialPort1.ReadExisting() : "";
 						
 						//受信文字がなければ無視する
 						if (! ReciveStr.Equals("")) {

@@ -188,10 +188,10 @@ namespace FS_911Sample
         private static string d_Host = "localhost";
         private static int d_PortNum = 80;
         /// <summary>
-        /// On Windows this is "\r\n". SGIOWrite appends it, and SGIORead cuts replies at its first
-        /// occurrence.
+        /// The controller's "\r\n" on every platform. SGIOWrite appends it, and SGIORead cuts replies at its
+        /// first occurrence.
         /// </summary>
-        private static string d_Delimiter = Environment.NewLine;
+        private static string d_Delimiter = "\r\n";
         /// <summary>
         /// Seconds. Telnet_Read turns the default into 10 × 10 × 100 = 10000 ms.
         /// </summary>

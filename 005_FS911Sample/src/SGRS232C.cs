@@ -214,8 +214,9 @@ namespace FS_911Sample
                     string Rbuf;
                     Rbuf = null;
 
-                    // This polls without sleeping, so the loop keeps a core busy until it ends.
-                    Rbuf = SerialPort1.ReadExisting();
+                    // This polls without sleeping, so the loop keeps a core busy until it ends. Mono's
+                    // ReadExisting blocks while nothing is buffered, so it is called only when something is.
+                    Rbuf = SerialPort1.BytesToRead > 0 ? SerialPort1.ReadExisting() : "";
                     if (Rbuf != "")
                     {
                         Rstr = Rstr + Rbuf;

@@ -1,0 +1,397 @@
+using System;
+using System.Collections.Generic;
+using System.Diagnostics;
+using System.IO;
+using System.Linq;
+using System.Net.Sockets;
+using System.Reflection;
+using System.Windows.Forms;
+using Xunit;
+
+namespace FS_911Sample.Tests
+{
+    /// <summary>The device stand-in playing the FC-911, on TCP and on a serial link COM1 in a folder of its own.</summary>
+    public class StandIn : IDisposable
+    {
+        public readonly Process Process;
+        public readonly int Port;
+        public readonly string Folder = Path.Combine(Path.GetTempPath(), "fc911-" + Guid.NewGuid().ToString("N"));
+        readonly TcpClient probe;
+        readonly StreamReader reader;
+
+        public StandIn()
+        {
+            Directory.CreateDirectory(Folder);
+            string root = AppDomain.CurrentDomain.BaseDirectory;
+            while (!File.Exists(Path.Combine(root, "Directory.Build.props"))) root = Path.GetDirectoryName(root.TrimEnd('/'));
+            Process = Process.Start(new ProcessStartInfo("mono", "\"" + Path.Combine(root, "bin", "DeviceStandIn.exe") +
+                "\" --model FC911 --tcp 0 --serial \"" + Path.Combine(Folder, "COM1") + "\"")
+            { UseShellExecute = false, RedirectStandardInput = true, RedirectStandardOutput = true });
+            string line;
+            while ((line = Process.StandardOutput.ReadLine()) != null && !line.StartsWith("SERIAL"))
+                if (line.StartsWith("LISTEN")) Port = int.Parse(line.Substring(7));
+            Directory.SetCurrentDirectory(Folder);
+            probe = new TcpClient("127.0.0.1", Port);
+            reader = new StreamReader(probe.GetStream());
+        }
+
+        /// <summary>Asks the controller a query of the test's own (never !:, whose answer the program's waits rely on).</summary>
+        public string Query(string query)
+        {
+            var bytes = System.Text.Encoding.ASCII.GetBytes(query + "\r\n");
+            probe.GetStream().Write(bytes, 0, bytes.Length);
+            return reader.ReadLine();
+        }
+
+        /// <summary>Logical positions in pulses (1 nm) of axis 1 and 2.</summary>
+        public long[] Positions() => Query("Q:SP").Split(',').Take(2).Select(f => long.Parse(f.Substring(1).Trim())).ToArray();
+
+        public void Dispose()
+        {
+            probe.Close();
+            Process.StandardInput.Close();
+            if (!Process.WaitForExit(3000)) Process.Kill();
+        }
+    }
+
+    /// <summary>The part's jobs through MainForm and the windows it opens, against the stand-in.</summary>
+    public class FS911Tests : IClassFixture<StandIn>, IDisposable
+    {
+        readonly StandIn device;
+        readonly MainForm main;
+
+        public FS911Tests(StandIn device)
+        {
+            this.device = device;
+            SGRS232C.Language = false;
+            SGRS232C.Controller = SGRS232C.mFS_911Sample;
+            CtlClass.CtsHoldingChkFlg = true;
+            SGRS232C.LastSaveUnit = null;
+            main = new MainForm();
+            main.Show();
+        }
+
+        public void Dispose()
+        {
+            main.Close();
+            SGRS232C.std_IsTestable = false;
+            if (SGLANC.TcpLan.Connected) { SGLANC.TcpLan.Close(); SGLANC.TcpLan = new TcpClient(); }
+        }
+
+        static T Find<T>(Control f, string name) where T : Control => (T)f.Controls.Find(name, true)[0];
+
+        static void Pump(int ms)
+        {
+            var until = DateTime.Now.AddMilliseconds(ms);
+            while (DateTime.Now < until) { Application.DoEvents(); System.Threading.Thread.Sleep(10); }
+        }
+
+        /// <summary>Runs open (which shows a modal window T) and works the window from a timer once it is idle; closes it afterwards.</summary>
+        static void Drive<T>(Action open, Action<T> work, Func<T, bool> ready = null) where T : Form
+        {
+            bool done = false;
+            Exception failure = null;
+            var tick = new Timer { Interval = 100 };
+            tick.Tick += (s, e) =>
+            {
+                var f = Application.OpenForms.OfType<T>().FirstOrDefault(x => !x.IsDisposed && x.Visible);
+                if (f == null || done || CtlClass.WR_Doing || ready != null && !ready(f)) return;
+                done = true;
+                tick.Stop();
+                try { work(f); } catch (Exception ex) { failure = ex; }
+                if (!f.IsDisposed) f.Close();
+            };
+            tick.Start();
+            open();
+            tick.Dispose();
+            if (failure != null) throw new Exception("in " + typeof(T).Name, failure);
+            Assert.True(done);
+        }
+
+        /// <summary>Runs act, closing each message box it shows; returns their captions.</summary>
+        static List<string> Messages(Action act)
+        {
+            var shown = new List<string>();
+            var tick = new Timer { Interval = 100 };
+            tick.Tick += (s, e) =>
+            {
+                foreach (var f in Application.OpenForms.Cast<Form>().ToList())
+                    if (f.GetType().Name.Contains("MessageBox") && f.Visible) { shown.Add(f.Text); f.Close(); }
+            };
+            tick.Start();
+            act();
+            Pump(300);
+            tick.Dispose();
+            return shown;
+        }
+
+        /// <summary>Presses a button and lets it go after ms.</summary>
+        static void Hold(Button b, int ms)
+        {
+            var args = new MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0);
+            var flags = BindingFlags.NonPublic | BindingFlags.Instance;
+            var tick = new Timer { Interval = ms };
+            tick.Tick += (s, e) => { tick.Stop(); typeof(Control).GetMethod("OnMouseUp", flags).Invoke(b, new object[] { args }); };
+            tick.Start();
+            typeof(Control).GetMethod("OnMouseDown", flags).Invoke(b, new object[] { args });
+            tick.Dispose();
+        }
+
+        void Connect()
+        {
+            Drive<FTest>(main.ButtonTest.PerformClick, f => f.TestCommand.PerformClick());
+            Assert.True(SGRS232C.std_IsTestable);
+        }
+
+        /// <summary>Opens the control window, works it once its Shown wait is over (it leaves Check_str "B") and leaves it with End.</summary>
+        void OpenControl(Action<FAxisCtl> work) =>
+            Drive<FAxisCtl>(main.ButtonControl.PerformClick, f => { try { work(f); } finally { Click(f, "EndCmd"); } }, f => CtlClass.Check_str == "B");
+
+        void Control(Action<FAxisCtl> work)
+        {
+            Connect();
+            OpenControl(work);
+        }
+
+        static void Click(Control f, string name) => Find<Button>(f, name).PerformClick();
+
+        [Fact]
+        public void SerialConnectTestShowsOkAndDisconnectShowsOff()
+        {
+            Drive<FTest>(main.ButtonTest.PerformClick, f =>
+            {
+                f.TestCommand.PerformClick();
+                Assert.True(f.OKPicture.Visible);
+                Assert.True(SGRS232C.SerialPort1.IsOpen);
+                Assert.Equal("REMOTE", device.Query("MODE?"));
+                f.ButtonDisconnect.PerformClick();
+                Assert.True(f.OFFPicture.Visible);
+            });
+            Assert.False(SGRS232C.std_IsTestable);
+            Assert.False(SGRS232C.SerialPort1.IsOpen);
+            Assert.False(main.ButtonControl.Enabled);
+        }
+
+        [Fact]
+        public void LanSettingsPointTheLanConnectTestAtTheController()
+        {
+            Drive<FLanSetting>(main.ButtonLan.PerformClick, f =>
+            {
+                f.TextHost.Text = "127.0.0.1";
+                f.TextPort.Text = device.Port.ToString();
+                f.TextTimOut.Text = "7";
+                f.OKButton.PerformClick();
+            });
+            Assert.Equal("127.0.0.1", SGLANC.Host);
+            Assert.Equal(device.Port, SGLANC.PortNum);
+            Assert.Equal(7, SGLANC.TimeOut);
+            main.RadioLAN.Checked = true;
+            Connect();
+            Assert.Equal(SGRS232C.IF_LAN, SGRS232C.Interface_Renamed);
+            // Over LAN the control window reads the axes and their speeds like over the serial link.
+            OpenControl(f =>
+            {
+                Assert.Equal(device.Query("DR:1N").Substring(1), Find<TextBox>(f, "Label_Speed_0").Text);
+                Assert.True(Find<GroupBox>(f, "GroupBox_Axis_1").Visible);
+                long before = device.Positions()[0];
+                Find<TextBox>(f, "TextBox_Move_0").Text = "700";
+                Click(f, "Button_Right_0");
+                Assert.Equal(before + 700, device.Positions()[0]);
+            });
+            Drive<FTest>(main.ButtonTest.PerformClick, f =>
+            {
+                f.ButtonDisconnect.PerformClick();
+                Assert.True(f.OFFPicture.Visible);
+            });
+            Assert.False(SGRS232C.std_IsTestable);
+        }
+
+        [Fact]
+        public void UnitAndQuantityPerPulseSetWhatTheControlWindowSends()
+        {
+            Drive<FStages>(main.ButtonUnit.PerformClick, f =>
+            {
+                Find<ComboBox>(f, "comboBox1").SelectedIndex = 3;
+                f.OKButton.PerformClick();
+            });
+            Assert.Equal(3, SGRS232C.Unit);
+            Assert.Equal("mm", SGRS232C.UnitStr);
+            Drive<FStages>(main.ButtonUnit.PerformClick, f =>
+            {
+                Assert.Equal(3, Find<ComboBox>(f, "comboBox1").SelectedIndex);
+                Drive<FPulseSetting>(f.ButtonSetmpp_Ax1.PerformClick, p =>
+                {
+                    Find<RadioButton>(p, "RadioPulseType_2").PerformClick();
+                    Find<ComboBox>(p, "ComboUnitType").SelectedIndex = 1;
+                    Find<TextBox>(p, "TextMovePerPulse").Text = "0.000001";
+                    Click(p, "ButtonOK");
+                });
+                f.CancelBOfutton.PerformClick();
+            });
+            Assert.Equal(0.000001, SGRS232C.MovePerPulse);
+            Assert.Equal(1, SGRS232C.PulseType);
+            SGRS232C.Unit = 3;
+            Control(f =>
+            {
+                Assert.Equal("mm", Find<Label>(f, "Label_PosiUnit_0").Text);
+                Assert.Equal(device.Query("DR:1M").Substring(1), Find<TextBox>(f, "Label_Speed_0").Text);
+                long before = device.Positions()[1];
+                Find<TextBox>(f, "TextBox_Move_1").Text = "0.002";
+                Click(f, "Button_Right_1");
+                Assert.Equal(before + 2000, device.Positions()[1]);
+            });
+        }
+
+        [Fact]
+        public void RelativeMovesOnBothAxesAndTheirDisplay()
+        {
+            Control(f =>
+            {
+                var start = device.Positions();
+                Find<TextBox>(f, "TextBox_Move_0").Text = "1500";
+                Click(f, "Button_Right_0");
+                Assert.Equal(start[0] + 1500, device.Positions()[0]);
+                Assert.Equal((start[0] + 1500).ToString(), Find<Label>(f, "Label_Position_0").Text);
+                Click(f, "Button_Left_0");
+                Assert.Equal(start[0], device.Positions()[0]);
+                Find<TextBox>(f, "TextBox_Move_1").Text = "2500";
+                Click(f, "Button_Left_1");
+                Assert.Equal(new[] { start[0], start[1] - 2500 }, device.Positions());
+                Assert.Equal((start[1] - 2500).ToString(), Find<Label>(f, "Label_Position_1").Text);
+                Assert.True(Find<Button>(f, "Button_Right_0").Enabled);
+            });
+        }
+
+        [Fact]
+        public void SetZeroReturnToZeroAndOrigin()
+        {
+            Control(f =>
+            {
+                Find<TextBox>(f, "TextBox_Move_0").Text = "3000";
+                Click(f, "Button_Right_0");
+                Click(f, "Button_Set0_0");
+                Assert.Equal(0, device.Positions()[0]);
+                Assert.Equal("0", Find<Label>(f, "Label_Position_0").Text);
+                Click(f, "Button_Right_0");
+                Click(f, "Button_Right_0");
+                Assert.Equal(6000, device.Positions()[0]);
+                Click(f, "Button_Return0_0");
+                Assert.Equal(0, device.Positions()[0]);
+                Click(f, "Button_Right_1");
+                Click(f, "Button_Origin_1");
+                Assert.Equal(0, device.Positions()[1]);
+                Assert.Equal("R", device.Query("Q:SP").Split(',')[8]);
+            });
+        }
+
+        [Fact]
+        public void HoldToJogFastAndSlowStopsOnRelease()
+        {
+            Control(f =>
+            {
+                long start = device.Positions()[0];
+                Hold(Find<Button>(f, "Button_RightFF_0"), 300);
+                long fast = device.Positions()[0] - start;
+                start = device.Positions()[0];
+                Hold(Find<Button>(f, "Button_LeftF_0"), 300);
+                long slow = device.Positions()[0] - start;
+                // 1 mm/s fast, a tenth of it slow: held 300 ms each.
+                Assert.InRange(fast, 150000, 1000000);
+                Assert.InRange(slow, -80000, -1);
+                Pump(200);
+                Assert.Equal(start + slow, device.Positions()[0]);
+            });
+        }
+
+        [Fact]
+        public void StopEndsAMoveEarlyAndSpeedIsSent()
+        {
+            Control(f =>
+            {
+                Find<TextBox>(f, "Label_Speed_0").Text = "2000000";
+                f.ValidateChildren();
+                Click(f, "Button_Speed_0");
+                Pump(300);   // the command gets no reply; let it through the serial link
+                Assert.Equal("F2000000", device.Query("DR:1P"));
+                long start = device.Positions()[0];
+                Find<TextBox>(f, "TextBox_Move_0").Text = "40000000";
+                var tick = new Timer { Interval = 300 };
+                tick.Tick += (s, e) => { tick.Stop(); Click(f, "Button_Stop_0"); };
+                tick.Start();
+                Click(f, "Button_Right_0");
+                tick.Dispose();
+                long moved = device.Positions()[0] - start;
+                Assert.InRange(moved, 1, 20000000);
+                Assert.Equal("R", device.Query("Q:SP").Split(',')[8]);
+                Find<TextBox>(f, "TextBox_Move_0").Text = moved.ToString();
+                Click(f, "Button_Left_0");
+                Assert.Equal(start, device.Positions()[0]);
+            });
+        }
+
+        [Fact]
+        public void TerminalSendsALineAndShowsTheReply()
+        {
+            Connect();
+            string shown = null;
+            Drive<FTerminal>(main.ButtonTerminal.PerformClick, f =>
+            {
+                var close = new Timer { Interval = 500 };
+                close.Tick += (s, e) => { close.Stop(); shown = f.TemTextBox.Text; f.ButtonEnd.PerformClick(); };
+                close.Start();
+                f.SendText.Text = "AN:";
+                typeof(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic | BindingFlags.Instance)
+                    .Invoke(f.SendText, new object[] { new KeyEventArgs(Keys.Return) });
+                close.Dispose();
+            });
+            Assert.Equal("AN:\r\n1,2\r\n", shown);
+        }
+
+        [Fact]
+        public void ConnectTestFailsOnAMissingPortAnotherModelOrNoLanListener()
+        {
+            main.TextPort.Text = "COM9";
+            List<string> shown = null;
+            Drive<FTest>(main.ButtonTest.PerformClick, f =>
+            {
+                shown = Messages(f.TestCommand.PerformClick);
+                Assert.True(f.NGPicture.Visible);
+            });
+            Assert.Equal(new[] { "Communication Error" }, shown);
+            Assert.False(SGRS232C.std_IsTestable);
+
+            main.TextPort.Text = "COM1";
+            SGRS232C.STController = "611";
+            Drive<FTest>(main.ButtonTest.PerformClick, f => shown = Messages(f.TestCommand.PerformClick));
+            Assert.Equal(new[] { " Controller selected not same " }, shown);
+            Assert.False(SGRS232C.std_IsTestable);
+            Assert.False(main.ButtonControl.Enabled);
+
+            var unused = new TcpListener(System.Net.IPAddress.Loopback, 0);
+            unused.Start();
+            SGLANC.Host = "127.0.0.1";
+            SGLANC.PortNum = ((System.Net.IPEndPoint)unused.LocalEndpoint).Port;
+            unused.Stop();
+            main.RadioLAN.Checked = true;
+            SGRS232C.STController = "911";
+            Drive<FTest>(main.ButtonTest.PerformClick, f => shown = Messages(f.TestCommand.PerformClick));
+            Assert.Equal(new[] { "TCP/IP" }, shown);
+            Assert.False(SGRS232C.std_IsTestable);
+        }
+
+        [Fact]
+        public void EntriesOutOfRangeAreRefused()
+        {
+            Control(f =>
+            {
+                string speed = Find<TextBox>(f, "Label_Speed_0").Text;
+                Find<TextBox>(f, "Label_Speed_0").Text = "0";
+                Assert.Equal(new[] { "Error" }, Messages(() => f.ValidateChildren()));
+                Assert.Equal(speed, Find<TextBox>(f, "Label_Speed_0").Text);
+                Find<TextBox>(f, "TextBox_Move_1").Text = "abc";
+                Assert.Equal(new[] { "Error" }, Messages(() => f.ValidateChildren()));
+                Assert.Equal("100", Find<TextBox>(f, "TextBox_Move_1").Text);
+            });
+        }
+    }
+}
