@@ -9,7 +9,7 @@ model=$1; shift
 export MONO_PATH=$PWD MONO_IOMAP=all LD_PRELOAD=$PWD/libserialshim.so
 if [ "$model" != - ]; then
   sleep infinity | mono DeviceStandIn.exe --model "$model" --tcp "${PORT:-9000}" --serial "$PWD/COM1" ${STANDIN_ARGS:-} &
-  trap 'pkill -f "DeviceStandIn.exe --model $model" ; kill %1 2>/dev/null' EXIT
+  trap 'pkill -P $$' EXIT
   sleep 1
 fi
 if [ -n "${DISPLAY:-}" ]; then mono "$@"; else xvfb-run -a -s "-screen 0 1280x1024x24" mono "$@"; fi

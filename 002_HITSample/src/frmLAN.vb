@@ -265,9 +265,9 @@ Err_FromMsg:
 	    Dim d, i As Integer
 	    Dim StartTime As Single
 	
-	    StartTime = CSng(Timer)              'タイム取得(単位は秒)
+	    StartTime = CSng(DateAndTime.Timer)              'タイム取得(単位は秒)
 	
-		Do While Timer < StartTime + wTime
+		Do While DateAndTime.Timer < StartTime + wTime
 			System.Windows.Forms.Application.DoEvents()
 			Sleep(500)
 			System.Windows.Forms.Application.DoEvents()

@@ -121,9 +121,8 @@ Partial Friend Class frmMain
 		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		Dim X As Single = eventArgs.X * 15
 		Dim Y As Single = eventArgs.Y * 15
-		' TabIndex picks both the button in CommandJogL and the speed entries in AxisSpeed, so
-		' changing the tab order changes which speed set is used.
-		Dim Index As Short = CType(eventSender, System.Windows.Forms.Button).TabIndex
+		' The button's place in CommandJogL picks both the button and the speed entries in AxisSpeed.
+		Dim Index As Short = Array.IndexOf(CommandJogL, eventSender)
 		Dim Wpos As Integer
 		
 		If Check2Act = False Then Exit Sub
@@ -170,7 +169,7 @@ Partial Friend Class frmMain
 		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		Dim X As Single = eventArgs.X * 15
 		Dim Y As Single = eventArgs.Y * 15
-		Dim Index As Short = CType(eventSender, System.Windows.Forms.Button).TabIndex
+		Dim Index As Short = Array.IndexOf(CommandJogL, eventSender)
 		
 		'試験中か試験準備完了でなければメソッドを抜ける
 		If std_IsTestable = False Then Exit Sub
@@ -188,7 +187,7 @@ Partial Friend Class frmMain
 		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		Dim X As Single = eventArgs.X * 15
 		Dim Y As Single = eventArgs.Y * 15
-		Dim Index As Short = CType(eventSender, System.Windows.Forms.Button).TabIndex
+		Dim Index As Short = Array.IndexOf(CommandJogR, eventSender)
 		Dim Wpos As Integer
 		
 		If Check2Act = False Then Exit Sub
@@ -231,7 +230,7 @@ Partial Friend Class frmMain
 		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		Dim X As Single = eventArgs.X * 15
 		Dim Y As Single = eventArgs.Y * 15
-		Dim Index As Short = CType(eventSender, System.Windows.Forms.Button).TabIndex
+		Dim Index As Short = Array.IndexOf(CommandJogR, eventSender)
 		
 		'試験中か試験準備完了でなければメソッドを抜ける
 		If std_IsTestable = False Then Exit Sub

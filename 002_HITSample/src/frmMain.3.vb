@@ -8,10 +8,9 @@ Partial Friend Class frmMain
     '=========================================================
     '移動動作(相対)-----
     Private Sub CommandMoveL_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-        ' The button's TabIndex picks which speed set (SlowS/FastS/RateS) the move uses, so
-        ' changing the tab order changes the speeds used.
+        ' The button's place in CommandMoveL picks which speed set (SlowS/FastS/RateS) the move uses.
         Dim btn As System.Windows.Forms.Button = CType(eventSender, System.Windows.Forms.Button)
-        Dim Index As Short = btn.TabIndex
+        Dim Index As Short = Array.IndexOf(CommandMoveL, btn)
 
         ' Only index 0 gives a relative move; any other index, including -1 with nothing selected,
         ' gives an absolute move.
@@ -24,7 +23,7 @@ Partial Friend Class frmMain
     End Sub
     Private Sub CommandMoveR_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         Dim btn As System.Windows.Forms.Button = CType(eventSender, System.Windows.Forms.Button)
-        Dim Index As Short = btn.TabIndex
+        Dim Index As Short = Array.IndexOf(CommandMoveR, btn)
 
         If (ComboMove.SelectedIndex = 0) Then
             MoveRelR(Index)
@@ -411,7 +410,7 @@ Partial Friend Class frmMain
     '速度の設定-----
     Private Sub CommandSpeed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CommandSpeed.Click
         ' Saves the three speed texts under SpeedNo. A move reads them back under its button's
-        ' TabIndex, so both must match for a saved set to be used.
+        ' place in the button array.
         Dim qq As Integer
         Dim cc As Integer
 

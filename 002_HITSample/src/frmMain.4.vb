@@ -36,16 +36,6 @@ Partial Friend Class frmMain
 			Language = False
 		End If
 
-		'言語セット
-		If Language = False Then
-			Set_Language()
-		End If
-
-		If Language = True Then
-			'フォントの設定
-			Set_Fontvalue()
-		End If
-
 		' ----------------------------------------------
 		'初期化
 		' ----------------------------------------------
@@ -201,6 +191,16 @@ Partial Friend Class frmMain
 		CommandMoveR(2) = _CommandMoveR_2
 		CommandMoveR(3) = _CommandMoveR_3
 
+		'言語セット
+		If Language = False Then
+			Set_Language()
+		End If
+
+		If Language = True Then
+			'フォントの設定
+			Set_Fontvalue()
+		End If
+
 
         ' Each control array shares one handler, which must work out the element from the sender.
         AddHandler OptionSpeed(0).CheckedChanged, AddressOf OptionSpeed_CheckedChanged
@@ -331,13 +331,11 @@ Partial Friend Class frmMain
         MainForm_hWnd = Me.Handle.ToInt32
 
         USBReadWait = CShort(comsw)
-        InitUSBSetting()
 
         '--- RS232C 関連 
         SerialPort1 = frmStart.SerialPort1
         ' RSobj uses the same SerialPort object as frmStart, so both forms share one port.
         RSobj.RSobj = SerialPort1
-        Init232CSetting()
 
         '--- LAN 関連
         LAN_Wait = wLanWait
@@ -370,8 +368,6 @@ Partial Friend Class frmMain
         For IX = 0 To 8
 			AxesHit(IX) = New IAxesHIT
 		Next IX
-
-        InitCtlSetting()
 
         If Mode_Ctl Then
             InitSHOTMode()

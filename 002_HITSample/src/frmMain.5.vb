@@ -9,9 +9,8 @@ Partial Friend Class frmMain
 		' handled.
 		If eventSender.Checked Then
 			Dim Btn As System.Windows.Forms.RadioButton = CType(eventSender, System.Windows.Forms.RadioButton)
-			' The axis number comes from TabIndex, so tab index 0 must be axis 1 and the buttons
-			' must keep that order.
-			Dim Index As Short = Btn.TabIndex
+			' The button's place in Option_CH gives the axis: place 0 is axis 1.
+			Dim Index As Short = Array.IndexOf(Option_CH, Btn)
 			' Re-checking the current axis does nothing. DispSet relies on this when it checks
 			' Option_CH(AxesNo - 1).
 			If AxesNo = Index + 1 Then Exit Sub
@@ -71,7 +70,7 @@ Partial Friend Class frmMain
     Private Sub OptionSpeed_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         If eventSender.Checked Then
             Dim Btn As System.Windows.Forms.RadioButton = CType(eventSender, System.Windows.Forms.RadioButton)
-            Dim Index As Short = Btn.TabIndex
+            Dim Index As Short = Array.IndexOf(OptionSpeed, Btn)
             SpeedNo = Index
             TextSpeedS.Text = AxisSpeed(AxesNo).SlowS(SpeedNo)
             TextSpeedF.Text = AxisSpeed(AxesNo).FastS(SpeedNo)

@@ -323,7 +323,7 @@ Partial Public Class frmStart
     ''' contains the application title. Unknown keys are skipped. Any conversion or I/O error jumps
     ''' to the handler and stops reading, so the values read before the error stay applied.
     ''' </summary>
-    Private Sub ReadSetFile(ByRef filename As String)
+    Friend Sub ReadSetFile(ByRef filename As String)
 
         Dim TempStr As String
         Dim LAxs As Short
@@ -616,7 +616,7 @@ ReadSetFile_Err:
     ''' axes 1 to 8 with exactly 13 lines each after their "[Axis]" line. Output mode truncates an
     ''' existing file, so an error partway through leaves a partial file.
     ''' </summary>
-    Private Sub WriteSetFile(ByRef filename As String)
+    Friend Sub WriteSetFile(ByRef filename As String)
 
         Dim TempStr As String
         Dim LAddr As Short

@@ -1154,6 +1154,14 @@ PGSet_error:
         Do
 
             System.Windows.Forms.Application.DoEvents()
+            ' A stop asked for while this loop polls is sent from here, so the replies stay in order.
+            If PG_Stp Then
+                If SGWrite(SGobj.RemoteControl(5)) = False Then GoTo PGRUn_Error
+                RcvData = ""
+                If SGRead(RcvData, 0, False) = False Then GoTo PGRUn_Error
+                If InStr(1, UCase(RcvData), "OK") = False Then GoTo PGRUn_Error
+                Exit Do
+            End If
             '*********************************************************
             '*        Send data creation   ************************************
             '********************** Sending proccess ***********************
@@ -1205,6 +1213,11 @@ PGRUn_Error:
         '------------------------------------------------------------------------------
         Dim RcvData As String                                '*
 
+        ' While StartProgram holds Act_Flg and polls, PG_Stp asks it to send the stop itself.
+        If Act_Flg Then
+            PG_Stp = True
+            Return True
+        End If
         '* Send data creation ***************************************
         '********************************************************************
         '********************** Sending proccess ***********************
@@ -1213,13 +1226,12 @@ PGRUn_Error:
 
         '---------- Receive --------------------
         RcvData = ""
-        ' StopProgram does not call Check_2Act, so the stop can be sent while StartProgram holds
-        ' Act_Flg and polls through DoEvents. Act_Flg is cleared on both exits.
+        ' StopProgram does not call Check_2Act. Act_Flg is cleared on both exits.
         If SGRead(RcvData, 0, False) = False Then GoTo PGStp_Error
 
         If InStr(1, UCase(RcvData), "OK") = False Then GoTo PGStp_Error
         Act_Flg = False
-        ' PG_Stp is set only after the controller answers OK. StartProgram resets it to False.
+        ' PG_Stp is set after the controller answers OK. StartProgram resets it to False.
         PG_Stp = True
         Return True
 

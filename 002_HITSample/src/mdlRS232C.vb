@@ -91,7 +91,7 @@ L1:
             RspTimeOut = LAN_TimeOut
         End If
         ' Timer counts seconds, so the timeout values are added as seconds.
-        BeginTime = Timer
+        BeginTime = DateAndTime.Timer
         '受信が途中の時もあるため、受信が完了するまで継続する時
         Do While RsTemp = True
             If Interface_Renamed = 1 Then
@@ -147,7 +147,7 @@ L1:
 
             ' With a zero timeout the loop has no exit other than the delimiter or Rnum.
             If RspTimeOut <> 0 Then
-                If Timer > (BeginTime + RspTimeOut) Then
+                If DateAndTime.Timer > (BeginTime + RspTimeOut) Then
                     If tmmsg = True Then
                         If Language = True Then
                             MsgStr = "通信タイムアウトです。"

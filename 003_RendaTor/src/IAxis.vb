@@ -40,7 +40,6 @@ Public Class IAxis
         m_Dev = Nothing
         Acc_Flg = False
         Timer2.Interval = 1000
-        AddHandler Timer2.Tick, AddressOf Timer2_Tick
     End Sub
 
     Public Sub New()

@@ -353,6 +353,7 @@ Here:
 
             '################### Limit設定 ########## sub#210802
             If Limit Is Nothing = False Then
+                Acc_Flg = False                                 ' GetLimit takes the busy flag itself
                 For loopcnt = 0 To Dev_Num - 1
                     ' The controller block is passed only for controller types 3 and 4; every
                     ' other type sends block 0.
@@ -509,7 +510,7 @@ Here:
                 Throw New System.Exception
             End If
 
-            Cmd_buf = Command.ReturnLogicalOrigin(Mode, tDev, 0)
+            Cmd_buf = Command.ReturnLogicalOrigin(Mode, tDev, If(Mode = 3, CtlBlock, 0))
             If Cmd_buf Is Nothing OrElse Cmd_buf = "" Then
                 Throw New System.Exception
             End If
@@ -550,7 +551,7 @@ Here:
                 Throw New System.Exception
             End If
 
-            Cmd_buf = Command.StopStage(Mode, tDev, 0)     ' block対応 22062 #####2006201
+            Cmd_buf = Command.StopStage(Mode, tDev, If(Mode = 3, CtlBlock, 0))     ' block対応 22062 #####2006201
             If Cmd_buf Is Nothing OrElse Cmd_buf = "" Then
                 Throw New System.Exception
             End If
@@ -627,7 +628,7 @@ Here:
                 Throw New System.Exception
             End If
 
-            Cmd_buf = Command.MoveAbsolutely(Mode, tPos, tDev, 0)
+            Cmd_buf = Command.MoveAbsolutely(Mode, tPos, tDev, If(Mode = 3, CtlBlock, 0))
             If Cmd_buf Is Nothing OrElse Cmd_buf = "" Then
                 Throw New System.Exception
             End If
@@ -706,7 +707,7 @@ Here:
                 Throw New System.Exception
             End If
 
-            Cmd_buf = Command.MoveRelativity(Mode, tDist, tDev, 0)     '## 20200720 #022621
+            Cmd_buf = Command.MoveRelativity(Mode, tDist, tDev, If(Mode = 3, CtlBlock, 0))     '## 20200720 #022621
             If Cmd_buf Is Nothing OrElse Cmd_buf = "" Then
                 Throw New System.Exception
             End If
@@ -808,7 +809,7 @@ Here:
                 Throw New System.Exception
             End If
 
-            Cmd_buf = Command.MoveAbsolutely(Mode, tPos, tDev, 0)          ' #022621
+            Cmd_buf = Command.MoveAbsolutely(Mode, tPos, tDev, If(Mode = 3, CtlBlock, 0))          ' #022621
             If Cmd_buf Is Nothing OrElse Cmd_buf = "" Then
                 Throw New System.Exception
             End If
@@ -1009,7 +1010,7 @@ Here:
                 Throw New System.Exception
             End If
 
-            Cmd_buf = Command.SetSpeed(Mode, tSpeed, tDev, 0)
+            Cmd_buf = Command.SetSpeed(Mode, tSpeed, tDev, If(Mode = 3, CtlBlock, 0))
             If Cmd_buf Is Nothing OrElse Cmd_buf = "" Then
                 Throw New System.Exception
             End If
@@ -1081,7 +1082,7 @@ Here:
                 Throw New System.Exception
             End If
 
-            Cmd_buf = Command.FreeHold(Mode, tHold, tDev, 0)             ' #022621
+            Cmd_buf = Command.FreeHold(Mode, tHold, tDev, If(Mode = 3, CtlBlock, 0))             ' #022621
             If Cmd_buf Is Nothing OrElse Cmd_buf = "" Then
                 Throw New System.Exception
             End If

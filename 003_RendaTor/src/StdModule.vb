@@ -897,16 +897,16 @@ Module StdModule
             IOobj.Handshaking = CType(CInt(GetSetting("BelmeZo", "IniData", "TORVOVIA_Comm_Handshaking", CStr(CInt(System.IO.Ports.Handshake.None)))), System.IO.Ports.Handshake)
             ' The delimiter is stored as raw text. The default is carriage return plus line feed.
             IOobj.Delimiter = GetSetting("BelmeZo", "IniData", "TORVOVIA_Comm_Delimiter", vbCrLf)
+            ' A settings store that drops a CR/LF-only value hands back an empty text.
+            If IOobj.Delimiter = "" Then IOobj.Delimiter = vbCrLf
             IOobj.TimeOut = CInt(GetSetting("BelmeZo", "IniData", "TORVOVIA_Comm_Timeout", CStr(30)))
             CmdTimOut = CInt(GetSetting("BelmeZo", "IniData", "TORVOVIA_CmdTimOut", CStr(30)))
             StpTimOut = CInt(GetSetting("BelmeZo", "IniData", "TORVOVIA_StpTimOut", CStr(60)))
-            ' This reads key "CtlType", with default "0".
-            CtlType = CInt(GetSetting("BelmeZo", "IniData", "CtlType", "0"))
-            ' CShort limits each speed to -32768..32767. A stored value outside that range throws
-            ' and stops the load. The defaults are 2000, 20000 and 200 for tSpeed(0..2).
-            tSpeed(0) = CShort(GetSetting("BelmeZo", "IniData", "TORVOVIA_tSpeed(0)", "2000"))
-            tSpeed(1) = CShort(GetSetting("BelmeZo", "IniData", "TORVOVIA_tSpeed(1)", "20000"))
-            tSpeed(2) = CShort(GetSetting("BelmeZo", "IniData", "TORVOVIA_tSpeed(2)", "200"))
+            CtlType = CInt(GetSetting("BelmeZo", "IniData", "TORVOVIA_CtlType", "1"))
+            ' The defaults are 2000, 20000 and 200 for tSpeed(0..2).
+            tSpeed(0) = CInt(GetSetting("BelmeZo", "IniData", "TORVOVIA_tSpeed(0)", "2000"))
+            tSpeed(1) = CInt(GetSetting("BelmeZo", "IniData", "TORVOVIA_tSpeed(1)", "20000"))
+            tSpeed(2) = CInt(GetSetting("BelmeZo", "IniData", "TORVOVIA_tSpeed(2)", "200"))
         Catch ex As Exception
             Return False
         End Try

@@ -28,7 +28,7 @@ Partial Class TORVOVIA
                 Memory = "SRQ:D"
                 If Axis < 0 Then Throw New System.Exception
                 Memory &= "," & Axis.ToString
-            ElseIf Mode = 2 Then
+            ElseIf Mode = 3 Then
                 Memory = "SRQ:B"
                 ' Block must be 1 to 99 and comes before the axis: Block 2 with Axis 5 gives
                 ' "SRQ:B,2,5".
@@ -36,7 +36,7 @@ Partial Class TORVOVIA
                 Memory &= "," & Block.ToString
                 If Axis < 0 Then Throw New System.Exception
                 Memory &= "," & Axis.ToString
-            ElseIf Mode = 3 Then
+            ElseIf Mode = 2 Then
                 Memory = "SRQ:S"
                 If Axis < 0 Then Throw New System.Exception
                 ' Group numbers are padded to five digits: 12 gives "SRQ:S,00012".

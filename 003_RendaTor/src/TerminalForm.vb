@@ -9,7 +9,7 @@ Partial Friend Class TerminalForm
         IOobj.IO_Read_Stop = True
         IOobj.Msg_Show = False
         Rcv_Loop = False
-		Me.Dispose()
+		Me.Close()
 	End Sub
 	
 	Private Sub TerminalForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -37,6 +37,7 @@ Partial Friend Class TerminalForm
 	Private Sub TerminalForm_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 		Dim Cancel As Boolean = eventArgs.Cancel
 		Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
+		Rcv_Loop = False
 		eventArgs.Cancel = Cancel
 	End Sub
 	
@@ -108,7 +109,7 @@ Partial Friend Class TerminalForm
                 System.Windows.Forms.Application.DoEvents()
                 If Rcv_Loop = False Then Exit Do 'ruden exit
 
-                Dim strLen As Integer = IOobj.Delimiter
+                Dim strLen As Integer = Len(IOobj.Delimiter)
                 IOobj.Msg_Show = False
 
                 Dim strRecive As String = ""
@@ -140,6 +141,8 @@ Partial Friend Class TerminalForm
             Exit Function
         Finally
             Looping = False
+            IOobj.IO_Read_Stop = False
+            IOobj.Msg_Show = True
         End Try
 		MultiRecive = True
 	End Function

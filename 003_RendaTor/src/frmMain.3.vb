@@ -363,8 +363,7 @@ Partial Public Class frmMain
 #Region " 50PPS "
 
     ''' <summary>
-    ''' Mirror of the positive 50PPS handler, except that the speed table is not refilled with
-    ''' tSpeed after SetSpeed, so DevCtl(0).Speed keeps the scaled values.
+    ''' Mirror of the positive 50PPS handler; only the sign of the distance differs.
     ''' </summary>
     Private Sub ButtonMoveL_05_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonMoveL_05.MouseDown
 
@@ -397,6 +396,12 @@ Partial Public Class frmMain
             If DevCtl(0).SetSpeed(tSetSpd(0), tSetSpd(1), tSetSpd(2)) = False Then
                 Throw New Exception()
             End If
+            For i = 0 To tCtlNum.Length - 1
+                sSPD(i, 0) = tSpeed(0)
+                sSPD(i, 1) = tSpeed(1)
+                sSPD(i, 2) = tSpeed(2)
+            Next
+            DevCtl(0).Speed = sSPD
 
             If Make_CtlNum(tCtlNum) = False Then
                 Throw New Exception()
@@ -460,6 +465,12 @@ Partial Public Class frmMain
             If DevCtl(0).SetSpeed(tSetSpd(0), tSetSpd(1), tSetSpd(2)) = False Then
                 Throw New Exception()
             End If
+            For i = 0 To tCtlNum.Length - 1
+                sSPD(i, 0) = tSpeed(0)
+                sSPD(i, 1) = tSpeed(1)
+                sSPD(i, 2) = tSpeed(2)
+            Next
+            DevCtl(0).Speed = sSPD
 
             If Make_CtlNum(tCtlNum) = False Then
                 Throw New Exception()
@@ -523,6 +534,12 @@ Partial Public Class frmMain
             If DevCtl(0).SetSpeed(tSetSpd(0), tSetSpd(1), tSetSpd(2)) = False Then
                 Throw New Exception()
             End If
+            For i = 0 To tCtlNum.Length - 1
+                sSPD(i, 0) = tSpeed(0)
+                sSPD(i, 1) = tSpeed(1)
+                sSPD(i, 2) = tSpeed(2)
+            Next
+            DevCtl(0).Speed = sSPD
 
             If Make_CtlNum(tCtlNum) = False Then
                 Throw New Exception()

@@ -3,28 +3,27 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' These arrays are declared without bounds, so each stays Nothing until an array is assigned,
-    ''' and indexing one before then throws a NullReferenceException. Each is a separate array, so
+    ''' One element per axis, 0 to 7. Each is a separate array, so
     ''' code that resizes or refills one does not change the length or contents of the others.
     ''' </summary>
-    Private pGroupBox() As GroupBox
-    Private pCheckBox() As CheckBox
-    Private tTextBoxDist() As TextBox
-    Private tLabelDev() As Label
-    Private tTextBoxID() As TextBox
+    Private pGroupBox(7) As GroupBox
+    Private pCheckBox(7) As CheckBox
+    Private tTextBoxDist(7) As TextBox
+    Private tLabelDev(7) As Label
+    Private tTextBoxID(7) As TextBox
 
     ''' <summary>
     ''' tDist is an Integer array kept apart from tTextBoxDist, so editing a text box leaves tDist
     ''' unchanged unless code copies the parsed value across.
     ''' </summary>
-    Private tDist() As Integer
-    Private tLabelLimit() As Label
-    Private tLabelFreeHold() As Label
-    Private tLabelSpeed() As Label
-    Private tLabelPos() As Label
-    Private tLabelSpeed_Unit() As Label
-    Private tLabelCurPos() As Label
-    Private tLabelDist() As Label
+    Private tDist(7) As Integer
+    Private tLabelLimit(7) As Label
+    Private tLabelFreeHold(7) As Label
+    Private tLabelSpeed(7) As Label
+    Private tLabelPos(7) As Label
+    Private tLabelSpeed_Unit(7) As Label
+    Private tLabelCurPos(7) As Label
+    Private tLabelDist(7) As Label
 
     ''' <summary>
     ''' These fields start as False, False and 0 when the form is created. Any code that reads them

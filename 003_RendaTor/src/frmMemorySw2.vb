@@ -800,8 +800,9 @@ Public Class frmMemorySw2
                     ' are never overwritten from a file. Each later row is checked before it goes
                     ' into the grid, so an invalid line stops the load with earlier rows already
                     ' replaced.
+                    ' Row 4 may hold the initial-state text that a save writes as shown.
                     If (i > 3) Then
-                        If (Check_Item(i, line, Msg) = False) Then Throw New Exception
+                        If (line <> "0,0 (Initial State)") AndAlso (Check_Item(i, line, Msg) = False) Then Throw New Exception
                         DataGridView1(1, i).Value = line
                     End If
                 Next i

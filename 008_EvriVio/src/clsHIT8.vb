@@ -6,7 +6,7 @@ Enum HIT_8Type
     HIT_8 = 2
 End Enum
 
-Const MaxAxis As Short = 4
+Const MaxAxis As Short = 8
     
 Dim MarkKind As Short
     
@@ -32,7 +32,7 @@ End Property
 
 '原点復帰実行
 Function ReturnOrigin(ByRef Axis As Short) As String
-    Dim acmd(4) As String
+    Dim acmd(MaxAxis) As String
     Dim ret As String
     Dim cnt As Short
     
@@ -41,9 +41,9 @@ Function ReturnOrigin(ByRef Axis As Short) As String
     '原点復帰コード
     acmd(Axis) = "1"
 
-    For cnt = 1 To 4
+    For cnt = 1 To MaxAxis
         ret = ret & acmd(cnt)
-        If cnt <> 4 Then ret = ret & ","
+        If cnt <> MaxAxis Then ret = ret & ","
     Next
 
     ReturnOrigin = "H:" & ret
@@ -52,7 +52,7 @@ End Function
 
 '相対移動量データセット
 Function MoveRelativity(ByRef Axis As Short, ByRef Value1 As Integer) As String
-    Dim acmd(4) As String
+    Dim acmd(MaxAxis) As String
     Dim ret As String
     Dim cnt As Short
 
@@ -60,9 +60,9 @@ Function MoveRelativity(ByRef Axis As Short, ByRef Value1 As Integer) As String
 
     acmd(Axis) = GetAxisDir(Value1) & Math.Abs(Value1)
 
-    For cnt = 1 To 4
+    For cnt = 1 To MaxAxis
         ret = ret & acmd(cnt)
-        If cnt <> 4 Then ret = ret & ","
+        If cnt <> MaxAxis Then ret = ret & ","
     Next
 
     MoveRelativity = "M:" & ret
@@ -71,7 +71,7 @@ End Function
   
 '絶対移動量データセット
 Function MoveAbsolutely(ByRef Axis As Short, ByRef Value1 As Integer) As String
-    Dim acmd(4) As String
+    Dim acmd(MaxAxis) As String
     Dim ret As String
     Dim cnt As Short
 
@@ -80,9 +80,9 @@ Function MoveAbsolutely(ByRef Axis As Short, ByRef Value1 As Integer) As String
     '絶対移動コード
     acmd(Axis) = GetAxisDir(Value1) & Math.Abs(Value1)
 
-    For cnt = 1 To 4
+    For cnt = 1 To MaxAxis
         ret = ret & acmd(cnt)
-        If cnt <> 4 Then ret = ret & ","
+        If cnt <> MaxAxis Then ret = ret & ","
     Next
 
     MoveAbsolutely = "A:" & ret
@@ -96,7 +96,7 @@ End Function
     
 '論理原点にテーブルをセットする
 Function ReturnLogicalOrigin(ByRef Axis As Short) As String
-    Dim acmd(4) As String
+    Dim acmd(MaxAxis) As String
     Dim ret As String
     Dim cnt As Short
 
@@ -105,9 +105,9 @@ Function ReturnLogicalOrigin(ByRef Axis As Short) As String
     '原点復帰コード
     acmd(Axis) = "1"
 
-    For cnt = 1 To 4
+    For cnt = 1 To MaxAxis
         ret = ret & acmd(cnt)
-        If cnt <> 4 Then ret = ret & ","
+        If cnt <> MaxAxis Then ret = ret & ","
     Next
 
     ReturnLogicalOrigin = "R:" & ret
@@ -121,7 +121,7 @@ End Function
     
 'ステージ停止
 Function StopStage(ByRef Axis As Short) As String
-    Dim acmd(4) As String
+    Dim acmd(MaxAxis) As String
     Dim ret As String
     Dim cnt As Short
 
@@ -129,9 +129,9 @@ Function StopStage(ByRef Axis As Short) As String
 
     acmd(Axis) = "1"
 
-    For cnt = 1 To 4
+    For cnt = 1 To MaxAxis
         ret = ret & acmd(cnt)
-        If cnt <> 4 Then ret = ret & ","
+        If cnt <> MaxAxis Then ret = ret & ","
     Next
 
     StopStage = "L:" & ret
@@ -140,7 +140,7 @@ End Function
 
 '分割数の変更
 Function DivisionCount(ByRef Axis As Short, ByRef DivNum As Short) As String
-    Dim acmd(4) As String
+    Dim acmd(MaxAxis) As String
     Dim ret As String
     Dim cnt As Short
 
@@ -148,9 +148,9 @@ Function DivisionCount(ByRef Axis As Short, ByRef DivNum As Short) As String
 
     acmd(Axis) = CStr(DivNum)
 
-    For cnt = 1 To 4
+    For cnt = 1 To MaxAxis
         ret = ret & acmd(cnt)
-        If cnt <> 4 Then ret = ret & ","
+        If cnt <> MaxAxis Then ret = ret & ","
     Next
 
     DivisionCount = "S:" & ret
