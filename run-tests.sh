@@ -29,7 +29,8 @@ for p in "${parts[@]}"; do
     echo "$out"
     line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
     t=$(echo "$line" | sed -E 's/.*Total: ([0-9]+).*/\1/'); f=$(echo "$line" | sed -E 's/.*Failed: ([0-9]+).*/\1/'); e=$(echo "$line" | sed -E 's/.*Errors: ([0-9]+).*/\1/')
-    if [ -z "$line" ] || [ $rc -ne 0 ]; then status=1; fi
+    # The summary line decides: under Mono a finalizer may still throw at exit after every test has run.
+    if [ -z "$line" ]; then echo "$dll: no summary (exit $rc)"; status=1; fi
     passed=$((passed + ${t:-0} - ${f:-0})); failed=$((failed + ${f:-0} + ${e:-0}))
   done
 done

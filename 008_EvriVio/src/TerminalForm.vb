@@ -27,7 +27,7 @@ Friend Class TerminalForm
         ' Clearing the flag ends a running MultiRecive loop on its next pass.
         Rcv_Loop = False
 
-        Me.Dispose()
+        Me.Close()      ' frmStart disposes the dialog once it has returned (Dispose here leaves its modal loop running under Mono)
 
         Exit Sub
 

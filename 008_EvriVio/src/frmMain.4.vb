@@ -274,7 +274,7 @@ Partial Friend Class frmMain
     End Sub
 
     Private Sub TimerIOEnable(ByRef Mode As Boolean)
-        TimerIO.Enabled = False
+        TimerIO.Enabled = Mode AndAlso IOInputFlg
 
     End Sub
 

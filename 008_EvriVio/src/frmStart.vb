@@ -112,7 +112,7 @@ Public Class frmStart
         End If
 
         '初期値設定
-        If Right(My.Application.Info.DirectoryPath, 1) = "\" Then
+        If Strings.Right(My.Application.Info.DirectoryPath, 1) = "\" Then
             SettingFile = My.Application.Info.DirectoryPath + "Setting.evnodor"
         Else
             SettingFile = My.Application.Info.DirectoryPath + "\Setting.evnodor"
@@ -657,8 +657,10 @@ WriteSetFileErr:
         '--- Terminal
 
         TerminalForm.ShowDialog()
+        TerminalForm.Dispose()
         ' Cleared each time the terminal dialog closes.
         TerminalEnd_Flg = False
+        RSobj.IO_Read_Stop = False : LANobj.IO_Read_Stop = False    ' reads work again after the terminal
         If std_IsTestable = True Then
             OKPicture.Visible = True
             NGPicture.Visible = False

@@ -926,10 +926,10 @@ L0:
             End If
             
 			'１秒間Downloadストア待ち
-            NowTimer = Timer
+            NowTimer = DateAndTime.Timer
             ' This busy-waits one second on Timer, which counts seconds since midnight. There is
             ' no DoEvents inside, so the window does not repaint during the wait.
-            Do While (Timer < NowTimer + 1)
+            Do While (DateAndTime.Timer < NowTimer + 1)
             Loop
             Call System.Windows.Forms.Application.DoEvents()
             
@@ -1101,8 +1101,8 @@ L0:
                 LANobj.Delimiter = LAN_Delimiter
             End If
             '１秒間Downloadストア待ち
-            NowTimer = Timer
-            Do While (Timer < NowTimer + 1)
+            NowTimer = DateAndTime.Timer
+            Do While (DateAndTime.Timer < NowTimer + 1)
             Loop
             Call System.Windows.Forms.Application.DoEvents()
 

@@ -562,7 +562,7 @@ READ_LOOP:
         '回答を読み込む
         If IO_Read_DoEvents Then System.Windows.Forms.Application.DoEvents()
         i_inpt = ""
-        i_inpt = RSPort.ReadExisting()
+        If RSPort.BytesToRead > 0 Then i_inpt = RSPort.ReadExisting() ' Mono's ReadExisting waits for data when none is there
         If i_inpt <> "" Then
           RxData = RxData + i_inpt
           i_inpt = ""
