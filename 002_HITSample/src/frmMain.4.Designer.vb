@@ -267,7 +267,6 @@ Partial Class frmMain
         Me.MnuFile.Name = "MnuFile"
         Me.MnuFile.Size = New System.Drawing.Size(68, 22)
         Me.MnuFile.Text = "ファイル"
-        Me.MnuFile.Visible = False
         '
         'MnuFileSave
         '
@@ -471,7 +470,6 @@ Partial Class frmMain
         Me.FrameDivide.TabIndex = 109
         Me.FrameDivide.TabStop = False
         Me.FrameDivide.Text = "分割数"
-        Me.FrameDivide.Visible = False
         '
         'CommandDivide
         '

@@ -325,7 +325,6 @@
         Me.CmdCreatePrg.TabIndex = 1
         Me.CmdCreatePrg.Text = "プログラム作成"
         Me.CmdCreatePrg.UseVisualStyleBackColor = False
-        Me.CmdCreatePrg.Visible = False
         '
         'StsBar1
         '
