@@ -119,7 +119,7 @@ Public Class CommTests
             Dim shown = System.Text.Encoding.ASCII.GetString(buf, 0, s.Read(buf, 0, buf.Length))
             Threading.Thread.Sleep(200)
             If s.DataAvailable Then shown &= System.Text.Encoding.ASCII.GetString(buf, 0, s.Read(buf, 0, buf.Length))
-            Assert.Contains("IP addr 127.0.0.2, gateway 127.0.0.254, netmask bits 16", shown)
+            Assert.Contains("IP addr 127.000.000.002, gateway 127.000.000.254, netmask bits 16", shown)
         End Using
         Assert.Contains("127.0.0.2 255.255.0.0 127.0.0.254", File.ReadAllText(log))
     End Sub

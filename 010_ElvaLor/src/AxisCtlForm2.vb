@@ -2479,6 +2479,86 @@ Public Class AxisCtlForm2
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Axis codes as GetAxisCnt stores them in Axis_Flg, travel modes for ModeFlg, the CurrentSpeed
+    ''' columns, the ESP pulse unit code, and the direction and speed scale of the hold-to-jog buttons.
+    ''' </summary>
+    Const ModeAxis_X As Integer = 0, ModeAxis_Y As Integer = 1, ModeAxis_Z As Integer = 2
+    Const ModeAxis_XY As Integer = 3, ModeAxis_ZX As Integer = 4, ModeAxis_YZ As Integer = 5, ModeAxis_XYZ As Integer = 6
+    Const ModeTravel_Rel As Integer = 0, ModeTravel_Abs As Integer = 1, ModeTravel_Jog As Integer = 2
+    Const ModeAxisSet_S As Integer = 0, ModeAxisSet_F As Integer = 1, ModeAxisSet_R As Integer = 2, ModeAxisSet_A As Integer = 1
+    Const ModeEsp_Pulse As Integer = 0
+    Const ModeY_L As Integer = 0, ModeY_R As Integer = 1
+    Const ModeScale_05 As Double = 0.5, ModeScale_1 As Double = 1, ModeScale_15 As Double = 1.5, ModeScale_2 As Double = 2
+
+    ''' <summary>
+    ''' Jogs the ticked axes to the left (minus) or right (plus) at the shown speed times scale until
+    ''' the button is let go (its MouseUp sets WR_Move_Stp, which the wait loop turns into a stop),
+    ''' then puts the shown speed back.
+    ''' </summary>
+    Private Sub OnLRMoveMouseDown(ByVal yMode As Integer, ByVal scale As Double)
+        Dim ecm As Integer
+        Dim n As Integer
+        Dim tDir(2) As Boolean
+        Dim slow(2) As Integer, fast(2) As Integer, rate(2) As Integer
+        Dim spd(2) As Double, acc(2) As Double
+
+        Try
+            If std_IsTestable = False Then Exit Sub
+            If Check2Act() = False Then Exit Sub
+            ecm = Get_AxisStr()
+            If ecm = 0 Then Exit Sub
+            Call ChangeMode(False)
+            Call ChangeButton(False)
+
+            For n = 0 To 2
+                tDir(n) = (yMode = ModeY_R)
+                slow(n) = CInt(CurrentSpeed(n, ModeAxisSet_S) * scale)
+                fast(n) = CInt(CurrentSpeed(n, ModeAxisSet_F) * scale)
+                rate(n) = CInt(CurrentSpeed(n, ModeAxisSet_R))
+                spd(n) = CurrentSpeed(n, ModeAxisSet_S) * scale
+                acc(n) = CurrentSpeed(n, ModeAxisSet_A)
+            Next n
+
+            If Mode_Ctl = ModeType.MODE_SHOT Then
+                DevCtl_SHOT.WR_Move_Stp = False
+                If Not DevCtl_SHOT.SetSpeed(ecm, slow, fast, rate) Then Throw New Exception
+                DevCtl_SHOT.JogDrive(ecm, tDir)
+            ElseIf Mode_Ctl = ModeType.MODE_HIT Then
+                DevCtl_HIT.WR_Move_Stp = False
+                If Not DevCtl_HIT.SetSpeed(ecm, slow, fast, rate) Then Throw New Exception
+                DevCtl_HIT.JogDrive(ecm, tDir)
+            ElseIf Mode_Ctl = ModeType.MODE_ESP Then
+                DevCtl_ESP.WR_Move_Stp = False
+                If Not DevCtl_ESP.SetSpeed(ecm, spd, acc) Then Throw New Exception
+                DevCtl_ESP.JogDrive(ecm, tDir)
+            End If
+        Catch
+            MessageBox.Show("Jog Error !", "Jog", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If ecm <> 0 Then
+                For n = 0 To 2
+                    slow(n) = CInt(CurrentSpeed(n, ModeAxisSet_S))
+                    fast(n) = CInt(CurrentSpeed(n, ModeAxisSet_F))
+                    spd(n) = CurrentSpeed(n, ModeAxisSet_S)
+                Next n
+                If Mode_Ctl = ModeType.MODE_SHOT Then
+                    DevCtl_SHOT.SetSpeed(ecm, slow, fast, rate)
+                    DevCtl_SHOT.EndPorc(ecm)
+                ElseIf Mode_Ctl = ModeType.MODE_HIT Then
+                    DevCtl_HIT.SetSpeed(ecm, slow, fast, rate)
+                    DevCtl_HIT.EndPorc()
+                ElseIf Mode_Ctl = ModeType.MODE_ESP Then
+                    DevCtl_ESP.SetSpeed(ecm, spd, acc)
+                    DevCtl_ESP.EndPorc()
+                End If
+            End If
+            Actflg = False
+            Call ChangeMode(True)
+            Call ChangeButton(True)
+        End Try
+    End Sub
+
 #Region "XL,XRボタンの押し続け中の処理"
 
     'XLボタン2x動作中

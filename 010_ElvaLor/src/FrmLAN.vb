@@ -42,9 +42,9 @@ Friend Class FrmLAN
         End If
 
         'default'
-        TextHost.Text = LAN_RemoteHost
-        TextPort.Text = CStr(LAN_RemotePort)
-        TextTimOut.Text = CStr(LAN_TimeOut)
+        TextHost.Text = LANobj.Host
+        TextPort.Text = CStr(LANobj.PortNum)
+        TextTimOut.Text = CStr(LANobj.TimeOut)
 
     End Sub
 

@@ -1051,10 +1051,15 @@ Friend Class FrmProgram
             ComboPrgNo.Visible = True
             NumericUDPrgNo.Visible = False
             CmdDelPrg.Visible = False
+            ' CreatePrg fills the SHOT/HIT grid layout only; Init is offered in every dialect.
+            CmdCreatePrg.Visible = True
+            CmdIniPrg.Visible = True
         Else
             ComboPrgNo.Visible = False
             NumericUDPrgNo.Visible = True
             CmdDelPrg.Visible = True
+            CmdCreatePrg.Visible = False
+            CmdIniPrg.Visible = True
         End If
 
         'ホストモードからプログラムモードへ移行する

@@ -782,6 +782,11 @@ WriteCatch:
     Private Sub ButtonTerminal_Click(sender As System.Object, e As System.EventArgs) Handles ButtonTerminal.Click
         TerminalForm.ShowDialog()
         TerminalEnd_Flg = False
+        ' The terminal's close stops reads on the connection; later commands need them again.
+        RSobj.IO_Read_Stop = False
+        LANobj.IO_Read_Stop = False
+        RSobj.Msg_Show = True
+        LANobj.Msg_Show = True
         If std_IsTestable = True Then
             OKPicture.Visible = True
             NGPicture.Visible = False

@@ -95,7 +95,7 @@ Public Class FrmUnit
             RadioButton_Radian.Checked = True
         ElseIf UnitStr(SelAxis) = "T" Then
             RadioButton_MRad.Checked = True
-        ElseIf UnitStr(SelAxis) = "W" Then
+        ElseIf UnitStr(SelAxis) = "V" Then
             RadioButton_URad.Checked = True
         Else
             RadioButton_Pulse.Checked = True

@@ -11,6 +11,7 @@ Friend Class IAxes
     Private WithEvents Timer2 As System.Windows.Forms.Timer
     Public WR_Move_Stp As Boolean
     Enum IAxisNumber
+        AxisNone = 0
         Axis1 = 1
         Axis2 = 2
         Axis3 = 3
@@ -35,7 +36,6 @@ Friend Class IAxes
         ' Timer2 only adds to Timer2Count. The wait loops compare that count with their own
         ' tick limits, and ticks arrive only while messages are pumped.
         Timer2.Interval = 1000
-        AddHandler Timer2.Tick, AddressOf Timer2_Tick
     End Sub
 
     Public Sub New()

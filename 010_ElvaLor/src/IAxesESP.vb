@@ -124,7 +124,6 @@ Friend Class IAxesESP
         m_Unit = m_def_Unit
         Acc_Flg = False
         Timer2.Interval = 1000
-        AddHandler Timer2.Tick, AddressOf Timer2_Tick
     End Sub
 
     Public Sub New()
@@ -1233,6 +1232,7 @@ Friend Class IAxesESP
             WR_Doing = True
             WR_Stp = False
             Timer2Count = 0
+            Timer2.Enabled = True
             TstDta = "0"
             TMPdta2 = ""
             Do

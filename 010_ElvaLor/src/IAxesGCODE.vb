@@ -114,7 +114,6 @@ Class IAxesGCODE
 
         ' Timer2Count goes up by one on each tick, so CmdTimOut counts 1000 ms ticks.
         Timer2.Interval = 1000
-        AddHandler Timer2.Tick, AddressOf Timer2_Tick
 
     End Sub
     Public Sub New()
@@ -561,6 +560,7 @@ Class IAxesGCODE
             WR_Stp = False
 
             Timer2Count = 0
+            Timer2.Enabled = True
             StpFlg = "0"
             Do
                 System.Windows.Forms.Application.DoEvents()

@@ -122,7 +122,6 @@ Class IAxesHIT
         ' Timer2 ticks every 1000 ms. Its ticks are counted in Timer2Count and compared against
         ' CmdTimOut and StpTimOut.
         Timer2.Interval = 1000
-        AddHandler Timer2.Tick, AddressOf Timer2_Tick
 
     End Sub
 

@@ -23,9 +23,10 @@ Friend Class TerminalForm
 		End Select
 		TerminalEnd_Flg = True
 		Rcv_Loop = False
-		' Rcv_Loop is cleared before Dispose so that when this handler returns into MultiRecive's
-		' DoEvents, the loop exits before it touches the disposed controls.
-		Me.Dispose()
+		' Rcv_Loop is cleared before Close so that when this handler returns into MultiRecive's
+		' DoEvents, the loop exits. Close ends ShowDialog (under Mono a Dispose here leaves the
+		' dialog's loop running).
+		Me.Close()
 	End Sub
 	
 	Private Sub TerminalForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load

@@ -755,7 +755,7 @@ LocalError:
         End If
 
         '--- Timeout 設定値（Comm_Timeout）の単位は mWole
-        TimeOut_Temp = Timer                         '2003.11.16 Add
+        TimeOut_Temp = DateAndTime.Timer                         '2003.11.16 Add
 
         Write_Flg = True
         ' This polls SGIORead with no sleep between passes. Only the LAN branch calls DoEvents
@@ -829,7 +829,7 @@ LocalError:
                 ' Timer is seconds since midnight, so Timeout2 is added in seconds here. A
                 ' Timeout2 of 0 skips this check, and the loop then runs until the delimiter, the
                 ' count or a stop request.
-                If (Timer > (TimeOut_Temp + Timeout2)) Then         '2003.11.16 Mod
+                If (DateAndTime.Timer > (TimeOut_Temp + Timeout2)) Then         '2003.11.16 Mod
                     If (tmmsg = True) Then
                         If (Language = True) Then
                             msg1 = "通信タイムアウトです。"

@@ -38,6 +38,8 @@ Module mdlCommon
         MODE_HIT
         MODE_ESP
         MODE_GCODE
+        MODE_ENSO100 = MODE_SHOT
+        MODE_SHOT_FC = MODE_SHOT
     End Enum
 
     Public Structure PRG_PRM
@@ -356,7 +358,7 @@ Module mdlCommon
             ' is the lowest bit of the second character. Only the first four characters survive,
             ' because later shifts push the earliest-added bytes out. An empty string returns
             ' "----".
-            If (tmp And 4096) <> &H1000 Then LIM1 = LIM1 & "ORG" 'b13
+            If (tmp And 4096) = &H1000 Then LIM1 = LIM1 & "ORG" 'b13
             If LIM1.Length = 0 Then LIM1 = "----"
         Catch ex As Exception
             Return "----"
@@ -474,12 +476,15 @@ Module mdlCommon
             RSobj.Parity = GetSetting("BelmeZo", "IniData", "OBDETO_M2_Comm_Parity", CStr(CInt(IO.Ports.Parity.None)))
             RSobj.Handshaking = GetSetting("BelmeZo", "IniData", "OBDETO_M2_Comm_Handshaking", CStr(CInt(IO.Ports.Handshake.RequestToSend)))
             RSobj.Delimiter = GetSetting("BelmeZo", "IniData", "OBDETO_M2_Comm_Delimiter", vbCrLf)
+            ' Mono's settings store gives a saved CR/LF back as an empty string.
+            If RSobj.Delimiter = "" Then RSobj.Delimiter = vbCrLf
             ' The defaults here are not all the same as Init232CSetting and InitCtlSetting. The
             ' serial timeout is 30 here and 10 there, and CmdTimOut is 30 here and 60 there.
             RSobj.TimeOut = GetSetting("BelmeZo", "IniData", "OBDETO_M2_Comm_Timeout", 30)
             LANobj.Host = GetSetting("BelmeZo", "IniData", "OBDETO_M2_Lan_Host", "192.168.0.1")
             LANobj.PortNum = GetSetting("BelmeZo", "IniData", "OBDETO_M2_Lan_Port", "9004")
             LANobj.Delimiter = GetSetting("BelmeZo", "IniData", "OBDETO_M2_Lan_Delimiter", vbCrLf)
+            If LANobj.Delimiter = "" Then LANobj.Delimiter = vbCrLf
             LANobj.TimeOut = GetSetting("BelmeZo", "IniData", "OBDETO_M2_Lan_Timeout", "20")
             CmdTimOut = GetSetting("BelmeZo", "IniData", "OBDETO_M2_CmdTimOut", 30)
             StpTimOut = GetSetting("BelmeZo", "IniData", "OBDETO_M2_StpTimOut", 60)

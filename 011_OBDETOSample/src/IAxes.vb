@@ -37,7 +37,6 @@ Friend Class IAxes
         Acc_Flg = False
         '// タイマー設定
         Timer2.Interval = 1000 ' 1000ms
-        AddHandler Timer2.Tick, AddressOf Timer2_Tick
     End Sub
     Public Sub New()
         ' // 初期化

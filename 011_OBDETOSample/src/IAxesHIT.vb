@@ -121,7 +121,6 @@ Friend Class IAxesHIT
 		' Timer2 fires every 1000 ms and only advances Timer2Count, which the wait loops compare
 		' with CmdTimOut and StpTimOut.
 		Timer2.Interval = 1000
-		AddHandler Timer2.Tick, AddressOf Timer2_Tick
 	End Sub
 
 	Public Sub New()
@@ -211,7 +210,7 @@ Friend Class IAxesHIT
 			End If
 			' The scaled value passes through CStr and Integer.Parse, so a product with a
 			' fractional part fails the parse and gives 0.
-			tOut = Integer.Parse(CStr(CDbl(tmpStr(Axis).Replace(" ", "")) * Coeff))
+			tOut = Integer.Parse(CStr(CDbl(tmpStr(Axis - 1).Replace(" ", "")) * Coeff))
 		Catch ex As Exception
 			' Every failure returns 0, the same value as a position of zero. This includes Acc_Flg
 			' already being held, Axis outside 1 to 3 and an empty reply.
@@ -923,6 +922,7 @@ Friend Class IAxesHIT
 			' same wait at once.
 			WR_Stp = False
 			Timer2Count = 0
+			Timer2.Enabled = True
 			SReady = "0"
 			InputStatus = ""
 

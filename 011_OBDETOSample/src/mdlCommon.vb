@@ -446,14 +446,17 @@ Module mdlCommon
             RSobj.Baudrate = GetSetting("BelmeZo", "IniData", "OBDETO_Comm_Baudrate", "38400")
             RSobj.DataBit = GetSetting("BelmeZo", "IniData", "OBDETO_Comm_DataBit", "8")
             RSobj.StopBit = GetSetting("BelmeZo", "IniData", "OBDETO_Comm_StopBit", "1")
-            RSobj.Parity = GetSetting("BelmeZo", "IniData", "OBDETO_Comm_Parity", "IO.Ports.Parity.None")
-            RSobj.Handshaking = GetSetting("BelmeZo", "IniData", "OBDETO_Comm_Handshaking", "IO.Ports.Handshake.RequestToSend")
+            RSobj.Parity = GetSetting("BelmeZo", "IniData", "OBDETO_Comm_Parity", CStr(CInt(IO.Ports.Parity.None)))
+            RSobj.Handshaking = GetSetting("BelmeZo", "IniData", "OBDETO_Comm_Handshaking", CStr(CInt(IO.Ports.Handshake.RequestToSend)))
             RSobj.Delimiter = GetSetting("BelmeZo", "IniData", "OBDETO_Comm_Delimiter", vbCrLf)
+            ' Mono's settings store gives a saved CR/LF back as an empty string.
+            If RSobj.Delimiter = "" Then RSobj.Delimiter = vbCrLf
             RSobj.TimeOut = GetSetting("BelmeZo", "IniData", "OBDETO_Comm_Timeout", CStr(30))
 
             LANobj.Host = GetSetting("BelmeZo", "IniData", "OBDETO_Lan_Host", "192.168.0.1")
             LANobj.PortNum = GetSetting("BelmeZo", "IniData", "OBDETO_Lan_Port", "9004")
             LANobj.Delimiter = GetSetting("BelmeZo", "IniData", "OBDETO_Lan_Delimiter", vbCrLf)
+            If LANobj.Delimiter = "" Then LANobj.Delimiter = vbCrLf
             LANobj.TimeOut = GetSetting("BelmeZo", "IniData", "OBDETO_Lan_Timeout", CStr(20))
 
             CmdTimOut = GetSetting("BelmeZo", "IniData", "OBDETO_CmdTimOut", CStr(30))
@@ -462,9 +465,9 @@ Module mdlCommon
             ' the Short range therefore throws and ends the load.
             Interface_Renamed = CInt(GetSetting("BelmeZo", "IniData", "OBDETO_InterfaceType", CStr(IF_RS232C))) 'RS232CとLANをControlから選択する。
             Mode_Ctl = GetSetting("BelmeZo", "IniData", "OBDETO_Mode_Ctl", CStr(True)) 'RS232CとLANをControlから選択する。
-            UnitStr(0) = CBool(GetSetting("BelmeZo", "IniData", "OBDETO_UnitStr1", "")) 'for frmVarConstの値を引き継ぐ
-            UnitStr(1) = CBool(GetSetting("BelmeZo", "IniData", "OBDETO_UnitStr2", "")) 'for frmVarConstの値を引き継ぐ
-            UnitStr(2) = CBool(GetSetting("BelmeZo", "IniData", "OBDETO_UnitStr3", "")) 'for frmVarConstの値を引き継ぐ
+            UnitStr(0) = GetSetting("BelmeZo", "IniData", "OBDETO_UnitStr1", "") 'for frmVarConstの値を引き継ぐ
+            UnitStr(1) = GetSetting("BelmeZo", "IniData", "OBDETO_UnitStr2", "") 'for frmVarConstの値を引き継ぐ
+            UnitStr(2) = GetSetting("BelmeZo", "IniData", "OBDETO_UnitStr3", "") 'for frmVarConstの値を引き継ぐ
 
         Catch ex As Exception
             Return False

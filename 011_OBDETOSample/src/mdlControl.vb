@@ -511,11 +511,11 @@ Module mdlControl
         End If
 
         ' Interface:Async_Manual 対策 1秒後に結果チェック
-        strPar1 = Timer
+        strPar1 = DateAndTime.Timer
         ' Busy-waits on Timer (seconds since midnight) for at least one second without yielding.
         ' DoEvents runs only after the wait, before the completion reply is read.
         Do
-        Loop While Timer < strPar1 + 1
+        Loop While DateAndTime.Timer < strPar1 + 1
         Application.DoEvents()
         If SGRead(strBuf, 0, False) = True Then
             ' Success needs the reply to contain Ans. Any other reply causes one more read, to
@@ -912,9 +912,9 @@ ERRORMsg:
             End If
 
             ' Interface:Async_Manual 対策 1秒後に結果チェック
-            TimDummy = Timer
+            TimDummy = DateAndTime.Timer
             Do
-            Loop While Timer < TimDummy + 1
+            Loop While DateAndTime.Timer < TimDummy + 1
 
             Application.DoEvents()
             '通信
@@ -1170,9 +1170,9 @@ ERRORMsg:
         Dim ComSend As String = ""
         Try
             If Mode_Ctl = True Then
-                ComSend = Cmd_SHOT._IDN
+                ComSend = Cmd_SHOT._RemoteControl("E")
             Else
-                ComSend = Cmd_HIT._IDN
+                ComSend = Cmd_HIT._RemoteControl("E")
             End If
             If ComSend = "" Then Throw New Exception()
             If SGWrite(ComSend) = False Then Throw New Exception()
@@ -1194,10 +1194,10 @@ ERRORMsg:
 
     Public Function StopProgram2() As Boolean
         Dim strBuf As String
-        Dim ComSend As String = ""
+        Dim ComSend As String = "P:E"
 
         Try
-            If ComSend = "P:E" Then Throw New Exception()
+            If ComSend = "" Then Throw New Exception()
             If SGWrite(ComSend) = False Then Throw New Exception()
             Threading.Thread.Sleep(10)
             strBuf = ""

@@ -18,7 +18,8 @@ namespace DeviceStandIn
         /// <summary>The reply to one command line (without its CR/LF), or null for none. port is the TCP port it came in on.</summary>
         public abstract string Handle(string line, int port);
 
-        /// <summary>Serves one connection: by default, lines ended by CR, LF or both, each answered by Handle.</summary>
+        /// <summary>Serves one connection: by default, lines ended by CR, LF or both, each answered by Handle; a download
+        /// block's 0x1A ends its line too, and stays in it.</summary>
         public virtual void Serve(Stream stream, int port)
         {
             var line = new StringBuilder();
@@ -28,7 +29,8 @@ namespace DeviceStandIn
             {
                 foreach (char c in Program.Wire.GetString(buf, 0, n))
                 {
-                    if (c != '\r' && c != '\n') { line.Append(c); continue; }
+                    if (c == '\x1A') line.Append(c);
+                    else if (c != '\r' && c != '\n') { line.Append(c); continue; }
                     if (line.Length == 0) continue;
                     string reply;
                     lock (this) reply = Handle(line.ToString(), port);

@@ -35,7 +35,7 @@ namespace DeviceStandIn.Models
         List<string> download; int downloadNo;
         StringBuilder memDownload;
         readonly int[] memory = new int[63];
-        readonly PGC04 lanAdapter = new PGC04();
+        readonly LanAdapter lanAdapter = new LanAdapter();
 
         public EVNODOR103()
         {
@@ -223,27 +223,7 @@ namespace DeviceStandIn.Models
 
         public override void Serve(Stream stream, int port)
         {
-            if (port == 9999 || port == 23) { lanAdapter.Serve(stream, port); return; }
-            // Command lines end at CR or LF; a program or memory-switch download also ends at its 0x1A.
-            var line = new StringBuilder();
-            var buf = new byte[4096];
-            int n;
-            while ((n = stream.Read(buf, 0, buf.Length)) > 0)
-            {
-                foreach (char c in Program.Wire.GetString(buf, 0, n))
-                {
-                    if (c == '\x1A') line.Append(c);
-                    else if (c != '\r' && c != '\n') { line.Append(c); continue; }
-                    if (line.Length == 0) continue;
-                    string reply;
-                    lock (this) reply = Handle(line.ToString(), port);
-                    line.Clear();
-                    if (reply == null) continue;
-                    var b = Program.Wire.GetBytes(reply + Terminator);
-                    stream.Write(b, 0, b.Length);
-                    stream.Flush();
-                }
-            }
+            if (!lanAdapter.Serve(stream, port)) base.Serve(stream, port);
         }
     }
 }

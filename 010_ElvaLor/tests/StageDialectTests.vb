@@ -1,0 +1,118 @@
+' Job 6 in the HIT, ESP and G-code dialects: the same stage screen drives each dialect's commands.
+Public Class StageDialectTests
+
+    Private Shared Function Field(reply As String, i As Integer) As String
+        Return reply.Split(","c)(i)
+    End Function
+
+    <Fact>
+    Public Sub HitMovesZeroesHomesAndSetsSpeed()
+        Using dev As New StandIn("OBDETO-203-M2-HIT")
+            StageShotTests.Stage(dev, ModeType.MODE_HIT,
+                Sub(f)
+                    Assert.Equal("HIT", f.Label_Mode.Text)
+                    StageShotTests.OnlyAxis1(f)
+                    f.TextBox_Dist_0.Text = "250"
+                    f.Button_Right.PerformClick()
+                    Assert.Equal("250,0,0", dev.Ask("Q:"))
+                    Assert.Equal("250", f.Label_Position_0.Text)
+                    StageShotTests.OnlyAxis1(f)
+                    f.Button_Set0_0.PerformClick()
+                    Assert.Equal("0,0,0", dev.Ask("Q:"))
+                    f.CheckBoxEnable_2.Checked = True
+                    f.RadioButton_Abs.PerformClick()
+                    f.TextBox_Dist_2.Text = "40"
+                    f.Button_Right.PerformClick()
+                    Assert.Equal("250,0,40", dev.Ask("Q:"))
+                    f.CheckBoxEnable_1.Checked = False
+                    f.Button_Return0_0.PerformClick()
+                    Assert.Equal("0,0,0", dev.Ask("Q:"))
+                    StageShotTests.OnlyAxis1(f)
+                    f.Button_Origin_0.PerformClick()
+                    Assert.Equal("0,0,0", dev.Ask("Q:"))
+                    Assert.Contains("ORG", f.Label_Limit_0.Text)
+                    Type(f.TextSpeed_F, "8000")
+                    StageShotTests.OnlyAxis1(f)
+                    f.Button_SpeedSet_0.PerformClick()
+                    Assert.StartsWith("500,8000,200,500,5000,200", dev.Ask("?:D"))
+                    Assert.Equal("S500F8000R200", f.Label_Speed_0.Text)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EspMovesZeroesHomesAndHolds()
+        Using dev As New StandIn("OBDETO-203-M2-ESP")
+            StageShotTests.Stage(dev, ModeType.MODE_ESP,
+                Sub(f)
+                    Assert.Equal("ESP", f.Label_Mode.Text)
+                    Assert.Equal("S5000A45000", f.Label_Speed_0.Text)
+                    Assert.Equal("Hold", f.Label_FreeHold_0.Text)
+                    StageShotTests.OnlyAxis1(f)
+                    f.TextBox_Dist_0.Text = "250"
+                    f.Button_Right.PerformClick()
+                    Assert.Equal("250.000,0.000,0.000", dev.Ask("TP"))
+                    StageShotTests.OnlyAxis1(f)
+                    f.Button_Set0_0.PerformClick()
+                    Assert.Equal("0.000", dev.Ask("1TP"))
+                    StageShotTests.OnlyAxis1(f)
+                    f.RadioButton_Abs.PerformClick()
+                    f.Button_Left.PerformClick()
+                    Assert.Equal("-250.000", dev.Ask("1TP"))
+                    StageShotTests.OnlyAxis1(f)
+                    f.Button_Return0_0.PerformClick()
+                    Assert.Equal("0.000", dev.Ask("1TP"))
+                    StageShotTests.OnlyAxis1(f)
+                    f.Button_Origin_0.PerformClick()
+                    Assert.Equal("0.000", dev.Ask("1TP"))
+                    Assert.Contains("ORG", f.Label_Limit_0.Text)
+                    Type(f.TextSpeed_S, "7000")
+                    StageShotTests.OnlyAxis1(f)
+                    f.Button_SpeedSet_0.PerformClick()
+                    Assert.Equal("7000", dev.Ask("1VA?"))
+                    StageShotTests.OnlyAxis1(f)
+                    f.CheckBox_Hold_0.Checked = False
+                    Assert.Equal("Free", f.Label_FreeHold_0.Text)
+                    ' A move on an axis whose motor is off is refused before anything is sent.
+                    Boxes.Clear()
+                    StageShotTests.OnlyAxis1(f)
+                    f.RadioButton_Rel.PerformClick()
+                    f.Button_Right.PerformClick()
+                    Assert.Contains(Boxes, Function(b) b.Contains("Move Error"))
+                    Assert.Equal("0.000", dev.Ask("1TP"))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GcodeMovesInMillimetresZeroesAndHomes()
+        Using dev As New StandIn("OBDETO-203-M2-GCODE")
+            StageShotTests.Stage(dev, ModeType.MODE_GCODE,
+                Sub(f)
+                    Assert.Equal("GCODE", f.Label_Mode.Text)
+                    Assert.False(f.RadioButton_Jog.Enabled)
+                    Assert.Equal("F120.00A45.00", f.Label_Speed_0.Text)
+                    StageShotTests.OnlyAxis1(f)
+                    f.TextBox_Dist_0.Text = "0.25"
+                    f.Button_Right.PerformClick()
+                    Assert.Equal("0.250000", Field(dev.Ask("Q:"), 0))
+                    ' All three axes: XY block then Z block.
+                    f.TextBox_Dist_1.Text = "0.5"
+                    f.TextBox_Dist_2.Text = "1"
+                    f.Button_Right.PerformClick()
+                    Assert.Equal("0.500000,0.500000,1.000000", String.Join(",", dev.Ask("Q:").Split(","c).Take(3)))
+                    f.Button_Set0_0.PerformClick()
+                    Assert.Equal("0.000000,0.000000,0.000000", String.Join(",", dev.Ask("Q:").Split(","c).Take(3)))
+                    f.RadioButton_Abs.PerformClick()
+                    f.Button_Left.PerformClick()
+                    Assert.Equal("-0.250000", Field(dev.Ask("Q:"), 0))
+                    f.Button_Return0_0.PerformClick()
+                    Assert.Equal("0.000000", Field(dev.Ask("Q:"), 0))
+                    StageShotTests.OnlyAxis1(f)
+                    f.Button_Origin_0.PerformClick()
+                    Assert.Equal("0.000000", Field(dev.Ask("Q:"), 0))
+                    Assert.Contains("ORG", f.Label_Limit_0.Text)
+                End Sub)
+        End Using
+    End Sub
+End Class

@@ -1,0 +1,123 @@
+' Job 3 (and 2): stage moves through the part's own IAxes (SHOT) and IAxesHIT (HIT) in FrmStage.
+Public Class StageTests
+
+    ''' <summary>Stage control over RS-232C (the stand-in's serial link).</summary>
+    Private Shared Sub Stage(dev As StandIn, shot As Boolean, act As Action(Of FrmStage))
+        Dim main = SerialSession.OpenSerial(dev, shot)
+        Try
+            Assert.True(Session.Connect(main), String.Join(" | ", Boxes))
+            Drive(Sub() main.ButtonStage.PerformClick(), Sub(f) act(CType(f, FrmStage)))
+        Finally
+            Session.Finish(main)
+            Environment.CurrentDirectory = Path.GetTempPath()
+        End Try
+    End Sub
+
+    Private Shared Sub OnlyAxis1(f As FrmStage)
+        f.CheckAxis2.Checked = False
+        f.CheckAxis3.Checked = False
+    End Sub
+
+    <Fact>
+    Public Sub ShotMovesZeroesHomesAndStops()
+        Using dev As New StandIn("OBDETO-203", serial:=True)
+            Stage(dev, True,
+                Sub(f)
+                    OnlyAxis1(f)
+                    f.TextDist.Text = "250"
+                    f.ButtonPlus.PerformClick()
+                    Assert.StartsWith("250,0,0,", dev.Ask("Q:S"))
+                    Assert.Equal("250", f.LabelPos1.Text)
+                    f.RadioAbs.PerformClick()
+                    f.TextDist.Text = "100"
+                    f.ButtonMinus.PerformClick()
+                    Assert.StartsWith("-100,0,0,", dev.Ask("Q:S"))
+                    f.ButtonSet0.PerformClick()
+                    Assert.StartsWith("0,0,0,", dev.Ask("Q:S"))
+                    f.RadioRel.PerformClick()
+                    f.ButtonPlus.PerformClick()
+                    f.ButtonReturn0.PerformClick()
+                    Assert.StartsWith("0,0,0,", dev.Ask("Q:S"))
+                    f.ButtonOrigin.PerformClick()
+                    Assert.StartsWith("0,K", dev.Ask("SRQ:"))
+                    ' Speed and hold on the ticked axis only.
+                    f.TextF.Text = "9000"
+                    f.ButtonSpeed.PerformClick()
+                    Assert.StartsWith("S500F9000R200,S500F5000R200", dev.Ask("?:D"))
+                    f.TextDist.Text = "50000"
+                    Dim t = After(300, Sub() f.ButtonStop.PerformClick())
+                    f.ButtonPlus.PerformClick()
+                    t.Dispose()
+                    Assert.InRange(CInt(dev.Ask("Q:S").Split(","c)(0)), 1, 49999)
+                    Raise(f.CheckHold, "OnClick", EventArgs.Empty)
+                    Assert.False(f.CheckHold.Checked)
+                    Assert.Equal("0", dev.Ask("?:C1"))
+                    Assert.Equal("1", dev.Ask("?:C2"))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HitMovesZeroesAndReturns()
+        Using dev As New StandIn("OBDETO-203-HIT", serial:=True)
+            Stage(dev, False,
+                Sub(f)
+                    OnlyAxis1(f)
+                    f.TextDist.Text = "250"
+                    f.ButtonPlus.PerformClick()
+                    Assert.Equal("250,0,0", dev.Ask("Q:"))
+                    Assert.Equal("250", f.LabelPos1.Text)
+                    ' Set 0 sets the counter to zero (R:), return 0 moves back to it (Z:).
+                    f.ButtonSet0.PerformClick()
+                    Assert.Equal("0,0,0", dev.Ask("Q:"))
+                    f.ButtonPlus.PerformClick()
+                    f.ButtonReturn0.PerformClick()
+                    Assert.Equal("0,0,0", dev.Ask("Q:"))
+                    f.CheckAxis3.Checked = True
+                    f.RadioAbs.PerformClick()
+                    f.TextDist.Text = "40"
+                    f.ButtonPlus.PerformClick()
+                    Assert.Equal("40,0,40", dev.Ask("Q:"))
+                    Assert.Equal("40", f.LabelPos3.Text)
+                    f.TextS.Text = "100" : f.TextF.Text = "7000" : f.TextR.Text = "50"
+                    f.ButtonSpeed.PerformClick()
+                    Assert.Equal("100,7000,50,500,5000,200,100,7000,50", dev.Ask("?:D"))
+                    ' A speed the controller refuses is reported.
+                    Boxes.Clear()
+                    f.TextS.Text = "9000" : f.TextF.Text = "10"
+                    f.ButtonSpeed.PerformClick()
+                    Assert.Contains(Boxes, Function(b) b.Contains("Set Speed Error"))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnitsChangeTheMoveAndThePosition()
+        Using dev As New StandIn("OBDETO-203")
+            Dim main = Session.Open(dev, True)
+            Try
+                Drive(Sub() main.ButtonUnit.PerformClick(),
+                      Sub(f)
+                          Dim u = CType(f, FrmUnit)
+                          u.ComboBox_Axis.SelectedIndex = 0
+                          u.RadioButton_MIlli.PerformClick()
+                          u.Button1.PerformClick()
+                      End Sub)
+                Assert.Equal("M", UnitStr(0))
+                Assert.True(Session.Connect(main))
+                Drive(Sub() main.ButtonStage.PerformClick(),
+                      Sub(f)
+                          Dim s = CType(f, FrmStage)
+                          OnlyAxis1(s)
+                          s.TextDist.Text = "2"
+                          s.ButtonPlus.PerformClick()
+                          Assert.StartsWith("2000,", dev.Ask("Q:S"))
+                          Assert.Equal("2", s.LabelPos1.Text)
+                      End Sub)
+            Finally
+                UnitStr(0) = "P"
+                Session.Finish(main)
+            End Try
+        End Using
+    End Sub
+End Class
