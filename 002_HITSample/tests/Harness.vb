@@ -71,6 +71,9 @@ End Class
 Public Class Dialogs
     Implements IDisposable
 
+    ''' <summary>A small folder of its own for the files the tests choose in a file dialog (a dialog on the
+    ''' crowded temp folder takes long to list it).</summary>
+    Public Shared ReadOnly Files As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "hit-files-" & Guid.NewGuid().ToString("N").Substring(0, 8))).FullName
     ''' <summary>Texts of the message boxes closed so far.</summary>
     Public ReadOnly Messages As New List(Of String)
     ''' <summary>What the dialog actions threw; Dispose throws the first.</summary>

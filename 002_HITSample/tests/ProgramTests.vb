@@ -58,7 +58,7 @@ Public Class ProgramTests
 
     <Fact>
     Public Sub CsvSaveThenOpenKeepsTheLines()
-        Dim file = Path.Combine(Path.GetTempPath(), "hit_prg_" & Guid.NewGuid().ToString("N") & ".csv")
+        Dim file = Path.Combine(Dialogs.Files, "hit_prg_" & Guid.NewGuid().ToString("N") & ".csv")
         Using dev As New Device, d As New Dialogs
             Connect(dev, d)
             d.OnShown(Of frmProgram)(Sub(p)

@@ -8,7 +8,7 @@ Public Class StartTests
     Public Sub SettingsFileSaveThenLoadRestoresValues()
         Dim f = Global.HITSample.My.MyProject.Forms.frmStart
         f.Show()
-        Dim file = Path.Combine(Path.GetTempPath(), "hit_settings_" & Guid.NewGuid().ToString("N") & ".sgh")
+        Dim file = Path.Combine(Dialogs.Files, "hit_settings_" & Guid.NewGuid().ToString("N") & ".sgh")
         LAN_RemoteHost = "127.0.0.1" : LAN_RemotePort = 9123
         AxisSpeed(5).FastS(2) = 43210 : AxisDivide(7) = 125
         Using d As New Dialogs
@@ -28,7 +28,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub StageControlSavesThroughTheSameSettingsFile()
-        Dim file = Path.Combine(Path.GetTempPath(), "hit_settings_" & Guid.NewGuid().ToString("N") & ".sgh")
+        Dim file = Path.Combine(Dialogs.Files, "hit_settings_" & Guid.NewGuid().ToString("N") & ".sgh")
         Using dev As New Device, d As New Dialogs
             Connect(dev, d)
             AxisSpeed(3).SlowS(1) = 321
