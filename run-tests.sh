@@ -25,7 +25,13 @@ for p in "${parts[@]}"; do
     [ -f "$proj" ] || continue
     grep -q "$(basename "$proj")" MotionStages.sln || continue
     dll="$(dirname "$proj")/bin/Debug/net48/$(basename "${proj%.*}").dll"
-    out=$(timeout -k 10 900 mono "$runner" "$dll" -noshadow -parallel none 2>&1); rc=$?
+    # The X server now and then refuses the first connection of a run: wait until it answers, and run an assembly
+    # once more when its process could not open the display at all.
+    for try in 1 2; do
+      for _ in $(seq 50); do xdotool getdisplaygeometry >/dev/null 2>&1 && break; sleep 0.2; done
+      out=$(timeout -k 10 900 mono "$runner" "$dll" -noshadow -parallel none 2>&1); rc=$?
+      echo "$out" | grep -q "Could not open display" || break
+    done
     echo "$out"
     line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
     t=$(echo "$line" | sed -E 's/.*Total: ([0-9]+).*/\1/'); f=$(echo "$line" | sed -E 's/.*Failed: ([0-9]+).*/\1/'); e=$(echo "$line" | sed -E 's/.*Errors: ([0-9]+).*/\1/')

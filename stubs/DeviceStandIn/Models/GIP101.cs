@@ -99,29 +99,5 @@ namespace DeviceStandIn.Models
                 return slots[int.Parse(m.Groups[1].Value)].ToString().PadLeft(10);
             return "NG";
         }
-
-        /// <summary>Lines end with CR/LF; memory switch data sent after F:MD ends with 0x1A instead.</summary>
-        public override void Serve(Stream stream, int port)
-        {
-            var line = new StringBuilder();
-            var buf = new byte[4096];
-            int n;
-            while ((n = stream.Read(buf, 0, buf.Length)) > 0)
-            {
-                foreach (char c in Program.Wire.GetString(buf, 0, n))
-                {
-                    if (c == '\x1A') line.Append(c);
-                    else if (c != '\r' && c != '\n') { line.Append(c); continue; }
-                    if (line.Length == 0) continue;
-                    string reply;
-                    lock (this) reply = Handle(line.ToString(), port);
-                    line.Clear();
-                    if (reply == null) continue;
-                    var bytes = Program.Wire.GetBytes(reply + Terminator);
-                    stream.Write(bytes, 0, bytes.Length);
-                    stream.Flush();
-                }
-            }
-        }
     }
 }
