@@ -628,6 +628,8 @@ Friend Class AxisCtlForm
                 EnableControl(Me)
                 Actflg = False
                 Timer1.Enabled = True
+            Else
+                Actflg = False
             End If
 
         End If
@@ -662,6 +664,8 @@ Friend Class AxisCtlForm
                 EnableControl(Me)
                 Actflg = False
                 Timer1.Enabled = True
+            Else
+                Actflg = False
             End If
 
         End If
@@ -698,6 +702,8 @@ Friend Class AxisCtlForm
                 Call EnableControl(Me)
                 Actflg = False
                 Timer1.Enabled = True
+            Else
+                Actflg = False
             End If
 
         End If
@@ -737,6 +743,8 @@ Friend Class AxisCtlForm
                 Call EnableControl(Me)
                 Actflg = False
                 Timer1.Enabled = True
+            Else
+                Actflg = False
             End If
         End If
 
@@ -773,6 +781,8 @@ Friend Class AxisCtlForm
                 Call EnableControl(Me)
                 Actflg = False
                 Timer1.Enabled = True
+            Else
+                Actflg = False
             End If
         End If
     End Sub
@@ -803,6 +813,8 @@ Friend Class AxisCtlForm
 
                 Actflg = False
                 Timer1.Enabled = True
+            Else
+                Actflg = False
             End If
         End If
 
@@ -858,6 +870,8 @@ Friend Class AxisCtlForm
                 Actflg = False
                 Timer1.Enabled = True
 
+            Else
+                Actflg = False
             End If
         End If
 
@@ -900,6 +914,8 @@ Friend Class AxisCtlForm
 
                 Actflg = False
                 Timer1.Enabled = True
+            Else
+                Actflg = False
             End If
         End If
 
@@ -953,6 +969,8 @@ Friend Class AxisCtlForm
                 Actflg = False
                 Timer1.Enabled = True
 
+            Else
+                Actflg = False
             End If
         End If
     End Sub
@@ -1134,6 +1152,8 @@ Friend Class AxisCtlForm
                 EnableControl(Me)
                 Actflg = False
                 Timer1.Enabled = True
+            Else
+                Actflg = False
             End If
         End If
 
@@ -1168,6 +1188,8 @@ Friend Class AxisCtlForm
 
                 Actflg = False
                 Timer1.Enabled = True
+            Else
+                Actflg = False
             End If
         End If
     End Sub

@@ -84,8 +84,7 @@ Public Class CommDialog
         ElseIf RadioStopType_2.Checked = True Then
             mdlCommon.WaitStopType = 2
         End If
-        ' Disposing closes the dialog, so all writes must come before it.
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 
@@ -93,7 +92,7 @@ Public Class CommDialog
     ''' Closes without writing anything, so the shared settings keep their previous values.
     ''' </summary>
     Private Sub CancelButton_Renamed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton_Renamed.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     ''' <summary>

@@ -27,10 +27,8 @@ Friend Class MainForm
         StartPosition = FormStartPosition.CenterScreen
     End Sub
 
-    ' The dialogs close by disposing themselves, after which Mono leaves this window disabled.
     Private Sub ShowDialogOf(dialog As Form)
         dialog.ShowDialog(Me)
-        Enabled = True
     End Sub
 
     Private Sub ButtonStage_Click(sender As Object, e As EventArgs) Handles ButtonStage.Click

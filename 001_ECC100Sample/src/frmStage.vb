@@ -152,8 +152,7 @@ Public Class frmStage
         If (RadioStage_Ax3_3.Checked = True) Then
             StageType(2) = 3    '　ゴニオメータ
         End If
-        ' Disposing closes the dialog, and the new values are already in StageType.
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 
@@ -166,6 +165,6 @@ Public Class frmStage
         '　入力　: なし
         '　出力　: なし
         '------------------------------------------------------------------------------------------------
-        Me.Dispose()
+        Me.Close()
     End Sub
 End Class

@@ -24,6 +24,7 @@ Public Class ECC100Tests
         Main.Close()
         std_IsTestable = False
         ECC_Function.ECC_Close(Device)
+        Environment.SetEnvironmentVariable("ECC100_DEVICES", Nothing)
     End Sub
 
     Private Shared Function Find(Of T As Control)(f As Control, name As String) As T
@@ -105,6 +106,12 @@ Public Class ECC100Tests
         Return Application.OpenForms.OfType(Of AxisCtlForm)().Single()
     End Function
 
+    ' Presses the control window's End, which closes it.
+    Private Shared Sub EndControl(ctl As AxisCtlForm)
+        Find(Of Button)(ctl, "EndCmd").PerformClick()
+        Assert.True(ctl.IsDisposed)
+    End Sub
+
     ' Types a value into a box of the control window and sends it with the box's Set button.
     Private Shared Sub SetValue(ctl As AxisCtlForm, box As String, value As String, button As String)
         Find(Of TextBox)(ctl, box).Text = value
@@ -126,6 +133,15 @@ Public Class ECC100Tests
 
     <Fact>
     Public Sub ConnectTestShowsOkDisconnectShowsOffAndEndClosesTheDevice()
+        Environment.SetEnvironmentVariable("ECC100_DEVICES", "0")
+        Drive(Of frmTest)(AddressOf Main.ButtonTest.PerformClick,
+                          Sub(f)
+                              Find(Of Button)(f, "TestCommand").PerformClick()
+                              Assert.True(Find(Of PictureBox)(f, "NGPicture").Visible)
+                              Assert.False(Find(Of PictureBox)(f, "OKPicture").Visible)
+                          End Sub)
+        Assert.False(std_IsTestable)
+        Environment.SetEnvironmentVariable("ECC100_DEVICES", "1")
         Drive(Of frmTest)(AddressOf Main.ButtonTest.PerformClick,
                           Sub(f)
                               Find(Of Button)(f, "TestCommand").PerformClick()
@@ -145,6 +161,8 @@ Public Class ECC100Tests
 
     <Fact>
     Public Sub StopSettingsOkStoresThemAndCancelKeepsThem()
+        Connect()
+        Dim ctl = OpenControl()
         Drive(Of CommDialog)(AddressOf Main.ButtonComm.PerformClick,
                              Sub(f)
                                  Find(Of RadioButton)(f, "RadioStopType_1").PerformClick()
@@ -156,6 +174,8 @@ Public Class ECC100Tests
         Assert.Equal(1, WaitStopType)
         Assert.Equal(30, StpTimOut)
         Assert.Equal(2500, InPosition)
+        EndControl(ctl)
+        ctl = OpenControl()
         Drive(Of CommDialog)(AddressOf Main.ButtonComm.PerformClick,
                              Sub(f)
                                  Assert.True(Find(Of RadioButton)(f, "RadioStopType_1").Checked)
@@ -166,11 +186,21 @@ Public Class ECC100Tests
                              End Sub)
         Assert.Equal(1, WaitStopType)
         Assert.Equal(30, StpTimOut)
+        EndControl(ctl)
     End Sub
 
     <Fact>
     Public Sub StageTypeNoneDisablesThatAxisInTheControlWindow()
         Connect()
+        Dim ctl = OpenControl()
+        Drive(Of frmStage)(AddressOf Main.ButtonStage.PerformClick,
+                           Sub(f)
+                               Find(Of RadioButton)(f, "RadioStage_Ax1_0").Checked = True
+                               Find(Of Button)(f, "ButtonCancel").PerformClick()
+                           End Sub)
+        Assert.Equal(1S, StageType(0))
+        EndControl(ctl)
+        ctl = OpenControl()
         Drive(Of frmStage)(AddressOf Main.ButtonStage.PerformClick,
                            Sub(f)
                                Find(Of RadioButton)(f, "RadioStage_Ax2_0").Checked = True
@@ -179,7 +209,8 @@ Public Class ECC100Tests
                            End Sub)
         Assert.Equal(0S, StageType(1))
         Assert.Equal(3S, StageType(2))
-        Dim ctl = OpenControl()
+        EndControl(ctl)
+        ctl = OpenControl()
         Assert.True(Find(Of GroupBox)(ctl, "GroupBox_Axis_0").Enabled)
         Assert.False(Find(Of GroupBox)(ctl, "GroupBox_Axis_1").Enabled)
         Assert.True(Find(Of GroupBox)(ctl, "GroupBox_Axis_2").Enabled)
@@ -203,6 +234,10 @@ Public Class ECC100Tests
     Public Sub RelativeMovesSetZeroGoToZeroAndTheLiveDisplay()
         Connect()
         Dim ctl = OpenControl()
+        ' A move refused while disconnected leaves the buttons working after the next connect.
+        Drive(Of frmTest)(AddressOf Main.ButtonTest.PerformClick, Sub(f) Find(Of Button)(f, "ButtonDisconnect").PerformClick())
+        Find(Of Button)(ctl, "Button_Right_0").PerformClick()
+        Connect()
         SetValue(ctl, "Text_Speed_0", "5000", "Button_Speed_0")
         Find(Of TextBox)(ctl, "TextBox_Move_0").Text = "20"
         ctl.ValidateChildren()

@@ -1,6 +1,7 @@
 ' Stand-in for the ECC100 piezo controller's vendor USB library (module ECC_Function): only the 20 functions the part calls.
 ' It plays one controller with three axes in-process. Motion follows elapsed time: one step of Amplitude(mV)/100 nm per period
 ' of the set frequency. Every function returns 0 (NCB_Ok) for OK and NCB_NotConnected for a handle that is not open.
+' The environment variable ECC100_DEVICES (default 1) is the number of controllers attached; with 0 none can be connected.
 Module ECC_Function
     Private Const TravelNm As Double = 5000000      ' each end of travel lies 5 mm from the power-on position
     Private Const ReferenceNm As Double = 1000000   ' the reference mark lies 1 mm forward of the power-on position
@@ -85,13 +86,18 @@ Module ECC_Function
         Return NCB_Ok
     End Function
 
+    Private Function Attached() As Integer
+        Dim n As Integer
+        Return If(Integer.TryParse(Environment.GetEnvironmentVariable("ECC100_DEVICES"), n), n, 1)
+    End Function
+
     Public Function ECC_Check(ByRef info As IntPtr) As Integer
         info = IntPtr.Zero
-        Return 1
+        Return Attached()
     End Function
 
     Public Function ECC_Connect(deviceNo As Integer, ByRef h As Integer) As Integer
-        If deviceNo <> 0 Then Return NCB_NotConnected
+        If deviceNo <> 0 OrElse Attached() < 1 Then Return NCB_NotConnected
         h = NextHandle
         NextHandle += 1
         OpenHandles.Add(h)
