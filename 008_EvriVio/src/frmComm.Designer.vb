@@ -54,6 +54,7 @@ Partial Class frmComm
         Me.RadioButtonIF_1.TabStop = True
         Me.RadioButtonIF_1.Text = "LAN"
         Me.RadioButtonIF_1.UseVisualStyleBackColor = True
+        Me.RadioButtonIF_1.Visible = False
         '
         'RadioButtonIF_0
         '

@@ -126,7 +126,7 @@ Module mdlCommon
 
     '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
     '関数名 : InitCtlSetting
-    '機能 : 動作設定値の初期化 (速度は mm×100000 単位)
+    '機能 : 動作設定値の初期化 (速度は mm×100000 単位、SHOT では pulse/s: 両方の入力範囲 1～500000 に収める)
     '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
     Public Sub InitCtlSetting()
         AxesNo = 1
@@ -135,10 +135,10 @@ Module mdlCommon
         For i As Short = 0 To 4
             AxisSpeed(i).Initialize()
             AxisSpeed(i).SlowS(0) = 100000
-            AxisSpeed(i).FastS(0) = 1000000
+            AxisSpeed(i).FastS(0) = 500000
             AxisSpeed(i).RateS(0) = 200
             AxisSpeed(i).SlowS(1) = 70000
-            AxisSpeed(i).FastS(1) = 700000
+            AxisSpeed(i).FastS(1) = 400000
             AxisSpeed(i).RateS(1) = 200
             AxisSpeed(i).SlowS(2) = 30000
             AxisSpeed(i).FastS(2) = 300000

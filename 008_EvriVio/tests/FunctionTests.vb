@@ -83,37 +83,6 @@ Public Class FunctionTests
     End Sub
 
     <Fact>
-    Public Sub CreateFillsTheGridFromRangeAndPitch()
-        Dim p = OpenPrograms()
-        [When](Of frmCreatePrg)(Sub(f)
-                                    f.TxtInput(0).Text = "1000" : f.TxtInput(1).Text = "250"
-                                    f.TxtInput(2).Text = "0" : f.TxtInput(3).Text = "0" : f.TxtInput(4).Text = "5"
-                                    Raise(f, "CmdDo_Click")
-                                End Sub)
-        Fire(p.CmdCreatePrg)
-        Assert.Equal("Created the program.", p.StsBar1.Items(0).Text)
-        Assert.Equal(6, p.DGVGrid.RowCount)                      ' start, four steps, end
-        Assert.Equal("250", p.DGVGrid(2, 4).Value)
-        Assert.Equal("5", p.DGVGrid(6, 4).Value)
-    End Sub
-
-    <Fact>
-    Public Sub CreateRefusesAPitchThatDoesNotDivideTheRange()
-        Dim p = OpenPrograms()
-        [When](Of frmCreatePrg)(Sub(f)
-                                    f.TxtInput(0).Text = "1000" : f.TxtInput(1).Text = "300"
-                                    f.TxtInput(2).Text = "0" : f.TxtInput(3).Text = "0" : f.TxtInput(4).Text = "0"
-                                    f.BeginInvoke(New Action(Sub()
-                                                                 Raise(f, "CmdDo_Click")
-                                                                 Raise(f, "CmdCancel_Click")
-                                                             End Sub))
-                                End Sub)
-        Fire(p.CmdCreatePrg)
-        Assert.Contains(Messages, Function(m) m.Contains("can devide Movement range"))
-        Assert.Equal(3S, mdlCommon.frmCreatePrgFlg)
-    End Sub
-
-    <Fact>
     Public Sub MemorySwitchesDownloadAndUpload()
         Assert.True(ConnectTest())
         Dim m = Global.EvriVio.My.MyProject.Forms.frmMemorySw

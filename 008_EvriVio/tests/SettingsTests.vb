@@ -28,22 +28,19 @@ Public Class SettingsTests
         Assert.False(ConnectTest())                              ' COM2 is not there
     End Sub
 
-    Private Sub UseLan()
-        mdlCommon.Interface_Renamed = 3
-        [When](Of frmComm)(Sub(f) f.BeginInvoke(New Action(Sub()
-                                                               Raise(f, "ButtonSet_Click")
-                                                               Raise(f, "ButtonExit_Click")
-                                                           End Sub)))
+    ''' <summary>LAN as a user with a settings file chooses it (the comm dialog's LAN choice is hidden, and the program
+    ''' starts on RS-232C): File, Load setting file, a file with the LAN interface.</summary>
+    Private Sub LoadLanFile(host As String, port As Integer)
+        Dim file = Path.Combine(Dev.Dir, "lan.evnodor")
+        IO.File.WriteAllLines(file, {"[Program]" & Global.EvriVio.My.MyProject.Application.Info.Title & "(Ver.1.0.0)", "[Interface]3", "[LAN_RemoteHost]" & host, "[LAN_RemotePort]" & port})
+        AnswerFileDialog(file)
+        Start.MnuFileLoad.PerformClick()
+        Assert.True(mdlCommon.Interface_Renamed = 3, String.Join("; ", Messages))
     End Sub
 
     <Fact>
     Public Sub LanSettingsReachTheControllerOverTcp()
-        ' LAN is chosen by a settings file (the LAN radio of the comm dialog is hidden); frmLAN then edits it.
-        Dim file = Path.Combine(Dev.Dir, "lan.evnodor")
-        IO.File.WriteAllLines(file, {"[Program]" & Global.EvriVio.My.MyProject.Application.Info.Title & "(Ver.1.0.0)", "[Interface]3", "[LAN_RemoteHost]10.0.0.9", "[LAN_RemotePort]1"})
-        AnswerFileDialog(file)
-        Start.MnuFileLoad.PerformClick()
-        Assert.True(mdlCommon.Interface_Renamed = 3, String.Join("; ", Messages))
+        LoadLanFile("10.0.0.9", 1)                               ' frmLAN then edits what the file gave
         [When](Of frmComm)(Sub(f)
                                Raise(f, "ButtonSet_Click")
                                Raise(f, "ButtonExit_Click")
@@ -63,8 +60,11 @@ Public Class SettingsTests
     End Sub
 
     Private Sub SetUpAdapter()
-        mdlCommon.LAN_RemoteHost = "127.0.0.1"
-        UseLan()
+        LoadLanFile("127.0.0.1", 9004)
+        [When](Of frmComm)(Sub(f) f.BeginInvoke(New Action(Sub()
+                                                               Raise(f, "ButtonSet_Click")
+                                                               Raise(f, "ButtonExit_Click")
+                                                           End Sub)))
         [When](Of frmLAN)(Sub(f) f.BeginInvoke(New Action(Sub()
                                                               Raise(f, "CmdInitSet_Click")
                                                               Raise(f, "OKButton_Click")

@@ -87,7 +87,7 @@ Public Class StageTests
         main.TextSpeedS.Text = "9" : main.TextSpeedF.Text = "8"
         Fire(main.CommandSpeed)
         Assert.Contains(Messages, Function(m) m.Contains("Speed error"))
-        Assert.Equal(1000000, mdlCommon.AxisSpeed(1).FastS(0))
+        Assert.Equal(500000, mdlCommon.AxisSpeed(1).FastS(0))
     End Sub
 
     <Fact>
@@ -170,5 +170,7 @@ Public Class StageTests
         Dev.Ask("Z:0")
         Assert.Equal("2000", main.Label_Position_0.Text)
         Assert.StartsWith("S", Dev.Ask("?:D1"))
+        Fire(main.CmdEnd)                                        ' the default speeds pass the SHOT checks too
+        Assert.True(main.IsDisposed OrElse Not main.Visible, String.Join("; ", Messages))
     End Sub
 End Class

@@ -334,7 +334,7 @@ Partial Class frmProgram
         Me.CmdCreatePrg.TabIndex = 1
         Me.CmdCreatePrg.Text = "プログラム作成"
         Me.CmdCreatePrg.UseVisualStyleBackColor = False
-        Me.CmdCreatePrg.Visible = True
+        Me.CmdCreatePrg.Visible = False
         '
         'StsBar1
         '

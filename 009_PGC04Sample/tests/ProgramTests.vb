@@ -1,4 +1,4 @@
-' Programs 0-9: create, download, upload, run and stop, through frmProgram as the start's Program button opens it.
+' Programs 0-9: download, upload, run and stop, through frmProgram as the start's Program button opens it.
 Public Class ProgramTests
     Inherits Session
 
@@ -58,18 +58,5 @@ Public Class ProgramTests
         f.CmdRunPrg.PerformClick()
         Assert.Contains(Messages, Function(m) m.Contains("Error occurred at running the program."))
         Assert.Equal("Failed to run the program.", f.StsBar1.Items(0).Text)
-    End Sub
-
-    <Fact>
-    Public Sub CreateFillsTheGridFromRangeAndPitch()
-        Dim f = OpenPrograms()
-        [When](Of frmCreatePrg)(Sub(c)
-                                    c._TxtInput_0.Text = "100" : c._TxtInput_1.Text = "10"
-                                    c._TxtInput_2.Text = "0" : c._TxtInput_3.Text = "0" : c._TxtInput_4.Text = "5"
-                                    c.CmdDo.PerformClick()
-                                End Sub)
-        f.CmdCreatePrg.PerformClick()
-        Assert.Equal(12, f.DGVGrid.RowCount)
-        Assert.True(f.CmdSavePrg.Enabled)
     End Sub
 End Class
