@@ -284,8 +284,10 @@ namespace FS_911Sample
       CtlClass.AxisCtl_Flg = false;                                      
       CtlClass.Check_str = "R";
       CtlClass.Wait_Ready();
-      // Disposing closes the form, which also runs FormClosing and FormClosed.
-      Dispose();
+      // Closing, as the window's X does, runs FormClosing and FormClosed and ends ShowDialog. Mono runs
+      // Shown (and its wait, from which this click comes) before ShowDialog's loop, so a disposed form
+      // would make ShowDialog throw.
+      Close();
     }
 
     private void Button_Stop_0_Click(System.Object sender, System.EventArgs e)                   
@@ -698,7 +700,6 @@ namespace FS_911Sample
       CtlClass.AxisCtl_Flg = false;                                      
       CtlClass.Check_str = "R";
       CtlClass.Wait_Ready();
-      Dispose();
     }
 
 		private void Label_Speed_0_Validating(object sender, CancelEventArgs e) //速度                 

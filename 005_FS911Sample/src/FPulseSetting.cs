@@ -34,7 +34,7 @@ namespace FS_911Sample
 		/// </summary>
 		private void ButtonOK_Click(Object eventSender, EventArgs eventArgs)
 		{
-			// Unit is the index into the list built in Load: 0 pulse, 1 mm, 2 degree, 3 blank.
+			// Unit is the index into the list built in Load, FStages' units: 0 pulse, 1 nm, 2 µm, 3 mm, 4 degree.
 			SGRS232C.Unit = ComboUnitType.SelectedIndex;
 			SGRS232C.UnitStr = ComboUnitType.SelectedItem.ToString();
 			//パルスタイプがDivideかそれ以外
@@ -72,10 +72,11 @@ namespace FS_911Sample
 		private void FPulseSetting_Load(Object eventSender, EventArgs eventArgs)
 		{
 			ComboUnitType.Items.Add("pulse");
+			ComboUnitType.Items.Add("nm");
+			ComboUnitType.Items.Add("µm");
 			ComboUnitType.Items.Add("mm");
 			ComboUnitType.Items.Add("degree");
-            ComboUnitType.Items.Add(" ");
-            // Unit must be -1 to 3; setting the index raises SelectedIndexChanged, which copies
+            // Unit must be -1 to 4; setting the index raises SelectedIndexChanged, which copies
             // the unit name to LabelMoveVal.
             ComboUnitType.SelectedIndex = SGRS232C.Unit;
             UnitStr = ComboUnitType.SelectedText;

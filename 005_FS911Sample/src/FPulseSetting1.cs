@@ -40,8 +40,8 @@ namespace FS_911Sample
         private void ButtonOK_Click(object sender, EventArgs e)
         {//OK
 
-            // Unit is stored as an index into the four items added in Load, so that list and this
-            // index must stay in the same order.
+            // Unit is stored as an index into the five items added in Load, which follow FStages'
+            // units (pulse, nm, µm, mm, degree), so that list and this index must stay in the same order.
             SGRS232C.Unit = this.ComboUnitType.SelectedIndex;
             SGRS232C.UnitStr = this.ComboUnitType.SelectedItem.ToString();
             if (this.RadioPulseType_1.Checked == true)
@@ -90,10 +90,11 @@ namespace FS_911Sample
         private void FPulseSetting1_Load(object sender, EventArgs e)
         {
             this.ComboUnitType.Items.Add("pulse");
+            this.ComboUnitType.Items.Add("nm");
+            this.ComboUnitType.Items.Add("µm");
             this.ComboUnitType.Items.Add("mm");
             this.ComboUnitType.Items.Add("degree");
-            this.ComboUnitType.Items.Add(" ");
-            // The items must be added before this line. SGRS232C.Unit must be 0 to 3 here, or
+            // The items must be added before this line. SGRS232C.Unit must be 0 to 4 here, or
             // setting SelectedIndex throws.
             this.ComboUnitType.SelectedIndex = SGRS232C.Unit;
             this.UnitStr = this.ComboUnitType.SelectedText;

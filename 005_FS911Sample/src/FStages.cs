@@ -70,6 +70,7 @@ namespace FS_911Sample
             FPulseSetting frm = new FPulseSetting();
             frm.ShowDialog(this);
             this.Enabled = true;    // Mono leaves this window disabled when the dialog disposes itself
+            SGRS232C.CalcMovePerPulse();    // a divide chosen there gives the quantity per pulse
         }
 
         private void ButtonSetmpp_Ax2_Click(object sender, EventArgs e)
@@ -78,6 +79,7 @@ namespace FS_911Sample
             FPulseSetting1 frm = new FPulseSetting1();
             frm.ShowDialog(this);
             this.Enabled = true;    // Mono leaves this window disabled when the dialog disposes itself
+            SGRS232C.CalcMovePerPulse();    // a divide chosen there gives the quantity per pulse
         }
 
         private void RadioStage_Ax1_G_CheckedChanged(object sender, EventArgs e)

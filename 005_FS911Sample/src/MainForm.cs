@@ -75,6 +75,7 @@ namespace FS_911Sample
             SGRS232C.Unit = 1;
             SGRS232C.UnitStr = "nm";
             SGRS232C.MovePerPulse = 1;
+            SGRS232C.SetStageDetail();    // the stage's full step, which a divide set in the per-pulse windows splits
             SGLANC.LAN_RemoteHost = SGLANC.Host;
             SGLANC.LAN_RemotePort = SGLANC.PortNum;
             SGLANC.LAN_TimeOut = SGLANC.TimeOut;

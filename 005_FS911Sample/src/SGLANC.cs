@@ -188,8 +188,8 @@ namespace FS_911Sample
         private static string d_Host = "localhost";
         private static int d_PortNum = 80;
         /// <summary>
-        /// The controller's "\r\n" on every platform. SGIOWrite appends it, and SGIORead cuts replies at its
-        /// first occurrence.
+        /// The controller's "\r\n" on every platform. SGIORead cuts replies at its first occurrence; SGIOWrite
+        /// appends it only when IO_WrtAddDelimiter is set.
         /// </summary>
         private static string d_Delimiter = "\r\n";
         /// <summary>
@@ -209,7 +209,7 @@ namespace FS_911Sample
             }
         }
         //'★★書込区切り付加
-        private static bool IO_d_WrtAddDelimiter = true;
+        private static bool IO_d_WrtAddDelimiter = false;
         public static bool IO_WrtAddDelimiter
         {
             get
@@ -384,7 +384,8 @@ namespace FS_911Sample
             string Delimiter = SGLANC.Delimiter;
             //'★★書込区切り付加制御★★
             object WCommend;
-            // This is on by default, so callers pass the bare command without a terminator.
+            // This is off by default: callers pass the command with its terminator (Comm_Delimiter, or
+            // Delimiter in the terminal).
             if ((IO_WrtAddDelimiter))
             {
                 WCommend = AddObject(Wcmd, Delimiter);

@@ -3,8 +3,10 @@ using System.Collections.Generic;
 using System.Diagnostics;
 using System.IO;
 using System.Linq;
+using System.Net;
 using System.Net.Sockets;
 using System.Reflection;
+using System.Text;
 using System.Windows.Forms;
 using Xunit;
 
@@ -35,7 +37,7 @@ namespace FS_911Sample.Tests
             reader = new StreamReader(probe.GetStream());
         }
 
-        /// <summary>Asks the controller a query of the test's own (never !:, whose answer the program's waits rely on).</summary>
+        /// <summary>Asks the controller a query of the test's own.</summary>
         public string Query(string query)
         {
             var bytes = System.Text.Encoding.ASCII.GetBytes(query + "\r\n");
@@ -46,12 +48,55 @@ namespace FS_911Sample.Tests
         /// <summary>Logical positions in pulses (1 nm) of axis 1 and 2.</summary>
         public long[] Positions() => Query("Q:SP").Split(',').Take(2).Select(f => long.Parse(f.Substring(1).Trim())).ToArray();
 
+        public bool Busy => Query("!:") == "B";
+
         public void Dispose()
         {
             probe.Close();
             Process.StandardInput.Close();
             if (!Process.WaitForExit(3000)) Process.Kill();
         }
+    }
+
+    /// <summary>A LAN link passed through to the stand-in, keeping what the program sent.</summary>
+    public class Relay : IDisposable
+    {
+        readonly TcpListener listener = new TcpListener(IPAddress.Loopback, 0);
+        readonly StringBuilder sent = new StringBuilder();
+        public int Port => ((IPEndPoint)listener.LocalEndpoint).Port;
+        public string Sent { get { lock (sent) return sent.ToString(); } }
+
+        public Relay(int devicePort)
+        {
+            listener.Start();
+            new System.Threading.Thread(() =>
+            {
+                using (var program = listener.AcceptTcpClient())
+                using (var device = new TcpClient("127.0.0.1", devicePort))
+                {
+                    new System.Threading.Thread(() => Copy(device.GetStream(), program.GetStream(), null)) { IsBackground = true }.Start();
+                    Copy(program.GetStream(), device.GetStream(), sent);
+                }
+            }) { IsBackground = true }.Start();
+        }
+
+        static void Copy(Stream from, Stream to, StringBuilder keep)
+        {
+            var buf = new byte[4096];
+            int n;
+            try
+            {
+                while ((n = from.Read(buf, 0, buf.Length)) > 0)
+                {
+                    if (keep != null) lock (keep) keep.Append(Encoding.ASCII.GetString(buf, 0, n));
+                    to.Write(buf, 0, n);
+                }
+            }
+            catch (IOException) { }
+            catch (ObjectDisposedException) { }
+        }
+
+        public void Dispose() => listener.Stop();
     }
 
     /// <summary>The part's jobs through MainForm and the windows it opens, against the stand-in.</summary>
@@ -80,10 +125,15 @@ namespace FS_911Sample.Tests
 
         static T Find<T>(Control f, string name) where T : Control => (T)f.Controls.Find(name, true)[0];
 
+        /// <summary>Set while a step pumps messages of its own (Pump, Messages), so that OpenControl runs no step inside.</summary>
+        static int pumping;
+
         static void Pump(int ms)
         {
+            pumping++;
             var until = DateTime.Now.AddMilliseconds(ms);
             while (DateTime.Now < until) { Application.DoEvents(); System.Threading.Thread.Sleep(10); }
+            pumping--;
         }
 
         /// <summary>Runs open (which shows a modal window T) and works the window from a timer once it is idle; closes it afterwards.</summary>
@@ -119,22 +169,28 @@ namespace FS_911Sample.Tests
                     if (f.GetType().Name.Contains("MessageBox") && f.Visible) { shown.Add(f.Text); f.Close(); }
             };
             tick.Start();
+            pumping++;
             act();
+            pumping--;
             Pump(300);
             tick.Dispose();
             return shown;
         }
 
-        /// <summary>Presses a button and lets it go after ms.</summary>
+        /// <summary>Presses a button and lets it go after ms (the press ends in the window's wait, see OpenControl).</summary>
         static void Hold(Button b, int ms)
         {
             var args = new MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0);
             var flags = BindingFlags.NonPublic | BindingFlags.Instance;
-            var tick = new Timer { Interval = ms };
-            tick.Tick += (s, e) => { tick.Stop(); typeof(Control).GetMethod("OnMouseUp", flags).Invoke(b, new object[] { args }); };
-            tick.Start();
+            Later(ms, () => typeof(Control).GetMethod("OnMouseUp", flags).Invoke(b, new object[] { args }));
             typeof(Control).GetMethod("OnMouseDown", flags).Invoke(b, new object[] { args });
-            tick.Dispose();
+        }
+
+        static void Later(int ms, Action act)
+        {
+            var tick = new Timer { Interval = ms };
+            tick.Tick += (s, e) => { tick.Dispose(); act(); };
+            tick.Start();
         }
 
         void Connect()
@@ -143,14 +199,38 @@ namespace FS_911Sample.Tests
             Assert.True(SGRS232C.std_IsTestable);
         }
 
-        /// <summary>Opens the control window, works it once its Shown wait is over (it leaves Check_str "B") and leaves it with End.</summary>
-        void OpenControl(Action<FAxisCtl> work) =>
-            Drive<FAxisCtl>(main.ButtonControl.PerformClick, f => { try { work(f); } finally { Click(f, "EndCmd"); } }, f => CtlClass.Check_str == "B");
+        /// <summary>Opens the control window and takes the steps, each once the window waits with Check_str "B" and the stages
+        /// stand still; then End, unless a step closed the window. The window polls in that wait until the next action (from
+        /// Shown, and at the end of each action), so a click that starts an action returns only after End: it is a step's last
+        /// act, and what it did is checked by the next step.</summary>
+        void OpenControl(params Action<FAxisCtl>[] steps)
+        {
+            int next = 0;
+            bool over = false;
+            Exception failure = null;
+            Action poll = null;
+            // A timer of its own for each try: a timer does not tick again while a tick of its is still running.
+            poll = () => Later(100, () =>
+            {
+                var f = Application.OpenForms.OfType<FAxisCtl>().FirstOrDefault(x => !x.IsDisposed && x.Visible);
+                if (over) return;
+                if (f == null || pumping > 0 || CtlClass.Check_str != "B" || device.Busy) { poll(); return; }
+                if (next == steps.Length || failure != null) { Click(f, "EndCmd"); return; }
+                poll();
+                try { steps[next++](f); } catch (Exception ex) { failure = ex; }
+            });
+            poll();
+            main.ButtonControl.PerformClick();
+            over = true;
+            if (failure != null) throw new Exception("in FAxisCtl", failure);
+            Assert.Equal(steps.Length, next);
+            Assert.True(main.Enabled);
+        }
 
-        void Control(Action<FAxisCtl> work)
+        void Control(params Action<FAxisCtl>[] steps)
         {
             Connect();
-            OpenControl(work);
+            OpenControl(steps);
         }
 
         static void Click(Control f, string name) => Find<Button>(f, name).PerformClick();
@@ -175,35 +255,40 @@ namespace FS_911Sample.Tests
         [Fact]
         public void LanSettingsPointTheLanConnectTestAtTheController()
         {
+            var relay = new Relay(device.Port);
             Drive<FLanSetting>(main.ButtonLan.PerformClick, f =>
             {
                 f.TextHost.Text = "127.0.0.1";
-                f.TextPort.Text = device.Port.ToString();
+                f.TextPort.Text = relay.Port.ToString();
                 f.TextTimOut.Text = "7";
                 f.OKButton.PerformClick();
             });
             Assert.Equal("127.0.0.1", SGLANC.Host);
-            Assert.Equal(device.Port, SGLANC.PortNum);
+            Assert.Equal(relay.Port, SGLANC.PortNum);
             Assert.Equal(7, SGLANC.TimeOut);
             main.RadioLAN.Checked = true;
             Connect();
             Assert.Equal(SGRS232C.IF_LAN, SGRS232C.Interface_Renamed);
             // Over LAN the control window reads the axes and their speeds like over the serial link.
+            long before = 0;
             OpenControl(f =>
             {
                 Assert.Equal(device.Query("DR:1N").Substring(1), Find<TextBox>(f, "Label_Speed_0").Text);
                 Assert.True(Find<GroupBox>(f, "GroupBox_Axis_1").Visible);
-                long before = device.Positions()[0];
+                before = device.Positions()[0];
                 Find<TextBox>(f, "TextBox_Move_0").Text = "700";
                 Click(f, "Button_Right_0");
-                Assert.Equal(before + 700, device.Positions()[0]);
-            });
+            }, f => Assert.Equal(before + 700, device.Positions()[0]));
             Drive<FTest>(main.ButtonTest.PerformClick, f =>
             {
                 f.ButtonDisconnect.PerformClick();
                 Assert.True(f.OFFPicture.Visible);
             });
             Assert.False(SGRS232C.std_IsTestable);
+            relay.Dispose();
+            // Each command goes out with one line end.
+            Assert.DoesNotContain("\r\n\r\n", relay.Sent);
+            Assert.Contains("M:1+N700\r\nG\r\n", relay.Sent);
         }
 
         [Fact]
@@ -211,18 +296,20 @@ namespace FS_911Sample.Tests
         {
             Drive<FStages>(main.ButtonUnit.PerformClick, f =>
             {
-                Find<ComboBox>(f, "comboBox1").SelectedIndex = 3;
+                Find<ComboBox>(f, "comboBox1").SelectedIndex = 4;
                 f.OKButton.PerformClick();
             });
-            Assert.Equal(3, SGRS232C.Unit);
-            Assert.Equal("mm", SGRS232C.UnitStr);
+            Assert.Equal("/ °", SGRS232C.UnitStr);
+            // The per-pulse windows list the same units: each opens on the one chosen, and what is chosen there is sent.
             Drive<FStages>(main.ButtonUnit.PerformClick, f =>
             {
-                Assert.Equal(3, Find<ComboBox>(f, "comboBox1").SelectedIndex);
+                Assert.Equal(4, Find<ComboBox>(f, "comboBox1").SelectedIndex);
                 Drive<FPulseSetting>(f.ButtonSetmpp_Ax1.PerformClick, p =>
                 {
+                    var unit = Find<ComboBox>(p, "ComboUnitType");
+                    Assert.Equal("degree", unit.Text);
                     Find<RadioButton>(p, "RadioPulseType_2").PerformClick();
-                    Find<ComboBox>(p, "ComboUnitType").SelectedIndex = 1;
+                    unit.SelectedIndex = unit.FindStringExact("mm");
                     Find<TextBox>(p, "TextMovePerPulse").Text = "0.000001";
                     Click(p, "ButtonOK");
                 });
@@ -230,35 +317,56 @@ namespace FS_911Sample.Tests
             });
             Assert.Equal(0.000001, SGRS232C.MovePerPulse);
             Assert.Equal(1, SGRS232C.PulseType);
-            SGRS232C.Unit = 3;
+            long before = 0;
             Control(f =>
             {
                 Assert.Equal("mm", Find<Label>(f, "Label_PosiUnit_0").Text);
                 Assert.Equal(device.Query("DR:1M").Substring(1), Find<TextBox>(f, "Label_Speed_0").Text);
-                long before = device.Positions()[1];
+                before = device.Positions()[1];
                 Find<TextBox>(f, "TextBox_Move_1").Text = "0.002";
                 Click(f, "Button_Right_1");
-                Assert.Equal(before + 2000, device.Positions()[1]);
+            }, f => Assert.Equal(before + 2000, device.Positions()[1]));
+            // A divide chosen in the other axis' window gives the quantity per pulse: 0.002 mm a full step / 4.
+            Drive<FStages>(main.ButtonUnit.PerformClick, f =>
+            {
+                Drive<FPulseSetting1>(f.ButtonSetmpp_Ax2.PerformClick, p =>
+                {
+                    Assert.Equal("mm", Find<ComboBox>(p, "ComboUnitType").Text);
+                    Find<RadioButton>(p, "RadioPulseType_1").PerformClick();
+                    Find<TextBox>(p, "TextDivide").Text = "4";
+                    Click(p, "ButtonOK");
+                });
+                f.CancelBOfutton.PerformClick();
             });
+            // The move boxes start at 100 pulses.
+            OpenControl(f => Assert.Equal("0.05", Find<TextBox>(f, "TextBox_Move_0").Text));
         }
 
         [Fact]
         public void RelativeMovesOnBothAxesAndTheirDisplay()
         {
+            long[] start = null;
             Control(f =>
             {
-                var start = device.Positions();
+                start = device.Positions();
                 Find<TextBox>(f, "TextBox_Move_0").Text = "1500";
                 Click(f, "Button_Right_0");
+            }, f =>
+            {
                 Assert.Equal(start[0] + 1500, device.Positions()[0]);
                 Assert.Equal((start[0] + 1500).ToString(), Find<Label>(f, "Label_Position_0").Text);
                 Click(f, "Button_Left_0");
+            }, f =>
+            {
                 Assert.Equal(start[0], device.Positions()[0]);
                 Find<TextBox>(f, "TextBox_Move_1").Text = "2500";
                 Click(f, "Button_Left_1");
+            }, f =>
+            {
                 Assert.Equal(new[] { start[0], start[1] - 2500 }, device.Positions());
                 Assert.Equal((start[1] - 2500).ToString(), Find<Label>(f, "Label_Position_1").Text);
                 Assert.True(Find<Button>(f, "Button_Right_0").Enabled);
+                f.Close();   // by the window's X: it ends the window as End does
             });
         }
 
@@ -269,16 +377,21 @@ namespace FS_911Sample.Tests
             {
                 Find<TextBox>(f, "TextBox_Move_0").Text = "3000";
                 Click(f, "Button_Right_0");
-                Click(f, "Button_Set0_0");
+            }, f => Click(f, "Button_Set0_0"), f =>
+            {
                 Assert.Equal(0, device.Positions()[0]);
                 Assert.Equal("0", Find<Label>(f, "Label_Position_0").Text);
                 Click(f, "Button_Right_0");
-                Click(f, "Button_Right_0");
+            }, f => Click(f, "Button_Right_0"), f =>
+            {
                 Assert.Equal(6000, device.Positions()[0]);
                 Click(f, "Button_Return0_0");
+            }, f =>
+            {
                 Assert.Equal(0, device.Positions()[0]);
                 Click(f, "Button_Right_1");
-                Click(f, "Button_Origin_1");
+            }, f => Click(f, "Button_Origin_1"), f =>
+            {
                 Assert.Equal(0, device.Positions()[1]);
                 Assert.Equal("R", device.Query("Q:SP").Split(',')[8]);
             });
@@ -287,13 +400,18 @@ namespace FS_911Sample.Tests
         [Fact]
         public void HoldToJogFastAndSlowStopsOnRelease()
         {
+            long start = 0, fast = 0;
             Control(f =>
             {
-                long start = device.Positions()[0];
+                start = device.Positions()[0];
                 Hold(Find<Button>(f, "Button_RightFF_0"), 300);
-                long fast = device.Positions()[0] - start;
+            }, f =>
+            {
+                fast = device.Positions()[0] - start;
                 start = device.Positions()[0];
                 Hold(Find<Button>(f, "Button_LeftF_0"), 300);
+            }, f =>
+            {
                 long slow = device.Positions()[0] - start;
                 // 1 mm/s fast, a tenth of it slow: held 300 ms each.
                 Assert.InRange(fast, 150000, 1000000);
@@ -306,6 +424,7 @@ namespace FS_911Sample.Tests
         [Fact]
         public void StopEndsAMoveEarlyAndSpeedIsSent()
         {
+            long start = 0;
             Control(f =>
             {
                 Find<TextBox>(f, "Label_Speed_0").Text = "2000000";
@@ -313,20 +432,18 @@ namespace FS_911Sample.Tests
                 Click(f, "Button_Speed_0");
                 Pump(300);   // the command gets no reply; let it through the serial link
                 Assert.Equal("F2000000", device.Query("DR:1P"));
-                long start = device.Positions()[0];
+                start = device.Positions()[0];
                 Find<TextBox>(f, "TextBox_Move_0").Text = "40000000";
-                var tick = new Timer { Interval = 300 };
-                tick.Tick += (s, e) => { tick.Stop(); Click(f, "Button_Stop_0"); };
-                tick.Start();
+                Later(300, () => Click(f, "Button_Stop_0"));
                 Click(f, "Button_Right_0");
-                tick.Dispose();
+            }, f =>
+            {
                 long moved = device.Positions()[0] - start;
                 Assert.InRange(moved, 1, 20000000);
                 Assert.Equal("R", device.Query("Q:SP").Split(',')[8]);
                 Find<TextBox>(f, "TextBox_Move_0").Text = moved.ToString();
                 Click(f, "Button_Left_0");
-                Assert.Equal(start, device.Positions()[0]);
-            });
+            }, f => Assert.Equal(start, device.Positions()[0]));
         }
 
         [Fact]

@@ -1,7 +1,7 @@
 // Device stand-in: the FC-911 two-axis controller (RS-232C or LAN) as 005_FS911Sample drives it; 1 nm a pulse.
 // It answers queries only, never a command: *IDN?, MODE?, AN:, DR:<a><u>, Q:S<u>, !:. Units: P pulse, N nm, U µm, M mm,
 // D degree (100000 pulses), F pulse. Q:S<u> gives "<u><pos 1>,<u><pos 2>,K,K,<end>,<end>,K,K,<R|B>" (end: K, or L at a
-// limit). !: gives B while an axis moves; idle, it gives R and B in turn, so a wait for either one ends.
+// limit). !: gives B while an axis moves, else R.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -16,7 +16,7 @@ namespace DeviceStandIn.Models
         readonly long[] offset = new long[2];     // machine position of each logical zero
         readonly long?[] staged = new long?[2];   // targets (machine) set by M: / Z:, started by G
         readonly double[] speed = { 1000000, 1000000 };   // set speeds, pulses/s
-        bool remote, lastReady;
+        bool remote;
 
         static SimAxis Axis() => new SimAxis { MinLimit = -50000000, MaxLimit = 50000000 };
 
@@ -39,10 +39,7 @@ namespace DeviceStandIn.Models
                 case "MODE?": return remote ? "REMOTE" : "LOCAL";
                 case "MODE:REMOTE": remote = true; return null;
                 case "AN:": return "1,2";
-                case "!:":
-                    if (axes.Any(x => x.Busy)) return "B";
-                    lastReady = !lastReady;
-                    return lastReady ? "R" : "B";
+                case "!:": return axes.Any(x => x.Busy) ? "B" : "R";
                 case "G":
                     for (int i = 0; i < 2; i++)
                         if (staged[i] != null) { axes[i].Speed = speed[i]; axes[i].MoveTo(staged[i].Value); staged[i] = null; }
