@@ -64,6 +64,7 @@ Public Class FrmStart
 
     Private Sub ButtonMemory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMemory.Click
         frmMemorySw2.ShowDialog()
+        frmMemorySw2.Dispose()
         Set_Buttons()
     End Sub
 

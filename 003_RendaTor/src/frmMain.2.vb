@@ -369,9 +369,10 @@ Partial Public Class frmMain
                     ' is never assigned and stays Nothing, which callers test for. Make_Dist and
                     ' Make_FreeHold walk the checkboxes the same way, so their arrays line up
                     ' index by index with this one as long as no checkbox changes between the
-                    ' calls.
+                    ' calls. In CtlType 4 the one entry is the block the user entered (CtlBlock),
+                    ' which the whole-block commands take as their block.
                     ReDim Preserve t(num)
-                    t(num) = CtlNum(i)
+                    t(num) = If(CtlType = 4, CtlBlock, CtlNum(i))
                     num += 1
                 End If
             Next

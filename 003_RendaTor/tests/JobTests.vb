@@ -268,6 +268,30 @@ Public Class JobTests
                     Assert.Equal(p1 + 100, Pos(1))
                     Assert.Equal(p2 + 100, Pos(2))
                     Assert.Equal("Limit：-", C(Of Label)(m, "Label_Limit_1").Text)
+                    ' whole block: block 2 (devices 1 and 2) as entered, with the block shown; a speed read after its speed set
+                    Modal(Sub() Menu(m, "TypeToolStripMenuItem").PerformClick(),
+                          Sub(dlg)
+                              C(Of ComboBox)(dlg, "ComboType").SelectedIndex = 3
+                              C(Of NumericUpDown)(dlg, "NumBlock").Value = 2
+                              C(Of Button)(dlg, "OK_Button").PerformClick()
+                          End Sub)
+                    Assert.Equal("Block:", C(Of Label)(m, "Label_Device_0").Text)
+                    Assert.Equal("2", C(Of TextBox)(m, "TextBox_ID_0").Text)
+                    p1 = Pos(1)
+                    p2 = Pos(2)
+                    p3 = Pos(3)
+                    Assert.Empty(Boxes(Sub() C(Of Button)(m, "Button_Right").PerformClick()))
+                    Assert.Equal(p1 + 100, Pos(1))
+                    Assert.Equal(p2 + 100, Pos(2))
+                    Assert.Equal(p3, Pos(3))
+                    Dim s = C(Of TextBox)(m, "TextSpeed_S")
+                    s.Text = "3000"
+                    Validate(s)
+                    C(Of Button)(m, "Button_SpeedSet_0").PerformClick()
+                    Assert.Equal("D,2,3000,20000,200", Ask("?:D,2,D"))
+                    Assert.Equal("D,3,2000,20000,200", Ask("?:D,3,D"))
+                    Assert.Equal("S3000F20000R200", C(Of Label)(m, "Label_Speed_0").Text)
+                    Ask("D:A,2000,20000,200")
                     Ask("BC:A")
                 End Sub)
     End Sub
@@ -276,8 +300,10 @@ Public Class JobTests
     Public Sub MemorySwitchesUploadDownloadAndFile()
         Dim w = Start()
         Dim file = Path.Combine(Folder, "ms.csv")
+        Dim shown As Form = Nothing
         Modal(Sub() C(Of Button)(w, "MemorySwitch").PerformClick(),
               Sub(ms)
+                  shown = ms
                   Dim grid = C(Of DataGridView)(ms, "DataGridView1")
                   Dim box = Boxes(Sub() C(Of Button)(ms, "CmdLoadMemorySw").PerformClick())
                   Assert.Contains("successful", box.Single())
@@ -315,6 +341,9 @@ Public Class JobTests
                   Assert.Contains("Opened", opened.Single())
                   Assert.Equal("1", grid(1, 12).Value)
               End Sub)
+        ' Left undisposed, the window and the message boxes it owns are finalized at exit, where un-owning them lays the
+        ' window out again with fonts already finalized: GDI+ InvalidParameter, exit code 255.
+        Assert.True(shown.IsDisposed)
         w.Close()
     End Sub
 

@@ -1,7 +1,8 @@
 // Device stand-in: up to eight TORVOVIA stage devices on one RS-232C line, as 003_RendaTor drives them.
 // "#CONNECT:" answers "OK,<count>". Other commands are "<CMD>:<target>[,values]" with the target
 // "A" (all), "D,dev,..", "S,serial,.." or "B,block,dev,.." / "B,block,A"; replies are "D,<dev>,<data>".
-// M A H L J: one line "D,<devs..>,OK"; R C D LE and the memory-switch writes: one line per device;
+// M A H L J: one line "D,<devs..>,OK"; R C D LE and the memory-switch writes: one line per device, but R C D to a
+// whole block (B,block,A) one line "B,block,OK";
 // Q gives logical positions (R: makes the current one 0, H: returns to the mechanical origin), ! gives R (ready) or B (busy), SRQ gives "D,dev,R|B,<C W E K>" (limit), ?:D,dev,KEY a stored value.
 // TORVOVIA_DEVICES (environment, 1..8, default 3) sets how many devices answer.
 using System;
@@ -111,17 +112,17 @@ namespace DeviceStandIn.Models
                 case "!": return Each(t, (d, v) => d.Axis.Busy ? "B" : "R");
                 case "SRQ": return Each(t, (d, v) => (d.Axis.Busy ? "B" : "R") + "," + Limit(d.Axis));
                 case "LE": foreach (var d in devices) d.Axis.Stop(); return Each(t, (d, v) => "OK");
-                case "R": return Each(t, (d, v) => { if (d.Axis.Busy) return "NG"; d.Offset = d.Axis.Position; return "OK"; });
-                case "C": return Each(t, (d, v) => { if (v.Length < 1 || (v[0] != "0" && v[0] != "1")) return "NG"; d.Hold = d.Axis.Hold = v[0] == "1"; return "OK"; });
+                case "R": return Whole(f, Each(t, (d, v) => { if (d.Axis.Busy) return "NG"; d.Offset = d.Axis.Position; return "OK"; }));
+                case "C": return Whole(f, Each(t, (d, v) => { if (v.Length < 1 || (v[0] != "0" && v[0] != "1")) return "NG"; d.Hold = d.Axis.Hold = v[0] == "1"; return "OK"; }));
                 case "D":
-                    return Each(t, (d, v) =>
+                    return Whole(f, Each(t, (d, v) =>
                     {
                         long s, fa, r;
                         if (v.Length < 3 || !Num(v[0], out s) || !Num(v[1], out fa) || !Num(v[2], out r)
                             || s < 1 || s > 800000 || fa < 1 || fa > 800000 || r < 1 || r > 1000) return "NG";
                         d.Speed = new[] { (int)s, (int)fa, (int)r };
                         return "OK";
-                    });
+                    }));
             }
             // motion: one line naming every addressed device
             if (t.Any(x => x.Item1 == null)) return "D," + string.Join(",", t.Select(x => x.Item1 == null ? "0" : x.Item1.No.ToString())) + ",NG";
@@ -150,6 +151,10 @@ namespace DeviceStandIn.Models
         static string Each(List<Tuple<Device, string[]>> t, Func<Device, string[], string> f) =>
             t == null || t.Count == 0 ? "NG" :
             string.Join("\r\n", t.Select(x => x.Item1 == null ? "D,0,NG" : "D," + x.Item1.No + "," + f(x.Item1, x.Item2)));
+
+        /// <summary>A whole block (B,block,A) answers for all its devices in one line: OK, or NG where one refused.</summary>
+        static string Whole(string[] f, string each) =>
+            f[0] != "B" || f.Length < 3 || f[2] != "A" ? each : "B," + f[1] + "," + (each.Split('\n').All(l => l.TrimEnd().EndsWith(",OK")) ? "OK" : "NG");
 
         Device Dev(string s) => devices.FirstOrDefault(d => d.No.ToString() == s);
 
