@@ -1439,6 +1439,8 @@ Public Class AxisCtlForm2
                 'HIT
                 DevCtl_HIT.FreeHold(ecm, holdfree)
                 dt = DevCtl_HIT.GetFreeHold(ecm)
+                ' ?:C answers every axis; DspFreeHold_HIT takes one axis's state in field 0.
+                If ecm <= 3 Then dt = dt.Split(",")(ecm - 1)
                 Call DspFreeHold_HIT(ecm, dt)
             ElseIf Mode_Ctl = ModeType.MODE_SHOT Then
                 'SHOT
@@ -2502,6 +2504,8 @@ Public Class AxisCtlForm2
         Dim tDir(2) As Boolean
         Dim slow(2) As Integer, fast(2) As Integer, rate(2) As Integer
         Dim spd(2) As Double, acc(2) As Double
+        ' The speeds shown, in CurrentSpeed's columns (a Speed Set leaves CurrentSpeed at the speeds from before it).
+        Dim shown(2, 2) As String
 
         Try
             If std_IsTestable = False Then Exit Sub
@@ -2512,12 +2516,17 @@ Public Class AxisCtlForm2
             Call ChangeButton(False)
 
             For n = 0 To 2
+                If Mode_Ctl = ModeType.MODE_ESP Then
+                    Call Get_SA(tLabelSpeed(n).Text, shown(n, ModeAxisSet_S), shown(n, ModeAxisSet_A))
+                Else
+                    Call Get_SFR(tLabelSpeed(n).Text, shown(n, ModeAxisSet_S), shown(n, ModeAxisSet_F), shown(n, ModeAxisSet_R))
+                End If
                 tDir(n) = (yMode = ModeY_R)
-                slow(n) = CInt(CurrentSpeed(n, ModeAxisSet_S) * scale)
-                fast(n) = CInt(CurrentSpeed(n, ModeAxisSet_F) * scale)
-                rate(n) = CInt(CurrentSpeed(n, ModeAxisSet_R))
-                spd(n) = CurrentSpeed(n, ModeAxisSet_S) * scale
-                acc(n) = CurrentSpeed(n, ModeAxisSet_A)
+                slow(n) = CInt(Val(shown(n, ModeAxisSet_S)) * scale)
+                fast(n) = CInt(Val(shown(n, ModeAxisSet_F)) * scale)
+                rate(n) = CInt(Val(shown(n, ModeAxisSet_R)))
+                spd(n) = Val(shown(n, ModeAxisSet_S)) * scale
+                acc(n) = Val(shown(n, ModeAxisSet_A))
             Next n
 
             If Mode_Ctl = ModeType.MODE_SHOT Then
@@ -2538,9 +2547,9 @@ Public Class AxisCtlForm2
         Finally
             If ecm <> 0 Then
                 For n = 0 To 2
-                    slow(n) = CInt(CurrentSpeed(n, ModeAxisSet_S))
-                    fast(n) = CInt(CurrentSpeed(n, ModeAxisSet_F))
-                    spd(n) = CurrentSpeed(n, ModeAxisSet_S)
+                    slow(n) = CInt(Val(shown(n, ModeAxisSet_S)))
+                    fast(n) = CInt(Val(shown(n, ModeAxisSet_F)))
+                    spd(n) = Val(shown(n, ModeAxisSet_S))
                 Next n
                 If Mode_Ctl = ModeType.MODE_SHOT Then
                     DevCtl_SHOT.SetSpeed(ecm, slow, fast, rate)

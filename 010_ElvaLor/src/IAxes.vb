@@ -621,8 +621,8 @@ Fail:
                     ' returns False.
                     For ii = 0 To 2
                         ' Val reads the leading number and gives 0 for text it cannot parse.
-                        ' With field "2500" and Coeff 0.002, the label shows "5".
-                        CurPos(ii).Text = (Val(vRet(ii)) * Coeff).ToString
+                        ' With field "2500" and Coeff 0.5 (2 units a pulse), the label shows "5000".
+                        CurPos(ii).Text = (Val(vRet(ii)) / Coeff).ToString
                         CurPos(ii).Refresh()
                     Next
                     System.Windows.Forms.Application.DoEvents()
@@ -693,7 +693,7 @@ Fail:
                     sRet = sRet.TrimEnd()
                     vRet = sRet.Split(",")
                     For ii = 0 To 2
-                        CurPos(ii).Text = (Val(vRet(ii)) * Coeff).ToString
+                        CurPos(ii).Text = (Val(vRet(ii)) / Coeff).ToString
                         CurPos(ii).Refresh()
                     Next
                     System.Windows.Forms.Application.DoEvents()
@@ -844,7 +844,7 @@ Fail:
                 sRet = sRet.TrimEnd
                 vRet = sRet.Split(",")
                 For ii = 0 To 2
-                    CurPos(ii).Text = (Val(vRet(ii)) * Coeff).ToString
+                    CurPos(ii).Text = (Val(vRet(ii)) / Coeff).ToString
                     CurPos(ii).Refresh()
                 Next
             End If

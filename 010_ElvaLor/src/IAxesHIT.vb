@@ -808,9 +808,9 @@ Class IAxesHIT
 
                     For cnt As Short = 0 To 2
                         If Not Unit_Array(cnt) = "" AndAlso IsNumeric(Unit_Array(cnt)) Then
-                            ' A raw field times Coeff gives the shown value. For example, 2500
-                            ' with Coeff 0.002 shows 5.
-                            CurPos(cnt).Text = (Val(Unit_Array(cnt)) * Coeff).ToString
+                            ' A raw field divided by Coeff gives the shown value. For example,
+                            ' 2500 with Coeff 0.5 (2 units a pulse) shows 5000.
+                            CurPos(cnt).Text = (Val(Unit_Array(cnt)) / Coeff).ToString
                             CurPos(cnt).Refresh()
                         End If
                     Next
@@ -962,7 +962,7 @@ Class IAxesHIT
 
                         For i_UnitArray = 0 To 2
                             If Not Unit_Array(i_UnitArray) = "" AndAlso IsNumeric(Unit_Array(i_UnitArray)) Then
-                                CurPos(i_UnitArray).Text = (Val(Unit_Array(i_UnitArray)) * Coeff).ToString
+                                CurPos(i_UnitArray).Text = (Val(Unit_Array(i_UnitArray)) / Coeff).ToString
                                 CurPos(i_UnitArray).Refresh()
                             End If
                         Next
@@ -1077,7 +1077,7 @@ Class IAxesHIT
                 Pos = FreePos.Split(",")
                 For CmdMax = 0 To 2
                     If Not Pos(CmdMax) = "" AndAlso IsNumeric(Pos(CmdMax)) Then
-                        CurPos(CmdMax).Text = (Val(Pos(CmdMax)) * Coeff).ToString
+                        CurPos(CmdMax).Text = (Val(Pos(CmdMax)) / Coeff).ToString
                         CurPos(CmdMax).Refresh()
                     End If
                 Next

@@ -406,6 +406,7 @@ Partial Class RS232C_Settings
         '
         'TextCommPort
         '
+        Me.TextCommPort.CausesValidation = False
         Me.TextCommPort.Location = New System.Drawing.Point(54, 312)
         Me.TextCommPort.MaxLength = 2
         Me.TextCommPort.Name = "TextCommPort"

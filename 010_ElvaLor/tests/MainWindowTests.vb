@@ -29,10 +29,12 @@ Public Class MainWindowTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub UnitsChangeWhatAMoveSends()
-        Using dev As New StandIn("OBDETO-203-M2")
-            Dim main = Session.Open(dev, ModeType.MODE_SHOT)
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub UnitsChangeWhatAMoveSends(hit As Boolean)
+        Using dev As New StandIn(If(hit, "OBDETO-203-M2-HIT", "OBDETO-203-M2"))
+            Dim main = Session.Open(dev, If(hit, ModeType.MODE_HIT, ModeType.MODE_SHOT))
             Try
                 Drive(Sub() main.ButtonSetStage.PerformClick(),
                       Sub(f)
@@ -51,6 +53,8 @@ Public Class MainWindowTests
                           Dim u = CType(f, FrmUnit)
                           u.ComboBox_Axis.SelectedIndex = 2
                           Assert.True(u.RadioButton_URad.Checked)
+                          ' Two units of travel per pulse: a move sends half the amount, and positions show in the unit.
+                          Type(u.TextBox_Pulse, "2")
                           u.Button1.PerformClick()
                       End Sub)
                 Assert.True(Session.Connect(main))
@@ -61,11 +65,12 @@ Public Class MainWindowTests
                           StageShotTests.OnlyAxis1(a)
                           a.TextBox_Dist_0.Text = "0.5"
                           a.Button_Right.PerformClick()
-                          Assert.StartsWith("500,", dev.Ask("Q:S"))
+                          Assert.StartsWith("250,", dev.Ask(If(hit, "Q:", "Q:S")))
                           Assert.Equal("0.5", a.Label_Position_0.Text)
                       End Sub)
             Finally
                 UnitStr(0) = "P" : UnitStr(2) = "P"
+                AmountPerPulse = 1 : Coeff = 1
                 Session.Finish(main)
             End Try
         End Using

@@ -36,6 +36,14 @@ Public Class StageDialectTests
                     f.Button_SpeedSet_0.PerformClick()
                     Assert.StartsWith("500,8000,200,500,5000,200", dev.Ask("?:D"))
                     Assert.Equal("S500F8000R200", f.Label_Speed_0.Text)
+                    ' Axis 2 alone freed: ?:C answers every axis, and its own field makes its label.
+                    f.CheckBoxEnable_0.Checked = False
+                    f.CheckBoxEnable_1.Checked = True
+                    f.CheckBoxEnable_2.Checked = False
+                    f.CheckBox_Hold_0.Checked = False
+                    Assert.Equal("1,0,1", dev.Ask("?:C"))
+                    Assert.Equal("Free", f.Label_FreeHold_1.Text)
+                    Assert.Equal("Hold", f.Label_FreeHold_0.Text)
                 End Sub)
         End Using
     End Sub

@@ -131,16 +131,27 @@ Public Class StageShotTests
         Using dev As New StandIn("OBDETO-203-M2")
             Stage(dev, ModeType.MODE_SHOT,
                   Sub(f)
+                      ' A Speed Set first: the jog runs at the speed shown then.
+                      OnlyAxis1(f)
+                      Type(f.TextSpeed_F, "600")
+                      f.Button_SpeedSet_0.PerformClick()
+                      Assert.Equal("S500F600R200", f.Label_Speed_0.Text)
                       OnlyAxis1(f)
                       f.RadioButton_Jog.PerformClick()
-                      Dim t = After(500, Sub() Raise(f.ButtonMoveR_2, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
+                      Dim during = ""
+                      Dim t = After(500, Sub()
+                                             during = dev.Ask("?:D")
+                                             Raise(f.ButtonMoveR_2, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                                         End Sub)
                       Raise(f.ButtonMoveR_2, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
                       t.Dispose()
+                      ' Twice the shown speed while the button is down (1200 pulses/s for about half a second).
+                      Assert.StartsWith("S1000F1200R200,", during)
                       Dim p = CInt(dev.Ask("Q:S").Split(","c)(0))
-                      ' Twice the fast speed (5000 pulses/s) for about half a second.
-                      Assert.InRange(p, 2000, 20000)
+                      Assert.InRange(p, 200, 4000)
                       Assert.Equal("R", dev.Ask("Q:S").Split(","c)(6))
-                      Assert.StartsWith("S500F5000R200,", dev.Ask("?:D"))
+                      ' Let go, the shown speed is back.
+                      Assert.StartsWith("S500F600R200,", dev.Ask("?:D"))
                   End Sub)
         End Using
     End Sub

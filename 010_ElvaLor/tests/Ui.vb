@@ -42,6 +42,8 @@ Friend Module Ui
                         failure = ex
                     End Try
                     If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                    ' A dialog that refuses to close (a check cancels it) is done away with, so the wait ends.
+                    If Not f.IsDisposed AndAlso f.Visible Then f.Dispose()
                     Exit For
                 Next
             End Sub

@@ -680,8 +680,8 @@ Err1:
 
                     For n = 0 To 2
                         ' Val gives 0 for an empty or non-numeric field, so a garbled reply shows
-                        ' 0 instead of throwing. With Coeff = 0.5, a field "200" is shown as 100.
-                        CurPos(n).Text = (Val(sWk(n)) * Coeff).ToString
+                        ' 0 instead of throwing. With Coeff = 0.5, a field "200" is shown as 400.
+                        CurPos(n).Text = (Val(sWk(n)) / Coeff).ToString
                         CurPos(n).Refresh()
                     Next
 
@@ -757,7 +757,7 @@ Err1:
                     sWk = R_DATA.Split(",")
 
                     For n = 0 To 2
-                        CurPos(n).Text = (Val(sWk(n)) * Coeff).ToString
+                        CurPos(n).Text = (Val(sWk(n)) / Coeff).ToString
                         CurPos(n).Refresh()
                     Next
 
@@ -895,7 +895,7 @@ Err1:
                 If R_DATA <> "" Then
                     sWk = R_DATA.Split(",")
                     For n = 0 To 2
-                        CurPos(n).Text = (Val(sWk(n)) * Coeff).ToString
+                        CurPos(n).Text = (Val(sWk(n)) / Coeff).ToString
 
                         CurPos(n).Refresh()
                     Next
@@ -956,7 +956,7 @@ Err1:
                 Pos = tst.Split(",")
 
                 For i = 0 To 2
-                    CurPos(i).Text = (Val(Pos(i)) * Coeff).ToString
+                    CurPos(i).Text = (Val(Pos(i)) / Coeff).ToString
                     CurPos(i).Refresh()
                 Next
             End If

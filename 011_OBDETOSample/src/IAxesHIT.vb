@@ -979,10 +979,10 @@ Friend Class IAxesHIT
 					tmpRSBuf = tmpRSBuf.TrimEnd()
 					tmpstr = tmpRSBuf.Split(",")
 					For L = 0 To 2
-						' Each field is scaled by Coeff before display. CurPos must hold three
+						' Each field is divided by Coeff before display. CurPos must hold three
 						' labels: an unset one throws, and the wait returns False.
 						If ((tmpstr(L) <> "") AndAlso IsNumeric(tmpstr(L))) Then
-							Dim tmpVal As Double = Val(tmpstr(L)) * Coeff
+							Dim tmpVal As Double = Val(tmpstr(L)) / Coeff
 							CurPos(L).Text = tmpVal.ToString()
 							CurPos(L).Refresh()
 						End If
@@ -1145,7 +1145,7 @@ Friend Class IAxesHIT
 						tmpstr = tmpRSBuf.Split(",")
 						For L = 0 To 2
 							If ((tmpstr(L) <> "") AndAlso IsNumeric(tmpstr(L))) Then
-								Dim tmpVal As Double = Val(tmpstr(L)) * Coeff
+								Dim tmpVal As Double = Val(tmpstr(L)) / Coeff
 								CurPos(L).Text = tmpVal.ToString()
 								CurPos(L).Refresh()
 							End If
@@ -1277,7 +1277,7 @@ Friend Class IAxesHIT
 
 				For L = 0 To 2
 					If ((tmpstr(L) <> "") AndAlso IsNumeric(tmpstr(L))) Then
-						Dim tmpVal As Double = Val(tmpstr(L)) * Coeff
+						Dim tmpVal As Double = Val(tmpstr(L)) / Coeff
 						CurPos(L).Text = tmpVal.ToString()
 						CurPos(L).Refresh()
 					End If

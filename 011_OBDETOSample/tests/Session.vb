@@ -70,9 +70,9 @@ Friend Module SerialSession
                   Drive(Sub() c.ButtonSet.PerformClick(),
                         Sub(r)
                             Dim rs = CType(r, RS232C_Settings)
-                            rs.TextCommPort.Text = "1"
-                            Raise(rs.TextCommPort, "OnValidating", New ComponentModel.CancelEventArgs())
+                            ' COM1 is the dialog's default: OK takes it, and the dialog closes.
                             rs.RSOKButton.PerformClick()
+                            Assert.False(rs.Visible, "the RS-232C settings dialog stayed open: " & String.Join(" | ", Boxes))
                         End Sub)
                   c.ButtonExit.PerformClick()
               End Sub)
