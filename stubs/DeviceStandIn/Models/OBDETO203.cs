@@ -5,7 +5,10 @@
 // State: per-axis counter, limits (+-100 mm), origin, hold/free, speed table (S, F, R; ESP VA, AC), programs
 // (SHOT/HIT 1-8 as numbered lines, ESP/G-code 1-100 as raw lines that must be erased before they are written
 // again, each run line by line with its moves),
-// memory switches (M2: 14 tables, OBDETO-203: 9 tables, with the F:MD / F:MU block transfers).
+// memory switches (M2: 14 tables, OBDETO-203: 9 tables, with the F:MD / F:MU block transfers; OBDETO-203's interface
+// table starts with its IP address, which ?:I1 to ?:I4 read).
+// Axis status bits (HIT Q:S, G-code Q:): CW limit 0x80000, CCW limit 0x100000, at the origin 0x1000000; bit 0 only
+// when none of these is set.
 // A second TCP port 9999 plays the LAN adapter's set-up menu; port 23 its telnet set-up (password RAS).
 using System;
 using System.Collections.Generic;
@@ -52,6 +55,7 @@ namespace DeviceStandIn.Models
         {
             for (int i = 0; i < 3; i++) { spd[i, 0] = 500; spd[i, 1] = 5000; spd[i, 2] = 200; }
             foreach (int n in TableSizes) ms.Add(Enumerable.Repeat("0", n).ToArray());
+            if (!FourDialects) { ms[1][0] = "192"; ms[1][1] = "168"; ms[1][2] = "0"; ms[1][3] = "1"; }
         }
 
         public override IEnumerable<string> Aliases => new[] { "OBDETO-203" };
@@ -118,11 +122,11 @@ namespace DeviceStandIn.Models
 
         int HexStatus(int i)
         {
-            int s = 1;
+            int s = 0;
             if (ax[i].AtMaxLimit) s |= 0x80000;
             if (ax[i].AtMinLimit) s |= 0x100000;
             if (ax[i].Position == origin[i] && !ax[i].Busy) s |= 0x1000000;
-            return s;
+            return s == 0 ? 1 : s;
         }
 
         string Srq()
@@ -200,6 +204,8 @@ namespace DeviceStandIn.Models
                 return string.Concat(p.Select(kv => kv.Key + "," + kv.Value + "\r\n")) + "\x1A";
             }
             if (cmd == "GET_AXIS:" || cmd == "?:AXIS") return "6";
+            var ip = Regex.Match(cmd, @"^\?:I([1-4])$");
+            if (ip.Success && !FourDialects) return ms[1][ip.Groups[1].Value[0] - '1'];
             if (cmd == "L:E") { foreach (var a in ax) a.Stop(); running = 0; return fmt == Fmt.ESP ? "0" : "OK"; }
             return null;
         }
@@ -253,13 +259,10 @@ namespace DeviceStandIn.Models
                     if (Lines(selected).Count == 0) return "NG";
                     StartRun(selected, fmt); return "OK";
                 case "P:E": StopRun(); return "OK";
-                case "?:L":
+                case "?:L":   // program, running, line, loops left; the M2 adds eight more fields
                     var p = running > 0 ? Lines(running).Keys.ElementAtOrDefault(Math.Max(0, runIdx - 1)) : 0;
                     return string.Join(",", new[] { (running > 0 ? running : selected).ToString(), running > 0 ? "1" : "0", p.ToString(),
-                        (loopStart >= 0 ? loopsLeft : 0).ToString(), "0", "0", "0", "0", "0", "0", "0", "0" });
-                case "?:9":
-                    return string.Join(",", new[] { (running > 0 ? running : selected).ToString(), running > 0 ? "1" : "0",
-                        (running > 0 ? Lines(running).Keys.ElementAtOrDefault(Math.Max(0, runIdx - 1)) : 0).ToString(), (loopStart >= 0 ? loopsLeft : 0).ToString() });
+                        (loopStart >= 0 ? loopsLeft : 0).ToString() }.Concat(Enumerable.Repeat("0", FourDialects ? 8 : 0)));
             }
             if ((m = Regex.Match(cmd, @"^P:SET,(\d+),(.*)$")).Success)
             {
@@ -377,6 +380,11 @@ namespace DeviceStandIn.Models
                 }
                 return "OK";
             }
+            if ((m = Regex.Match(cmd, @"^\?:D([1-3])$")).Success)   // one axis's speed table
+            {
+                int i = m.Groups[1].Value[0] - '1';
+                return "S" + spd[i, 0] + "F" + spd[i, 1] + "R" + spd[i, 2];
+            }
             if ((m = Regex.Match(cmd, @"^Q:S?([PNUMDIJKGRTV]?)$")).Success)
             {
                 string u = m.Groups[1].Value;
@@ -450,6 +458,11 @@ namespace DeviceStandIn.Models
                 if (s < 1 || f < s || f > 1000000 || rr < 1 || rr > 1000) return "NG";
                 spd[i, 0] = s; spd[i, 1] = f; spd[i, 2] = rr;
                 return "OK";
+            }
+            if ((m = Regex.Match(cmd, @"^\?:D([1-3])$")).Success)   // one axis's speed table
+            {
+                int i = m.Groups[1].Value[0] - '1';
+                return spd[i, 0] + "," + spd[i, 1] + "," + spd[i, 2];
             }
             if (cmd == "Q:S") return string.Join(",", Enumerable.Range(0, 3).Select(i => HexStatus(i).ToString("X")));
             if ((m = Regex.Match(cmd, @"^Q:([PNUMDIJKGRTV]?)$")).Success)
