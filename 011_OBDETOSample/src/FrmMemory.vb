@@ -1,38 +1,53 @@
 ''' <summary>
-''' Memory switches of OBDETO_Sample: the nine tables of MS_Data2, uploaded from and downloaded to the
-''' controller one entry at a time (MS:GET / MS:SET) between MS:ON and MS:OFF; values are edited in the grid.
+''' Memory switches of OBDETO_Sample: the MSHSC values of MS_Data, uploaded from the controller (GetMemorySwitch,
+''' F:MD) and downloaded to it (SetMemorySwitch, F:MU) as one block; values are edited in the grid.
 ''' </summary>
 Public Class FrmMemory
 
     Private Sub FrmMemory_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        For t As Integer = 0 To MS_Item
-            For n As Integer = 0 To UBound(MS_Data2.Data(t).Value)
-                GridMemory.Rows.Add(t, n, ReadmemorySwitch2(t, n))
-            Next
+        Dim i As Short
+
+        If Language Then
+            Text = "メモリスイッチ"
+            CmdUpload.Text = "メモリスイッチ呼出"
+            CmdDownload.Text = "メモリスイッチ送信"
+            CmdClose.Text = "閉じる"
+        End If
+        For i = 1 To MSHSC
+            GridMemory.Rows.Add(i, ReadMemorySwitch(i))
         Next
     End Sub
 
     Private Sub CmdUpload_Click(sender As Object, e As EventArgs) Handles CmdUpload.Click
-        Dim Ok As Boolean = InMemorySwitchm() AndAlso GetMemorySwitch2()
-        OutMemorySwitchm()
-        For Each Row As DataGridViewRow In GridMemory.Rows
-            Row.Cells(2).Value = ReadmemorySwitch2(CInt(Row.Cells(0).Value), CInt(Row.Cells(1).Value))
+        Dim i As Short
+        Dim Ok As Boolean = GetMemorySwitch()
+
+        For i = 1 To MSHSC
+            GridMemory(1, i - 1).Value = ReadMemorySwitch(i)
         Next
-        StsLabel.Text = If(Ok, "Uploaded the memory switches.", "Failed to upload the memory switches.")
+        If Ok Then
+            StsLabel.Text = If(Language, "メモリスイッチを取得しました｡", "Uploaded the memory switches.")
+        Else
+            StsLabel.Text = If(Language, "メモリスイッチの取得に失敗しました｡", "Failed to upload the memory switches.")
+        End If
     End Sub
 
     Private Sub CmdDownload_Click(sender As Object, e As EventArgs) Handles CmdDownload.Click
-        For Each Row As DataGridViewRow In GridMemory.Rows
-            Dim v As Long
-            If Not Long.TryParse(CStr(Row.Cells(2).Value), v) Then
-                StsLabel.Text = "Table " & CStr(Row.Cells(0).Value) & " No. " & CStr(Row.Cells(1).Value) & ": not a number."
+        Dim i As Short
+        Dim v As Integer
+
+        For i = 1 To MSHSC
+            If Not Integer.TryParse(CStr(GridMemory(1, i - 1).Value), v) Then
+                StsLabel.Text = "No. " & i & If(Language, ": 数値ではありません｡", ": not a number.")
                 Exit Sub
             End If
-            WriteMemorySwitch2(CInt(Row.Cells(0).Value), CInt(Row.Cells(1).Value), v)
+            WriteMemorySwitch(i, v)
         Next
-        Dim Ok As Boolean = InMemorySwitchm() AndAlso SetMemorySwitch2()
-        OutMemorySwitchm()
-        StsLabel.Text = If(Ok, "Downloaded the memory switches.", "Failed to download the memory switches.")
+        If SetMemorySwitch() Then
+            StsLabel.Text = If(Language, "メモリスイッチ送信に成功しました｡", "Downloaded the memory switches.")
+        Else
+            StsLabel.Text = If(Language, "メモリスイッチ送信に失敗しました｡", "Failed to download the memory switches.")
+        End If
     End Sub
 
     Private Sub CmdClose_Click(sender As Object, e As EventArgs) Handles CmdClose.Click

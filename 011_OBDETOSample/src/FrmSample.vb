@@ -4,6 +4,8 @@
 ''' memory switches. The last three need a passed connection test.
 ''' </summary>
 Public Class FrmSample
+    ''' <summary>The controller's IP address (GetIP), read after a passed connection test.</summary>
+    Dim MemIP As String = ""
 
     Private Sub FrmSample_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim ss As String = UCase(Command())
@@ -29,13 +31,15 @@ Public Class FrmSample
         Load_Settings()
         If Mode_Ctl Then InitSHOTMode() Else InitHITMode()
 
-        ' Memory switch tables 0 to MS_Item, each sized to its last entry index.
-        Dim Last() As Integer = {MS_General, MS_Interface, MS_Sensor, MS_Axis, MS_MotorDriver, MS_Speed, MS_Org, MS_FeedBack, MS_SoftLimit}
-        MS_Data2.Data = New MS_Value(MS_Item) {}
-        For i As Integer = 0 To MS_Item
-            ReDim MS_Data2.Data(i).Value(Last(i))
-        Next
-
+        If Language Then
+            ButtonComm.Text = "通信設定"
+            ButtonUnit.Text = "単位"
+            ButtonTest.Text = "通信テスト"
+            ButtonStage.Text = "ステージ操作"
+            ButtonProgram.Text = "プログラム"
+            ButtonMemory.Text = "メモリスイッチ"
+            ButtonEnd.Text = "終了"
+        End If
         std_IsTestable = False
         ShowState()
     End Sub
@@ -47,8 +51,8 @@ Public Class FrmSample
     ''' <summary>Shows dialect and interface; the functions open only after a passed connection test.</summary>
     Private Sub ShowState()
         LabelState.Text = If(Mode_Ctl, "SHOT", "HIT") & " / " &
-            If(Interface_Renamed = IF_LAN, "LAN " & LANobj.Host & ":" & LANobj.PortNum, "RS-232C COM" & RSobj.CommPort) &
-            If(std_IsTestable, " / connected", "")
+            If(Interface_Renamed = IF_LAN, "LAN " & LANobj.Host & ":" & LANobj.PortNum, "RS-232C COM" & RSobj.CommPort)
+        If std_IsTestable Then LabelState.Text &= If(Language, " / 接続中 IP ", " / connected, IP ") & MemIP
         ButtonComm.Enabled = Not std_IsTestable
         ButtonUnit.Enabled = Not std_IsTestable
         ButtonStage.Enabled = std_IsTestable
@@ -73,10 +77,13 @@ Public Class FrmSample
 
     Private Sub ButtonTest_Click(sender As Object, e As EventArgs) Handles ButtonTest.Click
         FrmTest.ShowDialog()
+        MemIP = ""
+        If std_IsTestable Then GetIP(MemIP)
         ShowState()
     End Sub
 
     Private Sub ButtonStage_Click(sender As Object, e As EventArgs) Handles ButtonStage.Click
+        If Not Check_StageType(AxesNo) Then Exit Sub
         Using Stage As New FrmStage
             Stage.ShowDialog()
         End Using

@@ -50,7 +50,7 @@ Public Class FrmUnit
         ' AmountPerPulse is a single value shared by all axes, not indexed by SelAxis.
         TextBox_Pulse.Text = AmountPerPulse
         ' Setting the index raises ComboBox_Axis_SelectedIndexChanged, which sets SelAxis and
-        ' checks a radio button from Unittype before the UnitStr check below runs.
+        ' checks a radio button from UnitStr before the UnitStr check below runs.
         ComboBox_Axis.SelectedIndex = SelAxis
 
         '単位のラジオボタンの表示
@@ -99,6 +99,8 @@ Public Class FrmUnit
     End Sub
 
     Private Sub RadioButton_Pulse_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton_Pulse.CheckedChanged
+        ' The designer checks Pulse while the form is built, before any axis is chosen: that sets no unit.
+        If ComboBox_Axis.SelectedIndex < 0 Then Exit Sub
         If (RadioButton_Pulse.Checked = True) Then
             ' In Mode_Ctl, pulse is stored as "P"; otherwise it is stored as an empty string. The
             ' load check treats anything other than M, U, N or D as pulse.
@@ -142,16 +144,16 @@ Public Class FrmUnit
 
     Private Sub ComboBox_Axis_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox_Axis.SelectedIndexChanged
         ' Update SelAxis before checking any radio button, because each CheckedChanged handler
-        ' writes UnitStr and Unittype at SelAxis. Any Unittype other than 1 to 4 is shown as
-        ' pulse.
+        ' writes UnitStr and Unittype at SelAxis. The unit is read from UnitStr, the name saved
+        ' with the settings; any letter other than U, M, N or D is shown as pulse.
         SelAxis = ComboBox_Axis.SelectedIndex
-        If (Unittype(SelAxis) = 1) Then
+        If (UnitStr(SelAxis) = "U") Then
             RadioButton_Micro.Checked = True
-        ElseIf Unittype(SelAxis) = 2 Then
+        ElseIf UnitStr(SelAxis) = "M" Then
             RadioButton_MIlli.Checked = True
-        ElseIf (Unittype(SelAxis) = 3) Then
+        ElseIf (UnitStr(SelAxis) = "N") Then
             RadioButton_Nano.Checked = True
-        ElseIf (Unittype(SelAxis) = 4) Then
+        ElseIf (UnitStr(SelAxis) = "D") Then
             RadioButton_Dgree.Checked = True
         Else
             RadioButton_Pulse.Checked = True

@@ -1524,6 +1524,8 @@ Friend Class IAxesHIT
 		Catch ex As Exception
 			GetAxisCnt = -1		'異常
 			Exit Function
+		Finally
+			Acc_Flg = False		'排他制御解除
 		End Try
 		GetAxisCnt = xAxis	   '正常終了
 	End Function

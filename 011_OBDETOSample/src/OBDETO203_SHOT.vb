@@ -6,6 +6,7 @@ Public Class OBDETO203_SHOT
     Inherits OBDETO203_M2_SHOT
 
     Private Shared ReadOnly Shared_ As New OBDETO203_M2_HIT
+    Private Shared ReadOnly Mark_ As New Mark204
 
     Public Function _MoveRelativity(ByVal Axis As Integer, ByRef Value() As Double) As String
         Return MoveRelativity(Axis, Value)
@@ -49,7 +50,9 @@ Public Class OBDETO203_SHOT
     Public Function _IDN() As String
         Return IDN()
     End Function
+    ''' <summary>A Mark204 code (std_InsideInformation, StartProgram) gives Mark204's query: 5 with axis 1 ?:D1, 9 ?:L.</summary>
     Public Function _InsideInformation(ByVal Func As String, Optional ByVal Para1 As String = "", Optional ByVal Para2 As String = "", Optional ByVal Para3 As String = "") As String
+        If IsNumeric(Func) Then Return Mark_.InsideInformation(CInt(Func), CInt(Val(Para1)))
         Return InsideInformation(Func, Para1, Para2, Para3)
     End Function
     Public Function _Fcommand(ByVal Func As Integer, ByVal LoadDir As Boolean, Optional ByVal PgNum As Integer = 1) As String

@@ -1,16 +1,25 @@
 ''' <summary>
-''' Programs of OBDETO_Sample (1 to 8): upload, download, run with the status mdlControl writes to LblPrgNo
-''' and LblPrgLine, and stop. Each line of the text is one program line without its line number.
+''' Programs of OBDETO_Sample (1 to 8) through the part's block transfers: the whole program is uploaded
+''' (GetProgram, F:PnD) and downloaded (SetProgram, F:PnU) as numbered lines "line No.,code,...". Start runs it
+''' with the status StartProgram writes to LblPrgNo and LblPrgLine; Stop sends StopProgram while it runs.
 ''' </summary>
 Public Class frmProgram
 
     Private Sub frmProgram_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        If Language Then
+            Text = "プログラム"
+            CmdLoadPrg.Text = "プログラム呼出"
+            CmdSavePrg.Text = "プログラム送信"
+            CmdRunPrg.Text = "プログラム実行"
+            CmdStopPrg.Text = "プログラム停止"
+        End If
         ComboPrgNo.SelectedIndex = 0
         LblPrgNo.Text = ""
         LblPrgLine.Text = ""
+        StsLabel.Text = ""
         CmdStopPrg.Enabled = False
         If Not InProgram() Then
-            MsgBox("Could not switch to Program mode.", MsgBoxStyle.Critical, My.Application.Info.Title)
+            MsgBox(If(Language, "プログラムモードへ移行できませんでした。", "Could not switch to Program mode."), MsgBoxStyle.Critical, My.Application.Info.Title)
             Close()
         End If
     End Sub
@@ -19,47 +28,49 @@ Public Class frmProgram
         OutProgram()
     End Sub
 
-    Private ReadOnly Property PrgNo As Short
-        Get
-            Return CShort(ComboPrgNo.SelectedIndex + 1)
-        End Get
-    End Property
-
     Private Sub CmdLoadPrg_Click(sender As Object, e As EventArgs) Handles CmdLoadPrg.Click
-        Dim Buf As String = ""
-        Dim Ok As Boolean = ProgramNumber(PrgNo) AndAlso InEditProgram()
-        If Ok Then Ok = GetProgram2(PrgNo, Buf) > 0
-        OutEditProgram()
-        If Not Ok Then
-            StsLabel.Text = "Failed to upload the program."
-            Exit Sub
+        ' GetProgram gives "" when the transfer fails and for an empty program.
+        TextPrg.Text = GetProgram(ComboPrgNo.SelectedIndex + 1)
+        If TextPrg.Text <> "" Then
+            StsLabel.Text = If(Language, "プログラムを取得しました｡", "Uploaded the program.")
+        Else
+            StsLabel.Text = If(Language, "プログラムを取得できませんでした｡", "No program was uploaded.")
         End If
-        ' The controller ends the listing with END, which is not a program line.
-        Dim Lines = Buf.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) Not l.StartsWith("END")).ToArray()
-        TextPrg.Text = String.Join(vbCrLf, Lines)
-        StsLabel.Text = "Uploaded the program."
     End Sub
 
     Private Sub CmdSavePrg_Click(sender As Object, e As EventArgs) Handles CmdSavePrg.Click
-        Dim Ok As Boolean = ProgramNumber(PrgNo) AndAlso InEditProgram() AndAlso SetProgram2(PrgNo, TextPrg.Text & vbCrLf)
-        OutEditProgram()
-        StsLabel.Text = If(Ok, "Succeeded in downloading the program.", "Failed to download the program.")
+        Dim Prg As String = TextPrg.Text
+        ' SetProgram sends each line up to its CR/LF, so the last line needs one too.
+        If Not Prg.EndsWith(vbCrLf) Then Prg &= vbCrLf
+        If SetProgram(ComboPrgNo.SelectedIndex + 1, Prg) Then
+            StsLabel.Text = If(Language, "プログラム送信に成功しました｡", "Succeeded in downloading the program.")
+        Else
+            StsLabel.Text = If(Language, "プログラム送信に失敗しました｡", "Failed to download the program.")
+        End If
     End Sub
 
     Private Sub CmdRunPrg_Click(sender As Object, e As EventArgs) Handles CmdRunPrg.Click
-        StopPrgFlg = False
+        Dim Ok As Boolean
+
         CmdRunPrg.Enabled = False
         CmdStopPrg.Enabled = True
-        StsLabel.Text = "...Running the program"
-        Dim Ok As Boolean = StartProgram2(PrgNo)
-        ' StopPrgFlg set by CmdStopPrg ends the polling; the stop command is sent here.
-        If Ok AndAlso StopPrgFlg Then
-            Ok = StopProgram2()
-            StsLabel.Text = If(Ok, "Stopped the program.", "Failed to stop the program.")
+        StsLabel.Text = If(Language, "...プログラム実行中です｡", "...Running the program")
+        ' StartProgram polls the status until the program ends, or until CmdStopPrg sets StopPrgFlg; the stop
+        ' command goes out once the polling has ended.
+        Try
+            Ok = StartProgram(ComboPrgNo.SelectedIndex + 1)
+        Catch ex As Exception
+            Ok = False
+        End Try
+        If Not Ok Then
+            StsLabel.Text = If(Language, "プログラム実行に失敗しました｡", "Failed to run the program.")
+        ElseIf StopPrgFlg AndAlso StopProgram() Then
+            StsLabel.Text = If(Language, "プログラム停止しました｡", "Stopped the program.")
+        ElseIf StopPrgFlg Then
+            StsLabel.Text = If(Language, "プログラム停止に失敗しました｡", "Failed to stop the program.")
         Else
-            StsLabel.Text = If(Ok, "Finished running the program.", "Failed to run the program.")
+            StsLabel.Text = If(Language, "プログラム実行を終了しました｡", "Finished running the program.")
         End If
-        StopPrgFlg = False
         CmdRunPrg.Enabled = True
         CmdStopPrg.Enabled = False
     End Sub

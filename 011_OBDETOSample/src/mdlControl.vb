@@ -1083,8 +1083,6 @@ ERRORMsg:
 ERRORMsg:
         Act_Flg = False
         StartProgram = False
-
-        StartProgram = True
     End Function
 
     Public Function StartProgram2(ProgramNumber As Short) As Boolean
@@ -1194,10 +1192,10 @@ ERRORMsg:
 
     Public Function StopProgram2() As Boolean
         Dim strBuf As String
-        Dim ComSend As String = "P:E"
+        Dim ComSend As String = ""
 
         Try
-            If ComSend = "" Then Throw New Exception()
+            If ComSend = "P:E" Then Throw New Exception()
             If SGWrite(ComSend) = False Then Throw New Exception()
             Threading.Thread.Sleep(10)
             strBuf = ""

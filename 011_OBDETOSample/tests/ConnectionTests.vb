@@ -8,6 +8,8 @@ Public Class ConnectionTests
             Try
                 Assert.False(Mode_Ctl)
                 Assert.True(Session.Connect(main))
+                ' The controller's IP address (?:I1 to ?:I4) shows with the connection.
+                Assert.EndsWith("connected, IP 192.168.0.1", main.LabelState.Text)
                 Assert.True(main.ButtonStage.Enabled)
                 Assert.False(main.ButtonComm.Enabled)
             Finally

@@ -1,4 +1,5 @@
-' Jobs 4 and 5: programs (upload, download, run with status, stop) and memory switches (upload, download).
+' Jobs 4 and 5: programs (upload, download, run with status, stop) and memory switches (upload, download), each
+' through the block transfers of the part's own routines (F:PnD / F:PnU, F:MD / F:MU).
 Public Class ProgramMemoryTests
 
     <Fact>
@@ -9,20 +10,25 @@ Public Class ProgramMemoryTests
                 Drive(Sub() main.ButtonProgram.PerformClick(),
                       Sub(f)
                           Dim p = CType(f, frmProgram)
+                          ' A program with no lines does not run.
+                          p.ComboPrgNo.SelectedIndex = 2
+                          p.CmdRunPrg.PerformClick()
+                          Assert.Equal("Failed to run the program.", p.StsLabel.Text)
+                          ' Each line carries its line number, as the controller lists it.
                           p.ComboPrgNo.SelectedIndex = 1
-                          p.TextPrg.Text = "0,100,0,0M,3,1" & vbCrLf & "0,0,50,0M,3,1" & vbCrLf & "99,0,0,0S,0,0"
+                          p.TextPrg.Text = "1,0,100,0,0M,3,1" & vbCrLf & "2,0,0,50,0M,3,1" & vbCrLf & "3,99,0,0,0S,0,0"
                           p.CmdSavePrg.PerformClick()
                           Assert.Equal("Succeeded in downloading the program.", p.StsLabel.Text)
                           Assert.Equal("OK", dev.Ask("P:P2"))
                           Assert.Equal("0,0,50,0M,3,1", dev.Ask("P:GET,2"))
                           p.TextPrg.Text = ""
                           p.CmdLoadPrg.PerformClick()
-                          Assert.Equal("0,100,0,0M,3,1" & vbCrLf & "0,0,50,0M,3,1" & vbCrLf & "99,0,0,0S,0,0", p.TextPrg.Text)
+                          Assert.Equal("1,0,100,0,0M,3,1" & vbCrLf & "2,0,0,50,0M,3,1" & vbCrLf & "3,99,0,0,0S,0,0" & vbCrLf, p.TextPrg.Text)
                           p.CmdRunPrg.PerformClick()
                           Assert.Equal("Finished running the program.", p.StsLabel.Text)
                           Assert.StartsWith("100,50,0,", dev.Ask("Q:S"))
                           ' A long program, stopped while it runs; the status shows where it is.
-                          p.TextPrg.Text = String.Join(vbCrLf, Enumerable.Repeat("0,20,0,0M,3,2", 20))
+                          p.TextPrg.Text = String.Join(vbCrLf, Enumerable.Range(1, 20).Select(Function(n) n & ",0,20,0,0M,3,2"))
                           p.CmdSavePrg.PerformClick()
                           Dim seen = ""
                           Dim t = After(500, Sub()
@@ -54,18 +60,19 @@ Public Class ProgramMemoryTests
                           Dim m = CType(f, FrmMemory)
                           m.CmdUpload.PerformClick()
                           Assert.Equal("Uploaded the memory switches.", m.StsLabel.Text)
-                          Assert.Equal(159, m.GridMemory.RowCount)
-                          Dim row = m.GridMemory.Rows.Cast(Of DataGridViewRow)().First(Function(r) CInt(r.Cells(0).Value) = 5 AndAlso CInt(r.Cells(1).Value) = 39)
-                          Assert.Equal("12", CStr(row.Cells(2).Value))
-                          m.GridMemory(2, 0).Value = "3"
+                          ' The block holds the tables one after the other: table 5's No. 39 is value 111.
+                          Assert.Equal(158, m.GridMemory.RowCount)
+                          Assert.Equal("111", CStr(m.GridMemory(0, 110).Value))
+                          Assert.Equal("12", CStr(m.GridMemory(1, 110).Value))
+                          m.GridMemory(1, 0).Value = "3"
                           m.CmdDownload.PerformClick()
                           Assert.Equal("Downloaded the memory switches.", m.StsLabel.Text)
                           Assert.Equal("3", dev.Ask("MS:GET,0,0"))
                           Assert.Equal("12", dev.Ask("MS:GET,5,39"))
                           ' A value that is not a number is not sent.
-                          m.GridMemory(2, 1).Value = "x"
+                          m.GridMemory(1, 1).Value = "x"
                           m.CmdDownload.PerformClick()
-                          Assert.Equal("Table 0 No. 1: not a number.", m.StsLabel.Text)
+                          Assert.Equal("No. 2: not a number.", m.StsLabel.Text)
                       End Sub, limit:=60)
             Finally
                 Session.Finish(main)

@@ -23,6 +23,9 @@ Public Class StageTests
         Using dev As New StandIn("OBDETO-203", serial:=True)
             Stage(dev, True,
                 Sub(f)
+                    ' The speed and Free/Hold of each axis, as the controller has them, show when the screen opens.
+                    Assert.Equal("S500F5000R200", f.LabelSpeed1.Text)
+                    Assert.Equal("Hold", f.LabelHold3.Text)
                     OnlyAxis1(f)
                     f.TextDist.Text = "250"
                     f.ButtonPlus.PerformClick()
@@ -44,6 +47,7 @@ Public Class StageTests
                     f.TextF.Text = "9000"
                     f.ButtonSpeed.PerformClick()
                     Assert.StartsWith("S500F9000R200,S500F5000R200", dev.Ask("?:D"))
+                    Assert.Equal("S500F9000R200", f.LabelSpeed1.Text)
                     f.TextDist.Text = "50000"
                     Dim t = After(300, Sub() f.ButtonStop.PerformClick())
                     f.ButtonPlus.PerformClick()
@@ -53,6 +57,8 @@ Public Class StageTests
                     Assert.False(f.CheckHold.Checked)
                     Assert.Equal("0", dev.Ask("?:C1"))
                     Assert.Equal("1", dev.Ask("?:C2"))
+                    Assert.Equal("Free", f.LabelHold1.Text)
+                    Assert.Equal("Hold", f.LabelHold2.Text)
                 End Sub)
         End Using
     End Sub
@@ -62,10 +68,15 @@ Public Class StageTests
         Using dev As New StandIn("OBDETO-203-HIT", serial:=True)
             Stage(dev, False,
                 Sub(f)
+                    ' At the origin the limit label says so; speed and Free/Hold show as the controller has them.
+                    Assert.Equal("Status: ORG", f.LabelLimit1.Text)
+                    Assert.Equal("500,5000,200", f.LabelSpeed2.Text)
+                    Assert.Equal("Hold", f.LabelHold1.Text)
                     OnlyAxis1(f)
                     f.TextDist.Text = "250"
                     f.ButtonPlus.PerformClick()
                     Assert.Equal("250,0,0", dev.Ask("Q:"))
+                    Assert.Equal("Status: ----", f.LabelLimit1.Text)
                     Assert.Equal("250", f.LabelPos1.Text)
                     ' Set 0 sets the counter to zero (R:), return 0 moves back to it (Z:).
                     f.ButtonSet0.PerformClick()
@@ -82,11 +93,21 @@ Public Class StageTests
                     f.TextS.Text = "100" : f.TextF.Text = "7000" : f.TextR.Text = "50"
                     f.ButtonSpeed.PerformClick()
                     Assert.Equal("100,7000,50,500,5000,200,100,7000,50", dev.Ask("?:D"))
+                    Assert.Equal("100,7000,50", f.LabelSpeed3.Text)
                     ' A speed the controller refuses is reported.
                     Boxes.Clear()
                     f.TextS.Text = "9000" : f.TextF.Text = "10"
                     f.ButtonSpeed.PerformClick()
                     Assert.Contains(Boxes, Function(b) b.Contains("Set Speed Error"))
+                    ' Stop during a move stops every axis the controller has, not only axis 1.
+                    f.CheckAxis2.Checked = True
+                    f.RadioRel.PerformClick()
+                    f.TextDist.Text = "50000"
+                    Dim t = After(300, Sub() f.ButtonStop.PerformClick())
+                    f.ButtonPlus.PerformClick()
+                    t.Dispose()
+                    Assert.Equal("0,0,0", dev.Ask("!:"))
+                    Assert.InRange(CInt(dev.Ask("Q:").Split(","c)(1)), 1, 49999)
                 End Sub)
         End Using
     End Sub
@@ -109,10 +130,10 @@ Public Class StageTests
                       Sub(f)
                           Dim s = CType(f, FrmStage)
                           OnlyAxis1(s)
-                          s.TextDist.Text = "2"
+                          s.TextDist.Text = "2.5"
                           s.ButtonPlus.PerformClick()
-                          Assert.StartsWith("2000,", dev.Ask("Q:S"))
-                          Assert.Equal("2", s.LabelPos1.Text)
+                          Assert.StartsWith("2500,", dev.Ask("Q:S"))
+                          Assert.Equal("2.5", s.LabelPos1.Text)
                       End Sub)
             Finally
                 UnitStr(0) = "P"
