@@ -361,7 +361,7 @@ ErrTR:
                 Threading.Thread.Sleep(50) 'wait
             Next
 
-            LANobj.SGIOClose()
+            ccLAN.SGIOClose()
         Catch ex As Exception
             If Language Then
                 MsgBox("変更したIPアドレスをメモリスイッチに書込めませんでした。", MsgBoxStyle.OkOnly, My.Application.Info.Title)

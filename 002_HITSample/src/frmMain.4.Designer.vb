@@ -267,6 +267,7 @@ Partial Class frmMain
         Me.MnuFile.Name = "MnuFile"
         Me.MnuFile.Size = New System.Drawing.Size(68, 22)
         Me.MnuFile.Text = "ファイル"
+        Me.MnuFile.Visible = False
         '
         'MnuFileSave
         '
@@ -470,6 +471,7 @@ Partial Class frmMain
         Me.FrameDivide.TabIndex = 109
         Me.FrameDivide.TabStop = False
         Me.FrameDivide.Text = "分割数"
+        Me.FrameDivide.Visible = False
         '
         'CommandDivide
         '

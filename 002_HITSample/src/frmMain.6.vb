@@ -300,10 +300,10 @@ Partial Friend Class frmMain
 
     End Sub
     Private Sub WriteSetFile(ByRef filename As String)
-        frmStart.WriteSetFile(filename)
+
     End Sub
     Private Sub ReadSetFile(ByRef filename As String)
-        frmStart.ReadSetFile(filename)
+
     End Sub
     Private Sub ChangeComboDivideListIndex()
         'このルーチンではコンボボックスのIndexのChange文は実行されない

@@ -13,7 +13,9 @@ Friend Class frmMemorySw
         End If
         GridMS.Rows.Clear()
         For i As Short = 1 To MSHIT
-            GridMS.Rows.Add(CStr(i), CStr(ReadMemorySwitch(i)))
+            ' Empty until uploaded or typed: Download refuses an empty value, so it writes only
+            ' values the user has seen.
+            GridMS.Rows.Add(CStr(i), "")
         Next
     End Sub
 

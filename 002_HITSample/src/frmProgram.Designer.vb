@@ -325,6 +325,7 @@
         Me.CmdCreatePrg.TabIndex = 1
         Me.CmdCreatePrg.Text = "プログラム作成"
         Me.CmdCreatePrg.UseVisualStyleBackColor = False
+        Me.CmdCreatePrg.Visible = False
         '
         'StsBar1
         '

@@ -980,8 +980,7 @@ EndSub:
             Next Increment
             .Columns(18).Width = 100 '出力
             .Columns(19).Width = 100 '待ち時間
-            ' This reads row 1, so it needs at least two rows.
-            If Language = 0 Then .Rows(0).Height = .Rows(1).Height * 2
+            If Language = 0 Then .Rows(0).Height = .RowTemplate.Height * 2
 
             If Language Then
                 '日本語
@@ -1176,10 +1175,6 @@ EndSub:
 
         'プログラム編集表クリア
         ReadyDGVGrid(Row_Num)
-        ' Columns of the grid as ReadyDGVGrid lays it out: first axis speed, output and wait.
-        Dim ColS As Short = IIf(Mode_Ctl, 6, 10)
-        Dim ColO As Short = DGVGrid.ColumnCount - 2
-        Dim ColW As Short = DGVGrid.ColumnCount - 1
 
         Pos = 0
 
@@ -1188,9 +1183,9 @@ EndSub:
         DGVGrid.Item(1, Pos).Value = "0" '運転:空駆動
         DGVGrid.Item(2, Pos).Value = "0" 'X軸移動量：０
         DGVGrid.Item(3, Pos).Value = "0" '各軸移動量：０
-        DGVGrid.Item(ColS, Pos).Value = "0M" '速度
-        DGVGrid.Item(ColO, Pos).Value = "3" '出力　　：３
-        DGVGrid.Item(ColW, Pos).Value = Wait_Time '待ち時間
+        DGVGrid.Item(4, Pos).Value = "0M" '速度
+        DGVGrid.Item(5, Pos).Value = "3" '出力　　：３
+        DGVGrid.Item(6, Pos).Value = Wait_Time '待ち時間
 
         'Ｚ軸のみ（１ブロック）
         If (PrgPrm.Length1 <> 0) And (PrgPrm.Length2 = 0) Then
@@ -1201,9 +1196,9 @@ EndSub:
                 DGVGrid.Item(1, Pos).Value = "0" '運転:空駆動
                 DGVGrid.Item(2, Pos).Value = Pitch 'X軸移動量
                 DGVGrid.Item(3, Pos).Value = "0" '各軸移動量：０
-                DGVGrid.Item(ColS, Pos).Value = "0M" '速度
-                DGVGrid.Item(ColO, Pos).Value = "3" '出力　　：３
-                DGVGrid.Item(ColW, Pos).Value = Wait_Time '待ち時間
+                DGVGrid.Item(4, Pos).Value = "0M" '速度
+                DGVGrid.Item(5, Pos).Value = "3" '出力　　：３
+                DGVGrid.Item(6, Pos).Value = Wait_Time '待ち時間
 
             Next
         End If
@@ -1217,9 +1212,9 @@ EndSub:
                 DGVGrid.Item(1, Pos).Value = "0" '運転:空駆動
                 DGVGrid.Item(2, Pos).Value = "0" 'X軸移動量：０
                 DGVGrid.Item(3, Pos).Value = Pitch '各軸移動量
-                DGVGrid.Item(ColS, Pos).Value = "0M" '速度
-                DGVGrid.Item(ColO, Pos).Value = "3" '出力　　：３
-                DGVGrid.Item(ColW, Pos).Value = Wait_Time '待ち時間
+                DGVGrid.Item(4, Pos).Value = "0M" '速度
+                DGVGrid.Item(5, Pos).Value = "3" '出力　　：３
+                DGVGrid.Item(6, Pos).Value = Wait_Time '待ち時間
 
             Next
         End If
@@ -1230,9 +1225,9 @@ EndSub:
             DGVGrid.Item(1, Pos).Value = "F" '運転:点動運転
             DGVGrid.Item(2, Pos).Value = CStr(Length2) 'y軸移動量:Length2
             DGVGrid.Item(3, Pos).Value = "0" '各軸移動量：０
-            DGVGrid.Item(ColS, Pos).Value = "0S" '速度
-            DGVGrid.Item(ColO, Pos).Value = "0" '出力　　：０
-            DGVGrid.Item(ColW, Pos).Value = "0" '待ち時間：０
+            DGVGrid.Item(4, Pos).Value = "0S" '速度
+            DGVGrid.Item(5, Pos).Value = "0" '出力　　：０
+            DGVGrid.Item(6, Pos).Value = "0" '待ち時間：０
 
             Pitch = CStr(PrgPrm.Pitch1)
             For Count1 = 1 To Length1
@@ -1241,9 +1236,9 @@ EndSub:
                 DGVGrid.Item(1, Pos).Value = "0" '運転:空駆動
                 DGVGrid.Item(2, Pos).Value = Pitch 'X軸移動量
                 DGVGrid.Item(3, Pos).Value = "0" '各軸移動量：０
-                DGVGrid.Item(ColS, Pos).Value = "0M" '速度
-                DGVGrid.Item(ColO, Pos).Value = "3" '出力　　：３
-                DGVGrid.Item(ColW, Pos).Value = Wait_Time '待ち時間
+                DGVGrid.Item(4, Pos).Value = "0M" '速度
+                DGVGrid.Item(5, Pos).Value = "3" '出力　　：３
+                DGVGrid.Item(6, Pos).Value = Wait_Time '待ち時間
 
             Next
 
@@ -1254,27 +1249,27 @@ EndSub:
             ' the steps move 9 in total and the return is -10.
             DGVGrid.Item(2, Pos).Value = "-" & CStr(PrgPrm.Length1) 'X軸移動量：－Length1
             DGVGrid.Item(3, Pos).Value = "0" '各軸移動量：０
-            DGVGrid.Item(ColS, Pos).Value = "0S" '速度
-            DGVGrid.Item(ColO, Pos).Value = "3" '出力　　：３
-            DGVGrid.Item(ColW, Pos).Value = "0" '待ち時間：０
+            DGVGrid.Item(4, Pos).Value = "0S" '速度
+            DGVGrid.Item(5, Pos).Value = "3" '出力　　：３
+            DGVGrid.Item(6, Pos).Value = "0" '待ち時間：０
 
             Pos = Pos + 1
 
             DGVGrid.Item(1, Pos).Value = "0" '運転:空駆動
             DGVGrid.Item(2, Pos).Value = "0" 'X軸移動量：０
             DGVGrid.Item(3, Pos).Value = CStr(PrgPrm.Pitch2) '各軸移動量
-            DGVGrid.Item(ColS, Pos).Value = "0M" '速度
-            DGVGrid.Item(ColO, Pos).Value = "3" '出力　　：３
-            DGVGrid.Item(ColW, Pos).Value = Wait_Time '待ち時間
+            DGVGrid.Item(4, Pos).Value = "0M" '速度
+            DGVGrid.Item(5, Pos).Value = "3" '出力　　：３
+            DGVGrid.Item(6, Pos).Value = Wait_Time '待ち時間
 
             Pos = Pos + 1
 
             DGVGrid.Item(1, Pos).Value = "N" '運転:時間待ち
             DGVGrid.Item(2, Pos).Value = "0" 'X軸移動量：０
             DGVGrid.Item(3, Pos).Value = "0" '各軸移動量：０
-            DGVGrid.Item(ColS, Pos).Value = "0S" '速度
-            DGVGrid.Item(ColO, Pos).Value = "0" '出力　　：０
-            DGVGrid.Item(ColW, Pos).Value = "0" '待ち時間：０
+            DGVGrid.Item(4, Pos).Value = "0S" '速度
+            DGVGrid.Item(5, Pos).Value = "0" '出力　　：０
+            DGVGrid.Item(6, Pos).Value = "0" '待ち時間：０
 
             Pitch = CStr(PrgPrm.Pitch1)
             For Count1 = 1 To Length1
@@ -1283,9 +1278,9 @@ EndSub:
                 DGVGrid.Item(1, Pos).Value = "0" '運転:空駆動
                 DGVGrid.Item(2, Pos).Value = Pitch 'X軸移動量
                 DGVGrid.Item(3, Pos).Value = "0" '各軸移動量：０
-                DGVGrid.Item(ColS, Pos).Value = "0M" '速度
-                DGVGrid.Item(ColO, Pos).Value = "3" '出力　　：３
-                DGVGrid.Item(ColW, Pos).Value = Wait_Time '待ち時間
+                DGVGrid.Item(4, Pos).Value = "0M" '速度
+                DGVGrid.Item(5, Pos).Value = "3" '出力　　：３
+                DGVGrid.Item(6, Pos).Value = Wait_Time '待ち時間
 
             Next
         End If
@@ -1296,9 +1291,9 @@ EndSub:
         DGVGrid.Item(1, Pos).Value = "99" '運転:終了
         DGVGrid.Item(2, Pos).Value = "0" 'X軸移動量：０
         DGVGrid.Item(3, Pos).Value = "0" '各軸移動量：０
-        DGVGrid.Item(ColS, Pos).Value = "0S" '速度
-        DGVGrid.Item(ColO, Pos).Value = "0" '出力　　：０
-        DGVGrid.Item(ColW, Pos).Value = "0" '待ち時間：０
+        DGVGrid.Item(4, Pos).Value = "0S" '速度
+        DGVGrid.Item(5, Pos).Value = "0" '出力　　：０
+        DGVGrid.Item(6, Pos).Value = "0" '待ち時間：０
     End Sub
 
 End Class

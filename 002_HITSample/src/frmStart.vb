@@ -323,7 +323,7 @@ Partial Public Class frmStart
     ''' contains the application title. Unknown keys are skipped. Any conversion or I/O error jumps
     ''' to the handler and stops reading, so the values read before the error stay applied.
     ''' </summary>
-    Friend Sub ReadSetFile(ByRef filename As String)
+    Private Sub ReadSetFile(ByRef filename As String)
 
         Dim TempStr As String
         Dim LAxs As Short
@@ -616,7 +616,7 @@ ReadSetFile_Err:
     ''' axes 1 to 8 with exactly 13 lines each after their "[Axis]" line. Output mode truncates an
     ''' existing file, so an error partway through leaves a partial file.
     ''' </summary>
-    Friend Sub WriteSetFile(ByRef filename As String)
+    Private Sub WriteSetFile(ByRef filename As String)
 
         Dim TempStr As String
         Dim LAddr As Short
@@ -942,9 +942,10 @@ WriteSetFile_Err:
     Private Sub ButtonTerminal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonTerminal.Click
 
         TerminalForm.ShowDialog()
-        ' The terminal flag is cleared after the terminal screen closes, so the next opening
-        ' starts with it False.
+        ' The terminal flag and the links' stop requests are cleared after the terminal screen
+        ' closes, so the next opening and every later read start with them False.
         mdlRS232C.TerminalEnd_Flg = False
+        RSobj.IO_Read_Stop = False : LANobj.IO_Read_Stop = False
 
         If std_IsTestable Then
 

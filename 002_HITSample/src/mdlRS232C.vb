@@ -94,6 +94,8 @@ L1:
         BeginTime = DateAndTime.Timer
         '受信が途中の時もあるため、受信が完了するまで継続する時
         Do While RsTemp = True
+            ' The Terminal's Close sets TerminalEnd_Flg: its read ends here.
+            If TerminalEnd_Flg = True Then Exit Do
             If Interface_Renamed = 1 Then
                 Sbuf = ""
                 Sts = RSobj.SGIORead(Sbuf, 0)

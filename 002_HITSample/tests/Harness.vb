@@ -132,6 +132,8 @@ Public Class Dialogs
             Dim act = Actions(i).Value
             Actions.RemoveAt(i)
             Done.Add(f)
+            ' A form shown again (a default instance, a file dialog used twice) is acted on again.
+            AddHandler f.VisibleChanged, Sub() If Not f.Visible Then Done.Remove(f)
             ' A timer does not tick again while its own tick runs, so a fresh one serves the
             ' dialogs the action opens.
             Dim nested As New Timer With {.Interval = 50}
@@ -169,16 +171,34 @@ Friend Module Drive
         SGClose()
         InitCtlSetting()
         InitHITMode()
-        std_IsTestable = False
         Start.TabControl1.SelectedIndex = 0
+        std_IsTestable = False
         Start.ButtonSetPC.Enabled = True
         Start.ButtonSetStage.Enabled = True
     End Sub
 
-    ''' <summary>Shows the start form, points it at the stand-in over LAN and passes Step 4.</summary>
+    ''' <summary>Shows the start form, points Step 3 at the stand-in over LAN (or RS-232C, COM1) with the
+    ''' program's own time-outs and passes Step 4.</summary>
     Public Sub Connect(dev As Device, d As Dialogs, Optional serial As Boolean = False)
         Disconnected()
-        If serial Then dev.UseSerial() Else dev.UseLan()
+        d.OnShown(Of frmComm)(Sub(c)
+                                  If serial Then
+                                      c.RadioButtonIF_0.PerformClick()
+                                      d.OnShown(Of RS232C_Settings)(Sub(r)
+                                                                        r.TextCommPort.Text = "1"
+                                                                        r.RSOKButton.PerformClick()
+                                                                    End Sub)
+                                  Else
+                                      c.RadioButtonIF_1.PerformClick()
+                                      d.OnShown(Of frmLAN)(Sub(l)
+                                                               l.TextHost.Text = "127.0.0.1"
+                                                               l.TextPort.Text = CStr(dev.Port)
+                                                               l.OKButton.PerformClick()
+                                                           End Sub)
+                                  End If
+                                  c.ButtonSet.PerformClick()
+                              End Sub)
+        Start.ButtonSetPC.PerformClick()
         d.OnShown(Of frmTest)(Sub(t) t.TestCommand.PerformClick())
         Start.ButtonTest.PerformClick()
         Assert.True(std_IsTestable)

@@ -3,21 +3,34 @@
 Public Class LanAdapterTests
 
     <Fact>
-    Public Sub ReadPortAsksTheAdapterSetupMenu()
+    Public Sub SetupStoresTheAddressAndPortAndTheFirstTestPasses()
         Using dev As New Device(extraPort:=9999), d As New Dialogs
             Disconnected()
-            Interface_Renamed = 3
             Dim shown As String = Nothing
             d.OnShown(Of frmComm)(Sub(c)
+                                      c.RadioButtonIF_1.PerformClick()
                                       d.OnShown(Of frmLAN)(Sub(l)
                                                                l.TextHost.Text = "127.0.0.1"
-                                                               Raise(l.CmdGet, "OnClick", EventArgs.Empty)
+                                                               d.OnShown(Of frmLANDetail)(Sub(s)
+                                                                                              s.TextL_ip.Text = "127.0.0.1"
+                                                                                              s.TextL_pt.Text = CStr(dev.Port)
+                                                                                              s.OKButton.PerformClick()
+                                                                                          End Sub)
+                                                               l.CmdInitSet.PerformClick()
+                                                               Assert.Equal(CStr(dev.Port), l.TextPort.Text)
+                                                               l.CmdGet.PerformClick()
                                                                shown = l.TextPortDisp.Text
+                                                               l.OKButton.PerformClick()
                                                            End Sub)
                                       c.ButtonSet.PerformClick()
                                   End Sub)
             Start.ButtonSetPC.PerformClick()
-            Assert.Equal("9004", shown)
+            Assert.Equal(CStr(dev.Port), shown)
+            Assert.Contains("Finish setting.", d.Messages.Single())
+            ' The first connection test after the set-up.
+            d.OnShown(Of frmTest)(Sub(t) t.TestCommand.PerformClick())
+            Start.ButtonTest.PerformClick()
+            Assert.True(std_IsTestable)
         End Using
     End Sub
 

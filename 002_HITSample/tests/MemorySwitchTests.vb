@@ -41,14 +41,20 @@ Public Class MemorySwitchTests
         Using dev As New Device, d As New Dialogs
             Connect(dev, d)
             d.OnShown(Of frmMemorySw)(Sub(w)
+                                          ' Nothing uploaded or typed yet: nothing to download.
+                                          w.ButtonDownload.PerformClick()
+                                          Assert.Same(w.GridMS.Rows(0).Cells(1), w.GridMS.CurrentCell)
                                           w.ButtonUpload.PerformClick()
                                           w.GridMS.Rows(4).Cells(1).Value = "1.5"
                                           w.ButtonDownload.PerformClick()
                                           Assert.Same(w.GridMS.Rows(4).Cells(1), w.GridMS.CurrentCell)
                                       End Sub)
             Start.ButtonMemory.PerformClick()
-            Assert.Contains("MS5", d.Messages.Single())
+            Assert.Equal(2, d.Messages.Count)
+            Assert.Contains("MS1", d.Messages(0))
+            Assert.Contains("MS5", d.Messages(1))
             Assert.True(GetMemorySwitch())
+            Assert.Equal(1, ReadMemorySwitch(1))
             Assert.Equal(0, ReadMemorySwitch(5))
         End Using
     End Sub

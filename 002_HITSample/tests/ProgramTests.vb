@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>Programs (frmProgram): new, download, upload, run, stop, CSV files, create.</summary>
+''' <summary>Programs (frmProgram): new, download, upload, run, stop, CSV files.</summary>
 <Collection("HIT")>
 Public Class ProgramTests
 
@@ -72,30 +72,21 @@ Public Class ProgramTests
                                          p.mnuFileOpen.PerformClick()
                                          Assert.Equal("123", p.DGVGrid.Item(2, 0).Value)
                                          Assert.Equal("N", p.DGVGrid.Item(1, 1).Value)
+                                         ' A one-line program: opened from CSV, downloaded and uploaded back.
+                                         IO.File.WriteAllLines(file, IO.File.ReadAllLines(file).Take(2))
+                                         d.FileDialog(file)
+                                         p.mnuFileOpen.PerformClick()
+                                         Assert.Equal(1, p.DGVGrid.RowCount)
+                                         p.CmdSavePrg.PerformClick()
+                                         p.CmdNewPrg.PerformClick()
+                                         p.CmdLoadPrg.PerformClick()
+                                         Assert.Equal(1, p.DGVGrid.RowCount)
+                                         Assert.Equal("123", p.DGVGrid.Item(2, 0).Value)
                                      End Sub)
             Start.ButtonProgram.PerformClick()
+            Assert.Empty(d.Messages)
         End Using
         Assert.StartsWith("[Plan]", IO.File.ReadAllText(file))
-    End Sub
-
-    <Fact>
-    Public Sub CreateFillsTheStepsFromTheProfile()
-        Using dev As New Device, d As New Dialogs
-            Connect(dev, d)
-            d.OnShown(Of frmProgram)(Sub(p)
-                                         d.OnShown(Of frmCreatePrg)(Sub(c)
-                                                                        c.TxtInput(0).Text = "10"
-                                                                        c.TxtInput(1).Text = "2"
-                                                                        c.TxtInput(4).Text = "5"
-                                                                        c.CmdDo.PerformClick()
-                                                                    End Sub)
-                                         Raise(p.CmdCreatePrg, "OnClick", EventArgs.Empty)
-                                         Assert.Equal(7, p.DGVGrid.RowCount)
-                                         Assert.Equal("2", p.DGVGrid.Item(2, 3).Value)
-                                         Assert.Equal("5", p.DGVGrid.Item(19, 3).Value)
-                                     End Sub)
-            Start.ButtonProgram.PerformClick()
-        End Using
     End Sub
 
 End Class

@@ -111,20 +111,6 @@ Public Class StageTests
     End Sub
 
     <Fact>
-    Public Sub DivideIsSentToTheSelectedAxis()
-        Using dev As New Device, d As New Dialogs
-            Connect(dev, d)
-            InStageControl(d, Sub(m)
-                                  m.Option_CH(2).Checked = True
-                                  m.ComboDivide.SelectedIndex = m.ComboDivide.Items.IndexOf("50")
-                                  Raise(m.CommandDivide, "OnClick", EventArgs.Empty)
-                                  Assert.Equal("50", m._LabelSlaveDivide_2.Text)
-                                  Assert.Equal("20", m._LabelSlaveDivide_1.Text)
-                              End Sub)
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub TerminalBoxSendsTheLastLine()
         Using dev As New Device, d As New Dialogs
             Connect(dev, d)

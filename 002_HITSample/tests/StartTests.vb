@@ -24,20 +24,16 @@ Public Class StartTests
         Assert.Equal(9123, LAN_RemotePort)
         Assert.Equal(43210, AxisSpeed(5).FastS(2))
         Assert.Equal(125S, AxisDivide(7))
-    End Sub
-
-    <Fact>
-    Public Sub StageControlSavesThroughTheSameSettingsFile()
-        Dim file = Path.Combine(Dialogs.Files, "hit_settings_" & Guid.NewGuid().ToString("N") & ".sgh")
-        Using dev As New Device, d As New Dialogs
-            Connect(dev, d)
-            AxisSpeed(3).SlowS(1) = 321
-            InStageControl(d, Sub(m)
-                                  d.FileDialog(file)
-                                  m.mnuFileSave_Click(Nothing, EventArgs.Empty)
-                              End Sub)
+        ' Another program's settings file (its title in the header) is refused.
+        Dim lines = IO.File.ReadAllLines(file)
+        lines(0) = "[Program]PGC04Sample(Ver.1.0.0)"
+        IO.File.WriteAllLines(file, lines.Select(Function(l) If(l.StartsWith("[LAN_RemotePort]"), "[LAN_RemotePort]1", l)))
+        Using d As New Dialogs
+            d.FileDialog(file)
+            f.MnuFileLoad.PerformClick()
+            Assert.Contains("The form of the setting file is wrong.", d.Messages.Single())
         End Using
-        Assert.Contains("[--SlowS(1)]321", IO.File.ReadAllText(file))
+        Assert.NotEqual(1, LAN_RemotePort)
     End Sub
 
     <Fact>

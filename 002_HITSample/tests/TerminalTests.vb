@@ -3,25 +3,36 @@
 Public Class TerminalTests
 
     <Fact>
-    Public Sub TypedCommandIsSentAndItsReplyShown()
-        Using dev As New Device, d As New Dialogs
-            ' The receive loop ends at its next read timeout after the terminal closes.
-            Connect(dev, d)
-            LAN_TimeOut = 1
-            Dim shown As String = Nothing
-            d.OnShown(Of TerminalForm)(Sub(t)
-                                           After(800, Sub()
-                                                          shown = t.TemTextBox.Text
-                                                          t.Command1.PerformClick()
-                                                      End Sub)
-                                           t.SendText.Text = "?:Z"
-                                           Raise(t.SendText, "OnKeyDown", New KeyEventArgs(Keys.Enter))
-                                       End Sub)
-            Start.ButtonTerminal.PerformClick()
-            Assert.Contains("?:Z", shown)
-            Assert.Contains("1", shown.Replace("?:Z", ""))
-            Assert.False(TerminalEnd_Flg)
-            LAN_TimeOut = 20
+    Public Sub TypedCommandIsSentAndItsReplyShownAndCloseReturnsAtOnce()
+        Using dev As New Device(serial:=True), d As New Dialogs
+            ' LAN first, then RS-232C, each with the time-outs the program's settings dialogs show.
+            For Each serial In {False, True}
+                Connect(dev, d, serial)
+                For Each sent In {"?:Z", "?:N"}
+                    Dim shown As String = Nothing
+                    Dim closed As Date
+                    d.OnShown(Of TerminalForm)(Sub(t)
+                                                   After(800, Sub()
+                                                                  shown = t.TemTextBox.Text
+                                                                  closed = Now
+                                                                  t.Command1.PerformClick()
+                                                              End Sub)
+                                                   t.SendText.Text = sent
+                                                   Raise(t.SendText, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                                               End Sub)
+                    Start.ButtonTerminal.PerformClick()
+                    Assert.InRange((Now - closed).TotalSeconds, 0, 2)
+                    Assert.EndsWith(sent & vbCrLf & If(sent = "?:Z", "1", "HIT-M") & vbCrLf, shown)
+                Next
+                ' The link reads again after the terminal.
+                InStageControl(d, Sub(m)
+                                      m.TextMove.Text = "500"
+                                      m.CommandMoveR(0).PerformClick()
+                                      Assert.Equal(CStr(AxesHit(1).GetPosition()), m.LabelCurpos.Text)
+                                      Assert.NotEqual("0", m.LabelCurpos.Text)
+                                  End Sub)
+            Next
+            Assert.Empty(d.Messages)
         End Using
     End Sub
 

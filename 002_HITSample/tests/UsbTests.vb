@@ -1,13 +1,21 @@
-''' <summary>The USB link (Interface 2, as frmMain's /USB menu picks it) through the vendor class stand-in.</summary>
+Imports System.IO
+
+''' <summary>The USB link (Interface 2) through the vendor class stand-in. No screen offers USB, so it is
+''' reached as a user can: a settings file saved from the start form, with its interface line set to 2.</summary>
 <Collection("HIT")>
 Public Class UsbTests
 
     <Fact>
     Public Sub ConnectionTestAndMoveOverUsb()
+        Dim file = Path.Combine(Dialogs.Files, "hit_usb_" & Guid.NewGuid().ToString("N") & ".sgh")
         Using dev As New Device, d As New Dialogs
             Environment.SetEnvironmentVariable("HIT_USB_PORT", CStr(dev.Port))
             Disconnected()
-            Interface_Renamed = 2
+            d.FileDialog(file)
+            Start.MnuFileSave.PerformClick()
+            IO.File.WriteAllLines(file, IO.File.ReadAllLines(file).Select(Function(l) If(l.StartsWith("[Interface]"), "[Interface]2", l)))
+            d.FileDialog(file)
+            Start.MnuFileLoad.PerformClick()
             d.OnShown(Of frmComm)(Sub(c)
                                       d.OnShown(Of USB_Settings)(Sub(u)
                                                                      u.TimOutText.Text = "3"
@@ -28,7 +36,6 @@ Public Class UsbTests
                               End Sub)
             Assert.Empty(d.Messages)
             SGClose()
-            Interface_Renamed = 3
         End Using
     End Sub
 
