@@ -17,8 +17,10 @@ Public Class frmMemorySw
             ColValue.HeaderText = "設定値"
         End If
         DGVSwitch.Rows.Clear()
+        ' Empty until uploaded or typed: Download refuses an empty value, so it writes only
+        ' values the user has seen.
         For i = 1 To MSHSC
-            DGVSwitch.Rows.Add(CStr(i), CStr(ReadMemorySwitch(i)))
+            DGVSwitch.Rows.Add(CStr(i), "")
         Next i
     End Sub
 

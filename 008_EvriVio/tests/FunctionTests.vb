@@ -108,6 +108,10 @@ Public Class FunctionTests
         Assert.True(ConnectTest())
         Dim m = Global.EvriVio.My.MyProject.Forms.frmMemorySw
         m.Show()
+        ' Nothing uploaded or typed yet: nothing to download.
+        Fire(m.CmdDownload)
+        Assert.Contains(Messages, Function(x) x.Contains("Input error (No.1)"))
+        Fire(m.CmdUpload)
         m.DGVSwitch.Rows(0).Cells(1).Value = "7"
         m.DGVSwitch.Rows(4).Cells(1).Value = "1.5"
         Fire(m.CmdDownload)
