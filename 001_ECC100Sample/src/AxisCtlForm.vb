@@ -482,11 +482,11 @@ Friend Class AxisCtlForm
     '動作中チェック
     Private Function Check2Act() As Boolean
 
-        ' Busy guard shared by all three axes. It returns False while any operation holds Actflg,
-        ' and otherwise claims the flag. Every caller that gets True must clear Actflg on each
-        ' exit path. If one does not, every later guarded button silently does nothing until Stop
-        ' is pressed.
-        If Actflg Then
+        ' Busy guard shared by all three axes. It returns False while any operation holds Actflg
+        ' or while the link is not testable (its callers then do nothing), and otherwise claims the
+        ' flag. Every caller that gets True must clear Actflg on each exit path. If one does not,
+        ' every later guarded button silently does nothing until Stop is pressed.
+        If Actflg Or Not std_IsTestable Then
             Check2Act = False
             Exit Function
         End If
@@ -628,8 +628,6 @@ Friend Class AxisCtlForm
                 EnableControl(Me)
                 Actflg = False
                 Timer1.Enabled = True
-            Else
-                Actflg = False
             End If
 
         End If
@@ -664,8 +662,6 @@ Friend Class AxisCtlForm
                 EnableControl(Me)
                 Actflg = False
                 Timer1.Enabled = True
-            Else
-                Actflg = False
             End If
 
         End If
@@ -702,8 +698,6 @@ Friend Class AxisCtlForm
                 Call EnableControl(Me)
                 Actflg = False
                 Timer1.Enabled = True
-            Else
-                Actflg = False
             End If
 
         End If
@@ -743,8 +737,6 @@ Friend Class AxisCtlForm
                 Call EnableControl(Me)
                 Actflg = False
                 Timer1.Enabled = True
-            Else
-                Actflg = False
             End If
         End If
 
@@ -781,8 +773,6 @@ Friend Class AxisCtlForm
                 Call EnableControl(Me)
                 Actflg = False
                 Timer1.Enabled = True
-            Else
-                Actflg = False
             End If
         End If
     End Sub
@@ -813,8 +803,6 @@ Friend Class AxisCtlForm
 
                 Actflg = False
                 Timer1.Enabled = True
-            Else
-                Actflg = False
             End If
         End If
 
@@ -870,8 +858,6 @@ Friend Class AxisCtlForm
                 Actflg = False
                 Timer1.Enabled = True
 
-            Else
-                Actflg = False
             End If
         End If
 
@@ -914,8 +900,6 @@ Friend Class AxisCtlForm
 
                 Actflg = False
                 Timer1.Enabled = True
-            Else
-                Actflg = False
             End If
         End If
 
@@ -969,8 +953,6 @@ Friend Class AxisCtlForm
                 Actflg = False
                 Timer1.Enabled = True
 
-            Else
-                Actflg = False
             End If
         End If
     End Sub
@@ -1152,8 +1134,6 @@ Friend Class AxisCtlForm
                 EnableControl(Me)
                 Actflg = False
                 Timer1.Enabled = True
-            Else
-                Actflg = False
             End If
         End If
 
@@ -1188,8 +1168,6 @@ Friend Class AxisCtlForm
 
                 Actflg = False
                 Timer1.Enabled = True
-            Else
-                Actflg = False
             End If
         End If
     End Sub
