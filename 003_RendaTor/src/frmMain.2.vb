@@ -251,11 +251,9 @@ Partial Public Class frmMain
                     pGroupBox(i).Enabled = mode
 
                     '実装軸以外のモード変更時、常に無効にする。
-                    If i >= Dev_Num Then
-                        ' Axes at or above Dev_Num stay disabled even when mode is True. This test
-                        ' ignores CtlType, so after any operation with CtlType 4 the enabled
-                        ' groups follow Dev_Num rather than the single axis that Ini enabled for
-                        ' that type.
+                    If i >= Dev_Num OrElse (CtlType = 4 AndAlso i > 0) Then
+                        ' Axes at or above Dev_Num, and with CtlType 4 every axis but the first,
+                        ' stay disabled even when mode is True, as Ini left them.
                         pGroupBox(i).Enabled = False
                     End If
                 End If

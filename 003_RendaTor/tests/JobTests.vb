@@ -284,6 +284,9 @@ Public Class JobTests
                     Assert.Equal(p1 + 100, Pos(1))
                     Assert.Equal(p2 + 100, Pos(2))
                     Assert.Equal(p3, Pos(3))
+                    ' after the move the groups are as Ini left them for this type: only the first axis can be ticked
+                    Assert.True(C(Of GroupBox)(m, "GroupBox_1").Enabled)
+                    Assert.False(C(Of GroupBox)(m, "GroupBox_2").Enabled)
                     Dim s = C(Of TextBox)(m, "TextSpeed_S")
                     s.Text = "3000"
                     Validate(s)
