@@ -681,7 +681,7 @@ public FrmMain()
 			FrmComm frmObj = new FrmComm();
 			// ＰＣの設定
 			frmObj.ShowDialog(this);
-
+			frmObj.Dispose();
 		}
 		#endregion
 

@@ -11,8 +11,10 @@ namespace GIP101Sample.Tests
         [Fact]
         public void CommSettingsApplyToThePortAndAWrongPortIsRefused()
         {
+            FrmComm shown = null;
             When<FrmComm>(d =>
             {
+                shown = d;
                 d.ComList.Text = "COMX";
                 d.OKButton.PerformClick();            // refused: the dialog stays open
                 Assert.False(d.IsDisposed);
@@ -28,6 +30,9 @@ namespace GIP101Sample.Tests
             Assert.Equal(38400, StdClass.SerialPort1.BaudRate);
             Assert.Equal("\r", StdClass.Comm_Delimiter);
             Assert.Equal(20, CtlClass.StpTimOut);
+            // Left undisposed, the window and the message boxes it owns are finalized at exit, where un-owning them lays the
+            // window out again with fonts already finalized: GDI+ InvalidParameter, exit code 255.
+            Assert.True(shown.IsDisposed);
         }
 
         [Fact]
