@@ -273,6 +273,7 @@ Public Class frmStart
         OFFPicture.Visible = True
 
         ButtonSetPC.Enabled = True
+        TabControl1.SelectedIndex = 0
 
         SettingFile = Me.CommonDialog1Open.FileName
 

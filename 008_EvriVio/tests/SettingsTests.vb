@@ -124,6 +124,7 @@ Public Class SettingsTests
         Assert.Equal(9123, mdlCommon.LANobj.PortNum)
         Assert.Equal(45, mdlControl.CmdTimOut)
         Assert.False(mdlCommon.std_IsTestable)                  ' a loaded file needs a new test
+        Assert.Equal(0, Start.TabControl1.SelectedIndex)         ' so the window is back on its Settings tab
         Assert.False(mdlCommon.RSobj.PortOpen)
         Assert.True(ConnectTest())
     End Sub
