@@ -104,7 +104,7 @@ Public Class AxisCtlForm2
 
                 '現在位置を取得してコンパイラ内に記録
                 ut = DevCtl_SHOT.GetPosition(ct + 1)
-                tLabelPosition(ct).Text = ut.ToString
+                tLabelPosition(ct).Text = (ut / Coeff).ToString
             ElseIf Mode_Ctl = ModeType.MODE_HIT Then
                 'HIT
                 '現在位置を表示するラベルを登録
@@ -116,7 +116,7 @@ Public Class AxisCtlForm2
 
                 '現在位置を取得してコンパイラ内に記録
                 ut = DevCtl_HIT.GetPosition(ct + 1)
-                tLabelPosition(ct).Text = ut.ToString
+                tLabelPosition(ct).Text = (ut / Coeff).ToString
             ElseIf Mode_Ctl = ModeType.MODE_ESP Then
                 'ESP
                 '現在位置を表示するラベルを登録

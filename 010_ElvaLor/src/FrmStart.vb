@@ -259,6 +259,7 @@ Public Class FrmStart
                 OFFPicture.Visible = True
                 ' The connection was closed above, so the communication settings are opened again.
                 ButtonSetPC.Enabled = True
+                TabControl1.SelectedIndex = 0
                 ' SettingFile changes even when ReadSetFile rejected the file or stopped on an
                 ' error, because ReadSetFile reports errors itself and returns normally.
                 SettingFile = CommonDialog1Open.FileName

@@ -1306,11 +1306,11 @@ Friend Class IAxesESP
                     For n = 0 To 2
                         ' StatusPosition returns either "" or exactly three comma-separated
                         ' fields, so indexes 0-2 exist. Empty or non-numeric fields leave the
-                        ' label unchanged. A numeric field is scaled by Coeff; for example, "12.5"
-                        ' with Coeff 0.001 shows 0.0125.
+                        ' label unchanged. A numeric field is shown as the device gives it, the unit
+                        ' a move takes; for example, "12.5" shows 12.5.
                         If TDResult(n) <> "" Then
                             If IsNumeric(TDResult(n)) = True Then
-                                TMPCP = Val(TDResult(n)) * Coeff
+                                TMPCP = Val(TDResult(n))
                                 CurPos(n).Text = TMPCP.ToString
                                 CurPos(n).Refresh()
                             End If
@@ -1475,7 +1475,7 @@ Friend Class IAxesESP
                     For n = 0 To 2
                         If TDResult(n) <> "" Then
                             If IsNumeric(TDResult(n)) = True Then
-                                TMPCP = Val(TDResult(n)) * Coeff
+                                TMPCP = Val(TDResult(n))
                                 CurPos(n).Text = TMPCP.ToString
                                 CurPos(n).Refresh()
                             End If
@@ -1623,7 +1623,7 @@ Friend Class IAxesESP
                 For n = 0 To 2
                     If TDResult(n) <> "" Then
                         If IsNumeric(TDResult(n)) = True Then
-                            TMPCP = Val(TDResult(n)) * Coeff
+                            TMPCP = Val(TDResult(n))
                             CurPos(n).Text = TMPCP.ToString
                             CurPos(n).Refresh()
                         End If

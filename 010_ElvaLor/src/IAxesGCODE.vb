@@ -594,9 +594,9 @@ Class IAxesGCODE
 
                 For i = 0 To 2
                     If Stat(i) <> "" AndAlso IsNumeric(Stat(i)) Then
-                        ' Positions are scaled by Coeff and shown with six decimals, e.g. raw
-                        ' 1500 with Coeff 0.001 shows "1.500000".
-                        CurPos(i).Text = (Val(Stat(i)) * Coeff).ToString("F6")
+                        ' Positions are shown as the device gives them, with six decimals, e.g.
+                        ' 1.5 shows "1.500000".
+                        CurPos(i).Text = Val(Stat(i)).ToString("F6")
                         CurPos(i).Refresh()
                     End If
                 Next i
@@ -655,7 +655,7 @@ WAIT_GOTO:
                 If Stat(i) <> "" AndAlso IsNumeric(Stat(i)) Then
                     ' Unlike Wait_Ready_GCODE, the value is shown with the default format, not
                     ' six fixed decimals.
-                    CurPos(i).Text = (Val(Stat(i)) * Coeff).ToString
+                    CurPos(i).Text = Val(Stat(i)).ToString
                     CurPos(i).Refresh()
                 End If
             Next i

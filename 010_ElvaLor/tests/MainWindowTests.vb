@@ -68,6 +68,9 @@ Public Class MainWindowTests
                           Assert.StartsWith("250,", dev.Ask(If(hit, "Q:", "Q:S")))
                           Assert.Equal("0.5", a.Label_Position_0.Text)
                       End Sub)
+                ' Opened again, the window shows the position in the unit too.
+                Drive(Sub() main.ButtonControl.PerformClick(),
+                      Sub(f) Assert.Equal("0.5", CType(f, AxisCtlForm2).Label_Position_0.Text))
             Finally
                 UnitStr(0) = "P" : UnitStr(2) = "P"
                 AmountPerPulse = 1 : Coeff = 1
@@ -87,10 +90,13 @@ Public Class MainWindowTests
             LAN_RemoteHost = "127.0.0.1" : LAN_RemotePort = dev.Port
             write.Invoke(main, {file})
             Assert.StartsWith("[Program]" & ElvaLor.My.MyProject.Application.Info.Title & "(Ver.", IO.File.ReadAllLines(file)(0))
+            Assert.True(Session.Connect(main))
             Mode_Ctl = ModeType.MODE_ESP : LAN_RemotePort = 1
-            read.Invoke(main, {file})
+            ' Loaded through the menu while connected: the link is closed, and the window goes back to the Settings tab.
+            Drive(Sub() main.MnuFileLoad.PerformClick(), Sub(d) FileDialogs.Answer(d, file))
             Assert.Equal(ModeType.MODE_HIT, Mode_Ctl)
             Assert.Equal(dev.Port, LAN_RemotePort)
+            Assert.Equal(0, main.TabControl1.SelectedIndex)
             ' A file of another program is refused and changes nothing.
             IO.File.WriteAllText(file, "[Program]Other(Ver.1.0.0)" & vbCrLf & "[Mode_Ctl]3" & vbCrLf)
             Boxes.Clear()

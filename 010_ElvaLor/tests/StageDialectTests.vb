@@ -60,6 +60,8 @@ Public Class StageDialectTests
                     f.TextBox_Dist_0.Text = "250"
                     f.Button_Right.PerformClick()
                     Assert.Equal("250.000,0.000,0.000", dev.Ask("TP"))
+                    ' Two units a pulse (Step 2): the move sends the typed value, and the label shows the device's.
+                    Assert.Equal("250", f.Label_Position_0.Text)
                     StageShotTests.OnlyAxis1(f)
                     f.Button_Set0_0.PerformClick()
                     Assert.Equal("0.000", dev.Ask("1TP"))
@@ -88,7 +90,7 @@ Public Class StageDialectTests
                     f.Button_Right.PerformClick()
                     Assert.Contains(Boxes, Function(b) b.Contains("Move Error"))
                     Assert.Equal("0.000", dev.Ask("1TP"))
-                End Sub)
+                End Sub, "2")
         End Using
     End Sub
 
@@ -104,6 +106,8 @@ Public Class StageDialectTests
                     f.TextBox_Dist_0.Text = "0.25"
                     f.Button_Right.PerformClick()
                     Assert.Equal("0.250000", Field(dev.Ask("Q:"), 0))
+                    ' Half a unit a pulse (Step 2): the move sends the typed value, and the label shows the device's.
+                    Assert.Equal("0.25", f.Label_Position_0.Text)
                     ' All three axes: XY block then Z block.
                     f.TextBox_Dist_1.Text = "0.5"
                     f.TextBox_Dist_2.Text = "1"
@@ -120,7 +124,7 @@ Public Class StageDialectTests
                     f.Button_Origin_0.PerformClick()
                     Assert.Equal("0.000000", Field(dev.Ask("Q:"), 0))
                     Assert.Contains("ORG", f.Label_Limit_0.Text)
-                End Sub)
+                End Sub, "0.5")
         End Using
     End Sub
 End Class

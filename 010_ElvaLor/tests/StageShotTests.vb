@@ -1,11 +1,21 @@
 ' Job 6, SHOT dialect: stage control in AxisCtlForm2 on the ticked axes, checked against the stand-in's state.
 Public Class StageShotTests
 
-    Friend Shared Sub Stage(dev As StandIn, mode As ModeType, act As Action(Of AxisCtlForm2))
-        Dim main = Session.Connected(dev, mode)
+    ''' <summary>Connects and opens the stage window; perPulse, when given, is typed in Step 2 (units) first.</summary>
+    Friend Shared Sub Stage(dev As StandIn, mode As ModeType, act As Action(Of AxisCtlForm2), Optional perPulse As String = Nothing)
+        Dim main = Session.Open(dev, mode)
         Try
+            If perPulse IsNot Nothing Then
+                Drive(Sub() main.ButtonSetStage.PerformClick(),
+                      Sub(f)
+                          Type(CType(f, FrmUnit).TextBox_Pulse, perPulse)
+                          CType(f, FrmUnit).Button1.PerformClick()
+                      End Sub)
+            End If
+            Assert.True(Session.Connect(main), "connection test failed: " & String.Join(" | ", Boxes))
             Drive(Sub() main.ButtonControl.PerformClick(), Sub(f) act(CType(f, AxisCtlForm2)))
         Finally
+            AmountPerPulse = 1 : Coeff = 1
             Session.Finish(main)
         End Try
     End Sub
