@@ -429,9 +429,10 @@ namespace FS_911Sample
                 MovePerPulse = 1;
                 return;
             }
-            // Decimal keeps the result exact, e.g. FullStep 0.002 and UnitDivide 2 give 0.001. A
-            // zero divider falls back to 1.
-            MovePerPulse = (double)((Decimal)FullStep / UnitDiv);
+            // FullStep is in mm; it is divided in the unit chosen (nm, µm, mm), so FullStep 0.002 and
+            // UnitDivide 4 give 500 nm, 0.5 µm or 0.0005 mm. Decimal keeps the result exact. A zero
+            // divider falls back to 1.
+            MovePerPulse = (double)((Decimal)FullStep * (Unit == 1 ? 1000000 : Unit == 2 ? 1000 : 1) / UnitDiv);
         }
 
         public static int ConvUnitToPulse(double OrgVal)

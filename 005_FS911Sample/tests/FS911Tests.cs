@@ -313,7 +313,9 @@ namespace FS_911Sample.Tests
                     Find<TextBox>(p, "TextMovePerPulse").Text = "0.000001";
                     Click(p, "ButtonOK");
                 });
-                f.CancelBOfutton.PerformClick();
+                // The unit window's list shows the unit chosen there, and its OK keeps it.
+                Assert.Equal(3, Find<ComboBox>(f, "comboBox1").SelectedIndex);
+                f.OKButton.PerformClick();
             });
             Assert.Equal(0.000001, SGRS232C.MovePerPulse);
             Assert.Equal(1, SGRS232C.PulseType);
@@ -340,6 +342,23 @@ namespace FS_911Sample.Tests
             });
             // The move boxes start at 100 pulses.
             OpenControl(f => Assert.Equal("0.05", Find<TextBox>(f, "TextBox_Move_0").Text));
+            // In nm the divide splits the full step in nm: 2000 nm / 4, so speeds in nm/s are in range and End closes the window.
+            Drive<FStages>(main.ButtonUnit.PerformClick, f =>
+            {
+                Drive<FPulseSetting>(f.ButtonSetmpp_Ax1.PerformClick, p =>
+                {
+                    Find<ComboBox>(p, "ComboUnitType").SelectedIndex = 1;
+                    Find<TextBox>(p, "TextDivide").Text = "4";
+                    Click(p, "ButtonOK");
+                });
+                f.OKButton.PerformClick();
+            });
+            OpenControl(f =>
+            {
+                // No speed is refused (ValidateChildren stops at the first box it refuses, hence twice); 100 pulses are 50000 nm.
+                Assert.Empty(Messages(() => { f.ValidateChildren(); f.ValidateChildren(); }));
+                Assert.Equal("50000", Find<TextBox>(f, "TextBox_Move_1").Text);
+            });
         }
 
         [Fact]
