@@ -61,6 +61,7 @@ namespace FS_911Sample
 
             // Stored as a plain integer string because Load reads it back with int.Parse.
             SGRS232C.LastSaveUnit = SGRS232C.Unit.ToString(); //Store the last change setting unit
+            SGRS232C.CalcMovePerPulse();    // a divide is taken in the unit now chosen
 
             this.Dispose();
         }

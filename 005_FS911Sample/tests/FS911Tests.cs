@@ -359,6 +359,13 @@ namespace FS_911Sample.Tests
                 Assert.Empty(Messages(() => { f.ValidateChildren(); f.ValidateChildren(); }));
                 Assert.Equal("50000", Find<TextBox>(f, "TextBox_Move_1").Text);
             });
+            // A unit chosen later in the unit window takes the divide in that unit: 2 µm / 4.
+            Drive<FStages>(main.ButtonUnit.PerformClick, f =>
+            {
+                Find<ComboBox>(f, "comboBox1").SelectedIndex = 2;
+                f.OKButton.PerformClick();
+            });
+            OpenControl(f => Assert.Equal("50", Find<TextBox>(f, "TextBox_Move_1").Text));
         }
 
         [Fact]
