@@ -309,8 +309,10 @@ Partial Public Class frmStart
         OKPicture.Visible = False
         NGPicture.Visible = False
         OFFPicture.Visible = True
-        ' The link settings are re-enabled because the load above leaves the connection untested.
+        ' The link settings are re-enabled and the view returns to the Settings tab because the load
+        ' above leaves the connection untested.
         ButtonSetPC.Enabled = True
+        TabControl1.SelectedIndex = 0
 
         'パス保存
         SettingFile = CommonDialog1Open.FileName

@@ -147,7 +147,7 @@ L1:
                 End If
             End If
 
-            ' With a zero timeout the loop has no exit other than the delimiter or Rnum.
+            ' With a zero timeout the loop has no exit other than the delimiter, Rnum or TerminalEnd_Flg.
             If RspTimeOut <> 0 Then
                 If DateAndTime.Timer > (BeginTime + RspTimeOut) Then
                     If tmmsg = True Then
@@ -167,7 +167,7 @@ L1:
 
         Loop
 
-        ' Reached only when the delimiter or Rnum condition ended the loop.
+        ' Reached when the delimiter or Rnum condition or TerminalEnd_Flg ended the loop.
         SGRead = True
         ' Monitor mode skips filtering so raw characters reach the caller.
         If MonitorFlg = False Then

@@ -17,9 +17,14 @@ Public Class StartTests
         End Using
         Assert.Contains("[LAN_RemotePort]9123", IO.File.ReadAllText(file))
         LAN_RemotePort = 1 : AxisSpeed(5).FastS(2) = 1 : AxisDivide(7) = 1
-        Using d As New Dialogs
+        ' Loaded while connected, from the Functions tab (this file, then another program's that is refused): the link is
+        ' left untested, so the window returns to the Settings tab.
+        Using dev As New Device, d As New Dialogs
+            Connect(dev, d)
+            f.TabControl1.SelectedIndex = 1
             d.FileDialog(file)
             f.MnuFileLoad.PerformClick()
+            Assert.Equal(0, f.TabControl1.SelectedIndex)
         End Using
         Assert.Equal(9123, LAN_RemotePort)
         Assert.Equal(43210, AxisSpeed(5).FastS(2))
@@ -28,10 +33,13 @@ Public Class StartTests
         Dim lines = IO.File.ReadAllLines(file)
         lines(0) = "[Program]PGC04Sample(Ver.1.0.0)"
         IO.File.WriteAllLines(file, lines.Select(Function(l) If(l.StartsWith("[LAN_RemotePort]"), "[LAN_RemotePort]1", l)))
-        Using d As New Dialogs
+        Using dev As New Device, d As New Dialogs
+            Connect(dev, d)
+            f.TabControl1.SelectedIndex = 1
             d.FileDialog(file)
             f.MnuFileLoad.PerformClick()
-            Assert.Contains("The form of the setting file is wrong.", d.Messages.Single())
+            Assert.Contains("The form of the setting file is wrong.", d.Messages.First())
+            Assert.Equal(0, f.TabControl1.SelectedIndex)
         End Using
         Assert.NotEqual(1, LAN_RemotePort)
     End Sub

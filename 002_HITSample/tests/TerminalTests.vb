@@ -3,7 +3,7 @@
 Public Class TerminalTests
 
     <Fact>
-    Public Sub TypedCommandIsSentAndItsReplyShownAndCloseReturnsAtOnce()
+    Public Sub TypedCommandIsSentAndItsReplyShownAndCloseOrXReturnsAtOnce()
         Using dev As New Device(serial:=True), d As New Dialogs
             ' LAN first, then RS-232C, each with the time-outs the program's settings dialogs show.
             For Each serial In {False, True}
@@ -15,7 +15,8 @@ Public Class TerminalTests
                                                    After(800, Sub()
                                                                   shown = t.TemTextBox.Text
                                                                   closed = Now
-                                                                  t.Command1.PerformClick()
+                                                                  ' Closed by the title bar's X, then (opened again) by its End button.
+                                                                  If sent = "?:Z" Then t.Close() Else t.Command1.PerformClick()
                                                               End Sub)
                                                    t.SendText.Text = sent
                                                    Raise(t.SendText, "OnKeyDown", New KeyEventArgs(Keys.Enter))

@@ -9,23 +9,7 @@ Friend Class TerminalForm
 	
 	Dim TimCnt As Short
 
-    ''' <summary>
-    ''' Stops the read on the active link (1 is serial, 3 is network) before ending the polling
-    ''' loop.
-    ''' </summary>
     Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
-        Timer1.Enabled = False
-        Select Case Interface_Renamed
-            Case 1
-                RSobj.IO_Read_Stop = True
-                RSobj.Msg_Show = False
-            Case 3
-                LANobj.IO_Read_Stop = True
-                LANobj.Msg_Show = False
-        End Select
-        TerminalEnd_Flg = True
-        ' MultiRecive checks this after each DoEvents, so clearing it ends its loop.
-        Rcv_Loop = False
         Me.Close() ' Mono's ShowDialog never returns once the dialog disposes itself
     End Sub
 
@@ -44,9 +28,25 @@ Friend Class TerminalForm
         SendText.Focus()
     End Sub
 
+    ''' <summary>
+    ''' Stops the read on the active link (1 is serial, 3 is network) before ending the polling
+    ''' loop, whether Close or the title bar's X closes the form.
+    ''' </summary>
     Private Sub TerminalForm_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim Cancel As Boolean = eventArgs.Cancel
         Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
+        Timer1.Enabled = False
+        Select Case Interface_Renamed
+            Case 1
+                RSobj.IO_Read_Stop = True
+                RSobj.Msg_Show = False
+            Case 3
+                LANobj.IO_Read_Stop = True
+                LANobj.Msg_Show = False
+        End Select
+        TerminalEnd_Flg = True
+        ' MultiRecive checks this after each DoEvents, so clearing it ends its loop.
+        Rcv_Loop = False
         eventArgs.Cancel = Cancel
     End Sub
 

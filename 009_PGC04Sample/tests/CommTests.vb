@@ -126,17 +126,23 @@ Public Class CommTests
 
     <Fact>
     Public Sub TerminalSendsAndShowsTheReplyThenLaterReadsStillWork()
-        Dim shown As String = Nothing
-        [When](Of TerminalForm)(Sub(t)
-                                    t.SendText.Text = "?:N"
-                                    After(800, Sub()
-                                                   shown = t.TemTextBox.Text
-                                                   t.Command1.PerformClick()
-                                               End Sub)
-                                    Raise(t, "SendText_KeyDown", t.SendText, New KeyEventArgs(Keys.Enter))
-                                End Sub)
-        Start.ButtonTerminal.PerformClick()
-        Assert.Equal("?:N" & vbCrLf & "PGC-04" & vbCrLf, shown)
+        ' Closed by the title bar's X, then opened again and closed by its End button: each ends the read at once.
+        For Each byX In {True, False}
+            Dim shown As String = Nothing
+            Dim closed As Date
+            [When](Of TerminalForm)(Sub(t)
+                                        t.SendText.Text = "?:N"
+                                        After(800, Sub()
+                                                       shown = t.TemTextBox.Text
+                                                       closed = Now
+                                                       If byX Then t.Close() Else t.Command1.PerformClick()
+                                                   End Sub)
+                                        Raise(t, "SendText_KeyDown", t.SendText, New KeyEventArgs(Keys.Enter))
+                                    End Sub)
+            Start.ButtonTerminal.PerformClick()
+            Assert.InRange((Now - closed).TotalSeconds, 0, 1)
+            Assert.EndsWith("?:N" & vbCrLf & "PGC-04" & vbCrLf, shown)
+        Next
         Dev.Ask("Z:1")
         Dim main = OpenStage()
         Assert.Equal("PGC", main.LabelMode.Text)
