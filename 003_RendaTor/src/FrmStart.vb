@@ -71,6 +71,9 @@ Public Class FrmStart
     Private Sub ButtonTerminal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonTerminal.Click
         TerminalForm.ShowDialog()
         TerminalForm.Dispose()
+        ' The terminal's Close stops reads on the connection; later commands need them again.
+        IOobj.IO_Read_Stop = False
+        IOobj.Msg_Show = True
         Set_Buttons()
     End Sub
 

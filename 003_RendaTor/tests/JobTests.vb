@@ -367,7 +367,10 @@ Public Class JobTests
                         Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(send, {New KeyEventArgs(Keys.Enter)}))
                   Assert.Contains("Q:D,1" & vbCrLf & "D,1,777", shown.Text)
               End Sub)
+        ' opened again and closed with nothing sent
+        Modal(Sub() C(Of Button)(w, "Terminal").PerformClick(), Sub(term) C(Of Button)(term, "Command1").PerformClick())
         ControlWindow(w, Sub(m)
+                  Assert.Equal("777", C(Of Label)(m, "Label_Position_0").Text)
                   Dim box = Boxes(Sub() C(Of Button)(m, "Button_Return0_0").PerformClick())
                   Assert.Empty(box)
                   Assert.Equal(0L, Pos(1))
