@@ -11,22 +11,6 @@ Friend Class TerminalForm
     Dim TimCnt As Short
 
     Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
-        Timer1.Enabled = False
-
-        ' 1 selects the serial object and 3 the network object. Any other value stops neither.
-        If Interface_Renamed = 1 Then
-            RSobj.IO_Read_Stop = True
-            RSobj.Msg_Show = False
-        ElseIf Interface_Renamed = 3 Then
-            LANobj.IO_Read_Stop = True
-            LANobj.Msg_Show = False
-        End If
-
-        TerminalEnd_Flg = True
-
-        ' Clearing the flag ends a running MultiRecive loop on its next pass.
-        Rcv_Loop = False
-
         Me.Close()      ' frmStart disposes the dialog once it has returned (Dispose here leaves its modal loop running under Mono)
 
         Exit Sub
@@ -59,6 +43,22 @@ Friend Class TerminalForm
 
         Dim Cancel As Boolean = eventArgs.Cancel
         Dim UnloadMode As CloseReason = eventArgs.CloseReason
+        Timer1.Enabled = False
+
+        ' 1 selects the serial object and 3 the network object. Any other value stops neither.
+        If Interface_Renamed = 1 Then
+            RSobj.IO_Read_Stop = True
+            RSobj.Msg_Show = False
+        ElseIf Interface_Renamed = 3 Then
+            LANobj.IO_Read_Stop = True
+            LANobj.Msg_Show = False
+        End If
+
+        TerminalEnd_Flg = True
+
+        ' Clearing the flag ends a running MultiRecive loop on its next pass.
+        Rcv_Loop = False
+
         eventArgs.Cancel = Cancel
 
     End Sub
@@ -129,12 +129,12 @@ EndSection:
 
         MultiRecive = True                                                          'Return Value
 
-        ' Runs until Rcv_Loop is cleared by the End button or a send error. DoEvents keeps the
+        ' Runs until Rcv_Loop is cleared by the form's closing or a send error. DoEvents keeps the
         ' form responsive, so keys and clicks are handled inside this loop.
         Do While Rcv_Loop = True
             System.Windows.Forms.Application.DoEvents()
-            ' The End click may have cleared the flag and disposed the form during DoEvents, so
-            ' leave before touching any control.
+            ' The End click or the title bar's X may have cleared the flag and disposed the form during
+            ' DoEvents, so leave before touching any control.
             If Rcv_Loop = False Then Exit Function
 
             TerminatorDelimiter = ""

@@ -5,19 +5,30 @@ Public Class FunctionTests
     <Fact>
     Public Sub TerminalShowsTheReplyAndReadsWorkAfterItCloses()
         Assert.True(ConnectTest())
-        Dim term As TerminalForm = Nothing
-        [When](Of TerminalForm)(Sub(f)
-                                    term = f
-                                    f.SendText.Text = "?:N"
-                                    Threading.Tasks.Task.Run(Sub()
-                                                                 Threading.Thread.Sleep(800)
-                                                                 f.BeginInvoke(New Action(Sub() Raise(f, "Command1_Click")))
-                                                             End Sub)
-                                    ' Enter and the close come through the dialog's own message loop (Mono ticks no timer inside it).
-                                    f.BeginInvoke(New Action(Sub() Raise(f, "SendText_KeyDown", f.SendText, New KeyEventArgs(Keys.Enter))))
-                                End Sub)
-        Raise(Start, "ButtonTerminal_Click")
-        Assert.Contains("?:N" & vbCrLf & "EVNODOR-103", term.TemTextBox.Text)
+        ' Closed by the title bar's X, then opened again and closed by its button: each ends the read at once.
+        For Each byX In {True, False}
+            Dim term As TerminalForm = Nothing
+            Dim closed As Date
+            [When](Of TerminalForm)(Sub(f)
+                                        term = f
+                                        f.SendText.Text = "?:N"
+                                        Threading.Tasks.Task.Run(Sub()
+                                                                     Threading.Thread.Sleep(800)
+                                                                     f.BeginInvoke(New Action(Sub()
+                                                                                                  closed = Now
+                                                                                                  If byX Then f.Close() Else Raise(f, "Command1_Click")
+                                                                                              End Sub))
+                                                                     ' A read still running 2 s on is ended by the button, so the test fails, not hangs.
+                                                                     Threading.Thread.Sleep(2000)
+                                                                     If Not f.IsDisposed Then f.BeginInvoke(New Action(Sub() Raise(f, "Command1_Click")))
+                                                                 End Sub)
+                                        ' Enter and the close come through the dialog's own message loop (Mono ticks no timer inside it).
+                                        f.BeginInvoke(New Action(Sub() Raise(f, "SendText_KeyDown", f.SendText, New KeyEventArgs(Keys.Enter))))
+                                    End Sub)
+            Raise(Start, "ButtonTerminal_Click")
+            Assert.InRange((Now - closed).TotalSeconds, 0, 1)
+            Assert.Contains("?:N" & vbCrLf & "EVNODOR-103", term.TemTextBox.Text)
+        Next
         Assert.Equal("EVNODOR-103", mdlControl.std_InsideInformation(Mark204.xInsideInformation.xGetLSfunc))
     End Sub
 
