@@ -63,6 +63,7 @@ namespace FS_911Sample
 			//最小移動指令値(mm), 回数/パルス（RadioPultype.Checked = true時）　に使用
 			SGRS232C.MovePerPulse = double.Parse(TextMovePerPulse.Text);
 
+			base.DialogResult = DialogResult.OK;
 			base.Dispose();
 		}
 

@@ -65,8 +65,9 @@ namespace FS_911Sample
             // MovePerPulse is written in both modes. double.Parse uses the current culture, like
             // the validating check, so the decimal separator follows system settings.
             SGRS232C.MovePerPulse = double.Parse(this.TextMovePerPulse.Text);
-            // Settings go straight to SGRS232C before the form closes, so the caller needs no
-            // dialog result.
+            // Settings go straight to SGRS232C before the form closes; the dialog result tells the
+            // caller they were set.
+            this.DialogResult = DialogResult.OK;
             this.Dispose();
 
         }

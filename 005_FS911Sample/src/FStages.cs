@@ -72,7 +72,7 @@ namespace FS_911Sample
             frm.ShowDialog(this);
             this.Enabled = true;    // Mono leaves this window disabled when the dialog disposes itself
             SGRS232C.CalcMovePerPulse();    // a divide chosen there gives the quantity per pulse
-            comboBox1.SelectedIndex = SGRS232C.Unit;    // the unit chosen there, which OK keeps
+            if (frm.DialogResult == DialogResult.OK) comboBox1.SelectedIndex = SGRS232C.Unit;    // the unit Set there, which OK keeps
         }
 
         private void ButtonSetmpp_Ax2_Click(object sender, EventArgs e)
@@ -82,7 +82,7 @@ namespace FS_911Sample
             frm.ShowDialog(this);
             this.Enabled = true;    // Mono leaves this window disabled when the dialog disposes itself
             SGRS232C.CalcMovePerPulse();    // a divide chosen there gives the quantity per pulse
-            comboBox1.SelectedIndex = SGRS232C.Unit;    // the unit chosen there, which OK keeps
+            if (frm.DialogResult == DialogResult.OK) comboBox1.SelectedIndex = SGRS232C.Unit;    // the unit Set there, which OK keeps
         }
 
         private void RadioStage_Ax1_G_CheckedChanged(object sender, EventArgs e)

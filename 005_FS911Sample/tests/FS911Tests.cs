@@ -366,6 +366,14 @@ namespace FS_911Sample.Tests
                 f.OKButton.PerformClick();
             });
             OpenControl(f => Assert.Equal("50", Find<TextBox>(f, "TextBox_Move_1").Text));
+            // A per-pulse window cancelled leaves the unit picked in the list, so OK keeps it.
+            Drive<FStages>(main.ButtonUnit.PerformClick, f =>
+            {
+                Find<ComboBox>(f, "comboBox1").SelectedIndex = 3;
+                Drive<FPulseSetting>(f.ButtonSetmpp_Ax1.PerformClick, p => Click(p, "ButtonCancel"));
+                f.OKButton.PerformClick();
+            });
+            Assert.Equal("mm", SGRS232C.UnitStr);
         }
 
         [Fact]
