@@ -2,7 +2,7 @@ Friend Class TerminalForm
 	Inherits System.Windows.Forms.Form
 	
 	''' <summary>
-	''' Set on load; cleared by the close button or a failed send, which stops MultiRecive.
+	''' Set on load; cleared on closing or by a failed send, which stops MultiRecive.
 	''' </summary>
 	Public Rcv_Loop As Boolean
 	''' <summary>
@@ -11,21 +11,8 @@ Friend Class TerminalForm
 	Private TimCnt As Short
 	
 	Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
-		
-		Timer1.Enabled = False
-		Select Case Interface_Renamed
-			Case 1                 ' RS232C
-				RSobj.IO_Read_Stop = True
-				RSobj.Msg_Show = False
-			Case 3                 ' USER
-				LANobj.IO_Read_Stop = True
-				LANobj.Msg_Show = False
-		End Select
-		TerminalEnd_Flg = True
-		Rcv_Loop = False
-		' Rcv_Loop is cleared before Close so that when this handler returns into MultiRecive's
-		' DoEvents, the loop exits. Close ends ShowDialog (under Mono a Dispose here leaves the
-		' dialog's loop running).
+		' Close ends ShowDialog (under Mono a Dispose here leaves the dialog's loop running); its
+		' FormClosing stops the read.
 		Me.Close()
 	End Sub
 	
@@ -49,6 +36,19 @@ Friend Class TerminalForm
 	Private Sub TerminalForm_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 		Dim Cancel As Boolean = eventArgs.Cancel
 		Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
+		Timer1.Enabled = False
+		Select Case Interface_Renamed
+			Case 1                 ' RS232C
+				RSobj.IO_Read_Stop = True
+				RSobj.Msg_Show = False
+			Case 3                 ' USER
+				LANobj.IO_Read_Stop = True
+				LANobj.Msg_Show = False
+		End Select
+		TerminalEnd_Flg = True
+		Rcv_Loop = False
+		' Rcv_Loop is cleared, whether the close button or the title bar's X closes the form, so
+		' that when the close returns into MultiRecive's DoEvents, the loop exits.
 
         eventArgs.Cancel = Cancel
 	End Sub

@@ -129,28 +129,34 @@ Public Class MainWindowTests
         Using dev As New StandIn("OBDETO-203-M2")
             Dim main = Session.Connected(dev, ModeType.MODE_SHOT)
             Try
-                Dim shown As String = ""
-                Drive(Sub() main.ButtonTerminal.PerformClick(),
-                      Sub(f)
-                          Dim t = CType(f, TerminalForm)
-                          ' Each Enter keeps reading replies until the terminal closes; the next line is typed meanwhile.
-                          Dim typeLine = Sub(line As String)
-                                             t.SendText.Text = line
-                                             Raise(t.SendText, "OnKeyDown", New KeyEventArgs(Keys.Enter))
-                                         End Sub
-                          Dim timers = {After(300, Sub() typeLine("G")), After(600, Sub() typeLine("*IDN?")),
-                                        After(900, Sub()
-                                                       shown = t.TemTextBox.Text
-                                                       t.Command1.PerformClick()
-                                                   End Sub)}
-                          typeLine("M:1+P40")
-                          For Each x In timers : x.Dispose() : Next
-                      End Sub)
-                Assert.Contains("STANDIN,OBDETO-203-M2", shown)
-                Assert.Contains("OK", shown)
+                ' Closed by the title bar's X, then opened again and closed by its close button: each ends the read at once.
+                For Each byX In {True, False}
+                    Dim shown As String = ""
+                    Dim closed As Date
+                    Drive(Sub() main.ButtonTerminal.PerformClick(),
+                          Sub(f)
+                              Dim t = CType(f, TerminalForm)
+                              ' Each Enter keeps reading replies until the terminal closes; the next line is typed meanwhile.
+                              Dim typeLine = Sub(line As String)
+                                                 t.SendText.Text = line
+                                                 Raise(t.SendText, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                                             End Sub
+                              Dim timers = {After(300, Sub() typeLine("G")), After(600, Sub() typeLine("*IDN?")),
+                                            After(900, Sub()
+                                                           shown = t.TemTextBox.Text
+                                                           closed = Now
+                                                           If byX Then t.Close() Else t.Command1.PerformClick()
+                                                       End Sub)}
+                              typeLine("M:1+P40")
+                              For Each x In timers : x.Dispose() : Next
+                          End Sub)
+                    Assert.Contains("STANDIN,OBDETO-203-M2", shown)
+                    Assert.Contains("OK", shown)
+                    Assert.InRange((Now - closed).TotalSeconds, 0, 1)
+                Next
                 ' Later commands still read their replies.
                 Drive(Sub() main.ButtonControl.PerformClick(),
-                      Sub(f) Assert.Equal("40", CType(f, AxisCtlForm2).Label_Position_0.Text))
+                      Sub(f) Assert.Equal("80", CType(f, AxisCtlForm2).Label_Position_0.Text))
             Finally
                 Session.Finish(main)
             End Try
