@@ -36,7 +36,7 @@ namespace FS_911Sample
 		{
 			// Unit is the index into the list built in Load, FStages' units: 0 pulse, 1 nm, 2 µm, 3 mm, 4 degree.
 			SGRS232C.Unit = ComboUnitType.SelectedIndex;
-			SGRS232C.UnitStr = ComboUnitType.SelectedItem.ToString();
+			SGRS232C.UnitStr = Convert.ToString(ComboUnitType.SelectedItem);
 			//パルスタイプがDivideかそれ以外
 			if (RadioPulseType_1.Checked)
 			{
