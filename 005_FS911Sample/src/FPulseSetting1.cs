@@ -28,6 +28,23 @@ namespace FS_911Sample
         public FPulseSetting1()
         {
             this.InitializeComponent();
+            // Cancel closes without writing anything, so it does not need the inputs checked.
+            this.ButtonCancel.CausesValidation = false;
+        }
+
+        /// <summary>
+        /// Closing the window writes nothing, so the inputs are not checked then.
+        /// </summary>
+        /// <param name="m"></param>
+        protected override void WndProc(ref Message m)
+        {
+            const int WM_CLOSE = 0x0010;
+            if (m.Msg == WM_CLOSE)
+            {
+                this.AutoValidate = AutoValidate.Disable;
+                this.TextDivide.CausesValidation = this.TextMovePerPulse.CausesValidation = false;
+            }
+            base.WndProc(ref m);
         }
         #endregion
 
