@@ -1,4 +1,5 @@
 using System;
+using System.Globalization;
 namespace FS_911Sample
 {
 	/// <summary>
@@ -62,26 +63,25 @@ namespace FS_911Sample
 			{
 				if (Unit == (int) UnitKind.UmitPulse)
 				{
-					// ToString() without a format follows the current culture, so a fractional
-					// value such as 2.5 may be written as "2,5" on a machine whose regional
-					// settings use a comma as the decimal separator.
-					return "M:" + Axis + SGRS232C.GetAxisDir1(Value1) + "P" + Math.Abs(Value1).ToString();
+					// ToString() uses the invariant culture, so a fractional value such as 2.5
+					// is written as "2.5" whatever the machine's regional settings are.
+					return "M:" + Axis + SGRS232C.GetAxisDir1(Value1) + "P" + Math.Abs(Value1).ToString(CultureInfo.InvariantCulture);
 				}
 				else if (Unit == (int) UnitKind.UmitMicrometer)
 				{
-					return "M:" + Axis + SGRS232C.GetAxisDir1(Value1) + "N" + Math.Abs(Value1).ToString();
+					return "M:" + Axis + SGRS232C.GetAxisDir1(Value1) + "N" + Math.Abs(Value1).ToString(CultureInfo.InvariantCulture);
 				}
 				else if (Unit == (int) UnitKind.UmitDiv)
 				{
-					return "M:" + Axis + SGRS232C.GetAxisDir1(Value1) + "U" + Math.Abs(Value1).ToString();
+					return "M:" + Axis + SGRS232C.GetAxisDir1(Value1) + "U" + Math.Abs(Value1).ToString(CultureInfo.InvariantCulture);
 				}
 				else if (Unit == (int) UnitKind.UmitMillimeter)
 				{
-					return "M:" + Axis + SGRS232C.GetAxisDir1(Value1) + "M" + Math.Abs(Value1).ToString();
+					return "M:" + Axis + SGRS232C.GetAxisDir1(Value1) + "M" + Math.Abs(Value1).ToString(CultureInfo.InvariantCulture);
 				}
 				else if (Unit == (int) UnitKind.UmitMillideg)
 				{
-					return "M:" + Axis + SGRS232C.GetAxisDir1(Value1) + "D" + Math.Abs(Value1).ToString();
+					return "M:" + Axis + SGRS232C.GetAxisDir1(Value1) + "D" + Math.Abs(Value1).ToString(CultureInfo.InvariantCulture);
 				}
 				else
 				{
@@ -291,35 +291,35 @@ namespace FS_911Sample
             // Axis 0 always uses the "WF" form and ignores Unit.
             if (Axis == 0)
             {
-                return "D:WF" + Math.Abs(Rate).ToString();
+                return "D:WF" + Math.Abs(Rate).ToString(CultureInfo.InvariantCulture);
             }
             else if (Axis >= 1 && Axis <= 2)
             {
                 if (Unit == (int) UnitKind.UmitPulse)
                 {
-                    return "D:" + Axis + "P" + Math.Abs(Rate).ToString();
+                    return "D:" + Axis + "P" + Math.Abs(Rate).ToString(CultureInfo.InvariantCulture);
                 }
                 else if (Unit == (int) UnitKind.UmitMicrometer)
                 {
-                    return "D:" + Axis + "N" + Math.Abs(Rate).ToString();
+                    return "D:" + Axis + "N" + Math.Abs(Rate).ToString(CultureInfo.InvariantCulture);
                 }
                 else if (Unit == (int) UnitKind.UmitDiv)
                 {
-                    return "D:" + Axis + "U" + Math.Abs(Rate).ToString();
+                    return "D:" + Axis + "U" + Math.Abs(Rate).ToString(CultureInfo.InvariantCulture);
                 }
                 else if (Unit == (int) UnitKind.UmitMillimeter)
                 {
-                    return "D:" + Axis + "M" + Math.Abs(Rate).ToString();
+                    return "D:" + Axis + "M" + Math.Abs(Rate).ToString(CultureInfo.InvariantCulture);
                 }
                 else if (Unit == (int) UnitKind.UmitMillideg)
                 {
-                    return "D:" + Axis + "D" + Math.Abs(Rate).ToString();
+                    return "D:" + Axis + "D" + Math.Abs(Rate).ToString(CultureInfo.InvariantCulture);
                 }
                 else
                 {
                     // An unlisted unit falls back to "F" here and in GetSpeed1 and GetSpeed2,
                     // whereas the move builders and StatusQ return an empty string for it.
-                    return "D:" + Axis + "F" + Math.Abs(Rate).ToString();
+                    return "D:" + Axis + "F" + Math.Abs(Rate).ToString(CultureInfo.InvariantCulture);
                 }
             }
             else
