@@ -150,7 +150,7 @@ namespace FS_911Sample
 		}
 
 		/// <summary>
-		/// Set on Load. Cleared by End, by closing the form, or by a send failure. MultiRecive
+		/// Set on Load and by each successful send. Cleared by End, by closing the form, or by a send failure. MultiRecive
 		/// keeps polling until it is false.
 		/// </summary>
 		bool Rcv_Loop; //受信ループ
@@ -217,6 +217,7 @@ namespace FS_911Sample
 				}
 				//送信したので受信タイムアウト時間をチェックするタイマー起動
 				timer1.Enabled = true;
+				Rcv_Loop = true;
 				return true;
 			} catch (Exception) {
 				MessageBox.Show("Communication error occurred!", "Transmission prosessing", MessageBoxButtons.OK, MessageBoxIcon.Error);
