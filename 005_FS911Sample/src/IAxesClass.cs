@@ -193,6 +193,8 @@ namespace FS_911Sample
         /// </summary>
         public bool ReturnLogicalOrigin(int Axis)
         {
+            //2重アクセスチェック
+            if (!(Check_2Acc())) return false;
             CtlClass.WR_Stp = true;
 
             //LRコマンド
