@@ -145,7 +145,7 @@ namespace FS_911Sample
             }
             set
             {
-                TcpLan.NoDelay = Convert.ToBoolean(value);
+                TcpLan.ReceiveBufferSize = value;
             }
         }
         //'受信がタイムアウトするまでの時間 （ミリ秒）
@@ -451,6 +451,10 @@ namespace FS_911Sample
                     return true;
                 }
 
+                if (TimeOut != 0)
+                {
+                    Start_Timer(TimeOut * 10);
+                }
                 do
                 {
                     //DoEvents制御
@@ -459,9 +463,9 @@ namespace FS_911Sample
                         Application.DoEvents();
                     }
 
-                    // Read blocks until some data arrives or ReceiveTimeout expires. An expiry
-                    // raises an exception, which is handled below as error -4.
-                    bytes = ns.Read(buffer, 0, buffer.Length);
+                    // Read is called only when data is buffered, so a reply cut short or a closed
+                    // link ends in the timeout below instead of blocking.
+                    bytes = ns.DataAvailable ? ns.Read(buffer, 0, buffer.Length) : 0;
                     Rstr = Rstr + System.Text.Encoding.ASCII.GetString(buffer, 0, bytes);
 
                     //'★★読込中止★★
@@ -482,6 +486,8 @@ namespace FS_911Sample
                         {
                             Rcmd = Convert.ToString(Rstr).Substring(0, LengthDelimi);
                             Rstr = Rcmd;
+                            Stop_Timer();
+                            IO_Busy = false;
                             return true;
                         }
                     }
@@ -491,6 +497,8 @@ namespace FS_911Sample
                     if (Rnum != 0 && Rstr.ToString().Length >= Rnum)
                     {
                         Rcmd = Rstr;
+                        Stop_Timer();
+                        IO_Busy = false;
                         return true;
                     }
                     //'タイムアウトを指定時はタイマー監視
