@@ -254,6 +254,7 @@ namespace FS_911Sample
                                 ErrMsg = "Communication is timeout.";
                                 ErrTitle = "Timeout";
                             }
+                            MessageBox.Show(ErrMsg, ErrTitle, MessageBoxButtons.OK, MessageBoxIcon.Error);
                         }
                         // Partial text is still returned on timeout.
                         Rcmd = Rstr;
