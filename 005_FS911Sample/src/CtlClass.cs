@@ -297,7 +297,6 @@ namespace FS_911Sample
             }
             WR_Doing = false;
             xTime3 = System.DateTime.Now;
-            Wait_Ready();
             return false;
         }
 
@@ -645,6 +644,7 @@ namespace FS_911Sample
 
                 if (!SGRS232C.SGWrite(wcmd))
                 {
+                    SGRS232C.Comm_Delimiter = Comm_Delimiter;
                     Act_Flg = false;
                     return false;
                 }
