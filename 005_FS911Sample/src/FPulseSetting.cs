@@ -14,6 +14,19 @@ namespace FS_911Sample
 		public FPulseSetting()
 		{
 			InitializeComponent();
+			// Cancel and closing the window write nothing, so they do not need the inputs checked.
+			ButtonCancel.CausesValidation = false;
+		}
+
+		protected override void WndProc(ref Message m)
+		{
+			const int WM_CLOSE = 0x0010;
+			if (m.Msg == WM_CLOSE)
+			{
+				AutoValidate = AutoValidate.Disable;
+				TextDivide.CausesValidation = TextMovePerPulse.CausesValidation = false;
+			}
+			base.WndProc(ref m);
 		}
 
 		/// <summary>
