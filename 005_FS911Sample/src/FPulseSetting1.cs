@@ -60,7 +60,7 @@ namespace FS_911Sample
             // Unit is stored as an index into the five items added in Load, which follow FStages'
             // units (pulse, nm, µm, mm, degree), so that list and this index must stay in the same order.
             SGRS232C.Unit = this.ComboUnitType.SelectedIndex;
-            SGRS232C.UnitStr = this.ComboUnitType.SelectedItem.ToString();
+            SGRS232C.UnitStr = Convert.ToString(this.ComboUnitType.SelectedItem);
             if (this.RadioPulseType_1.Checked == true)
             {//pulse/unit
                 SGRS232C.PulseType = 0;
