@@ -46,12 +46,12 @@ namespace FS_911Sample
         
         public bool RemoteMode()
         {
+            //2重アクセスチェック
+            if (!(Check_2Acc())) return false;
             //送信コマンド禁止解除・・・送信するのにます必要なメソッド
             CtlClass.WR_Stp = true;
 
 
-            //2重アクセスチェック
-            if (!(Check_2Acc())) return false;
             if (!(CtlClass.SGWrite(SGRS232C.SGobj.ModeRemote() + SGRS232C.Comm_Delimiter)))
             {
                 Acc_Flg = false;
@@ -71,11 +71,11 @@ namespace FS_911Sample
         /// </summary>
         public int GetPosition()
         {
+            //2重アクセスチェック
+            if (!(Check_2Acc())) return 0;
             //送信コマンド禁止解除・・・送信するのにます必要なメソッド
             CtlClass.WR_Stp = true;
 
-            //2重アクセスチェック
-            if (!(Check_2Acc())) return 0;
             //送信バッファ、受信バッファのクリア、コントローラ状態の一時停止
             //状態以上無ければ抜ける
             if (!(CtlClass.Wait_Ready()))
@@ -169,10 +169,10 @@ namespace FS_911Sample
 
         public bool ResetPosition()
         {
-            CtlClass.WR_Stp = true;
-
             //2重アクセスチェック
             if (!(Check_2Acc())) return false;
+            CtlClass.WR_Stp = true;
+
             if (!(CtlClass.SGWrite(SGRS232C.SGobj.SetZeroLogicalOrigin(this.AxisNumber) + SGRS232C.Comm_Delimiter)))
             {
                 Acc_Flg = false;
@@ -227,10 +227,10 @@ namespace FS_911Sample
 
         public bool ReturnOrigin()
         {
-            CtlClass.WR_Stp = true;
-
             //2重アクセスチェック
             if (!(Check_2Acc())) return false;
+            CtlClass.WR_Stp = true;
+
             if (!(CtlClass.SGWrite(SGRS232C.SGobj.ReturnOrigin(this.AxisNumber) + SGRS232C.Comm_Delimiter)))
             {
                 Acc_Flg = false;
