@@ -377,6 +377,60 @@ namespace FS_911Sample.Tests
         }
 
         [Fact]
+        public void APerPulseWindowClosesWithAnEntryNotYetANumber()
+        {
+            Drive<FStages>(main.ButtonUnit.PerformClick, f =>
+            {
+                Drive<FPulseSetting>(f.ButtonSetmpp_Ax1.PerformClick, p => Close(p));
+                Drive<FPulseSetting1>(f.ButtonSetmpp_Ax2.PerformClick, p => Close(p));
+            });
+
+            void Close(Form p)
+            {
+                Find<RadioButton>(p, "RadioPulseType_1").PerformClick();
+                Find<TextBox>(p, "TextDivide").Text = "4x";
+                var shown = Messages(p.Close);
+                bool open = p.Visible;
+                Find<TextBox>(p, "TextDivide").Text = "4";   // so that a window left open still closes
+                Assert.Empty(shown);
+                Assert.False(open);
+            }
+        }
+
+        [Fact]
+        public void FractionsGoOutWithAPointWhereTheMachineWritesThemWithAComma()
+        {
+            var culture = System.Threading.Thread.CurrentThread.CurrentCulture;
+            System.Threading.Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("de-DE");
+            try
+            {
+                Drive<FStages>(main.ButtonUnit.PerformClick, f =>
+                {
+                    Find<ComboBox>(f, "comboBox1").SelectedIndex = 3;
+                    f.OKButton.PerformClick();
+                });
+                long before = 0;
+                Control(f =>
+                {
+                    Find<TextBox>(f, "Label_Speed_0").Text = "0,5";
+                    Click(f, "Button_Speed_0");
+                    Pump(300);
+                    Assert.Equal("F0.5", device.Query("DR:1M"));
+                    Find<TextBox>(f, "Label_Speed_0").Text = "1";
+                    Click(f, "Button_Speed_0");
+                    Pump(300);
+                    before = device.Positions()[1];
+                    Find<TextBox>(f, "TextBox_Move_1").Text = "0,002";
+                    Click(f, "Button_Right_1");
+                }, f => Assert.Equal(before + 2000, device.Positions()[1]));
+            }
+            finally
+            {
+                System.Threading.Thread.CurrentThread.CurrentCulture = culture;
+            }
+        }
+
+        [Fact]
         public void RelativeMovesOnBothAxesAndTheirDisplay()
         {
             long[] start = null;
@@ -481,6 +535,20 @@ namespace FS_911Sample.Tests
         }
 
         [Fact]
+        public void AMoveLongerThanTheCommandTimeOutGivesTheWindowBackWhileTheStageMoves()
+        {
+            bool back = false;
+            Control(f =>
+            {
+                CtlClass.CmdTimOut = 1;   // 30 s in use; a 40 s move outlasts either
+                Find<TextBox>(f, "TextBox_Move_0").Text = "40000000";
+                Later(2500, () => { back = Find<Button>(f, "Button_Right_0").Enabled && device.Busy; Click(f, "Button_Stop_0"); });
+                Click(f, "Button_Right_0");
+            });
+            Assert.True(back);
+        }
+
+        [Fact]
         public void TerminalSendsALineAndShowsTheReply()
         {
             Connect();
@@ -496,6 +564,30 @@ namespace FS_911Sample.Tests
                 close.Dispose();
             });
             Assert.Equal("AN:\r\n1,2\r\n", shown);
+        }
+
+        [Fact]
+        public void TerminalShowsRepliesAgainAfterAFailedSend()
+        {
+            Connect();
+            string shown = null;
+            Drive<FTerminal>(main.ButtonTerminal.PerformClick, f =>
+            {
+                var enter = new object[] { new KeyEventArgs(Keys.Return) };
+                var keyDown = typeof(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic | BindingFlags.Instance);
+                SGRS232C.SerialPort1.Close();
+                f.SendText.Text = "AN:";
+                Assert.Equal(new[] { "Transmission prosessing" }, Messages(() => keyDown.Invoke(f.SendText, enter)));
+                SGRS232C.SerialPort1.Open();
+                var close = new Timer { Interval = 500 };
+                close.Tick += (s, e) => { close.Stop(); shown = f.TemTextBox.Text; f.ButtonEnd.PerformClick(); };
+                close.Start();
+                f.SendText.Text = "AN:";
+                keyDown.Invoke(f.SendText, enter);   // returns once End is pressed, or at once when nothing is read
+                close.Dispose();
+                shown = shown ?? f.TemTextBox.Text;
+            });
+            Assert.Equal("AN:\r\nAN:\r\n1,2\r\n", shown);
         }
 
         [Fact]
