@@ -547,6 +547,7 @@ namespace GIP101Sample
 				// 送信
 				if (!StdClass.SGWrite(Rbuf))
 				{
+					StdClass.Comm_Delimiter = WorkDeli;
 					Act_Flg = false;
 					return false;
 				}
