@@ -648,7 +648,7 @@ namespace GIP101Sample
 
                             //機械原点復帰処理
                             double d;
-                            int iVal;
+                            decimal dcVal;
                             // Letter commands are matched case-insensitively and only as the whole
                             // cell text, so "h" works and "HX" is skipped.
                             if (stTmp.Length == 1 && stTmp.ToUpper() == "H")
@@ -735,7 +735,7 @@ namespace GIP101Sample
                                 //③Move
                                 //数値の場合は移動量の設定(値は実際のパルス数)
                             }
-                            else if (int.TryParse(stTmp, out iVal) && Math.Abs(decimal.Parse(stTmp)) < 999999)
+                            else if (decimal.TryParse(stTmp, out dcVal) && Math.Abs(dcVal) < 999999)
                             {
 
                                 dSpd = double.Parse(stTmp); //移動量を領域に代入
