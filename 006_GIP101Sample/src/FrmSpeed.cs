@@ -127,7 +127,7 @@ namespace GIP101Sample
 		{
 			double vRet;
 			int vVal;
-			int temp;
+			double temp;
 			string vStr1, vStr2;
 
 			if (StdClass.Language)
@@ -141,9 +141,9 @@ namespace GIP101Sample
 				vStr2 = "Error";
 			}
 
-			// Only whole numbers pass, so a decimal input is rejected. Once TryParse succeeds, the
+			// Decimal numbers pass, so the displayed unit value is accepted. Once TryParse succeeds, the
 			// double.Parse below cannot fail.
-			if (!int.TryParse(TextSpeed.Text, out temp))
+			if (!double.TryParse(TextSpeed.Text, out temp))
 			{
 				MessageBox.Show(vStr1, vStr2, MessageBoxButtons.OK, MessageBoxIcon.Error);
 				TextSpeed.Text = StdClass.ConvPulseToUnit(FastS).ToString();
