@@ -54,10 +54,10 @@ namespace GIP101Sample
 		{
 			// Setting WR_Stp makes any Wait_Ready or Wait_Stop loop that is already polling return
 			// on its next pass. The wait started below clears it again before it polls.
-			CtlClass.WR_Stp = true;
 			if (!Check_2Acc()) {
 				return 0;
 			}
+			CtlClass.WR_Stp = true;
 			if (!CtlClass.Wait_Ready()) {
 				Acc_Flg = false;
 				return 0;
@@ -80,10 +80,10 @@ namespace GIP101Sample
 
 		public bool Move(int Vdata)
 		{
-			CtlClass.WR_Stp = true;
 			if (!Check_2Acc()) {
 				return false;
 			}
+			CtlClass.WR_Stp = true;
 			// The move is staged first and started by Go. Each reply must contain "OK", and then
 			// completion is awaited by Ready and stop polling.
 			if (!StdClass.SGWrite(StdClass.SGobj.MoveRelativity(AxisNumber, Vdata) + StdClass.Comm_Delimiter)) {
@@ -127,10 +127,10 @@ namespace GIP101Sample
 
 		public bool ResetPosition()
 		{
-			CtlClass.WR_Stp = true;
 			if (!Check_2Acc()) {
 				return false;
 			}
+			CtlClass.WR_Stp = true;
 			if (!CtlClass.Wait_Ready()) {
 				Acc_Flg = false;
 				return false;
@@ -159,10 +159,10 @@ namespace GIP101Sample
 
 		public bool ReturnLogicalOrigin(int cPos = 0)
 		{
-			CtlClass.WR_Stp = true;
 			if (!Check_2Acc()) {
 				return false;
 			}
+			CtlClass.WR_Stp = true;
 			if (!CtlClass.Wait_Ready()) {
 				Acc_Flg = false;
 				return false;
@@ -211,10 +211,10 @@ namespace GIP101Sample
 
 		public bool ReturnOrigin()
 		{
-			CtlClass.WR_Stp = true;
 			if (!Check_2Acc()) {
 				return false;
 			}
+			CtlClass.WR_Stp = true;
 			if (!CtlClass.Wait_Ready()) {
 				Acc_Flg = false;
 				return false;
@@ -245,8 +245,8 @@ namespace GIP101Sample
 		}
 
 		/// <summary>
-		/// Stop commands skip Check_2Acc, so they can be issued while another command holds the
-		/// guard.
+		/// Stop commands do not require the guard, so they can be issued while another command
+		/// holds it; they clear it only when they took it themselves.
 		/// </summary>
 		public bool StopStage()
 		{
@@ -258,20 +258,21 @@ namespace GIP101Sample
 				return true;
 			}
 
+			bool Owned = Check_2Acc();
 			if (!StdClass.SGWrite(StdClass.SGobj.StopStage(AxisNumber) + StdClass.Comm_Delimiter)) {
-				Acc_Flg = false;
+				if (Owned) Acc_Flg = false;
 				return false;
 			}
 			string Rbuf = null;
 			if (!StdClass.SGRead(ref Rbuf, 0, true)) {
-				Acc_Flg = false;
+				if (Owned) Acc_Flg = false;
 				return false;
 			}
 			if (Rbuf.IndexOf("OK") < 0) {
-				Acc_Flg = false;
+				if (Owned) Acc_Flg = false;
 				return false;
 			}
-			Acc_Flg = false;
+			if (Owned) Acc_Flg = false;
 			return true;
 		}
 
@@ -282,20 +283,21 @@ namespace GIP101Sample
 				return true;
 			}
 			
+			bool Owned = Check_2Acc();
 			if (!StdClass.SGWrite(StdClass.SGobj.StopStageEmergency() + StdClass.Comm_Delimiter)) {
-				Acc_Flg = false;
+				if (Owned) Acc_Flg = false;
 				return false;
 			}
 			string Rbuf = null;
 			if (!StdClass.SGRead(ref Rbuf, 0, true)) {
-				Acc_Flg = false;
+				if (Owned) Acc_Flg = false;
 				return false;
 			}
             if (Rbuf.IndexOf("OK") < 0) {
-				Acc_Flg = false;
+				if (Owned) Acc_Flg = false;
 				return false;
 			}
-			Acc_Flg = false;
+			if (Owned) Acc_Flg = false;
 			return true;
 		}
 
@@ -318,11 +320,11 @@ namespace GIP101Sample
 			// Only controller 38 is handled; any other returns false without sending anything.
 			if (StdClass.Controller != 38 ) return false; // GIP-101以外は対応しない
 
-			CtlClass.WR_Stp = true;
 			if (!Check_2Acc())
 			{
 				return false;
 			}
+			CtlClass.WR_Stp = true;
 			if (!StdClass.SGWrite(StdClass.SGobj.SetPosition(PNo, Value) + StdClass.Comm_Delimiter))
 			{
 				Acc_Flg = false;
@@ -347,11 +349,11 @@ namespace GIP101Sample
 		{
 			if (StdClass.Controller != 38 ) return false; // GIP-101以外は対応しない
 
-			CtlClass.WR_Stp = true;
 			if (!Check_2Acc())
 			{
 				return false;
 			}
+			CtlClass.WR_Stp = true;
 			if (!StdClass.SGWrite(StdClass.SGobj.MovePosition(PNo) + StdClass.Comm_Delimiter))
 			{
 				Acc_Flg = false;
@@ -399,9 +401,9 @@ namespace GIP101Sample
 			// Returns the raw reply, or null when unsupported, busy or on a port failure.
 			if (StdClass.Controller != 38) return null; // GIP-101以外は対応しない
 
-			CtlClass.WR_Stp = true;
-
 			if (!Check_2Acc()) return null;
+
+			CtlClass.WR_Stp = true;
 
 			if (!StdClass.SGWrite(StdClass.SGobj.Status3(PNo.ToString()) + StdClass.Comm_Delimiter))
 			{
