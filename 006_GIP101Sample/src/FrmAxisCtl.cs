@@ -430,9 +430,11 @@ namespace GIP101Sample
             }
 
             int parsed;
-            // Only whole numbers pass this check, so text such as 1.5 is rejected before the
-            // double parse below. e.Cancel keeps focus in the box until the entry is valid.
-            if (!int.TryParse(TextBox_Move_0.Text, out parsed))
+            double fraction;
+            // In pulses only whole numbers pass this check, so text such as 1.5 is rejected; in
+            // length units decimal numbers pass too, as the box itself shows them. e.Cancel keeps
+            // focus in the box until the entry is valid.
+            if (!int.TryParse(TextBox_Move_0.Text, out parsed) && (StdClass.UnitType == 0 || !double.TryParse(TextBox_Move_0.Text, out fraction)))
             {
                 MessageBox.Show(message, caption, MessageBoxButtons.OK, MessageBoxIcon.Hand);
                 TextBox_Move_0.Text = StdClass.ConvPulseToUnit(pulsedataT).ToString();
