@@ -6,6 +6,9 @@ namespace GIP101Sample
         public FrmPulseSet()
         {
             InitializeComponent();
+            // Cancel and closing the window store nothing, so a wrong entry must not keep the dialog open.
+            ButtonCancel.CausesValidation = false;
+            FormClosing += (s, e) => e.Cancel = false;
         }
 
         public int TempPulseType;
