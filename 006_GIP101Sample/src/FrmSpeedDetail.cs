@@ -53,6 +53,9 @@ namespace GIP101Sample
         public FrmSpeedDetail()
         {
             InitializeComponent();
+            // Cancel and closing the window store nothing, so a wrong entry must not keep the dialog open.
+            ButtonCancel.CausesValidation = false;
+            FormClosing += (s, e) => e.Cancel = false;
         }
 
         #region ダイアログイベント
