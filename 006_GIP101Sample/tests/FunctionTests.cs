@@ -86,6 +86,16 @@ namespace GIP101Sample.Tests
         }
 
         [Fact]
+        public void ExcelFractionalAmountMoves()
+        {
+            StdClass.UnitType = 1;                     // millimetres, 0.001 mm a pulse
+            StdClass.MovePerPulse = 0.001;
+            RunBook(Book(("sigma", new object[] { 1.5, -0.25 })));
+            Assert.Empty(Messages);
+            Assert.Equal(1250, Dev.Position());
+        }
+
+        [Fact]
         public void ExcelStopEndsTheRunAfterTheCurrentCommand()
         {
             RunBook(Book(("sigma", new object[] { 5000, 5000, 5000, 5000 })), x =>
