@@ -61,6 +61,17 @@ namespace GIP101Sample.Tests
             Assert.Equal(1000, Dev.Position());
         }
 
+        [Fact]
+        public void AmountInMillimetresMayHaveAFraction()
+        {
+            StdClass.UnitType = 1;
+            StdClass.MovePerPulse = 0.001;
+            Amount("2.5");
+            Click(f, "Button_Right_0");
+            Assert.Empty(Messages);
+            Assert.Equal(2500, Dev.Position());
+        }
+
         [Theory]
         [InlineData("Button_RightFF_0", 1)]
         [InlineData("Button_LeftF_0", -1)]
@@ -98,6 +109,23 @@ namespace GIP101Sample.Tests
             var watch = Stopwatch.StartNew();
             Click(f, "Button_Right_0");
             Assert.InRange(watch.ElapsedMilliseconds, 300, 1800);   // 0.5 s at 40000 pulses/s (2 s at the old 10000)
+        }
+
+        [Fact]
+        public void SpeedShownInMillimetresPassesItsOwnCheck()
+        {
+            StdClass.UnitType = 1;
+            StdClass.MovePerPulse = 0.00025;           // the fast speed, 10000 pulses/s, shows as 2.5
+            var e = new CancelEventArgs();
+            When<FrmSpeed>(d =>
+            {
+                Call(d, "TextSpeed_Validating", e);
+                if (e.Cancel) Get<TextBox>(d, "TextSpeed").Text = "3";   // else the dialog cannot close
+                Click(d, "ButtonOK");
+            });
+            Click(f, "Button_Speed_0");
+            Assert.False(e.Cancel);
+            Assert.Empty(Messages);
         }
 
         [Fact]
