@@ -46,6 +46,32 @@ namespace GIP101Sample.Tests
             Assert.True(shown.IsDisposed);
         }
 
+        [Theory]
+        [InlineData(false)]
+        [InlineData(true)]
+        public void QuantityPerPulseDialogCancelsWithAWrongEntryLeft(bool byWindow)
+        {
+            bool stayed = false;
+            When<FrmStage>(s =>
+            {
+                When<FrmPulseSet>(p =>
+                {
+                    var box = Get<TextBox>(p, "TextMovePerPulse");
+                    box.Focus();
+                    box.Text = "abc";
+                    if (byWindow) p.Close();
+                    else if (Get<Button>(p, "ButtonCancel").Focus()) Click(p, "ButtonCancel");   // a click moves the focus first
+                    stayed = p.Visible;
+                    if (stayed) { box.Text = "1"; p.Close(); }
+                });
+                Click(s, "ButtonSetmpp_Ax1");
+                Click(s, "ButtonCancel");
+            });
+            Call(Main, "ButtonSetStage_Click");
+            Assert.False(stayed);
+            Assert.Equal(1, StdClass.MovePerPulse);
+        }
+
         [Fact]
         public void StageAndQuantityPerPulseDecideTheMoveInMillimetres()
         {
