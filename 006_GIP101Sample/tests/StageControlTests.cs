@@ -151,6 +151,27 @@ namespace GIP101Sample.Tests
         }
 
         [Fact]
+        public void DetailedSpeedsCancelWithASlowSpeedOfZero()
+        {
+            bool stayed = false;
+            When<FrmSpeed>(d =>
+            {
+                When<FrmSpeedDetail>(x =>
+                {
+                    Click(x, "ButtonCancel");
+                    stayed = x.Visible;
+                    if (stayed) { Get<TextBox>(x, "TextS").Text = "1"; x.Close(); }
+                });
+                Get<TextBox>(d, "TextSpeed").Text = "50";   // a fast speed of 50 pulses/s gives a slow speed of 0
+                Call(d, "TextSpeed_Validating", new CancelEventArgs());
+                Click(d, "ButtonDetail");
+                Click(d, "ButtonCancel");
+            });
+            Click(f, "Button_Speed_0");
+            Assert.False(stayed);
+        }
+
+        [Fact]
         public void StoredPositionIsWhereGoToReturns()
         {
             Amount("1200");
