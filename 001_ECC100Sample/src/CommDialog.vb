@@ -96,6 +96,17 @@ Public Class CommDialog
     End Sub
 
     ''' <summary>
+    ''' Closing (Cancel or the window's close box) writes nothing, so the boxes are not checked then.
+    ''' </summary>
+    Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
+        If m.Msg = &H10 Then ' WM_CLOSE
+            TextRange.CausesValidation = False
+            TxtStpTimeout.CausesValidation = False
+        End If
+        MyBase.WndProc(m)
+    End Sub
+
+    ''' <summary>
     ''' Cancelling the event keeps focus in the box until the value is 0 to 10, which is stored as 0
     ''' to 10000.
     ''' </summary>
