@@ -182,7 +182,13 @@ Public Class ECC100Tests
                                  Assert.Equal("2.5", Find(Of TextBox)(f, "TextRange").Text)
                                  Find(Of RadioButton)(f, "RadioStopType_2").PerformClick()
                                  Find(Of TextBox)(f, "TxtStpTimeout").Text = "99"
-                                 Find(Of Button)(f, "CancelButton_Renamed").PerformClick()
+                                 ' Cancel closes at once, with no error box, even while a box holds no number.
+                                 Find(Of TextBox)(f, "TextRange").Text = "abc"
+                                 Dim shown = Messages(AddressOf Find(Of Button)(f, "CancelButton_Renamed").PerformClick)
+                                 Dim stillOpen = f.Visible
+                                 Find(Of TextBox)(f, "TextRange").Text = "1" ' so that a dialog left open can still close
+                                 Assert.Equal(0, shown)
+                                 Assert.False(stillOpen)
                              End Sub)
         Assert.Equal(1, WaitStopType)
         Assert.Equal(30, StpTimOut)
