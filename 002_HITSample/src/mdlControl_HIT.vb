@@ -763,6 +763,7 @@ MSGet_Error:
         Dim Delimit_Cmd As String
         Dim Const_data_Dmode As String
         Dim Const_data_stored As String
+        Dim nResult As Boolean
 
         Delimit_Cmd = ""
         RcvData = ""
@@ -846,7 +847,8 @@ MSGet_Error:
                 Do While DateAndTime.Timer < (Rtim + 0.5)
                 Loop
             End If
-            If SGWrite(RcvData) = False Then GoTo MSSet_error
+            nResult = SGWrite(RcvData)
+            If nResult = False Then Exit Do
 
         Loop
 
@@ -860,6 +862,7 @@ MSGet_Error:
             LAN_Delimiter = Delimit_Cmd
             LANobj.Delimiter = LAN_Delimiter
         End If
+        If nResult = False Then GoTo MSSet_error
 
         ' There is a 1 s pause before the completion message is read. The reply must contain
         ' Const_data_stored exactly, with matching case.
@@ -980,6 +983,7 @@ PGGet_Error:
         Dim Dmode_Const As String, intro_code As String
         Dim StoreCompCode As String
         Dim SDataLen As Short
+        Dim nResult As Boolean
 
         ClsDelimiter = vbCrLf
         ClsSencrLength = Len(ClsDelimiter)
@@ -1061,7 +1065,7 @@ PGGet_Error:
             Loop
         End If
         SplitedData = Chr(26)
-        If SGWrite(SplitedData) = False Then GoTo PGSet_error
+        nResult = SGWrite(SplitedData)
 
         '-------update delimiter code
         If Interface_Renamed = 1 Then
@@ -1074,6 +1078,7 @@ PGGet_Error:
             LAN_Delimiter = intro_code
             LANobj.Delimiter = LAN_Delimiter
         End If
+        If nResult = False Then GoTo PGSet_error
 
         Rtim = DateAndTime.Timer
         Do While DateAndTime.Timer < (Rtim + 1)
