@@ -4,7 +4,8 @@ Option Explicit On
 Friend Class frmLAN
 	
 	Private Sub CancelButton_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CancelButton_Renamed.Click
-		Me.Close()
+		' Cancel saves nothing: it ends the dialog without Close, which would check every box first.
+		Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
 	End Sub
 	
     Private Sub CmdInitSet_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdInitSet.Click
@@ -40,6 +41,8 @@ Friend Class frmLAN
     End Sub
 	
 	Private Sub frmLAN_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+		' Pressing Cancel does not check the box being left.
+		CancelButton_Renamed.CausesValidation = False
 		
 		'language option 追加 2017.1.6
 		
