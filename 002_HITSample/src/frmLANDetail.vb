@@ -13,11 +13,15 @@ Friend Class frmLANDetail
     Private Sub CancelButton_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CancelButton_Renamed.Click
         frmIP = ""
         frmPort = ""
-        Me.Close()
+        ' Cancel saves nothing: it ends the dialog without Close, which would check every box first.
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
     End Sub
 
     Private Sub frmLANDetail_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Dim i As Short
+
+        ' Pressing Cancel does not check the box being left.
+        CancelButton_Renamed.CausesValidation = False
 
         Label2.Text = ""
 
