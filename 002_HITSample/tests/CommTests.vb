@@ -27,6 +27,28 @@ Public Class CommTests
     End Sub
 
     <Fact>
+    Public Sub CancelClosesTheLanSettingsWhileAPortBoxIsWrong()
+        Using d As New Dialogs
+            Disconnected()
+            d.OnShown(Of frmComm)(Sub(c)
+                                      c.RadioButtonIF_1.PerformClick()
+                                      d.OnShown(Of frmLAN)(Sub(l)
+                                                               l.TextPort.Text = "abc"
+                                                               l.TextPort.Focus()
+                                                               l.CancelButton_Renamed.Focus()
+                                                               l.CancelButton_Renamed.PerformClick()
+                                                               ' A valid port, so that the dialog closes even if Cancel failed.
+                                                               l.TextPort.Text = "9000"
+                                                           End Sub)
+                                      c.ButtonSet.PerformClick()
+                                  End Sub)
+            Start.ButtonSetPC.PerformClick()
+            ' No error box: the wrong port was not checked.
+            Assert.Empty(d.Messages)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SerialSettingsFromStep3AreUsedByTheConnectionTest()
         Using dev As New Device(serial:=True), d As New Dialogs
             Disconnected()

@@ -11,6 +11,15 @@ Public Class LanAdapterTests
                                       c.RadioButtonIF_1.PerformClick()
                                       d.OnShown(Of frmLAN)(Sub(l)
                                                                l.TextHost.Text = "127.0.0.1"
+                                                               ' Cancel closes the set-up while its port box is wrong, with no error box.
+                                                               d.OnShown(Of frmLANDetail)(Sub(s)
+                                                                                              s.TextL_pt.Text = "23"
+                                                                                              s.TextL_pt.Focus()
+                                                                                              s.CancelButton_Renamed.Focus()
+                                                                                              s.CancelButton_Renamed.PerformClick()
+                                                                                              s.TextL_pt.Text = CStr(dev.Port)
+                                                                                          End Sub)
+                                                               l.CmdInitSet.PerformClick()
                                                                d.OnShown(Of frmLANDetail)(Sub(s)
                                                                                               s.TextL_ip.Text = "127.0.0.1"
                                                                                               s.TextL_pt.Text = CStr(dev.Port)
