@@ -377,6 +377,9 @@ Here:
         Dim Mode As Integer
         Dim CmdCnt As Integer
         Dim RetNum As Integer
+        ' A stop runs even while another operation holds the guard. It takes the guard only when
+        ' it is free and releases only a guard it took; one held by another operation stays set.
+        Dim Owned As Boolean = Check_2Acc()
         Try
             If WR_Doing = True Then '####260620
                 WR_Move_Stp = True
@@ -401,7 +404,7 @@ Here:
         Catch ex As Exception
             Return (False)
         Finally
-            Acc_Flg = False                                 '## 20220810
+            Acc_Flg = Not Owned                             '## 20220810
         End Try
         Return (True)
     End Function
@@ -443,10 +446,10 @@ Here:
         Dim Mode As Integer
         Dim CmdCnt As Integer
         Dim cBlock As Integer = 0
+        If Check_2Acc() = False Then
+            Return (False)
+        End If
         Try
-            If Check_2Acc() = False Then
-                Throw New System.Exception
-            End If
             ' The axes must be idle before a new command is sent; this wait ensures that.
             If Wait_Ready() = False Then
                 Throw New System.Exception
@@ -499,10 +502,10 @@ Here:
         Dim Mode As Integer
         Dim CmdCnt As Integer
         Dim RetNum As Integer
+        If Check_2Acc() = False Then
+            Return (False)
+        End If
         Try
-            If Check_2Acc() = False Then
-                Throw New System.Exception
-            End If
             If Wait_Ready() = False Then
                 Throw New System.Exception
             End If
@@ -542,6 +545,9 @@ Here:
         Dim tDev() As Integer
         Dim Mode As Integer
         Dim CmdCnt As Integer
+        ' As in StopStageEmergency. EndPorc below frees the guard for GetLimit, so a guard held
+        ' by another operation is set again when this ends.
+        Dim Owned As Boolean = Check_2Acc()
         Try
             If WR_Doing = True Then '####260620
                 WR_Move_Stp = True
@@ -575,7 +581,7 @@ Here:
         Catch ex As Exception
             Return (False)
         Finally
-            Acc_Flg = False         '####2008101
+            Acc_Flg = Not Owned     '####2008101
         End Try
         Return (True)       '####20081
     End Function
@@ -619,10 +625,10 @@ Here:
         Dim Mode As Integer
         Dim CmdCnt As Integer
         Dim tPos(0) As Integer
+        If Check_2Acc() = False Then
+            Return (False)
+        End If
         Try
-            If Check_2Acc() = False Then
-                Throw New System.Exception
-            End If
             tPos(0) = 0
             If Make_Pra1(Mode, tDev, tPos, CmdCnt) = False Then      '## 20200720
                 Throw New System.Exception
@@ -695,10 +701,10 @@ Here:
         Dim tDist(0) As Integer        '## 20200720
         Dim Mode As Integer
         Dim CmdCnt As Integer
+        If Check_2Acc() = False Then
+            Return (False)
+        End If
         Try
-            If Check_2Acc() = False Then
-                Throw New System.Exception
-            End If
 
             ' This value is sent only when no axis list applies. With a list, Make_Pra2 replaces
             ' it with Dist.
@@ -744,10 +750,10 @@ Here:
         Dim tDist(0) As Integer
         Dim Mode As Integer
         Dim CmdCnt As Integer
+        If Check_2Acc() = False Then
+            Return (False)
+        End If
         Try
-            If Check_2Acc() = False Then
-                Throw New System.Exception
-            End If
 
             ' With DevNumber 0, Vdata is not used. tDist(0) stays 0, or is replaced by Dist when
             ' an axis list is set.
@@ -796,10 +802,10 @@ Here:
         Dim tPos(0) As Integer
         Dim Mode As Integer
         Dim CmdCnt As Integer
+        If Check_2Acc() = False Then
+            Return (False)
+        End If
         Try
-            If Check_2Acc() = False Then
-                Throw New System.Exception
-            End If
             ' With DevNumber 0, Vdata is not used. The target is 0, or comes from Dist when an
             ' axis list is set.
             If DevNumber <> 0 Then                              '## 20200720
@@ -847,10 +853,10 @@ Here:
         Dim tPos(0) As Integer
         Dim Mode As Integer
         Dim CmdCnt As Integer
+        If Check_2Acc() = False Then
+            Return (False)
+        End If
         Try
-            If Check_2Acc() = False Then
-                Throw New System.Exception
-            End If
             If DevNumber <> 0 Then                            ' #022621
                 tPos(0) = Vdata
             End If
@@ -930,10 +936,10 @@ Here:
         Dim tDir(0) As Boolean
         Dim Mode As Integer
         Dim CmdCnt As Integer
+        If Check_2Acc() = False Then
+            Return (False)
+        End If
         Try
-            If Check_2Acc() = False Then
-                Throw New System.Exception
-            End If
             tDir(0) = Dir
 
             If Make_Pra3(Mode, tDev, tDir, CmdCnt) = False Then         '## 20200720
@@ -999,10 +1005,10 @@ Here:
         Dim tSpeed(0, 2) As Integer  'メンバーを複数指定用
         Dim Mode As Integer
         Dim CmdCnt As Integer
+        If Check_2Acc() = False Then
+            Return (False)
+        End If
         Try
-            If Check_2Acc() = False Then
-                Throw New System.Exception
-            End If
             tSpeed(0, 0) = Slow
             tSpeed(0, 1) = Fast
             tSpeed(0, 2) = Rate
@@ -1072,10 +1078,10 @@ Here:
         Dim tHold(0) As Boolean
         Dim Mode As Integer
         Dim CmdCnt As Integer
+        If (Check_2Acc() = False) Then
+            Return (False)
+        End If
         Try
-            If (Check_2Acc() = False) Then
-                Throw New System.Exception
-            End If
             tHold(0) = Hold
 
             If Make_Pra3(Mode, tDev, tHold, CmdCnt) = False Then
@@ -1110,10 +1116,10 @@ Here:
         Dim Res As String()
         Dim Ret_buf As String
         GetLimit = ""
+        If Check_2Acc() = False Then
+            Return ("")
+        End If
         Try
-            If Check_2Acc() = False Then
-                Throw New System.Exception
-            End If
 
             Cmd_buf = Command.StatusSQR(Mode, Axis, Block)            ' #022621
             If Cmd_buf Is Nothing OrElse Cmd_buf = "" Then
@@ -1163,10 +1169,10 @@ Here:
         Dim Res As String()
         Dim Ret_buf As Integer
         GetFreeHold = -1
+        If Check_2Acc() = False Then
+            Return (-1)
+        End If
         Try
-            If Check_2Acc() = False Then
-                Throw New System.Exception
-            End If
 
             Cmd_buf = Command.InsideInformation(Axis, "C", Block)       ' ### 20221105
             If Cmd_buf Is Nothing OrElse Cmd_buf = "" Then
@@ -1203,10 +1209,10 @@ Here:
     Public Function GetSpeed(ByVal Axis As Integer, ByRef tSpeed() As String, Optional ByVal Block As Integer = 0) As Boolean
         Dim Cmd_buf As String
         Dim Res As String()
+        If Check_2Acc() = False Then
+            Return (False)
+        End If
         Try
-            If Check_2Acc() = False Then
-                Throw New System.Exception
-            End If
 
             If tSpeed Is Nothing OrElse tSpeed.Length < 3 Then
                 Throw New System.Exception
