@@ -432,7 +432,7 @@ Partial Public Class frmMain
         Dim t() As Integer              '制御対象ID格納用
         Try
             ' Stop does not call Check2Act, so it is not refused while another operation holds
-            ' Actflg.
+            ' Actflg, and it leaves Actflg to that operation.
             If Not std_IsTestable Then Exit Sub             'テスト状態でなければ抜ける
             Call ChangeMode(False)                          '操作可能しない
             r = Make_CtlNum(t)                              '対象軸取得
@@ -452,7 +452,6 @@ Partial Public Class frmMain
             MessageBox.Show("Stop Error !", "Stop", MessageBoxButtons.OK, MessageBoxIcon.Hand)
             Exit Sub
         Finally
-            Actflg = False
             Call ChangeMode(True)                   '操作可能にする
         End Try
     End Sub
@@ -461,12 +460,12 @@ Partial Public Class frmMain
     Private Sub Button_Origin_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Origin_0.Click
         Dim r As Boolean                'チェック結果を返す変数
         Dim t() As Integer              '制御対象ID格納用
+        r = Check2Act()
+        If Not r Then
+            Exit Sub
+        End If
         Try
             If Not std_IsTestable Then Exit Sub             'テスト状態でなければ抜ける
-            r = Check2Act()
-            If Not r Then
-                Exit Sub
-            End If
             Call ChangeMode(False)                          '操作可能しない
             Call ChangeButton(False)                        '操作可能しない
             ' Focus moves to Stop, the one operation button that ChangeButton leaves enabled.
@@ -498,12 +497,12 @@ Partial Public Class frmMain
     Private Sub Button_Set0_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Set0_0.Click
         Dim r As Boolean                'チェック結果を返す変数
         Dim t() As Integer              '制御対象ID格納用
+        r = Check2Act()
+        If Not r Then
+            Exit Sub
+        End If
         Try
             If Not std_IsTestable Then Exit Sub             'テスト状態でなければ抜ける
-            r = Check2Act()
-            If Not r Then
-                Exit Sub
-            End If
             Call ChangeMode(False)                        '操作可能しない
             Call ChangeButton(False)                        '操作可能しない
             r = Make_CtlNum(t)                              '対象軸取得
@@ -532,12 +531,12 @@ Partial Public Class frmMain
     Private Sub Button_Return0_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Return0_0.Click
         Dim r As Boolean                'チェック結果を返す変数
         Dim t() As Integer              '制御対象ID格納用
+        r = Check2Act()
+        If Not r Then
+            Exit Sub
+        End If
         Try
             If Not std_IsTestable Then Exit Sub             'テスト状態でなければ抜ける
-            r = Check2Act()
-            If Not r Then
-                Exit Sub
-            End If
             Call ChangeMode(False)                        '操作可能しない
             Call ChangeButton(False)                        '操作可能しない
             Button_Stop_0.Focus()
@@ -568,16 +567,15 @@ Partial Public Class frmMain
         Dim t() As Integer              '制御対象ID格納用
         Dim hold As Boolean
         Dim v() As Boolean              '値格納用
+        ' When Check2Act refuses, no command is sent and the checkbox keeps the state the user
+        ' gave it.
+        r = Check2Act()
+        If Not r Then
+            Exit Sub
+        End If
         Try
             If Not LoadFlg Then Exit Sub
             If Not std_IsTestable Then Exit Sub             'テスト状態でなければ抜ける
-
-            ' When Check2Act refuses, no command is sent and the checkbox keeps the state the user
-            ' gave it.
-            r = Check2Act()
-            If Not r Then
-                Exit Sub
-            End If
 
             Call ChangeMode(False)                        '操作可能しない
 
@@ -613,12 +611,12 @@ Partial Public Class frmMain
     Private Sub Button_SpeedSet_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_SpeedSet_0.Click
         Dim r As Boolean                'チェック結果を返す変数
         Dim t() As Integer              '制御対象ID格納用
+        r = Check2Act()
+        If Not r Then
+            Exit Sub
+        End If
         Try
             If Not std_IsTestable Then Exit Sub             'テスト状態でなければ抜ける
-            r = Check2Act()
-            If Not r Then
-                Exit Sub
-            End If
             Call ChangeMode(False)                          '操作可能しない
             Call ChangeButton(False)                        '操作可能しない
             r = Make_CtlNum(t)                              '対象軸取得
@@ -747,12 +745,12 @@ Partial Public Class frmMain
         Dim r As Boolean                'チェック結果を返す変数
         Dim t() As Integer              '制御対象ID格納用
         Dim d() As Integer              '移動量格納用
+        r = Check2Act()
+        If Not r Then
+            Exit Sub
+        End If
         Try
             If Not std_IsTestable Then Exit Sub             'テスト状態でなければ抜ける
-            r = Check2Act()
-            If Not r Then
-                Exit Sub
-            End If
             Call ChangeMode(False)                      '操作可能しない
             Call ChangeButton(False)                        '操作可能しない
             Button_Stop_0.Focus()
@@ -793,12 +791,12 @@ Partial Public Class frmMain
         Dim r As Boolean                'チェック結果を返す変数
         Dim t() As Integer              '制御対象ID格納用
         Dim d() As Integer              '移動量格納用
+        r = Check2Act()
+        If Not r Then
+            Exit Sub
+        End If
         Try
             If Not std_IsTestable Then Exit Sub             'テスト状態でなければ抜ける
-            r = Check2Act()
-            If Not r Then
-                Exit Sub
-            End If
             Call ChangeMode(False)                      '操作可能しない
             Call ChangeButton(False)                        '操作可能しない
             Button_Stop_0.Focus()
