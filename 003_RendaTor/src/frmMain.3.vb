@@ -39,11 +39,12 @@ Partial Public Class frmMain
         Dim tCtlNum() As Integer = Nothing
         Dim tDist(7) As Integer 'パルス移動量
 
+        ' A press that Check2Act refuses returns here, leaving Actflg to the running operation.
+        If Check2Act() = False Then Exit Sub
         Try
             ' Exit Sub inside the Try still runs the Finally, so Actflg is cleared and
-            ' ChangeMode(True) is called even when a guard rejects the press.
+            ' ChangeMode(True) is called.
             If std_IsTestable = False Then Exit Sub
-            If Check2Act() = False Then Exit Sub
             ChangeMode(False)
 
             ' MouseUp leaves this flag True, so it has to be cleared before each new move or the
@@ -99,9 +100,9 @@ Partial Public Class frmMain
         Dim tDist(7) As Integer 'パルス移動量
         Dim tSetSpd(2) As Integer
 
+        If Check2Act() = False Then Exit Sub
         Try
             If std_IsTestable = False Then Exit Sub
-            If Check2Act() = False Then Exit Sub
             ChangeMode(False)
 
             DevCtl(0).WR_Move_Stp = False '中間スプ停止判別（0:無効  1:有効） 
@@ -180,9 +181,9 @@ Partial Public Class frmMain
         Dim tDist(7) As Integer 'パルス移動量
         Dim tSetSpd(2) As Integer
 
+        If Check2Act() = False Then Exit Sub
         Try
             If std_IsTestable = False Then Exit Sub
-            If Check2Act() = False Then Exit Sub
             ChangeMode(False)
 
             DevCtl(0).WR_Move_Stp = False '中間スプ停止判別（0:無効  1:有効） 
@@ -250,9 +251,9 @@ Partial Public Class frmMain
         Dim tDist(7) As Integer 'パルス移動量
         Dim tSetSpd(2) As Integer
 
+        If Check2Act() = False Then Exit Sub
         Try
             If std_IsTestable = False Then Exit Sub
-            If Check2Act() = False Then Exit Sub
             ChangeMode(False)
 
             DevCtl(0).WR_Move_Stp = False '中間スプ停止判別（0:無効  1:有効） 
@@ -322,9 +323,9 @@ Partial Public Class frmMain
         Dim tCtlNum() As Integer = Nothing
         Dim tDist(7) As Integer 'パルス移動量
 
+        If Check2Act() = False Then Exit Sub
         Try
             If std_IsTestable = False Then Exit Sub
-            If Check2Act() = False Then Exit Sub
             ChangeMode(False)
 
             DevCtl(0).WR_Move_Stp = False '中間スプ停止判別（0:無効  1:有効） 
@@ -372,9 +373,9 @@ Partial Public Class frmMain
         Dim tDist(7) As Integer 'パルス移動量
         Dim tSetSpd(2) As Integer
 
+        If Check2Act() = False Then Exit Sub
         Try
             If std_IsTestable = False Then Exit Sub
-            If Check2Act() = False Then Exit Sub
             ChangeMode(False)
 
             DevCtl(0).WR_Move_Stp = False '中間スプ停止判別（0:無効  1:有効） 
@@ -441,9 +442,9 @@ Partial Public Class frmMain
         Dim tDist(7) As Integer 'パルス移動量
         Dim tSetSpd(2) As Integer
 
+        If Check2Act() = False Then Exit Sub
         Try
             If std_IsTestable = False Then Exit Sub
-            If Check2Act() = False Then Exit Sub
             ChangeMode(False)
 
             DevCtl(0).WR_Move_Stp = False '中間スプ停止判別（0:無効  1:有効） 
@@ -510,9 +511,9 @@ Partial Public Class frmMain
         Dim tDist(7) As Integer 'パルス移動量
         Dim tSetSpd(2) As Integer
 
+        If Check2Act() = False Then Exit Sub
         Try
             If std_IsTestable = False Then Exit Sub
-            If Check2Act() = False Then Exit Sub
             ChangeMode(False)
 
             DevCtl(0).WR_Move_Stp = False '中間スプ停止判別（0:無効  1:有効） 
