@@ -18,7 +18,8 @@ Public Class IAxis
     Dim m_CurPos() As Label             ' 現在位置表示Lable
     Dim m_Limit() As Label              ' Limit表示Label
     ''' <summary>
-    ''' Busy flag. Check_2Acc sets it, and the Finally block of every public operation clears it.
+    ''' Busy flag. Check_2Acc sets it, and the Finally block of every public operation that took it
+    ''' clears it; an operation that Check_2Acc refuses leaves it set.
     ''' </summary>
     Dim Acc_Flg As Boolean
     ''' <summary>
