@@ -179,6 +179,19 @@ Public Class JobTests
                     Assert.Equal(Pos(1).ToString, C(Of Label)(m, "Label_Position_0").Text)
                     C(Of Button)(m, "Button_Stop_0").PerformClick()
                     Assert.Equal("D,1,R", Ask("!:D,1"))
+                    ' Free/Hold pressed during a move, before and after Stop, is refused until the move has ended
+                    Dim h = C(Of CheckBox)(m, "CheckBox_Hold_0")
+                    Dim shown = Boxes(Sub() After(500, Sub()
+                                                           h.Checked = False
+                                                           h.Checked = True
+                                                           C(Of Button)(m, "Button_Stop_0").PerformClick()
+                                                           h.Checked = False
+                                                       End Sub,
+                                                 Sub() C(Of Button)(m, "Button_Right").PerformClick()))
+                    Dim held = Ask("?:D,1,C")
+                    Ask("C:A,1")
+                    Assert.Empty(shown)
+                    Assert.Equal("D,1,1", held)
                 End Sub)
     End Sub
 
