@@ -89,8 +89,8 @@ Friend Class IAxes
 
         Dim Rdata As String
         Dim Rset As String = ""
-        WR_Stp = True
         If Not Check_2Acc() Then Exit Function
+        WR_Stp = True
         If Not SGWrite(SGobj.StatusQ) Then GoTo Step_LL
         If SGRead(Rset, 0, True) Then
             Acc_Flg = False
@@ -113,9 +113,8 @@ Step_LL:
     Public Function Move(ByRef Vdata As Integer) As Boolean
 
         Dim Rset As String = ""
-        WR_Stp = True
-
         If Not Check_2Acc() Then Exit Function
+        WR_Stp = True
 
         ' This is a two-step exchange. The move is first loaded and must be answered with "OK",
         ' and only then does Go start it. The "OK" check ignores case and matches anywhere in the
@@ -144,9 +143,8 @@ Step_LL:
     Public Function ResetPosition() As Boolean
 
         Dim Rset As String = ""
-        WR_Stp = True
-
         If Not Check_2Acc() Then Exit Function
+        WR_Stp = True
 
         If Not Wait_Ready() Then GoTo Step_LL
 
@@ -168,9 +166,8 @@ Step_LL:
     Public Function ReturnLogicalOrigin(Optional ByRef cPos As Integer = 0) As Boolean
 
         Dim Rset As String = ""
-        WR_Stp = True
-
         If Not Check_2Acc() Then Exit Function
+        WR_Stp = True
 
         If Not Wait_Ready() Then GoTo Step_LL
 
@@ -195,9 +192,8 @@ Step_LL:
 
     Public Function ReturnOrigin() As Boolean
         Dim Rset As String = ""
-        WR_Stp = True
-
         If Not Check_2Acc() Then Exit Function
+        WR_Stp = True
 
         If Not Wait_Ready() Then GoTo Step_LL
 
@@ -217,8 +213,9 @@ Step_LL:
     End Function
 
     ''' <summary>
-    ''' Skips the busy guard so it can be issued while another operation runs. While WR_Doing is
-    ''' set, it only raises WR_Move_Stp and reports True without sending anything.
+    ''' Is not refused by the busy guard, so it can be issued while another operation runs; it
+    ''' releases the guard only when it took it. While WR_Doing is set, it only raises WR_Move_Stp
+    ''' and reports True without sending anything.
     ''' </summary>
     Public Function StopStage() As Boolean
         Dim Rset As String = ""
@@ -226,14 +223,15 @@ Step_LL:
             WR_Move_Stp = True
             Return True
         End If
+        Dim Owned As Boolean = Check_2Acc()
         If Not SGWrite(SGobj.StopStage(AxisNumber)) Then GoTo Step_LL
         If SGRead(Rset) Then
             If InStr(1, UCase(Rset), "OK") = 0 Then GoTo Step_LL
-            Acc_Flg = False
+            If Owned Then Acc_Flg = False
             Return True
         End If
 Step_LL:
-        Acc_Flg = False
+        If Owned Then Acc_Flg = False
         Return False
     End Function
 
@@ -246,22 +244,22 @@ Step_LL:
             WR_Move_Stp = True
             Return True
         End If
+        Dim Owned As Boolean = Check_2Acc()
         If Not SGWrite(SGobj.StopStageEmergency()) Then GoTo Step_LL
         If SGRead(Rset) Then
             If InStr(1, UCase(Rset), "OK") = 0 Then GoTo Step_LL
-            Acc_Flg = False
+            If Owned Then Acc_Flg = False
             Return True
         End If
 Step_LL:
-        Acc_Flg = False
+        If Owned Then Acc_Flg = False
         Return False
     End Function
 
     Public Function FreeHold(ByRef Mode As Boolean) As Boolean
         Dim Rset As String = ""
-        WR_Stp = True
-
         If Not Check_2Acc() Then Exit Function
+        WR_Stp = True
 
         If Not Wait_Ready() Then GoTo Step_LL
 
@@ -281,9 +279,8 @@ Step_LL:
     Public Function MoveAbs(ByRef Vdata As Integer) As Boolean
 
         Dim Rset As String = ""
-        WR_Stp = True
-
         If Not Check_2Acc() Then Exit Function
+        WR_Stp = True
 
         If Not SGWrite(SGobj.MoveAbsolutely(AxisNumber, Vdata)) Then GoTo Step_LL
         If SGRead(Rset) Then
@@ -308,9 +305,8 @@ Step_LL:
     Public Function JogDrive(ByRef Dir_Renamed As Boolean) As Boolean
 
         Dim Rset As String = ""
-        WR_Stp = True
-
         If Not Check_2Acc() Then Exit Function
+        WR_Stp = True
 
         If Not SGWrite(SGobj.Jog(AxisNumber, Dir_Renamed)) Then GoTo Step_LL
         If SGRead(Rset) Then
@@ -335,9 +331,8 @@ Step_LL:
     Public Function ResetAlarm() As Boolean
 
         Dim Rset As String = ""
-        WR_Stp = True
-
         If Not Check_2Acc() Then Exit Function
+        WR_Stp = True
 
         If Not Wait_Ready() Then GoTo Step_LL
 
@@ -397,8 +392,8 @@ Step_LL1:
         GetAxisStatus = ""
         Dim Rset As String = ""
         Dim Rdata As String
-        WR_Stp = True
         If Not Check_2Acc() Then Exit Function
+        WR_Stp = True
 
         If Not Wait_Ready() Then GoTo Step_LL
 
@@ -429,9 +424,8 @@ Step_LL:
 
         IO_Input = ""
         Dim Rset As String = ""
-        WR_Stp = True
-
         If Not Check_2Acc() Then Exit Function
+        WR_Stp = True
 
         If Not SGWrite(SGobj.InputIO) Then GoTo Step_LL
         ' The raw reply is returned as the input state. No "OK" check is applied here, unlike the
@@ -450,9 +444,8 @@ Step_LL:
     Public Function IO_Output(ByRef Vdata As Short) As Boolean
 
         Dim Rset As String = ""
-        WR_Stp = True
-
         If Not Check_2Acc() Then Exit Function
+        WR_Stp = True
 
         ' The reply must contain "OK", and the controller must then report ready before this
         ' returns True.
