@@ -106,15 +106,14 @@ Friend Class IAxesHIT
         Dim Chk As Boolean
         Dim Xcod As String
 
-        '停止コマンドを有効にする----------02.02.06
-        WR_Stp = True
-
         '2軸同時コマンド中か？
         If Check_2Acc() = False Then
             ' A refused or failed read returns 0, the same value as a stage really at position 0.
             GetPosition = 0
             Exit Function
         End If
+        '停止コマンドを有効にする----------02.02.06
+        WR_Stp = True
 
 
         If SGWrite(SGobj.StatusQ) = False Then
@@ -159,14 +158,13 @@ Retry1:
 
         inq = ""
 
-        '停止コマンドを有効にする----------02.02.06
-        WR_Stp = True
-
         '2軸同時コマンド中か？
         If Check_2Acc() = False Then
             Move = False
             Exit Function
         End If
+        '停止コマンドを有効にする----------02.02.06
+        WR_Stp = True
 
 
         '2002.4.20--------------------------------------------------------------------------------
@@ -233,14 +231,13 @@ Retry1:
 
         inq = ""
 
-        '停止コマンドを有効にする----------02.02.06
-        WR_Stp = True
-
         '2軸同時コマンド中か？
         If Check_2Acc() = False Then
             ResetPosition = False
             Exit Function
         End If
+        '停止コマンドを有効にする----------02.02.06
+        WR_Stp = True
 
         '3'現在位置を原点にする
         AX = AxisNumber
@@ -302,14 +299,13 @@ Retry1:
 
         inq = ""
 
-        '停止コマンドを有効にする----------02.02.06
-        WR_Stp = True
-
         '2軸同時コマンド中か？
         If Check_2Acc() = False Then
             ReturnLogicalOrigin = False
             Exit Function
         End If
+        '停止コマンドを有効にする----------02.02.06
+        WR_Stp = True
 
 
         'レディーのチェック
@@ -377,14 +373,13 @@ Retry1:
 
         inq = ""
 
-        '停止コマンドを有効にする----------02.02.06
-        WR_Stp = True
-
         '2軸同時コマンド中か？
         If Check_2Acc() = False Then
             ReturnOrigin = False
             Exit Function
         End If
+        '停止コマンドを有効にする----------02.02.06
+        WR_Stp = True
 
         'レディーのチェック
         AX = AxisNumber
@@ -457,8 +452,9 @@ Retry1:
             Exit Function
         End If
 
-        ' StopStage does not take the guard, so a stop is not refused while another command holds
-        ' it.
+        ' A stop is not refused while another command holds the guard; it releases the guard only
+        ' when it took it.
+        Dim Owned As Boolean = Check_2Acc()
         If SGWrite(SGobj.StopStage(AxisNumber)) = False Then
             GoTo Retry1
         End If
@@ -475,7 +471,7 @@ Retry1:
             GoTo Retry1
         End If
 
-        Acc_Flg = False
+        If Owned Then Acc_Flg = False
 
         StopStage = True
 
@@ -483,7 +479,7 @@ Retry1:
 
 Retry1:
 
-        Acc_Flg = False
+        If Owned Then Acc_Flg = False
 
         StopStage = False
 
@@ -512,6 +508,7 @@ Retry1:
         End If
 
         ' Unlike StopStage, this command is built without an axis number.
+        Dim Owned As Boolean = Check_2Acc()
         If SGWrite(SGobj.StopStageEmergency) = False Then
             GoTo Retry1
         End If
@@ -528,14 +525,14 @@ Retry1:
             GoTo Retry1
         End If
 
-        Acc_Flg = False
+        If Owned Then Acc_Flg = False
 
         StopStageEmergency = True
 
         Exit Function
 
 Retry1:
-        Acc_Flg = False
+        If Owned Then Acc_Flg = False
         StopStageEmergency = False
 
     End Function
@@ -554,14 +551,13 @@ Retry1:
 
         inq = ""
 
-        '停止コマンドを有効にする----------02.02.06
-        WR_Stp = True
-
         '2軸同時コマンド中か？
         If Check_2Acc() = False Then
             FreeHold = False
             Exit Function
         End If
+        '停止コマンドを有効にする----------02.02.06
+        WR_Stp = True
 
 
         '3'現在位置を原点にする
@@ -621,14 +617,13 @@ Retry1:
 
         inq = ""
 
-        '停止コマンドを有効にする----------02.02.06
-        WR_Stp = True
-
         '2軸同時コマンド中か？
         If Check_2Acc() = False Then
             MoveAbs = False
             Exit Function
         End If
+        '停止コマンドを有効にする----------02.02.06
+        WR_Stp = True
 
 
         '2002.4.20-->AXC-------------------------------------------------------------------------
@@ -690,14 +685,13 @@ Retry1:
 
         inq = ""
 
-        '停止コマンドを有効にする----------02.02.06
-        WR_Stp = True
-
         '2軸同時コマンド中か？
         If Check_2Acc() = False Then
             JogDrive = False
             Exit Function
         End If
+        '停止コマンドを有効にする----------02.02.06
+        WR_Stp = True
 
         'コマンド出し
         If SGWrite(SGobj.Jog(AxisNumber, Dir_Renamed)) = False Then
@@ -750,14 +744,13 @@ Retry1:
 
         inq = ""
 
-        '停止コマンドを有効にする----------02.02.06
-        WR_Stp = True
-
         '2軸同時コマンド中か？
         If Check_2Acc() = False Then
             ResetAlarm = False
             Exit Function
         End If
+        '停止コマンドを有効にする----------02.02.06
+        WR_Stp = True
 
         'レディーのチェック
         AX = AxisNumber
@@ -906,15 +899,14 @@ Retry1:
         inq = ""
         GetAxisStatus = ""
 
-        '停止コマンドを有効にする----------02.02.06
-        WR_Stp = True
-
 
         '2軸同時コマンド中か？
         If Check_2Acc() = False Then
             GetAxisStatus = ""
             Exit Function
         End If
+        '停止コマンドを有効にする----------02.02.06
+        WR_Stp = True
 
         'レディーのチェック
         axis = AxisNumber
@@ -985,7 +977,6 @@ Retry1:
 
         If SGRead(inq, axis, Chk) = False Then
             GetAxisReadyBusy = ""
-            Acc_Flg = False
             Exit Function
         End If
 
@@ -1017,15 +1008,14 @@ Retry1:
         inq = ""
         IO_Input = ""
 
-        '停止コマンドを有効にする----------02.02.06
-        WR_Stp = True
-
 
         '2軸同時コマンド中か？
         If Check_2Acc() = False Then
             IO_Input = ""
             Exit Function
         End If
+        '停止コマンドを有効にする----------02.02.06
+        WR_Stp = True
 
         If SGWrite(SGobj.InputIO) = False Then
             GoTo Retry1
@@ -1075,14 +1065,13 @@ Retry1:
 
         inq = ""
 
-        '停止コマンドを有効にする----------02.02.06
-        WR_Stp = True
-
         '2軸同時コマンド中か？
         If Check_2Acc() = False Then
             IO_Output = False
             Exit Function
         End If
+        '停止コマンドを有効にする----------02.02.06
+        WR_Stp = True
 
         ' Vdata is handed unchanged to SGobj.OutputIO; no range check is made here.
         If SGWrite(SGobj.OutputIO(Vdata)) = False Then
