@@ -115,9 +115,8 @@ Friend Class IAxes
 		GetPosition = 0
 		Buf = ""
 		
-		WR_Stp = True
-		
 		If Not Check_2Acc Then Exit Function
+		WR_Stp = True
 		
 		If Not SGWrite(SGobj.StatusQ) Then
 			GoTo QUIT_ERR
@@ -146,11 +145,10 @@ QUIT_ERR:
 		Dim Buf As String
 		Buf = ""
 		
-		WR_Stp = True
-		
 		' When the check fails, the method returns False at once and leaves Acc_Flg alone, because
 		' the running command still owns it.
 		If Not Check_2Acc Then Exit Function
+		WR_Stp = True
 		
 		
 		' Each step must be answered with a reply containing "OK", in any case, before the next is
@@ -190,9 +188,8 @@ QUIT_ERR:
 		Dim Buf As String
 		Buf = ""
 		
-		WR_Stp = True
-		
 		If Not Check_2Acc Then Exit Function
+		WR_Stp = True
 		
 		'応答返ってくる前に利用状況の確認必須
 		If Not Wait_Ready Then GoTo QUIT_ERR
@@ -218,9 +215,8 @@ QUIT_ERR:
 		Dim Buf As String
 		Buf = ""
 		
-		WR_Stp = True
-		
 		If Not Check_2Acc Then Exit Function
+		WR_Stp = True
 		
 		'応答返ってくる前に利用状況の確認必須
 		If Not Wait_Ready Then GoTo QUIT_ERR
@@ -253,9 +249,8 @@ QUIT_ERR:
 		Dim Buf As String
 		Buf = ""
 		
-		WR_Stp = True
-		
 		If Not Check_2Acc Then Exit Function
+		WR_Stp = True
 		
 		'応答返ってくる前に利用状況の確認必須
 		If Not Wait_Ready Then GoTo QUIT_ERR
@@ -286,7 +281,8 @@ QUIT_ERR:
 		Dim Buf As String
 		Buf = ""
 		
-		' Stop commands skip Check_2Acc so they can be issued while another command holds Acc_Flg.
+		' Stop commands are not refused while another command holds Acc_Flg; they clear it only
+		' when they took it themselves.
 		' If WR_Doing is set, no command is sent: WR_Move_Stp is raised and True is returned.
 		If WR_Doing Then
 			WR_Move_Stp = True
@@ -294,16 +290,17 @@ QUIT_ERR:
 			Exit Function
 		End If
 		
+		Dim Owned As Boolean = Check_2Acc()
 		If Not SGWrite(SGobj.StopStage(AxisNumber)) Then GoTo QUIT_ERR
 		If Not SGRead(Buf) Then GoTo QUIT_ERR
 		If InStr(1, UCase(Buf), "OK") = 0 Then GoTo QUIT_ERR
 		
-		Acc_Flg = False
+		If Owned Then Acc_Flg = False
 		StopStage = True
 		
 		Exit Function
 QUIT_ERR: 
-		Acc_Flg = False
+		If Owned Then Acc_Flg = False
 		StopStage = False
 	End Function
 	
@@ -319,16 +316,17 @@ QUIT_ERR:
 		
 		
 		
+		Dim Owned As Boolean = Check_2Acc()
 		If Not SGWrite(SGobj.StopStageEmergency) Then GoTo QUIT_ERR
 		If Not SGRead(Buf) Then GoTo QUIT_ERR
 		If InStr(1, UCase(Buf), "OK") = 0 Then GoTo QUIT_ERR
 		
-		Acc_Flg = False
+		If Owned Then Acc_Flg = False
 		StopStageEmergency = True
 		
 		Exit Function
 QUIT_ERR: 
-		Acc_Flg = False
+		If Owned Then Acc_Flg = False
 		StopStageEmergency = False
 	End Function
 	
@@ -337,9 +335,8 @@ QUIT_ERR:
 		Dim Buf As String
 		Buf = ""
 		
-		WR_Stp = True
-		
 		If Not Check_2Acc Then Exit Function
+		WR_Stp = True
 		
 		'応答返ってくる前に利用状況の確認必須
 		If Not Wait_Ready Then GoTo QUIT_ERR
@@ -364,8 +361,8 @@ QUIT_ERR:
 		Dim Buf As String
 		Buf = ""
 		
-		WR_Stp = True
 		If Not Check_2Acc Then Exit Function
+		WR_Stp = True
 		
 		'MoveAbsolutely(AXIS, DIG, Optional Y）
 		If Not SGWrite(SGobj.MoveAbsolutely(AxisNumber, Vdata)) Then GoTo QUIT_ERR '絶対位置の設定をする。
@@ -395,8 +392,8 @@ QUIT_ERR:
 		Dim Buf As String
 		Buf = ""
 		
-		WR_Stp = True
 		If Not Check_2Acc Then Exit Function
+		WR_Stp = True
 		
 		
 		
@@ -425,9 +422,8 @@ QUIT_ERR:
 		Dim Buf As String
 		Buf = ""
 		
-		WR_Stp = True
-		
 		If Not Check_2Acc Then Exit Function
+		WR_Stp = True
 		
 		'応答返ってくる前に利用状況の確認必須
 		If Not Wait_Ready Then GoTo QUIT_ERR
@@ -508,9 +504,8 @@ QUIT_ERR:
 		ret = ""
 		Rbuf = ""
 		
-		WR_Stp = True
-		
 		If Not Check_2Acc Then Exit Function
+		WR_Stp = True
 		
 		'応答返ってくる前に利用状況の確認必須
 		If Not Wait_Ready Then GoTo QUIT_ERR
@@ -545,9 +540,8 @@ QUIT_ERR:
 		IO_Input = ""
 		Buf = ""
 		
-		WR_Stp = True
-		
 		If Not Check_2Acc Then Exit Function
+		WR_Stp = True
 		
 		'応答返ってくる前に利用状況の確認必須
 		If Not SGWrite(SGobj.InputIO) Then GoTo QUIT_ERR
@@ -570,8 +564,8 @@ QUIT_ERR:
 		Dim Buf As String
 		Buf = ""
 		
-		WR_Stp = True
 		If Not Check_2Acc Then Exit Function
+		WR_Stp = True
 		
 		
 		
