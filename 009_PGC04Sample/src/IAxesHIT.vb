@@ -79,10 +79,8 @@ Friend Class IAxesHIT
         Dim tmp_rcv_dat As String = ""
 
         GetPosition = 0
-        ' WR_Stp is set before the guard check, so it stays set even when the call is refused.
-        WR_Stp = True
-
         If Check_2Acc() = False Then Exit Function
+        WR_Stp = True
 
         If SGWrite(SGobj.StatusQ) = False Then GoTo Err_End
 
@@ -113,9 +111,8 @@ Err_End:
         Dim tmp_get_cp As Integer
         Dim tmp_rcv_dat As String = ""
 
-        WR_Stp = True
-
         If Check_2Acc() = False Then Exit Function
+        WR_Stp = True
 
         If SGWrite(SGobj.MoveRelativity(AxisNumber, Vdata)) = False Then GoTo Err_End '相対座標移動（mm指定）
 
@@ -142,9 +139,8 @@ Err_End:
         Dim tmp_get_cp As Integer
         Dim tmp_rcv_dat As String = ""
 
-        WR_Stp = True
-
         If Check_2Acc() = False Then Exit Function
+        WR_Stp = True
         If Wait_Ready_HIT(AxisNumber) = False Then GoTo Err_End
 
         ' Sends the controller's logical-origin command. Unlike ReturnLogicalOrigin, it waits only
@@ -172,9 +168,8 @@ Err_End:
         Dim tmp_get_cp As Integer
         Dim tmp_rcv_dat As String = ""
 
-        WR_Stp = True
-
         If Check_2Acc() = False Then Exit Function
+        WR_Stp = True
         If Wait_Ready_HIT(AxisNumber) = False Then GoTo Err_End
 
         ' Reaches the logical origin by an absolute move to 0, then waits for Ready and Stop like
@@ -203,9 +198,8 @@ Err_End:
         Dim tmp_get_cp As Integer
         Dim tmp_rcv_dat As String = ""
 
-        WR_Stp = True
-
         If Check_2Acc() = False Then Exit Function
+        WR_Stp = True
         If Wait_Ready_HIT(AxisNumber) = False Then GoTo Err_End
 
         If SGWrite(SGobj.ReturnOrigin(AxisNumber)) = False Then GoTo Err_End
@@ -229,7 +223,7 @@ Err_End:
     End Function
 
     ''' <summary>
-    ''' Skips Check_2Acc so a stop can be issued while another command holds the guard.
+    ''' Is not refused while another command holds the guard, and clears it only when it took it.
     ''' </summary>
     Public Function StopStage() As Boolean
         Dim tmp_rcv_dat As String = ""
@@ -242,19 +236,19 @@ Err_End:
             Exit Function
         End If
 
+        Dim Owned As Boolean = Check_2Acc()
         If SGWrite(SGobj.StopStage(AxisNumber)) = False Then GoTo Err_End
 
         If SGRead(tmp_rcv_dat) = False Then GoTo Err_End
 
         If InStr(1, UCase(tmp_rcv_dat), "OK") = 0 Then GoTo Err_End
 
-        ' Clearing Acc_Flg here also releases the guard held by any command still in progress.
-        Acc_Flg = False
+        If Owned Then Acc_Flg = False
         StopStage = True
         Exit Function
 
 Err_End:
-        Acc_Flg = False
+        If Owned Then Acc_Flg = False
         StopStage = False
     End Function
 
@@ -268,18 +262,19 @@ Err_End:
         End If
 
         ' The emergency stop takes no axis number.
+        Dim Owned As Boolean = Check_2Acc()
         If SGWrite(SGobj.StopStageEmergency) = False Then GoTo Err_End
 
         If SGRead(tmp_rcv_dat) = False Then GoTo Err_End
 
         If InStr(1, UCase(tmp_rcv_dat), "OK") = 0 Then GoTo Err_End
 
-        Acc_Flg = False
+        If Owned Then Acc_Flg = False
         StopStageEmergency = True
         Exit Function
 
 Err_End:
-        Acc_Flg = False
+        If Owned Then Acc_Flg = False
         StopStageEmergency = False
     End Function
 
@@ -287,9 +282,8 @@ Err_End:
         Dim tmp_get_cp As Integer
         Dim tmp_rcv_dat As String = ""
 
-        WR_Stp = True
-
         If Check_2Acc() = False Then Exit Function
+        WR_Stp = True
         If Wait_Ready_HIT(AxisNumber) = False Then GoTo Err_End
 
         If SGWrite(SGobj.FreeHold(AxisNumber, Mode)) = False Then GoTo Err_End
@@ -314,9 +308,8 @@ Err_End:
         Dim tmp_get_cp As Integer
         Dim tmp_rcv_dat As String = ""
 
-        WR_Stp = True
-
         If Check_2Acc() = False Then Exit Function
+        WR_Stp = True
 
         If SGWrite(SGobj.MoveAbsolutely(AxisNumber, Vdata)) = False Then GoTo Err_End '移動動作
 
@@ -342,9 +335,8 @@ Err_End:
         Dim tmp_get_cp As Integer
         Dim tmp_rcv_dat As String = ""
 
-        WR_Stp = True
-
         If Check_2Acc() = False Then Exit Function
+        WR_Stp = True
 
         If SGWrite(SGobj.Jog(AxisNumber, Dir_Renamed)) = False Then GoTo Err_End
 
@@ -369,9 +361,8 @@ Err_End:
         Dim tmp_get_cp As Integer
         Dim tmp_rcv_dat As String = ""
 
-        WR_Stp = True
-
         If Check_2Acc() = False Then Exit Function
+        WR_Stp = True
         If Wait_Ready_HIT(AxisNumber) = False Then GoTo Err_End
 
         If SGWrite(SGobj.ResetAlarm(AxisNumber)) = False Then GoTo Err_End
@@ -445,9 +436,8 @@ Err_End:
         Dim tmp_rcv_dat As String = ""
 
         GetAxisStatus = ""
-        WR_Stp = True
-
         If Check_2Acc() = False Then Exit Function
+        WR_Stp = True
         If Wait_Ready_HIT(AxisNumber) = False Then GoTo Err_End
 
         If SGWrite(SGobj.Status3) = False Then GoTo Err_End
@@ -492,8 +482,6 @@ Err_End:
         tmp_get_cp = 0
         If SGRead(tmp_rcv_dat, tmp_get_cp) = False Then
             GetAxisReadyBusy = ""
-            ' A read failure clears Acc_Flg even though this call never took it.
-            Acc_Flg = False
             Exit Function
         End If
 
@@ -513,9 +501,8 @@ Err_End:
         Dim tmp_rcv_dat As String = ""
 
         IO_Input = ""
-        WR_Stp = True
-
         If Check_2Acc() = False Then Exit Function
+        WR_Stp = True
 
         If SGWrite(SGobj.InputIO) = False Then GoTo Err_End
 
@@ -540,9 +527,8 @@ Err_End:
         Dim tmp_get_cp As Integer
         Dim tmp_rcv_dat As String = ""
 
-        WR_Stp = True
-
         If Check_2Acc() = False Then Exit Function
+        WR_Stp = True
 
         ' The output command takes no axis number. AxisNumber is used only for the Ready wait
         ' afterwards.
