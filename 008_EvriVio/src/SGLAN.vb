@@ -317,8 +317,9 @@ S_ERR:
         LAN_Stream = TcpLan.GetStream
         ReDim RData(1024 * 3)
         If Len(Rbuffer) <> 0 Then   'data left from the last read
-            ' Buffered text skips the DataAvailable check and Start_Timer. A complete reply
-            ' already held is returned without touching the socket.
+            ' Buffered text skips the DataAvailable check. A complete reply already held is
+            ' returned without touching the socket.
+            Start_Timer(TimeOut * 10)
             GoTo Check_Data
         End If
         ' Nothing buffered and nothing waiting gives True with Rcmd empty, without waiting.
