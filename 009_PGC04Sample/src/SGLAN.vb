@@ -443,7 +443,10 @@ WriteError:
 
         ' Left-over text is searched first, without reading, because it may already hold a whole
         ' reply.
-        If Len(Temp) <> 0 Then GoTo JmpTimkan
+        If Len(Temp) <> 0 Then
+            Start_Timer(TimeOut * 10)
+            GoTo JmpTimkan
+        End If
 
         If Not ns.DataAvailable Then
             IO_Busy = False
