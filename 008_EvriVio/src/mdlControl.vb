@@ -845,6 +845,7 @@ L0:
 	Public Function SetMemorySwitch() As Boolean
 		Dim Rbuf As String, Burs As String
 		Dim Delimiter As String = ""
+		Dim Ret As Boolean
 		
 		Dim P1 As Short
 		
@@ -913,7 +914,8 @@ L0:
                 End If
 				
 				'送信
-                If mdlRS232C.SGWrite(Rbuf) = False Then GoTo L0
+                Ret = mdlRS232C.SGWrite(Rbuf)
+                If Ret = False Then Exit Do
             Loop 
 			
 			'デリミター復帰
@@ -924,6 +926,7 @@ L0:
                 LAN_Delimiter = Delimiter
                 LANobj.Delimiter = LAN_Delimiter
             End If
+            If Ret = False Then GoTo L0
             
 			'１秒間Downloadストア待ち
             NowTimer = DateAndTime.Timer
@@ -1025,6 +1028,7 @@ L0:
 		Dim eofch As String, eofpos As Short, findpos As Short, cosize As Short
 		
 		Dim Rbuf As String, psize As Short, Dmmy As String, Bufe As String
+		Dim Ret As Boolean
 		Dim RS232Namebuf As String
         Dim RS232Endbuf As String
         Dim NowTimer As Object
@@ -1092,7 +1096,7 @@ L0:
                 LANobj.Delimiter = LAN_Delimiter
             End If
             Rbuf = Chr(26)
-            If mdlRS232C.SGWrite(Rbuf) = False Then GoTo L0
+            Ret = mdlRS232C.SGWrite(Rbuf)
             If Interface_Renamed = 1 Then
                 Comm_Delimiter = Dmmy
                 RSobj.Delimiter = Comm_Delimiter
@@ -1100,6 +1104,7 @@ L0:
                 LAN_Delimiter = Dmmy
                 LANobj.Delimiter = LAN_Delimiter
             End If
+            If Ret = False Then GoTo L0
             '１秒間Downloadストア待ち
             NowTimer = DateAndTime.Timer
             Do While (DateAndTime.Timer < NowTimer + 1)
