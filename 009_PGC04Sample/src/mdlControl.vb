@@ -1129,7 +1129,7 @@ ErrTrap:
 
         StrBuf = ""
         StrBuf = Chr(26)
-        If (SGWrite(StrBuf) = False) Then GoTo ErrTrap
+        Ret = SGWrite(StrBuf)
         If (Interface_Renamed = Comid_RS232C) Then
             Comm_Delimiter = CommDelimitBuf
             RSobj.Delimiter = Comm_Delimiter
@@ -1137,6 +1137,7 @@ ErrTrap:
             LAN_Delimiter = CommDelimitBuf
             LANobj.Delimiter = LAN_Delimiter
         End If
+        If (Ret = False) Then GoTo ErrTrap
 
         ' Busy-waits about one second of Timer (seconds since midnight) before reading the
         ' completion text. No messages are pumped during this wait.
