@@ -24,6 +24,11 @@ Friend Class frmLAN
 	Private Sub CancelButton_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CancelButton_Renamed.Click
 		Me.Close()
 	End Sub
+
+	Private Sub frmLAN_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+		' Closing writes nothing, so a box that fails its check does not keep the dialog open.
+		eventArgs.Cancel = False
+	End Sub
 	
 	Private Sub CmdInitSet_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdInitSet.Click
 		
