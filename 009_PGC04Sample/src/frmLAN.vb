@@ -9,6 +9,11 @@ Friend Class frmLAN
 		
 	End Sub
 
+	Private Sub frmLAN_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+		' Closing writes nothing, so a box that fails its check does not keep the dialog open.
+		eventArgs.Cancel = False
+	End Sub
+
     ''' <summary>
     ''' The lookup dialog may clear frmIP or frmPort; an empty result leaves the typed host and port
     ''' as they were.
