@@ -421,6 +421,7 @@ Partial Class RS232C_Settings
         '
         'RSCancelButton
         '
+        Me.RSCancelButton.CausesValidation = False
         Me.RSCancelButton.Location = New System.Drawing.Point(298, 305)
         Me.RSCancelButton.Name = "RSCancelButton"
         Me.RSCancelButton.Size = New System.Drawing.Size(88, 32)

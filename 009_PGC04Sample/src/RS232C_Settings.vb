@@ -155,6 +155,11 @@ Public Class RS232C_Settings
         Me.Close()
     End Sub
 
+    Private Sub RS232C_Settings_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Without OK, State stays False, so a box that fails its check does not keep the dialog open.
+        e.Cancel = False
+    End Sub
+
     Private Sub RSOKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RSOKButton.Click
         m_SetFlg = True
         Me.Close()
