@@ -89,6 +89,15 @@ Public Class StageTests
     End Sub
 
     <Fact>
+    Public Sub ARefusedReadLeavesTheRunningMoveWaiting()
+        OpenStage()
+        After(300, Sub() mdlCommon.AxesCtl(1).GetPosition())
+        After(600, Sub() mdlCommon.AxesCtl(1).GetPosition())
+        Assert.True(mdlCommon.AxesCtl(1).Move(5000))
+        Assert.Equal("0,0,0,0", Dev.Ask("!:"))
+    End Sub
+
+    <Fact>
     Public Sub SetZeroReturnToZeroAndHome()
         Dim main = OpenStage()
         Dev.Ask("M:1+P3000") : Dev.Ask("G:")
