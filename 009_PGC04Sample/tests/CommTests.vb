@@ -78,6 +78,33 @@ Public Class CommTests
     End Sub
 
     <Fact>
+    Public Sub LanReplyEndingAfterATimeoutIsReadByTheNextRead()
+        Dim peer As New TcpListener(IPAddress.Loopback, 0)
+        peer.Start()
+        Dim lan As New SGLAN With {.Host = "127.0.0.1", .PortNum = CType(peer.LocalEndpoint, IPEndPoint).Port, .TimeOut = 1, .Msg_Show = False}
+        Try
+            Assert.True(lan.SGIOOpen())
+            Dim s = peer.AcceptTcpClient().GetStream()
+            Dim slow As New Threading.Thread(Sub()
+                                                  For Each c In "1234567"
+                                                      s.WriteByte(CByte(AscW(c))) : Threading.Thread.Sleep(250)
+                                                  Next
+                                              End Sub)
+            slow.Start()
+            Threading.Thread.Sleep(100)
+            Dim reply As Object = ""
+            Assert.False(lan.SGIORead(reply))                   ' no delimiter within the time-out
+            slow.Join()
+            s.Write(Encoding.ASCII.GetBytes(vbCrLf), 0, 2)
+            Assert.True(lan.SGIORead(reply))
+            Assert.Equal("1234567" & vbCrLf, reply)
+        Finally
+            lan.SGIOClose()
+            peer.Stop()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AdapterSetupMenuTakesNewAddress()
         Dev.Dispose()
         For tries = 1 To 10                                    ' the adapter's set-up port is fixed: wait while another test holds it
