@@ -242,6 +242,8 @@ Friend Class CommDialog
 
         'データ・ポート情報を反映
         Chg_Port_Data()
+        ' Cancel takes no values, so pressing it does not validate the box being left.
+        CancelButton_Renamed.CausesValidation = False
 
     End Sub
 
@@ -252,6 +254,11 @@ Friend Class CommDialog
 
     Private Sub CancelButton_Renamed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton_Renamed.Click
         Me.Close() : Me.Dispose()
+    End Sub
+
+    Private Sub CommDialog_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Only OK takes the values, so a box that fails its validation does not keep the window open.
+        e.Cancel = False
     End Sub
 
     Private Sub Chg_Port_Data()
