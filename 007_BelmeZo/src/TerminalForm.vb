@@ -108,6 +108,8 @@ Friend Class TerminalForm
 
         ' Ticks count from the send; a reply disables the timer again.
         Timer1.Enabled = True   'タイマ有効
+        ' A good send lets MultiRecive show the reply again after an earlier failed send.
+        Rcv_Loop = True
         ' This Return keeps success from falling through into the error handler.
         Return (True)           '正常終了
 ErrorHandler:
