@@ -170,6 +170,27 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub Terminal_ShowsRepliesAgainAfterAFailedSend()
+        Assert.True(LinkTest())
+        Dim shown As String = "", terminal As Form = Nothing
+        [When](Of TerminalForm)(Sub(f)
+                                    terminal = f
+                                    Main.SerialPort1.Close()
+                                    f.MultiSend(0, "?:N")                ' the line is lost: this send fails
+                                    Main.SerialPort1.Open()
+                                    f.SendText.Text = "?:N"
+                                    After(600, Sub()
+                                                   shown = f.TemTextBox.Text
+                                                   f.Command1.PerformClick()
+                                               End Sub)
+                                    Raise(f, "SendText_KeyDown", f.SendText, New KeyEventArgs(Keys.Enter))
+                                End Sub)
+        Main.ButtonTerminal.PerformClick()
+        terminal.Dispose()
+        Assert.EndsWith("?:N" & vbCrLf & "TORVORIO-02B" & vbCrLf, shown)
+    End Sub
+
+    <Fact>
     Public Sub Setup_ReadsEditsWritesAndKeepsAFile()
         Assert.True(LinkTest())
         Dim file = Path.Combine(Dev.Dir, "setup.csv")

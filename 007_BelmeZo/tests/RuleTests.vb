@@ -45,6 +45,33 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub CommSettings_CancelAndCloseAreNotHeldByABadTimeout()
+        Dim held, closed As Boolean, dialog As Form = Nothing
+        [When](Of CommDialog)(Sub(f)
+                                  f.Activate()
+                                  f.TxtCmdTimeout.Focus()
+                                  f.TxtCmdTimeout.Text = "0"
+                                  After(2000, Sub()
+                                                  held = Not f.IsDisposed
+                                                  If held Then f.Dispose()
+                                              End Sub)
+                                  MouseClick(f.CancelButton_Renamed)
+                              End Sub)
+        Main.ButtonSetPC.PerformClick()
+        [When](Of CommDialog)(Sub(f)
+                                  dialog = f
+                                  f.TxtStpTimeout.Text = "x"
+                                  f.Close()
+                                  closed = Not f.Visible
+                                  If Not closed Then f.Dispose()
+                              End Sub)
+        Main.ButtonSetPC.PerformClick()
+        dialog.Dispose()
+        Assert.False(held)
+        Assert.True(closed)
+    End Sub
+
+    <Fact>
     Public Sub Move_TimesOutAfterTheCommandTimeout()
         Assert.True(LinkTest())
         CmdTimOut = 1

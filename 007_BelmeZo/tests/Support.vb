@@ -159,6 +159,13 @@ Public MustInherit Class Session
         GetType(Control).GetMethod(onEvent, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, New Object() {args})
     End Sub
 
+    ''' <summary>Clicks the middle of a control with the X server's mouse, as a user does (focus moves and validation
+    ''' runs); the click arrives once the caller returns to the message loop.</summary>
+    Protected Shared Sub MouseClick(c As Control)
+        Dim p = c.PointToScreen(New Drawing.Point(c.Width \ 2, c.Height \ 2))
+        Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1").WaitForExit()
+    End Sub
+
     ''' <summary>Runs act after ms milliseconds, while the code under test pumps messages.</summary>
     Protected Shared Sub After(ms As Integer, act As Action)
         Dim t As New Timer With {.Interval = ms}
