@@ -869,15 +869,14 @@ Public Class AxisCtlForm2
     End Sub
 
     Private Sub Button_Origin_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Origin_0.Click
+        If Check2Act() = False Then
+            Exit Sub
+        End If
         Try
             ' Exit Sub inside the Try still runs the Finally. So on every early exit the controls
             ' disabled below are enabled again and Actflg is cleared.
             If std_IsTestable = False Then
                 'エラーとなっている場合は起動不可
-                Exit Sub
-            End If
-
-            If Check2Act() = False Then
                 Exit Sub
             End If
 
@@ -928,13 +927,12 @@ Public Class AxisCtlForm2
     ''' here.
     ''' </summary>
     Private Sub Button_Set0_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Set0_0.Click
+        If Check2Act() = False Then
+            Exit Sub
+        End If
         Try
             If std_IsTestable = False Then
                 'エラーとなっている場合は起動不可
-                Exit Sub
-            End If
-
-            If Check2Act() = False Then
                 Exit Sub
             End If
 
@@ -976,13 +974,12 @@ Public Class AxisCtlForm2
     End Sub
 
     Private Sub Button_Return0_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Return0_0.Click
+        If Check2Act() = False Then
+            Exit Sub
+        End If
         Try
             If std_IsTestable = False Then
                 'エラーとなっている場合は起動不可
-                Exit Sub
-            End If
-
-            If Check2Act() = False Then
                 Exit Sub
             End If
 
@@ -1027,9 +1024,8 @@ Public Class AxisCtlForm2
     End Sub
 
     ''' <summary>
-    ''' Stop does not take the Actflg guard, so it is accepted while another handler holds it. Its
-    ''' Finally clears Actflg regardless. A failed std_IsTestable check is reported as "Stop Error
-    ''' !".
+    ''' Stop does not take the Actflg guard, so it is accepted while another handler holds it, and
+    ''' leaves it to that handler. A failed std_IsTestable check is reported as "Stop Error !".
     ''' </summary>
     Private Sub Button_Stop_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Stop_0.Click
         Try
@@ -1074,7 +1070,6 @@ Public Class AxisCtlForm2
         Catch
             MessageBox.Show("Stop Error !", "Stop", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            Actflg = False
             Call ChangeMode(True)
         End Try
 
@@ -1091,12 +1086,11 @@ Public Class AxisCtlForm2
         Dim ctl(2) As Double
 
 
+        If Check2Act() = False Then
+            MessageBox.Show("Move Error !", "Move", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         Try
-            ' Here a busy guard throws instead of exiting, so it is reported as "Move Error !",
-            ' and the Finally still clears Actflg and re-enables the controls.
-            If Check2Act() = False Then
-                Throw New Exception
-            End If
 
             If std_IsTestable = False Then
                 'エラーとなっている場合は起動不可
@@ -1187,10 +1181,11 @@ Public Class AxisCtlForm2
         Dim ctl(2) As Double
 
 
+        If Check2Act() = False Then
+            MessageBox.Show("Move Error !", "Move", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         Try
-            If Check2Act() = False Then
-                Throw New Exception
-            End If
 
             If std_IsTestable = False Then
                 'エラーとなっている場合は起動不可
@@ -1278,13 +1273,12 @@ Public Class AxisCtlForm2
         Dim n As Integer
         Dim ecm As Integer
 
+        If Check2Act() = False Then
+            Exit Sub
+        End If
         Try
             If std_IsTestable = False Then
                 'エラーとなっている場合は起動不可
-                Exit Sub
-            End If
-
-            If Check2Act() = False Then
                 Exit Sub
             End If
 
@@ -1406,6 +1400,9 @@ Public Class AxisCtlForm2
         Dim holdfree As Boolean
         Dim ecm As Integer
 
+        If Check2Act() = False Then
+            Exit Sub
+        End If
         Try
             ' CheckBox_Hold_0 is checked in the designer, so CheckedChanged can fire while
             ' InitializeComponent runs. This guard keeps that from sending a hold command before
@@ -1415,10 +1412,6 @@ Public Class AxisCtlForm2
             End If
 
             If std_IsTestable = False Then
-                Exit Sub
-            End If
-
-            If Check2Act() = False Then
                 Exit Sub
             End If
 
@@ -2507,9 +2500,9 @@ Public Class AxisCtlForm2
         ' The speeds shown, in CurrentSpeed's columns (a Speed Set leaves CurrentSpeed at the speeds from before it).
         Dim shown(2, 2) As String
 
+        If Check2Act() = False Then Exit Sub
         Try
             If std_IsTestable = False Then Exit Sub
-            If Check2Act() = False Then Exit Sub
             ecm = Get_AxisStr()
             If ecm = 0 Then Exit Sub
             Call ChangeMode(False)
