@@ -326,6 +326,7 @@ SGIOWrite_Error:
         Else
             ' Held data is checked before reading, so a second reply already buffered is returned
             ' even when nothing new has arrived.
+            Start_Timer(TimeOut * 10)
             GoTo CheckBuffer                                                                        '先處理上次保留的資料
         End If
 GOGOGO:
