@@ -203,28 +203,28 @@ Public Class OBDETO203_M2_SHOT
 			If (Axis < 0 OrElse Axis > 7) Then Throw New System.Exception
 			If (Axis = 0) Then
 				If (AxisCnt = 6) Then
-					Str = Str & AllAxisSign & Code(0) & Unit(0) & Value(0).ToString & Code(1) & Unit(1) & Value(1).ToString & Code(2) & Unit(2) & Value(2).ToString
+					Str = Str & AllAxisSign & Code(0) & Unit(0) & Value(0).ToString(Globalization.CultureInfo.InvariantCulture) & Code(1) & Unit(1) & Value(1).ToString(Globalization.CultureInfo.InvariantCulture) & Code(2) & Unit(2) & Value(2).ToString(Globalization.CultureInfo.InvariantCulture)
 				ElseIf (AxisCnt = 3) Then 
-					Str = Str & AllAxisSign & Code(0) & Unit(0) & Value(0).ToString & Code(1) & Unit(1) & Value(1).ToString
+					Str = Str & AllAxisSign & Code(0) & Unit(0) & Value(0).ToString(Globalization.CultureInfo.InvariantCulture) & Code(1) & Unit(1) & Value(1).ToString(Globalization.CultureInfo.InvariantCulture)
 				ElseIf (AxisCnt = 4) Then 
-					Str = Str & AllAxisSign & Code(0) & Unit(0) & Value(0).ToString & Code(2) & Unit(2) & Value(2).ToString
+					Str = Str & AllAxisSign & Code(0) & Unit(0) & Value(0).ToString(Globalization.CultureInfo.InvariantCulture) & Code(2) & Unit(2) & Value(2).ToString(Globalization.CultureInfo.InvariantCulture)
 				ElseIf (AxisCnt = 5) Then 
-					Str = Str & AllAxisSign & Code(1) & Unit(1) & Value(1).ToString & Code(2) & Unit(2) & Value(2).ToString
+					Str = Str & AllAxisSign & Code(1) & Unit(1) & Value(1).ToString(Globalization.CultureInfo.InvariantCulture) & Code(2) & Unit(2) & Value(2).ToString(Globalization.CultureInfo.InvariantCulture)
 				Else
-					Str = Str & AllAxisSign & Code(0) & Unit(0) & Value(0).ToString & Code(1) & Unit(1) & Value(1).ToString & Code(2) & Unit(2) & Value(2).ToString
+					Str = Str & AllAxisSign & Code(0) & Unit(0) & Value(0).ToString(Globalization.CultureInfo.InvariantCulture) & Code(1) & Unit(1) & Value(1).ToString(Globalization.CultureInfo.InvariantCulture) & Code(2) & Unit(2) & Value(2).ToString(Globalization.CultureInfo.InvariantCulture)
 				End If
 			ElseIf (Axis = 4) Then 
-				Str = Str & "A" & Code(0) & Unit(0) & Value(0).ToString & Code(1) & Unit(1) & Value(1).ToString
+				Str = Str & "A" & Code(0) & Unit(0) & Value(0).ToString(Globalization.CultureInfo.InvariantCulture) & Code(1) & Unit(1) & Value(1).ToString(Globalization.CultureInfo.InvariantCulture)
 			ElseIf (Axis = 5) Then 
-				Str = Str & "B" & Code(0) & Unit(0) & Value(0).ToString & Code(2) & Unit(2) & Value(2).ToString
+				Str = Str & "B" & Code(0) & Unit(0) & Value(0).ToString(Globalization.CultureInfo.InvariantCulture) & Code(2) & Unit(2) & Value(2).ToString(Globalization.CultureInfo.InvariantCulture)
 			ElseIf (Axis = 6) Then 
-				Str = Str & "C" & Code(1) & Unit(1) & Value(1).ToString & Code(2) & Unit(2) & Value(2).ToString
+				Str = Str & "C" & Code(1) & Unit(1) & Value(1).ToString(Globalization.CultureInfo.InvariantCulture) & Code(2) & Unit(2) & Value(2).ToString(Globalization.CultureInfo.InvariantCulture)
 			ElseIf (Axis = 7) Then 
-				Str = Str & "D" & Code(0) & Unit(0) & Value(0).ToString & Code(1) & Unit(1) & Value(1).ToString & Code(2) & Unit(2) & Value(2).ToString
+				Str = Str & "D" & Code(0) & Unit(0) & Value(0).ToString(Globalization.CultureInfo.InvariantCulture) & Code(1) & Unit(1) & Value(1).ToString(Globalization.CultureInfo.InvariantCulture) & Code(2) & Unit(2) & Value(2).ToString(Globalization.CultureInfo.InvariantCulture)
 			Else
 				' Axis 1 to 3 maps to array index Axis - 1, e.g. Axis = 2 gives "M:2" & Code(1) &
 				' Unit(1) & Value(1).
-				Str = Str & Axis.ToString & Code(Axis - 1) & Unit(Axis - 1) & Value(Axis - 1).ToString
+				Str = Str & Axis.ToString & Code(Axis - 1) & Unit(Axis - 1) & Value(Axis - 1).ToString(Globalization.CultureInfo.InvariantCulture)
 			End If
 			
 		Catch ex As Exception
@@ -264,28 +264,28 @@ Public Class OBDETO203_M2_SHOT
 			If (Axis < 0 OrElse Axis > 7) Then Throw New System.Exception
 			If (Axis = 0) Then
 				If (AxisCnt = 6) Then
-					Str = Str & AllAxisSign & Code(0) & Unit(0) & Value(0).ToString & Code(1) & Unit(1) & Value(1).ToString & Code(2) & Unit(2) & Value(2).ToString
+					Str = Str & AllAxisSign & Code(0) & Unit(0) & Value(0).ToString(Globalization.CultureInfo.InvariantCulture) & Code(1) & Unit(1) & Value(1).ToString(Globalization.CultureInfo.InvariantCulture) & Code(2) & Unit(2) & Value(2).ToString(Globalization.CultureInfo.InvariantCulture)
 				ElseIf (AxisCnt = 3) Then 
-					Str = Str & AllAxisSign & Code(0) & Unit(0) & Value(0).ToString & Code(1) & Unit(1) & Value(1).ToString
+					Str = Str & AllAxisSign & Code(0) & Unit(0) & Value(0).ToString(Globalization.CultureInfo.InvariantCulture) & Code(1) & Unit(1) & Value(1).ToString(Globalization.CultureInfo.InvariantCulture)
 				ElseIf (AxisCnt = 4) Then 
-					Str = Str & AllAxisSign & Code(0) & Unit(0) & Value(0).ToString & Code(2) & Unit(2) & Value(2).ToString
+					Str = Str & AllAxisSign & Code(0) & Unit(0) & Value(0).ToString(Globalization.CultureInfo.InvariantCulture) & Code(2) & Unit(2) & Value(2).ToString(Globalization.CultureInfo.InvariantCulture)
 				ElseIf (AxisCnt = 5) Then 
-					Str = Str & AllAxisSign & Code(1) & Unit(1) & Value(1).ToString & Code(2) & Unit(2) & Value(2).ToString
+					Str = Str & AllAxisSign & Code(1) & Unit(1) & Value(1).ToString(Globalization.CultureInfo.InvariantCulture) & Code(2) & Unit(2) & Value(2).ToString(Globalization.CultureInfo.InvariantCulture)
 				Else
 					' Only AxisCnt 0 to 2 reach here; the index matches the sign from the AxisCnt
 					' setter, e.g. AxisCnt = 1 gives sign "2" and Value(1).
-					Str = Str & AllAxisSign & Code(AxisCnt) & Unit(AxisCnt) & Value(AxisCnt).ToString
+					Str = Str & AllAxisSign & Code(AxisCnt) & Unit(AxisCnt) & Value(AxisCnt).ToString(Globalization.CultureInfo.InvariantCulture)
 				End If
 			ElseIf (Axis = 4) Then 
-				Str = Str & "A" & Code(0) & Unit(0) & Value(0).ToString & Code(1) & Unit(1) & Value(1).ToString
+				Str = Str & "A" & Code(0) & Unit(0) & Value(0).ToString(Globalization.CultureInfo.InvariantCulture) & Code(1) & Unit(1) & Value(1).ToString(Globalization.CultureInfo.InvariantCulture)
 			ElseIf (Axis = 5) Then 
-				Str = Str & "B" & Code(0) & Unit(0) & Value(0).ToString & Code(2) & Unit(2) & Value(2).ToString
+				Str = Str & "B" & Code(0) & Unit(0) & Value(0).ToString(Globalization.CultureInfo.InvariantCulture) & Code(2) & Unit(2) & Value(2).ToString(Globalization.CultureInfo.InvariantCulture)
 			ElseIf (Axis = 6) Then 
-				Str = Str & "C" & Code(1) & Unit(1) & Value(1).ToString & Code(2) & Unit(2) & Value(2).ToString
+				Str = Str & "C" & Code(1) & Unit(1) & Value(1).ToString(Globalization.CultureInfo.InvariantCulture) & Code(2) & Unit(2) & Value(2).ToString(Globalization.CultureInfo.InvariantCulture)
 			ElseIf (Axis = 7) Then 
-				Str = Str & "D" & Code(0) & Unit(0) & Value(0).ToString & Code(1) & Unit(1) & Value(1).ToString & Code(2) & Unit(2) & Value(2).ToString
+				Str = Str & "D" & Code(0) & Unit(0) & Value(0).ToString(Globalization.CultureInfo.InvariantCulture) & Code(1) & Unit(1) & Value(1).ToString(Globalization.CultureInfo.InvariantCulture) & Code(2) & Unit(2) & Value(2).ToString(Globalization.CultureInfo.InvariantCulture)
 			Else
-				Str = Str & Axis.ToString & Code(Axis - 1) & Unit(Axis - 1) & Value(Axis - 1).ToString
+				Str = Str & Axis.ToString & Code(Axis - 1) & Unit(Axis - 1) & Value(Axis - 1).ToString(Globalization.CultureInfo.InvariantCulture)
 			End If
 			
 		Catch ex As Exception
