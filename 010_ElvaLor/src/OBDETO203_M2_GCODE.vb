@@ -287,17 +287,16 @@ Public Class OBDETO203_M2_GCODE
             ' loop below relies on that.
             If (Axis = 7) Then
                 '* s_Value = Move Relative value of All Axises
-                s_Value(0) = Value(0).ToString("F6")
-                ' ToString("F6") always writes six decimals and uses the current culture's decimal
-                ' separator.
-                s_Value(1) = Value(1).ToString("F6")
-                s_Value(2) = Value(2).ToString("F6")
+                s_Value(0) = Value(0).ToString("F6", Globalization.CultureInfo.InvariantCulture)
+                ' ToString("F6") always writes six decimals, with "." whatever the culture.
+                s_Value(1) = Value(1).ToString("F6", Globalization.CultureInfo.InvariantCulture)
+                s_Value(2) = Value(2).ToString("F6", Globalization.CultureInfo.InvariantCulture)
                 struct(0) = "XY"
                 struct(1) = "YZ"
                 nRotate = 1
             ElseIf (Axis = 1) Then
                 '* s_Value = Move Relative value of X Axis
-                s_Value(0) = Value(0).ToString("F6")
+                s_Value(0) = Value(0).ToString("F6", Globalization.CultureInfo.InvariantCulture)
                 s_Value(1) = ""
                 s_Value(2) = ""
                 struct(0) = "XY"
@@ -305,7 +304,7 @@ Public Class OBDETO203_M2_GCODE
                 s_Sign(2) = ""
             ElseIf (Axis = 2) Then
                 '* s_Value = Move Relative value of Y Axis
-                s_Value(1) = Value(1).ToString("F6")
+                s_Value(1) = Value(1).ToString("F6", Globalization.CultureInfo.InvariantCulture)
                 s_Value(0) = ""
                 s_Value(2) = ""
                 struct(0) = "XY"
@@ -313,7 +312,7 @@ Public Class OBDETO203_M2_GCODE
                 s_Sign(2) = ""
             ElseIf (Axis = 3) Then
                 '* s_Value = Move Relative value of Z Axis
-                s_Value(2) = Value(2).ToString("F6")
+                s_Value(2) = Value(2).ToString("F6", Globalization.CultureInfo.InvariantCulture)
                 s_Value(0) = ""
                 s_Value(1) = ""
                 struct(0) = "ZX"
@@ -321,22 +320,22 @@ Public Class OBDETO203_M2_GCODE
                 s_Sign(1) = ""
             ElseIf (Axis = 4) Then
                 '* s_Value = Move Relative value of X and Y Axises
-                s_Value(0) = Value(0).ToString("F6")
-                s_Value(1) = Value(1).ToString("F6")
+                s_Value(0) = Value(0).ToString("F6", Globalization.CultureInfo.InvariantCulture)
+                s_Value(1) = Value(1).ToString("F6", Globalization.CultureInfo.InvariantCulture)
                 s_Value(2) = ""
                 struct(0) = "XY"
                 s_Sign(2) = ""
             ElseIf (Axis = 5) Then
                 '* s_Value = Move Relative value of X and Z Axises
-                s_Value(0) = Value(0).ToString("F6")
-                s_Value(2) = Value(2).ToString("F6")
+                s_Value(0) = Value(0).ToString("F6", Globalization.CultureInfo.InvariantCulture)
+                s_Value(2) = Value(2).ToString("F6", Globalization.CultureInfo.InvariantCulture)
                 s_Value(1) = ""
                 struct(0) = "ZX"
                 s_Sign(1) = ""
             ElseIf (Axis = 6) Then
                 '* s_Value = Move Relative value of Y and Z Axises
-                s_Value(1) = Value(1).ToString("F6")
-                s_Value(2) = Value(2).ToString("F6")
+                s_Value(1) = Value(1).ToString("F6", Globalization.CultureInfo.InvariantCulture)
+                s_Value(2) = Value(2).ToString("F6", Globalization.CultureInfo.InvariantCulture)
                 s_Value(0) = ""
                 struct(0) = "YZ"
                 s_Sign(0) = ""
@@ -400,8 +399,8 @@ Public Class OBDETO203_M2_GCODE
                 ' Example: Axis 1, Value(0) = 1.5, X unit type 4 gives "G91G17G71G01 X1.500000
                 ' F<Speed(0,0)> A<Speed(0,1)> ;".
                 If c = 0 Then
-                    RelaObjX = RelaObjX & GCODE_F(Speed(0, 0).ToString)
-                    RelaObjX = RelaObjX & GCODE_A(Speed(0, 1).ToString)
+                    RelaObjX = RelaObjX & GCODE_F(Speed(0, 0).ToString(Globalization.CultureInfo.InvariantCulture))
+                    RelaObjX = RelaObjX & GCODE_A(Speed(0, 1).ToString(Globalization.CultureInfo.InvariantCulture))
                     RelaObjX = RelaObjX & ";"
                 End If
             Next
@@ -507,15 +506,15 @@ Public Class OBDETO203_M2_GCODE
 
             If (Axis = 7) Then
                 '* s_Value = Move Absolute value of All Axises
-                s_Value(0) = Value(0).ToString("F6")
-                s_Value(1) = Value(1).ToString("F6")
-                s_Value(2) = Value(2).ToString("F6")
+                s_Value(0) = Value(0).ToString("F6", Globalization.CultureInfo.InvariantCulture)
+                s_Value(1) = Value(1).ToString("F6", Globalization.CultureInfo.InvariantCulture)
+                s_Value(2) = Value(2).ToString("F6", Globalization.CultureInfo.InvariantCulture)
                 struct(0) = "XY"
                 struct(1) = "YZ"
                 nRotate = 1
             ElseIf (Axis = 1) Then
                 '* s_Value = Move Absolute value of X Axis
-                s_Value(0) = Value(0).ToString("F6")
+                s_Value(0) = Value(0).ToString("F6", Globalization.CultureInfo.InvariantCulture)
                 s_Value(1) = ""
                 s_Value(2) = ""
                 struct(0) = "XY"
@@ -523,7 +522,7 @@ Public Class OBDETO203_M2_GCODE
                 s_Sign(2) = ""
             ElseIf (Axis = 2) Then
                 '* s_Value = Move Absolute value of Y Axis
-                s_Value(1) = Value(1).ToString("F6")
+                s_Value(1) = Value(1).ToString("F6", Globalization.CultureInfo.InvariantCulture)
                 s_Value(0) = ""
                 s_Value(2) = ""
                 struct(0) = "XY"
@@ -531,7 +530,7 @@ Public Class OBDETO203_M2_GCODE
                 s_Sign(2) = ""
             ElseIf (Axis = 3) Then
                 '* s_Value = Move Absolute value of Z Axis
-                s_Value(2) = Value(2).ToString("F6")
+                s_Value(2) = Value(2).ToString("F6", Globalization.CultureInfo.InvariantCulture)
                 s_Value(0) = ""
                 s_Value(1) = ""
                 struct(0) = "ZX"
@@ -539,22 +538,22 @@ Public Class OBDETO203_M2_GCODE
                 s_Sign(1) = ""
             ElseIf (Axis = 4) Then
                 '* s_Value = Move Absolute value of X and Y Axises
-                s_Value(0) = Value(0).ToString("F6")
-                s_Value(1) = Value(1).ToString("F6")
+                s_Value(0) = Value(0).ToString("F6", Globalization.CultureInfo.InvariantCulture)
+                s_Value(1) = Value(1).ToString("F6", Globalization.CultureInfo.InvariantCulture)
                 s_Value(2) = ""
                 struct(0) = "XY"
                 s_Sign(2) = ""
             ElseIf (Axis = 5) Then
                 '* s_Value = Move Absolute value of X and Z Axises
-                s_Value(0) = Value(0).ToString("F6")
-                s_Value(2) = Value(2).ToString("F6")
+                s_Value(0) = Value(0).ToString("F6", Globalization.CultureInfo.InvariantCulture)
+                s_Value(2) = Value(2).ToString("F6", Globalization.CultureInfo.InvariantCulture)
                 s_Value(1) = ""
                 struct(0) = "ZX"
                 s_Sign(1) = ""
             ElseIf (Axis = 6) Then
                 '* s_Value = Move Absolute value of Y and Z Axises
-                s_Value(1) = Value(1).ToString("F6")
-                s_Value(2) = Value(2).ToString("F6")
+                s_Value(1) = Value(1).ToString("F6", Globalization.CultureInfo.InvariantCulture)
+                s_Value(2) = Value(2).ToString("F6", Globalization.CultureInfo.InvariantCulture)
                 s_Value(0) = ""
                 struct(0) = "YZ"
                 s_Sign(0) = ""
@@ -608,8 +607,8 @@ Public Class OBDETO203_M2_GCODE
                     AbsObjX = AbsObjX & GCODE_A_G01(s_Value(0), s_Value(1), s_Value(2))
                 End If
                 If c = 0 Then
-                    AbsObjX = AbsObjX & GCODE_F(Speed(0, 0).ToString)
-                    AbsObjX = AbsObjX & GCODE_A(Speed(0, 1).ToString)
+                    AbsObjX = AbsObjX & GCODE_F(Speed(0, 0).ToString(Globalization.CultureInfo.InvariantCulture))
+                    AbsObjX = AbsObjX & GCODE_A(Speed(0, 1).ToString(Globalization.CultureInfo.InvariantCulture))
                     AbsObjX = AbsObjX & ";"
                 End If
             Next
@@ -913,8 +912,8 @@ Public Class OBDETO203_M2_GCODE
     '/****************************************************************************/
     Public Function Wait(ByRef wTime As Double) As String
 
-        ' Passes wTime to G04 as X, written with Double.ToString, so fractions and the culture's
-        ' decimal separator carry through.
+        ' Passes wTime to G04 as X, written with Double.ToString and ".", so fractions carry
+        ' through.
         Return GCODE_G04_X(wTime)
     End Function
 
@@ -1798,7 +1797,7 @@ Public Class OBDETO203_M2_GCODE
 #Region "G04 Command"
 
     Public Function GCODE_G04_X(x As Double) As String
-        GCODE_G04_X = "G04 " & "X" & x.ToString
+        GCODE_G04_X = "G04 " & "X" & x.ToString(Globalization.CultureInfo.InvariantCulture)
     End Function
     Public Function GCODE_G04_P(p As Integer) As String
         GCODE_G04_P = "G04 " & "P" & p.ToString
