@@ -1398,7 +1398,7 @@ Public Class OBDETO203_M2_ESP
                 Throw New Exception
             End If
 
-            Esp_SetAC = axis & "AC" & nn
+            Esp_SetAC = axis & "AC" & nn.ToString(Globalization.CultureInfo.InvariantCulture)
         Catch
             Esp_SetAC = ""
         End Try
