@@ -1070,7 +1070,7 @@ Friend Class IAxesESP
             For index = 1 To AxisCnt
                 If Speed(index - 1) <> 0 And Acceralate(index - 1) <> 0 Then
                     Dim TMPESP As String
-                    TMPESP = Cmd_ESP.Esp_SetVA(CalcAxis, Speed(CalcAxis - 1))
+                    TMPESP = Cmd_ESP.Esp_SetVA(CalcAxis, Speed(CalcAxis - 1).ToString(Globalization.CultureInfo.InvariantCulture))
                     If SGWrite(TMPESP) = False Then
                         Throw New Exception
                     End If
