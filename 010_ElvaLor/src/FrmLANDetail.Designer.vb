@@ -479,6 +479,7 @@ Partial Class FrmLANDetail
         'CancelButton_Renamed
         '
         Me.CancelButton_Renamed.BackColor = System.Drawing.SystemColors.Control
+        Me.CancelButton_Renamed.CausesValidation = False
         Me.CancelButton_Renamed.Cursor = System.Windows.Forms.Cursors.Default
         Me.CancelButton_Renamed.ForeColor = System.Drawing.SystemColors.ControlText
         Me.CancelButton_Renamed.Location = New System.Drawing.Point(192, 256)
