@@ -103,6 +103,24 @@ Public Class StageShotTests
     End Sub
 
     <Fact>
+    Public Sub HoldClickedDuringAMoveLeavesTheMoveRunning()
+        Using dev As New StandIn("OBDETO-203-M2")
+            Stage(dev, ModeType.MODE_SHOT,
+                  Sub(f)
+                      OnlyAxis1(f)
+                      f.TextBox_Dist_0.Text = "5000"
+                      ' Both clicks come while the move runs, so both are refused.
+                      Dim t1 = After(300, Sub() f.CheckBox_Hold_0.Checked = Not f.CheckBox_Hold_0.Checked)
+                      Dim t2 = After(600, Sub() f.CheckBox_Hold_0.Checked = Not f.CheckBox_Hold_0.Checked)
+                      f.Button_Right.PerformClick()
+                      t1.Dispose() : t2.Dispose()
+                      Assert.Equal("5000", dev.Ask("Q:S").Split(","c)(0).Trim())
+                      Assert.Equal("5000", f.Label_Position_0.Text)
+                  End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SpeedHoldAndLimitDisplay()
         Using dev As New StandIn("OBDETO-203-M2")
             Stage(dev, ModeType.MODE_SHOT,
