@@ -127,4 +127,23 @@ Public Class StageDialectTests
                 End Sub, "0.5")
         End Using
     End Sub
+
+    <Fact>
+    Public Sub GcodeFractionalMoveUnderACommaCulture()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Using dev As New StandIn("OBDETO-203-M2-GCODE")
+            StageShotTests.Stage(dev, ModeType.MODE_GCODE,
+                Sub(f)
+                    Try
+                        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                        StageShotTests.OnlyAxis1(f)
+                        f.TextBox_Dist_0.Text = "0,25"
+                        f.Button_Right.PerformClick()
+                    Finally
+                        Threading.Thread.CurrentThread.CurrentCulture = culture
+                    End Try
+                    Assert.Equal("0.250000", Field(dev.Ask("Q:"), 0))
+                End Sub)
+        End Using
+    End Sub
 End Class
