@@ -594,7 +594,7 @@ Err:
                     ECC_controlContinousFwd(ECC_Handle, Axis, 1, 1)
                     ' The loops below end when moving status reads 0, so this pause gives the
                     ' motion time to start before the first poll.
-                    Thread.Sleep(100)
+                    Thread.Sleep(ECC_SLEEP)
                     WR_Doing = True
                     ' The forward pass ends on a user stop, status 0 or 2, forward end of
                     ' travel, or the reference flag. Reaching the mark here still leads on to
@@ -617,7 +617,7 @@ Err:
                         ' is still turned off and the function returns True.
                         If Not WR_Move_Stp Then
                             If ECC_controlContinousBkwd(ECC_Handle, Axis, 1, 1) Then GoTo Err
-                            Thread.Sleep(100)
+                            Thread.Sleep(ECC_SLEEP)
                             WR_Doing = True
                             While True
                                 Application.DoEvents()
@@ -657,7 +657,7 @@ Err:
                                     ECC_d_InposiMin = ECC_d_TargetPosition - InPosition
                                     ECC_d_InposiMax = ECC_d_TargetPosition + InPosition
                                     If (ECC_controlMove(ECC_Handle, Axis, 1, 1)) Then GoTo Err
-                                    Thread.Sleep(100)
+                                    Thread.Sleep(ECC_SLEEP)
                                     ' A failed wait is only reported and does not change the
                                     ' result of this function.
                                     If Not ECC_WaitStop(Axis) Then If ECC_DispMsg Then MessageBox.Show("Error occured in ECC_ReturnOrigin (Move)", My.Application.Info.Title, _

@@ -96,7 +96,7 @@ Friend Class IAxes
         If ECCObj.ECC_Move(AxisNumber, Vdata * 1000) = True Then
             '2009/03/19　添加
             'Move文発行完了後、100ms間隔を設ける。
-            System.Threading.Thread.Sleep(100)
+            System.Threading.Thread.Sleep(ECC_SLEEP)
             If ECCObj.ECC_WaitStop(AxisNumber) = True Then
                 Acc_Flg = False
                 Move = True
@@ -124,7 +124,7 @@ Err_Move:
         If ECCObj.ECC_MoveFwd(AxisNumber) = True Then
             '2009/03/19　添加
             'MoveF文発行完了後、100ms間隔を設ける。
-            System.Threading.Thread.Sleep(100)
+            System.Threading.Thread.Sleep(ECC_SLEEP)
             If ECCObj.ECC_WaitStop(AxisNumber) = True Then
                 Acc_Flg = False
                 MoveFwd = True
@@ -150,7 +150,7 @@ Err_MoveFwd:
         If ECCObj.ECC_MoveBkwd(AxisNumber) = True Then
             '2009/03/19　添加
             'MoveB文発行完了後、100ms間隔を設ける。
-            System.Threading.Thread.Sleep(100)
+            System.Threading.Thread.Sleep(ECC_SLEEP)
             If ECCObj.ECC_WaitStop(AxisNumber) = True Then
                 Acc_Flg = False
                 MoveBkwd = True
@@ -236,7 +236,7 @@ Err_Rset:
             End If
             '2009/03/19　添加
             'StepMove文発行完了後、100ms間隔を設ける。
-            System.Threading.Thread.Sleep(100)
+            System.Threading.Thread.Sleep(ECC_SLEEP)
             If ECCObj.ECC_WaitStop(AxisNumber) = False Then
                 GoTo Err_Step
             End If
