@@ -154,7 +154,7 @@ Public Class ECC_Class
         ' through to Err with IO_Error -1.
         If Not ECC_Check(ECC_infoPtr) < 0 Then
             ' Connects to device index 0 only.
-            If ECC_Connect(0, ECC_Handle) = 0 Then
+            If ECC_Connect(0, ECC_Handle) = NCB_Ok Then
 
                 ' Runs the same call on all three axes. The first non-zero result aborts the
                 ' open before IO_Open_State is set.
@@ -182,7 +182,7 @@ Err:
         IO_Error = 0
 
         ' IO_Open_State is cleared only when close returns 0.
-        If ECC_Close(ECC_Handle) = 0 Then
+        If ECC_Close(ECC_Handle) = NCB_Ok Then
             IO_Open_State = False
             Return True
         End If
@@ -199,7 +199,7 @@ Err:
         IO_Error = 0
 
         ' Last argument 1 writes the setting. The read wrappers below pass 0 to read instead.
-        If (ECC_Function.ECC_controlOutput(ECC_Handle, Axis, ControlFlg, 1) = 0) Then Return True
+        If (ECC_Function.ECC_controlOutput(ECC_Handle, Axis, ControlFlg, 1) = NCB_Ok) Then Return True
 Err:
         IO_Error = -3
         If ECC_DispMsg Then MessageBox.Show("Error occured in ECC_ControlOutput!", My.Application.Info.Title, _
@@ -247,11 +247,11 @@ Err:
 
             If ECC_getStatusMoving(ECC_Handle, Axis, ECC_MoveStatus(Axis)) Then GoTo Err
             ' Moving status 0 or 2 ends the wait.
-            If ECC_MoveStatus(Axis) = 0 OrElse ECC_MoveStatus(Axis) = 2 Then Exit While
+            If ECC_MoveStatus(Axis) = ECC_Idle OrElse ECC_MoveStatus(Axis) = ECC_Pending Then Exit While
             If ECC_getStatusEotFwd(ECC_Handle, Axis, Data) Then GoTo Err
-            If Data = 1 Then Exit While
+            If Data = ECC_True Then Exit While
             If ECC_getStatusEotBkwd(ECC_Handle, Axis, Data) Then GoTo Err
-            If Data = 1 Then Exit While
+            If Data = ECC_True Then Exit While
             If ECC_Function.ECC_getPosition(ECC_Handle, Axis, ECC_Position(Axis)) Then GoTo Err
             ' The raw position is divided by 1000 for display, e.g. 12345 shows as 12.345.
             AxisCtlForm.Label_Position(Axis).Text = ECC_Position(Axis) / 1000
@@ -306,11 +306,11 @@ Err:
 
         ' The window is recorded only after the target is accepted, e.g. target 50000 with
         ' InPosition 100 gives 49900 to 50100.
-        If (ECC_controlTargetPosition(ECC_Handle, Axis, TargetPosition, 1) = 0) Then
+        If (ECC_controlTargetPosition(ECC_Handle, Axis, TargetPosition, 1) = NCB_Ok) Then
             ECC_d_TargetPosition = TargetPosition
             ECC_d_InposiMin = ECC_d_TargetPosition - InPosition
             ECC_d_InposiMax = ECC_d_TargetPosition + InPosition
-            If (ECC_controlMove(ECC_Handle, Axis, 1, 1) = 0) Then
+            If (ECC_controlMove(ECC_Handle, Axis, 1, 1) = NCB_Ok) Then
                 ' ECC_MoveType tells ECC_Stop which command to cancel: 1 target move, 2
                 ' continuous forward, 3 continuous backward, 0 none.
                 ECC_MoveType = 1
@@ -334,7 +334,7 @@ Err:
 
         IO_Error = 0
 
-        If (ECC_controlContinousFwd(ECC_Handle, Axis, 1, 1) = 0) Then
+        If (ECC_controlContinousFwd(ECC_Handle, Axis, 1, 1) = NCB_Ok) Then
             ECC_MoveType = 2
             Return True
         End If
@@ -355,7 +355,7 @@ Err:
 
         IO_Error = 0
 
-        If (ECC_controlContinousBkwd(ECC_Handle, Axis, 1, 1) = 0) Then
+        If (ECC_controlContinousBkwd(ECC_Handle, Axis, 1, 1) = NCB_Ok) Then
             ECC_MoveType = 3
             Return True
         End If
@@ -410,7 +410,7 @@ Err:
 
         IO_Error = 0
 
-        If (ECC_setSingleStep(ECC_Handle, Axis, StepDir) = 0) Then
+        If (ECC_setSingleStep(ECC_Handle, Axis, StepDir) = NCB_Ok) Then
             Return True
         End If
 Err:
@@ -433,7 +433,7 @@ Err:
 
         ' Last argument 0 reads the value into GetmHz, while ECC_SetFrequency passes 1 to
         ' write it.
-        If (ECC_controlFrequency(ECC_Handle, Axis, GetmHz, 0) = 0) Then
+        If (ECC_controlFrequency(ECC_Handle, Axis, GetmHz, 0) = NCB_Ok) Then
             Return True
         End If
 Err:
@@ -454,7 +454,7 @@ Err:
 
         IO_Error = 0
 
-        If (ECC_controlFrequency(ECC_Handle, Axis, SetmHz, 1) = 0) Then
+        If (ECC_controlFrequency(ECC_Handle, Axis, SetmHz, 1) = NCB_Ok) Then
             Return True
         End If
 Err:
@@ -475,7 +475,7 @@ Err:
 
         IO_Error = 0
 
-        If (ECC_controlAmplitude(ECC_Handle, Axis, GetmVolt, 0) = 0) Then
+        If (ECC_controlAmplitude(ECC_Handle, Axis, GetmVolt, 0) = NCB_Ok) Then
             Return True
         End If
 Err:
@@ -496,7 +496,7 @@ Err:
 
         IO_Error = 0
 
-        If (ECC_controlAmplitude(ECC_Handle, Axis, SetmVolt, 1) = 0) Then
+        If (ECC_controlAmplitude(ECC_Handle, Axis, SetmVolt, 1) = NCB_Ok) Then
             Return True
         End If
 Err:
@@ -516,7 +516,7 @@ Err:
 
         IO_Error = 0
 
-        If (ECC_Function.ECC_getPosition(ECC_Handle, Axis, ECC_Position(Axis)) = 0) Then
+        If (ECC_Function.ECC_getPosition(ECC_Handle, Axis, ECC_Position(Axis)) = NCB_Ok) Then
             Return True
         End If
 Err:
@@ -537,10 +537,10 @@ Err:
 
         IO_Error = 0
 
-        If (ECC_getStatusReference(ECC_Handle, Axis, ECC_ReferenceFlg(Axis)) = 0) Then
+        If (ECC_getStatusReference(ECC_Handle, Axis, ECC_ReferenceFlg(Axis)) = NCB_Ok) Then
             ' The reference position is read only while the flag is 1. Otherwise ECC_Reference
             ' keeps its previous value and the call still returns True.
-            If ECC_ReferenceFlg(Axis) = 1 Then
+            If ECC_ReferenceFlg(Axis) = ECC_True Then
                 If ECC_getReferencePosition(ECC_Handle, Axis, ECC_Reference(Axis)) Then GoTo Err
             End If
             Return True
@@ -561,7 +561,7 @@ Err:
         On Error GoTo Err
 
         IO_Error = 0
-        If (ECC_Function.ECC_setReset(ECC_Handle, Axis) = 0) Then
+        If (ECC_Function.ECC_setReset(ECC_Handle, Axis) = NCB_Ok) Then
             Return True
         End If
 Err:
@@ -588,9 +588,9 @@ Err:
 
         IO_Error = 0
 
-        If (ECC_controlMove(ECC_Handle, Axis, 0, 1) = 0) Then
-            If (ECC_Function.ECC_setReset(ECC_Handle, Axis) = 0) Then
-                If (ECC_controlAutoReset(ECC_Handle, Axis, 1, 1) = 0) Then
+        If (ECC_controlMove(ECC_Handle, Axis, 0, 1) = NCB_Ok) Then
+            If (ECC_Function.ECC_setReset(ECC_Handle, Axis) = NCB_Ok) Then
+                If (ECC_controlAutoReset(ECC_Handle, Axis, 1, 1) = NCB_Ok) Then
                     ECC_controlContinousFwd(ECC_Handle, Axis, 1, 1)
                     ' The loops below end when moving status reads 0, so this pause gives the
                     ' motion time to start before the first poll.
@@ -605,14 +605,14 @@ Err:
                         If ECC_Function.ECC_getPosition(ECC_Handle, Axis, ECC_Position(Axis)) Then GoTo Err
                         AxisCtlForm.Label_Position(Axis).Text = ECC_Position(Axis) / 1000
                         If ECC_getStatusMoving(ECC_Handle, Axis, ECC_MoveStatus(Axis)) Then GoTo Err
-                        If ECC_MoveStatus(Axis) = 0 OrElse ECC_MoveStatus(Axis) = 2 Then Exit While
+                        If ECC_MoveStatus(Axis) = ECC_Idle OrElse ECC_MoveStatus(Axis) = ECC_Pending Then Exit While
                         If ECC_getStatusEotFwd(ECC_Handle, Axis, Data) Then GoTo Err
-                        If Data = 1 Then Exit While
+                        If Data = ECC_True Then Exit While
                         If ECC_getStatusReference(ECC_Handle, Axis, ECC_ReferenceFlg(Axis)) Then GoTo Err
-                        If ECC_ReferenceFlg(Axis) = 1 Then Exit While
+                        If ECC_ReferenceFlg(Axis) = ECC_True Then Exit While
                     End While
                     WR_Doing = False
-                    If (ECC_controlContinousFwd(ECC_Handle, Axis, 0, 1) = 0) Then
+                    If (ECC_controlContinousFwd(ECC_Handle, Axis, 0, 1) = NCB_Ok) Then
                         ' A user stop skips the backward pass and the final move. Auto-reset
                         ' is still turned off and the function returns True.
                         If Not WR_Move_Stp Then
@@ -625,30 +625,30 @@ Err:
                                 If ECC_Function.ECC_getPosition(ECC_Handle, Axis, ECC_Position(Axis)) Then GoTo Err
                                 AxisCtlForm.Label_Position(Axis).Text = ECC_Position(Axis) / 1000
                                 If ECC_getStatusMoving(ECC_Handle, Axis, ECC_MoveStatus(Axis)) Then GoTo Err
-                                If ECC_MoveStatus(Axis) = 0 Then Exit While
+                                If ECC_MoveStatus(Axis) = ECC_Idle Then Exit While
                                 ' Unlike the forward pass, status 2 here is reported as an
                                 ' end-of-travel error. The pass ends either way and homing
                                 ' continues.
-                                If ECC_MoveStatus(Axis) = 2 Then
+                                If ECC_MoveStatus(Axis) = ECC_Pending Then
                                     If ECC_DispMsg Then MessageBox.Show("Error occured in ECC_ReturnOrigin (EOT found)", My.Application.Info.Title, _
                                                                         MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit While
                                 End If
                                 If ECC_getStatusEotBkwd(ECC_Handle, Axis, Data) Then GoTo Err
-                                If Data = 1 Then
+                                If Data = ECC_True Then
                                     If ECC_DispMsg Then MessageBox.Show("Error occured in ECC_ReturnOrigin (EOT found)", My.Application.Info.Title, _
                                                                      MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit While
                                 End If
                                 If ECC_getStatusReference(ECC_Handle, Axis, ECC_ReferenceFlg(Axis)) Then GoTo Err
-                                If ECC_ReferenceFlg(Axis) = 1 Then Exit While
+                                If ECC_ReferenceFlg(Axis) = ECC_True Then Exit While
                             End While
                             WR_Doing = False
                             If ECC_controlContinousBkwd(ECC_Handle, Axis, 0, 1) Then GoTo Err
                             If Not WR_Move_Stp Then
                                 ' A missing reference only shows a message. The function still
                                 ' returns True once auto-reset is turned off.
-                                If Not ECC_ReferenceFlg(Axis) = 1 Then
+                                If Not ECC_ReferenceFlg(Axis) = ECC_True Then
                                     If ECC_DispMsg Then MessageBox.Show("Error occured in ECC_ReturnOrigin (reference not found)", My.Application.Info.Title, _
                                                                  MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 Else
@@ -665,7 +665,7 @@ Err:
                                 End If
                             End If
                         End If
-                        If (ECC_controlAutoReset(ECC_Handle, Axis, 0, 1) = 0) Then
+                        If (ECC_controlAutoReset(ECC_Handle, Axis, 0, 1) = NCB_Ok) Then
                             Return True
                         End If
                     End If
