@@ -348,7 +348,7 @@ Friend Class AxisCtlForm
         GroupBox_Axis_2.Visible = True
 
         'ステージ自動認識が「軸使用しない」の場合
-        If StageType(0) = 0 Then
+        If StageType(0) = ptNONE Then
             ' A disabled group box also disables its children. This axis therefore stays inert
             ' through later EnableControl calls.
             GroupBox_Axis_0.Enabled = False
@@ -358,7 +358,7 @@ Friend Class AxisCtlForm
             Label_Position_0.Enabled = False
         End If
 
-        If StageType(1) = 0 Then
+        If StageType(1) = ptNONE Then
             GroupBox_Axis_1.Enabled = False
             Label_SpeedUnit_1.Enabled = False
             Label_PosiUnit_1.Enabled = False
@@ -366,7 +366,7 @@ Friend Class AxisCtlForm
             Label_Position_1.Enabled = False
         End If
 
-        If StageType(2) = 0 Then
+        If StageType(2) = ptNONE Then
             GroupBox_Axis_2.Enabled = False
             Label_SpeedUnit_2.Enabled = False
             Label_PosiUnit_2.Enabled = False

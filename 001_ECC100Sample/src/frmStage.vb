@@ -55,37 +55,37 @@ Public Class frmStage
 
             ' A value outside 0 to 3 matches no case and leaves every button in this group
             ' unchecked.
-            Case 0      ' なし
+            Case ptNONE      ' なし
                 RadioStage_Ax1_0.Checked = True
-            Case 1      ' ポジショナー
+            Case ptPOSITIONER      ' ポジショナー
                 RadioStage_Ax1_1.Checked = True
-            Case 2      ' ローテーター
+            Case ptROTATOR      ' ローテーター
                 RadioStage_Ax1_2.Checked = True
-            Case 3      ' ゴニオメータ
+            Case ptGONIO      ' ゴニオメータ
                 RadioStage_Ax1_3.Checked = True
         End Select
         ' 現在のポジショナータイプをラジオボタンに反映
         Select Case StageType(1)
 
-            Case 0      ' なし
+            Case ptNONE      ' なし
                 RadioStage_Ax2_0.Checked = True
-            Case 1      ' ポジショナー
+            Case ptPOSITIONER      ' ポジショナー
                 RadioStage_Ax2_1.Checked = True
-            Case 2      ' ローテーター
+            Case ptROTATOR      ' ローテーター
                 RadioStage_Ax2_2.Checked = True
-            Case 3      ' ゴニオメータ
+            Case ptGONIO      ' ゴニオメータ
                 RadioStage_Ax2_3.Checked = True
         End Select
         ' 現在のポジショナータイプをラジオボタンに反映
         Select Case StageType(2)
 
-            Case 0      ' なし
+            Case ptNONE      ' なし
                 RadioStage_Ax3_0.Checked = True
-            Case 1      ' ポジショナー
+            Case ptPOSITIONER      ' ポジショナー
                 RadioStage_Ax3_1.Checked = True
-            Case 2      ' ローテーター
+            Case ptROTATOR      ' ローテーター
                 RadioStage_Ax3_2.Checked = True
-            Case 3      ' ゴニオメータ
+            Case ptGONIO      ' ゴニオメータ
                 RadioStage_Ax3_3.Checked = True
         End Select
 
@@ -117,40 +117,40 @@ Public Class frmStage
 
         ' ラジオボタンにあったポジショナータイプをセット
         If (RadioStage_Ax1_0.Checked = True) Then
-            StageType(0) = 0    '　なし
+            StageType(0) = ptNONE    '　なし
         End If
         If (RadioStage_Ax1_1.Checked = True) Then
-            StageType(0) = 1    '　ポジショナー
+            StageType(0) = ptPOSITIONER    '　ポジショナー
         End If
         If (RadioStage_Ax1_2.Checked = True) Then
-            StageType(0) = 2    '　ローテーター
+            StageType(0) = ptROTATOR    '　ローテーター
         End If
         If (RadioStage_Ax1_3.Checked = True) Then
-            StageType(0) = 3    '　ゴニオメータ
+            StageType(0) = ptGONIO    '　ゴニオメータ
         End If
         If (RadioStage_Ax2_0.Checked = True) Then
-            StageType(1) = 0    '　なし
+            StageType(1) = ptNONE    '　なし
         End If
         If (RadioStage_Ax2_1.Checked = True) Then
-            StageType(1) = 1    '　ポジショナー
+            StageType(1) = ptPOSITIONER    '　ポジショナー
         End If
         If (RadioStage_Ax2_2.Checked = True) Then
-            StageType(1) = 2    '　ローテーター
+            StageType(1) = ptROTATOR    '　ローテーター
         End If
         If (RadioStage_Ax2_3.Checked = True) Then
-            StageType(1) = 3    '　ゴニオメータ
+            StageType(1) = ptGONIO    '　ゴニオメータ
         End If
         If (RadioStage_Ax3_0.Checked = True) Then
-            StageType(2) = 0    '　なし
+            StageType(2) = ptNONE    '　なし
         End If
         If (RadioStage_Ax3_1.Checked = True) Then
-            StageType(2) = 1    '　ポジショナー
+            StageType(2) = ptPOSITIONER    '　ポジショナー
         End If
         If (RadioStage_Ax3_2.Checked = True) Then
-            StageType(2) = 2    '　ローテーター
+            StageType(2) = ptROTATOR    '　ローテーター
         End If
         If (RadioStage_Ax3_3.Checked = True) Then
-            StageType(2) = 3    '　ゴニオメータ
+            StageType(2) = ptGONIO    '　ゴニオメータ
         End If
         Me.Close()
 

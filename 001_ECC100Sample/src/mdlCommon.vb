@@ -63,8 +63,7 @@ Module mdlCommon
         For AxisNo = 0 To AXIS_MAX
             AxisHz(AxisNo) = 1000
             AxisVolt(AxisNo) = 20
-            ' 1 equals ptPOSITIONER, matching the "Positioner" label set next.
-            StageType(AxisNo) = 1 ' Positioner
+            StageType(AxisNo) = ptPOSITIONER
             StageStr(AxisNo) = "Positioner"
             UnitStr(AxisNo) = "um"
             ' These are single values, so each pass rewrites the same setting.
