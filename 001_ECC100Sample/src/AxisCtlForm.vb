@@ -460,15 +460,8 @@ Friend Class AxisCtlForm
     End Sub
 
     Private Sub AxisCtlForm_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Cancel is read and written back unchanged, so closing is never blocked. Only the display
-        ' flag is reset.
-        Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
-
         '表示フラグリセット
         AxisCtl_Flg = False
-
-        eventArgs.Cancel = Cancel
     End Sub
 
     'XY現在位置表示
@@ -1007,8 +1000,6 @@ Friend Class AxisCtlForm
     End Sub
 
     Private Sub TextBox_Move_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
-        Dim Cancel As Boolean = e.Cancel
-
         Dim i As Integer
         For i = 0 To TextBox_Move.Length - 1
             If TextBox_Move(i).Equals(sender) Then
@@ -1033,9 +1024,8 @@ Friend Class AxisCtlForm
             End If
             TextBox_Move(i).Text = CStr(MoveDataT(AxesNo))
 
-            Cancel = True
+            e.Cancel = True
         End If
-        e.Cancel = Cancel
     End Sub
 
     Private Sub TextBox_Step_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)

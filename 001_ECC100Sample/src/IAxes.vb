@@ -219,7 +219,6 @@ Err_Rset:
     Public Function StepMove(ByVal StepVal As Integer, ByVal StepDir As Boolean) As Boolean
         On Error GoTo Err_Step
         Dim i As Integer
-        Dim lngStep As Integer
         '2008/12/29　添加
         'Stp信号がONのとき、自動終了する。
         WR_Stp = True
@@ -227,10 +226,9 @@ Err_Rset:
             Exit Function
         End If
 
-        lngStep = StepVal
         ' A StepVal of zero or less runs no steps and returns True. Each step must stop before the
         ' next one starts, and the first failure abandons the rest.
-        For i = 1 To lngStep
+        For i = 1 To StepVal
             If ECCObj.ECC_SingleStep(AxisNumber, StepDir) = False Then
                 GoTo Err_Step
             End If
