@@ -160,7 +160,7 @@ Public Class CommDialog
     ''' <summary>
     ''' Accepts 1 to 600 seconds, and MaxLength 3 already caps the digits at three.
     ''' </summary>
-    Private Sub TxtStpTimeout_Validating1(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtStpTimeout.Validating
+    Private Sub TxtStpTimeout_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtStpTimeout.Validating
         Dim MSG_TEXT As String
         If mdlCommon.Language = True Then
             MSG_TEXT = "停止確認タイムアウト (1->600)"

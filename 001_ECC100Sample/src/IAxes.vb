@@ -20,7 +20,7 @@ Friend Class IAxes
     'Acc_Flg  加速旗标
     Dim Acc_Flg As Boolean
 	
-    Private Sub Class_Initialize_Renamed()
+    Private Sub Class_Initialize()
         m_AxisNumber = IAxisNumber.Axis1
         m_CurrentPosition = m_def_CurrentPosition
         m_Name = m_def_Name
@@ -30,7 +30,7 @@ Friend Class IAxes
         Acc_Flg = False
     End Sub
     Public Sub New()
-        Class_Initialize_Renamed()
+        Class_Initialize()
     End Sub
 	
     Public Property AxisNumber() As IAxisNumber
@@ -266,11 +266,11 @@ Err_Step:
     ' システムクロックの周波数を Hx で取得
     '　帯謝量不変
     Public Function GetFrequency(ByRef Hz As Integer) As Boolean
-        Dim Himp As Boolean
+        Dim Success As Boolean
         Dim Lhz As Integer
         ' Starting at True means a refused call while busy still reports success, leaving the
         ' ByRef argument unchanged.
-        Himp = True
+        Success = True
         '2008/1/17 加速中の場合、コマンド操作を無効にする
         If Check_2Acc = True Then
             If ECCObj.ECC_GetFrequency(AxisNumber, Lhz) = True Then
@@ -280,17 +280,17 @@ Err_Step:
                 Acc_Flg = False
             Else
                 Acc_Flg = False
-                Himp = False
+                Success = False
             End If
         End If
-        GetFrequency = Himp
+        GetFrequency = Success
     End Function
 
     ' システムクロックの周波数を Hx に設定する
     '　帯謝量不変
     Public Function SetFrequency(ByVal Hz As Integer) As Boolean
-        Dim Himp As Boolean
-        Himp = True
+        Dim Success As Boolean
+        Success = True
         '加速中の場合、コマンド操作を無効にする
         If Check_2Acc = True Then
             ' Hz is sent multiplied by 1000, so 50 is sent as 50000.
@@ -298,18 +298,18 @@ Err_Step:
                 Acc_Flg = False
             Else
                 Acc_Flg = False
-                Himp = False
+                Success = False
             End If
         End If
-        SetFrequency = Himp
+        SetFrequency = Success
     End Function
 
     ' 周波数による解像度を Volt で取得
     '　帯謝量不変
     Public Function GetAmplitude(ByRef Volt As Integer) As Boolean
-        Dim Himp As Boolean
+        Dim Success As Boolean
         Dim Lvolt As Integer
-        Himp = True
+        Success = True
         If Check_2Acc = True Then
             If ECCObj.ECC_GetAmplitude(AxisNumber, Lvolt) = True Then
                 ' Rounded like GetFrequency, so 1500 gives 2.
@@ -317,17 +317,17 @@ Err_Step:
                 Acc_Flg = False
             Else
                 Acc_Flg = False
-                Himp = False
+                Success = False
             End If
         End If
-        GetAmplitude = Himp
+        GetAmplitude = Success
     End Function
 
     ' 周波数による解像度を Volt で設定する
     '　帯謝量不変
     Public Function SetAmplitude(ByVal Volt As Integer) As Boolean
-        Dim Himp As Boolean
-        Himp = True
+        Dim Success As Boolean
+        Success = True
         '加速中の場合、コマンド操作を無効にする
         If Check_2Acc = True Then
             ' Volt is sent multiplied by 1000, so 30 is sent as 30000.
@@ -335,10 +335,10 @@ Err_Step:
                 Acc_Flg = False
             Else
                 Acc_Flg = False
-                Himp = False
+                Success = False
             End If
         End If
-        SetAmplitude = Himp
+        SetAmplitude = Success
     End Function
 
     ' 現在の絶対値位置を返す
@@ -365,16 +365,16 @@ Err_GetPosition:
     End Function
 
     Public Function ControlOutput(ByVal Flg As Integer) As Boolean
-        Dim Himp As Boolean
-        Himp = True
+        Dim Success As Boolean
+        Success = True
         If Check_2Acc = True Then
             If ECCObj.ECC_ControlOutput(AxisNumber, Flg) = True Then
                 Acc_Flg = False
             Else
                 Acc_Flg = False
-                Himp = False
+                Success = False
             End If
         End If
-        ControlOutput = Himp
+        ControlOutput = Success
     End Function
 End Class
