@@ -10,7 +10,7 @@ Public Class frmMain
     Dim OptionMark(50) As RadioButton
     Dim PictureMark(50) As PictureBox
 
-    Private Sub frmMain2_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMain_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         Dim TmpStr As String = ""
         Try
             Dim args As String() = System.Environment.GetCommandLineArgs()
