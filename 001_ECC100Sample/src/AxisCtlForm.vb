@@ -10,17 +10,17 @@ Imports VB = Microsoft.VisualBasic
 Friend Class AxisCtlForm
     Inherits System.Windows.Forms.Form
     '移動ステップ数
-    Dim StepVal(2) As Integer
+    Dim StepVal(AXIS_MAX) As Integer
     ''' <summary>
     ''' True selects the minus direction and False the plus direction. It starts False, so plus is
     ''' checked on load.
     ''' </summary>
-    Dim StepDir(2) As Boolean
+    Dim StepDir(AXIS_MAX) As Boolean
 
     ''' <summary>
     ''' Holds the relative move amount per axis, used by Button_Left and Button_Right.
     ''' </summary>
-    Dim MoveDataT(2) As Double
+    Dim MoveDataT(AXIS_MAX) As Double
     ''' <summary>
     ''' Every handler shares this axis index. Each one overwrites it with the index of the control
     ''' that raised the event before using it, so it always names the last axis touched.
@@ -28,9 +28,9 @@ Friend Class AxisCtlForm
     Dim AxesNo As Short
 
     '速度設定
-    Dim AxisHz(2) As Integer
+    Dim AxisHz(AXIS_MAX) As Integer
     '電圧設定
-    Dim AxisVolt(2) As Integer
+    Dim AxisVolt(AXIS_MAX) As Integer
 
     '動作弾
     Dim Actflg As Boolean
@@ -40,7 +40,7 @@ Friend Class AxisCtlForm
     ''' <summary>
     ''' Holds one controller object per axis, indexed like the control arrays.
     ''' </summary>
-    Dim AxesCtl(2) As IAxes
+    Dim AxesCtl(AXIS_MAX) As IAxes
 
     ''' <summary>
     ''' Indexes 0, 1 and 2 hold the _0, _1 and _2 designer controls. Handlers find their axis by the
@@ -88,47 +88,47 @@ Friend Class AxisCtlForm
 
         '軸操作部のコントロール配列作成
         '速度単位配列
-        ReDim Me.Label_SpeedUnit(2)
+        ReDim Me.Label_SpeedUnit(AXIS_MAX)
         '位置単位配列
-        ReDim Me.Label_Position(2)
+        ReDim Me.Label_Position(AXIS_MAX)
         '単位配列
-        ReDim Me.Label_PosiUnit(2)
+        ReDim Me.Label_PosiUnit(AXIS_MAX)
         '移動単位配列
-        ReDim Me.Label_MoveUnit(2)
+        ReDim Me.Label_MoveUnit(AXIS_MAX)
         '印加電圧単位配列
-        ReDim Me.Label_VoltUnit(2)
+        ReDim Me.Label_VoltUnit(AXIS_MAX)
         '速度ボタン
-        ReDim Me.Button_Speed(2)
+        ReDim Me.Button_Speed(AXIS_MAX)
         '停止ボタン
-        ReDim Me.Button_Stop(2)
+        ReDim Me.Button_Stop(AXIS_MAX)
         '原点ボタン
-        ReDim Me.Button_Origin(2)
+        ReDim Me.Button_Origin(AXIS_MAX)
         '0位置移動ボタン
-        ReDim Me.Button_Return0(2)
+        ReDim Me.Button_Return0(AXIS_MAX)
         '0設定ボタン
-        ReDim Me.Button_Set0(2)
+        ReDim Me.Button_Set0(AXIS_MAX)
         '指定した量移動左
-        ReDim Me.Button_Left(2)
+        ReDim Me.Button_Left(AXIS_MAX)
         '指定した量移動右
-        ReDim Me.Button_Right(2)
+        ReDim Me.Button_Right(AXIS_MAX)
         '左ボタン（速）
-        ReDim Me.Button_LeftFF(2)
+        ReDim Me.Button_LeftFF(AXIS_MAX)
         '左ボタン（遅）
-        ReDim Me.Button_LeftF(2)
+        ReDim Me.Button_LeftF(AXIS_MAX)
         '右ボタン（遅）
-        ReDim Me.Button_RightF(2)
+        ReDim Me.Button_RightF(AXIS_MAX)
         '右ボタン（速）
-        ReDim Me.Button_RightFF(2)
-        ReDim Me.Button_Step(2)
-        ReDim Me.Button_Volt(2)
+        ReDim Me.Button_RightFF(AXIS_MAX)
+        ReDim Me.Button_Step(AXIS_MAX)
+        ReDim Me.Button_Volt(AXIS_MAX)
 
-        ReDim Me.TextBox_Speed(2)
-        ReDim Me.TextBox_Move(2)
-        ReDim Me.TextBox_Step(2)
-        ReDim Me.TextBox_Volt(2)
+        ReDim Me.TextBox_Speed(AXIS_MAX)
+        ReDim Me.TextBox_Move(AXIS_MAX)
+        ReDim Me.TextBox_Step(AXIS_MAX)
+        ReDim Me.TextBox_Volt(AXIS_MAX)
 
-        ReDim Me.Radio_StepDirM(2)
-        ReDim Me.Radio_StepDirP(2)
+        ReDim Me.Radio_StepDirM(AXIS_MAX)
+        ReDim Me.Radio_StepDirP(AXIS_MAX)
 
         Label_SpeedUnit(0) = Label_SpeedUnit_0
         Label_SpeedUnit(1) = Label_SpeedUnit_1
@@ -334,7 +334,7 @@ Friend Class AxisCtlForm
         End If
 
         '軸コントールモジュール作成
-        For i = 0 To 2
+        For i = 0 To AXIS_MAX
             ' The objects are created before AxisNumber is assigned below. No device call is made
             ' on them until then.
             AxesCtl(i) = New IAxes
@@ -377,13 +377,13 @@ Friend Class AxisCtlForm
         Timer2.Enabled = False
 
         '軸制御
-        For i = 0 To 2
+        For i = 0 To AXIS_MAX
             ' Axis index 0 to 2 is cast straight to IAxisNumber, so the enum order must match the
             ' control arrays.
             AxesCtl(i).AxisNumber = CType(i, IAxes.IAxisNumber)
         Next
 
-        For i = 0 To 2
+        For i = 0 To AXIS_MAX
             ' The first axis that fails to enable disables all three axis groups and ends Load
             ' early. Speed, amplitude, defaults and Timer1 polling are then never set up, and the
             ' boxes keep their designer text.
@@ -403,44 +403,44 @@ Friend Class AxisCtlForm
         '現在の速度獲得
 
         Set_IniSpeed()
-        For i = 0 To 2
+        For i = 0 To AXIS_MAX
             TextBox_Speed(i).Text = CStr(AxisHz(i))
         Next i
 
         '現在の印加電圧獲得
 
         Set_IniVolt()
-        For i = 0 To 2
+        For i = 0 To AXIS_MAX
             TextBox_Volt(i).Text = CStr(AxisVolt(i))
         Next i
 
 
         '移動量初期設定
-        For i = 0 To 2
+        For i = 0 To AXIS_MAX
             ' The default move amount of 1000 replaces the designer's 100.
             MoveDataT(i) = 1000
         Next
-        For i = 0 To 2
+        For i = 0 To AXIS_MAX
             TextBox_Move(i).Text = CStr(MoveDataT(i))
         Next
 
         'ステップ数初期設定
 
-        For i = 0 To 2
+        For i = 0 To AXIS_MAX
             StepVal(i) = 10
         Next
-        For i = 0 To 2
+        For i = 0 To AXIS_MAX
             TextBox_Step(i).Text = CStr(StepVal(i))
         Next
 
         'XYZ単位初期設定
-        For i = 0 To 2
+        For i = 0 To AXIS_MAX
             Label_PosiUnit(i).Text = mdlCommon.UnitStr(i)
             Label_MoveUnit(i).Text = mdlCommon.UnitStr(i)
         Next
 
         'ステップ方向初期設定
-        For i = 0 To 2
+        For i = 0 To AXIS_MAX
             If StepDir(i) Then
                 Radio_StepDirM(i).Checked = True
             Else
@@ -493,14 +493,14 @@ Friend Class AxisCtlForm
     Private Sub Set_IniVolt()
         Dim i As Short
 
-        For i = 0 To 2
+        For i = 0 To AXIS_MAX
             ' Values are reset first, so when the device is not testable every axis shows 0.
             AxisVolt(i) = 0
         Next i
 
         If std_IsTestable Then
 
-            For i = 0 To 2
+            For i = 0 To AXIS_MAX
                 ' A failing axis shows its own message, and the loop continues with the next axis.
                 If Not AxesCtl(i).GetAmplitude(AxisVolt(i)) Then
                     If Language Then
@@ -520,14 +520,14 @@ Friend Class AxisCtlForm
     Private Sub Set_IniSpeed()
         Dim i As Short
 
-        For i = 0 To 2
+        For i = 0 To AXIS_MAX
             ' Values are reset first, so when the device is not testable every axis shows 0 Hz.
             AxisHz(i) = 0
         Next i
 
         If std_IsTestable Then
 
-            For i = 0 To 2
+            For i = 0 To AXIS_MAX
                 If Not AxesCtl(i).GetFrequency(AxisHz(i)) Then
                     If Language Then
                         MsgBox("速度取得エラー", MsgBoxStyle.Critical, "エラー")
@@ -1205,7 +1205,7 @@ Friend Class AxisCtlForm
 
         If Language Then    '日本語設定
 
-            For i = 0 To 2
+            For i = 0 To AXIS_MAX
                 ToolTip1.SetToolTip(TextBox_Speed(i), "速度を入力します")
                 ToolTip1.SetToolTip(Button_Speed(i), "クリックすると速度設定します")
                 ToolTip1.SetToolTip(Label_Position(i), "現在位置")
@@ -1223,7 +1223,7 @@ Friend Class AxisCtlForm
 
             Next
 
-            For i = 0 To 2
+            For i = 0 To AXIS_MAX
                 ToolTip1.SetToolTip(TextBox_Step(i), "ステップ数を入力します")
                 ToolTip1.SetToolTip(Button_Step(i), "ステップ移動します")
                 ToolTip1.SetToolTip(Button_Volt(i), "クリックすると印加電圧を設定します")
@@ -1232,7 +1232,7 @@ Friend Class AxisCtlForm
 
         Else    'その他設定
 
-            For i = 0 To 2
+            For i = 0 To AXIS_MAX
                 ToolTip1.SetToolTip(TextBox_Speed(i), "Enter the speed")
                 ToolTip1.SetToolTip(Button_Speed(i), "Set the speed")
                 ToolTip1.SetToolTip(Label_Position(i), "Current position")
@@ -1249,7 +1249,7 @@ Friend Class AxisCtlForm
                 ToolTip1.SetToolTip(Button_RightF(i), "While you hold down the left mouse button, the positioner will go slowly in the positive direction." & vbCrLf & "Stop when you release the button.")
             Next
 
-            For i = 0 To 2
+            For i = 0 To AXIS_MAX
                 ToolTip1.SetToolTip(TextBox_Step(i), "Enter the number of steps")
                 ToolTip1.SetToolTip(Button_Step(i), "Move steps")
                 ToolTip1.SetToolTip(Button_Volt(i), "Set the amplitude")
@@ -1315,7 +1315,7 @@ Friend Class AxisCtlForm
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim i As Short
 
-        For i = 0 To 2
+        For i = 0 To AXIS_MAX
             If Not ECCObj.ECC_GetPosition(i) Then
                 Timer1.Enabled = False
                 Exit Sub

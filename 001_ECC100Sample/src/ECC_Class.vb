@@ -18,12 +18,12 @@ Public Class ECC_Class
     ''' Per-axis arrays have upper bound 2, which gives three slots. An axis index outside 0 to
     ''' 2 throws in the properties below.
     ''' </summary>
-    Private ECC_d_ActorType(2) As Integer
-    Private ECC_d_AxisConnected(2) As Boolean
-    Private ECC_d_ReferenceFlg(2) As Integer
-    Private ECC_d_Reference(2) As Integer
-    Private ECC_d_Position(2) As Integer
-    Private ECC_d_MoveStatus(2) As Integer
+    Private ECC_d_ActorType(AXIS_MAX) As Integer
+    Private ECC_d_AxisConnected(AXIS_MAX) As Boolean
+    Private ECC_d_ReferenceFlg(AXIS_MAX) As Integer
+    Private ECC_d_Reference(AXIS_MAX) As Integer
+    Private ECC_d_Position(AXIS_MAX) As Integer
+    Private ECC_d_MoveStatus(AXIS_MAX) As Integer
     Private ECC_d_DispMsg As Boolean            ' エラーメッセージ表示
 
     ''' <summary>
@@ -158,7 +158,7 @@ Public Class ECC_Class
 
                 ' Runs the same call on all three axes. The first non-zero result aborts the
                 ' open before IO_Open_State is set.
-                For Axis = 0 To 2
+                For Axis = 0 To AXIS_MAX
                     If ECC_controlEotOutputDeactive(ECC_Handle, Axis, 1, 1) Then GoTo Err
                 Next Axis
                 IO_Open_State = True
