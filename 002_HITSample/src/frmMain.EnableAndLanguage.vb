@@ -1,8 +1,4 @@
-Imports HITSample.mdlCtlBox
 Imports HITSample.mdlCommon
-Imports HITSample.mdlDefine
-
-Imports Mark204
 
 Partial Friend Class frmMain
 	Inherits System.Windows.Forms.Form
