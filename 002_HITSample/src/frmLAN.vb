@@ -141,7 +141,7 @@ Friend Class frmLAN
     '   戻値 :  なし
     '------------------------------------------------------------------------------------------------
     Private Sub CmdGet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdGet.Click
-        Dim ComBuf, Str_Renamed, LcyMsg As String
+        Dim ComBuf, CmdStr, LcyMsg As String
         Dim TmpPortNo As Integer
 	
 	    TextHostDisp.Text = ""
@@ -178,7 +178,7 @@ Friend Class frmLAN
 
 		    LAN_TelnetFlg = True
 		    ' Telnet uses port 23, so the user's port is saved here. Both the success path and
-		    ' Err_Renamed restore it.
+		    ' Err_Restore restore it.
 		    TmpPortNo = mdlCommon.LAN_RemotePort		'退避
 	        LAN_RemotePort = 23		'ポート番号の変更
 
@@ -189,7 +189,7 @@ Friend Class frmLAN
 	            System.Windows.Forms.Application.DoEvents()
 		        Sleep(500)
 		        If LANobj.IO_Open_State = False Then
-		            GoTo Err_Renamed
+		            GoTo Err_Restore
 		        End If
 		    End If
             ' The command below carries its own vbCrLf, so the automatic delimiter is switched off
@@ -200,27 +200,27 @@ Friend Class frmLAN
         '----- telnet connect
         If Telnet_Connect() = False Then
             MsgBox(LcyMsg & " (Connect)", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, My.Application.Info.Title)
-            GoTo Err_Renamed
+            GoTo Err_Restore
         End If
 
         '----- Password
         If Telnet_Pass() = False Then
             MsgBox(LcyMsg & " (Password)", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, My.Application.Info.Title)
-            GoTo Err_Renamed
+            GoTo Err_Restore
         End If
 		
 		'------------------------------------------------------------------------------------------
         LAN_bytesTotal = 0
 
         ' LAN_bytesTotal is zeroed just before this write, so RcvDataInfo sees only this reply.
-        Str_Renamed = "l_pt" & vbCrLf
-        LANobj.SGIOWrite(Str_Renamed)
+        CmdStr = "l_pt" & vbCrLf
+        LANobj.SGIOWrite(CmdStr)
         System.Windows.Forms.Application.DoEvents()
 
         '受信処理
         If RcvDataInfo(5, ComBuf) = False Then
             MsgBox(LcyMsg & " (l_pt)", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, My.Application.Info.Title)
-		    GoTo Err_Renamed
+		    GoTo Err_Restore
 	    Else
 		    TextPortDisp.Text = ComBuf
 	    End If
@@ -239,7 +239,7 @@ Friend Class frmLAN
     End If
 	
 ' Undoes the port switch, telnet flag and delimiter so later connections use the user's settings.
-Err_Renamed: 
+Err_Restore: 
     '-----　エラー処理
 
         SGClose()
