@@ -334,7 +334,7 @@ Partial Public Class frmStart
         Dim ItemStr As String
         Dim ValStr As String
         Dim CommPort As String
-        Dim BraudRate As String
+        Dim BaudRate As String
         Dim DeviceID As String
         Dim Timeout As String
         Dim RHost As String
@@ -395,8 +395,8 @@ Partial Public Class frmStart
                     ' gives 38400. A value with no comma makes Mid$ get a negative length, which
                     ' raises an error and ends reading.
                     LANipform = InStr(1, IntStr, ",")
-                    BraudRate = Mid$(IntStr, 1, LANipform - 1)
-                    RSobj.Baudrate = Val(BraudRate)
+                    BaudRate = Mid$(IntStr, 1, LANipform - 1)
+                    RSobj.Baudrate = Val(BaudRate)
 
                 Case "[Comm_Flow]"                      'RS232Cのフロー制御設定
 
