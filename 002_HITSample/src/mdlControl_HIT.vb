@@ -420,8 +420,8 @@ WR_error:
         On Error GoTo WS_error
 
         Dim RcvData As String
-        Dim BUfData As String
-        Dim UpperByte As Short, UpSebun As Boolean
+        Dim StatusHex As String
+        Dim UpperByte As Short, StageFault As Boolean
 
 
         ' A StpTimOut of 0 turns stop confirmation off. The function returns True without talking
@@ -495,23 +495,23 @@ WR_error:
             ' Any non-empty Status3 reply ends the loop. It returns True when neither bit is set
             ' and False on power off or alarm, so only empty replies keep polling.
             If Not RcvData = "" Then
-                BUfData = UCase(SGobj.Get_Stage_Status(RcvData, Axes))
+                StatusHex = UCase(SGobj.Get_Stage_Status(RcvData, Axes))
                 ' The Status3 field is read as hex text. "60" gives 96, which has both the 64
                 ' (power off) and 32 (alarm) bits set. "00" gives 0 and counts as stopped. Text
                 ' that is not hex raises a conversion error, which jumps to WS_error.
-                UpperByte = "&H" & BUfData                               ' Stage status reply reading Hex
+                UpperByte = "&H" & StatusHex                               ' Stage status reply reading Hex
 
                 If (UpperByte And 64) = 64 Then              ' Power Off
-                    UpSebun = True
+                    StageFault = True
                 Else
                     If (UpperByte And 32) = 32 Then          ' Alarm
-                        UpSebun = True
+                        StageFault = True
                     Else
-                        UpSebun = False
+                        StageFault = False
                     End If
                 End If
 
-                If UpSebun Then
+                If StageFault Then
                     If Language Then
                         MsgBox("アラーム発生しました。", MsgBoxStyle.Critical, My.Application.Info.Title)
                     Else
@@ -1256,30 +1256,30 @@ PGStp_Error:
         '   Return Value : True ... Normal end
         '------------------------------------------------------------------------------
         Dim StrLen As Short                         '
-        Dim PrevString As Short
-        Dim ChangeString As Short, ChangeStingPo As Short
-        Dim SearchString As Short
+        Dim FieldStart As Short
+        Dim SeparatorPos As Short, FieldLength As Short
+        Dim CharPos As Short
         Dim SetDataIndex As Short
 
         '*****************     Byte type length acquisition   *******************
         StrLen = Len(MSd)
         If StrLen < 0 Then Exit Function
 
-        PrevString = 1
+        FieldStart = 1
         SetDataIndex = 1
         ' A field ends at "," or Chr(26): "10,20,30" & Chr(26) fills MS_Data(1..3) with 10, 20 and
         ' 30. Text after the last separator is dropped, and fields beyond MSHIT are ignored.
         ' Indexes that are not reached keep their old values.
-        For SearchString = 1 To StrLen
+        For CharPos = 1 To StrLen
             If SetDataIndex > MSHIT Then Exit For
-            If Mid(MSd, SearchString, 1) = "," Or Mid(MSd, SearchString, 1) = Chr(26) Then
-                ChangeString = SearchString
-                ChangeStingPo = ChangeString - PrevString
-                MS_Data(SetDataIndex) = Mid(MSd, PrevString, ChangeStingPo)
+            If Mid(MSd, CharPos, 1) = "," Or Mid(MSd, CharPos, 1) = Chr(26) Then
+                SeparatorPos = CharPos
+                FieldLength = SeparatorPos - FieldStart
+                MS_Data(SetDataIndex) = Mid(MSd, FieldStart, FieldLength)
                 SetDataIndex = SetDataIndex + 1
-                PrevString = ChangeString + 1
+                FieldStart = SeparatorPos + 1
             End If
-        Next SearchString
+        Next CharPos
 
         Return True
 
