@@ -49,19 +49,12 @@ Partial Friend Class frmMain
             Exit Sub
         End If
 
-        Dim Flg As Boolean
-
-        Flg = False
         ' Timers, inputs and menu stay off from here until the ready check below passes.
-        TimerIOEnable(Flg)              'Disable all timers
-        Flg = False
-        CtlEnable(Flg)                  '制御要素入力をすべてDisable
-        Flg = False
-        MenuEnable(Flg)
-        Flg = False
-        DispShapeReady(AxesNo, Flg)
-        Flg = False
-        TimerPositionEnable(Flg)         '前回現在位置更新用Timerはすべて止める
+        TimerIOEnable(False)              'Disable all timers
+        CtlEnable(False)                  '制御要素入力をすべてDisable
+        MenuEnable(False)
+        DispShapeReady(AxesNo, False)
+        TimerPositionEnable(False)         '前回現在位置更新用Timerはすべて止める
 
         'TextMove.Text => NewValue Unitにより分岐
         If (Unittype = 0) Then                    'pulse
@@ -81,7 +74,7 @@ Partial Friend Class frmMain
         If (Mode_Ctl = True) Then
             ' The speed is set before the move, so the move runs with the speed set chosen by the
             ' button.
-            std_SetSpeed(CType(AxesNo, Mark204.AxisNumber4W), AxisSpeed(AxesNo).SlowS(Index), AxisSpeed(AxesNo).FastS(Index), AxisSpeed(AxesNo).RateS(Index), 500, 5000, 200, 750, 7500, 200, 1000, 10000, 200)
+            std_SetSpeed(AxesNo, AxisSpeed(AxesNo).SlowS(Index), AxisSpeed(AxesNo).FastS(Index), AxisSpeed(AxesNo).RateS(Index), 500, 5000, 200, 750, 7500, 200, 1000, 10000, 200)
             AxesCtl(AxesNo).MoveAbs(NewValue * -1)
             Call DispSpeedCondition(AxesNo)
         Else
@@ -95,14 +88,10 @@ Partial Friend Class frmMain
 
         ' Check the movement status.
         If (System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80) Then
-            Flg = True
-            TimerIOEnable(Flg)              'Set Timer Enable True for all
-            Flg = True
-            CtlEnable(Flg)                  '制御要素入力すべてEnable
-            Flg = True
-            MenuEnable(Flg)
-            Flg = True
-            TimerPositionEnable(Flg)
+            TimerIOEnable(True)              'Set Timer Enable True for all
+            CtlEnable(True)                  '制御要素入力すべてEnable
+            MenuEnable(True)
+            TimerPositionEnable(True)
         End If
         Actflg = False
     End Sub
@@ -121,18 +110,11 @@ Partial Friend Class frmMain
             Exit Sub
         End If
 
-        Dim Flg As Boolean
-
-        Flg = False
-        TimerIOEnable(Flg)              'Disable all timers
-        Flg = False
-        CtlEnable(Flg)                  '制御要素入力をすべてDisable
-        Flg = False
-        MenuEnable(Flg)
-        Flg = False
-        DispShapeReady(AxesNo, Flg)
-        Flg = False
-        TimerPositionEnable(Flg)         '前回現在位置更新用Timerはすべて止める
+        TimerIOEnable(False)              'Disable all timers
+        CtlEnable(False)                  '制御要素入力をすべてDisable
+        MenuEnable(False)
+        DispShapeReady(AxesNo, False)
+        TimerPositionEnable(False)         '前回現在位置更新用Timerはすべて止める
 
         'TextMove.Text => NewValue Unitにより分岐
         If (Unittype = 0) Then                    'pulse
@@ -145,7 +127,7 @@ Partial Friend Class frmMain
 
         ''Speedの設定
         If (Mode_Ctl = True) Then
-            std_SetSpeed(CType(AxesNo, Mark204.AxisNumber4W), AxisSpeed(AxesNo).SlowS(Index), AxisSpeed(AxesNo).FastS(Index), AxisSpeed(AxesNo).RateS(Index), 500, 5000, 200, 750, 7500, 200, 1000, 10000, 200)
+            std_SetSpeed(AxesNo, AxisSpeed(AxesNo).SlowS(Index), AxisSpeed(AxesNo).FastS(Index), AxisSpeed(AxesNo).RateS(Index), 500, 5000, 200, 750, 7500, 200, 1000, 10000, 200)
             AxesCtl(AxesNo).MoveAbs(NewValue)
             Call DispSpeedCondition(AxesNo)
         Else
@@ -158,14 +140,10 @@ Partial Friend Class frmMain
 
         ' Check the movement status.
         If (System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80) Then
-            Flg = True
-            TimerIOEnable(Flg)              'Set Timer Enable True for all
-            Flg = True
-            CtlEnable(Flg)                  '制御要素入力すべてEnable
-            Flg = True
-            MenuEnable(Flg)
-            Flg = True
-            TimerPositionEnable(Flg)
+            TimerIOEnable(True)              'Set Timer Enable True for all
+            CtlEnable(True)                  '制御要素入力すべてEnable
+            MenuEnable(True)
+            TimerPositionEnable(True)
         End If
         Actflg = False
     End Sub
@@ -184,18 +162,11 @@ Partial Friend Class frmMain
             Exit Sub
         End If
 
-        Dim Flg As Boolean
-
-        Flg = False
-        TimerIOEnable(Flg)              'Disable all timers
-        Flg = False
-        CtlEnable(Flg)                  '制御要素入力をすべてDisable
-        Flg = False
-        MenuEnable(Flg)
-        Flg = False
-        DispShapeReady(AxesNo, Flg)
-        Flg = False
-        TimerPositionEnable(Flg)         '前回現在位置更新用Timerはすべて止める
+        TimerIOEnable(False)              'Disable all timers
+        CtlEnable(False)                  '制御要素入力をすべてDisable
+        MenuEnable(False)
+        DispShapeReady(AxesNo, False)
+        TimerPositionEnable(False)         '前回現在位置更新用Timerはすべて止める
 
         'TextMove.Text => NewValue Unitにより分岐
         If (Unittype = 0) Then                    'pulse
@@ -208,7 +179,7 @@ Partial Friend Class frmMain
 
         ''Speedの設定
         If (Mode_Ctl = True) Then
-            std_SetSpeed(CType(AxesNo, Mark204.AxisNumber4W), AxisSpeed(AxesNo).SlowS(Index), AxisSpeed(AxesNo).FastS(Index), AxisSpeed(AxesNo).RateS(Index), 500, 5000, 200, 750, 7500, 200, 1000, 10000, 200)
+            std_SetSpeed(AxesNo, AxisSpeed(AxesNo).SlowS(Index), AxisSpeed(AxesNo).FastS(Index), AxisSpeed(AxesNo).RateS(Index), 500, 5000, 200, 750, 7500, 200, 1000, 10000, 200)
             AxesCtl(AxesNo).Move(NewValue * -1)
             Call DispSpeedCondition(AxesNo)
         Else
@@ -221,14 +192,10 @@ Partial Friend Class frmMain
 
         ' Check the movement status.
         If (System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80) Then
-            Flg = True
-            TimerIOEnable(Flg)              'Set Timer Enable True for all
-            Flg = True
-            CtlEnable(Flg)                  '制御要素入力すべてEnable
-            Flg = True
-            MenuEnable(Flg)
-            Flg = True
-            TimerPositionEnable(Flg)
+            TimerIOEnable(True)              'Set Timer Enable True for all
+            CtlEnable(True)                  '制御要素入力すべてEnable
+            MenuEnable(True)
+            TimerPositionEnable(True)
         End If
         Actflg = False
     End Sub
@@ -247,18 +214,11 @@ Partial Friend Class frmMain
             Exit Sub
         End If
 
-        Dim Flg As Boolean
-
-        Flg = False
-        TimerIOEnable(Flg)              'Disable all timers
-        Flg = False
-        CtlEnable(Flg)                  '制御要素入力をすべてDisable
-        Flg = False
-        MenuEnable(Flg)
-        Flg = False
-        DispShapeReady(AxesNo, Flg)
-        Flg = False
-        TimerPositionEnable(Flg)         '前回現在位置更新用Timerはすべて止める
+        TimerIOEnable(False)              'Disable all timers
+        CtlEnable(False)                  '制御要素入力をすべてDisable
+        MenuEnable(False)
+        DispShapeReady(AxesNo, False)
+        TimerPositionEnable(False)         '前回現在位置更新用Timerはすべて止める
 
         'TextMove.Text => NewValue Unitにより分岐
         If (Unittype = 0) Then                    'pulse
@@ -271,7 +231,7 @@ Partial Friend Class frmMain
 
         ''Speedの設定
         If (Mode_Ctl = True) Then
-            std_SetSpeed(CType(AxesNo, Mark204.AxisNumber4W), AxisSpeed(AxesNo).SlowS(Index), AxisSpeed(AxesNo).FastS(Index), AxisSpeed(AxesNo).RateS(Index), 500, 5000, 200, 750, 7500, 200, 1000, 10000, 200)
+            std_SetSpeed(AxesNo, AxisSpeed(AxesNo).SlowS(Index), AxisSpeed(AxesNo).FastS(Index), AxisSpeed(AxesNo).RateS(Index), 500, 5000, 200, 750, 7500, 200, 1000, 10000, 200)
             AxesCtl(AxesNo).Move(NewValue)
             Call DispSpeedCondition(AxesNo)
         Else
@@ -284,14 +244,10 @@ Partial Friend Class frmMain
 
         ' Check the movement status.
         If (System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80) Then
-            Flg = True
-            TimerIOEnable(Flg)              'Set Timer Enable True for all
-            Flg = True
-            CtlEnable(Flg)                  '制御要素入力すべてEnable
-            Flg = True
-            MenuEnable(Flg)
-            Flg = True
-            TimerPositionEnable(Flg)
+            TimerIOEnable(True)              'Set Timer Enable True for all
+            CtlEnable(True)                  '制御要素入力すべてEnable
+            MenuEnable(True)
+            TimerPositionEnable(True)
         End If
         Actflg = False
     End Sub
@@ -310,18 +266,11 @@ Partial Friend Class frmMain
             Exit Sub
         End If
 
-        Dim Flg As Boolean
-
-        Flg = False
-        TimerIOEnable(Flg)              'Disable all timers
-        Flg = False
-        CtlEnable(Flg)                  '制御要素入力をすべてDisable
-        Flg = False
-        MenuEnable(Flg)
-        Flg = False
-        DispShapeReady(AxesNo, Flg)
-        Flg = False
-        TimerPositionEnable(Flg)         '前回現在位置更新用Timerはすべて止める
+        TimerIOEnable(False)              'Disable all timers
+        CtlEnable(False)                  '制御要素入力をすべてDisable
+        MenuEnable(False)
+        DispShapeReady(AxesNo, False)
+        TimerPositionEnable(False)         '前回現在位置更新用Timerはすべて止める
 
         'Control Library Mode or Hit Library Mode
 
@@ -339,14 +288,10 @@ Partial Friend Class frmMain
 
         ' check when executing the movement 
         If (System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80) Then
-            Flg = True
-            TimerIOEnable(Flg)              'Set Timer Enable True for all
-            Flg = True
-            CtlEnable(Flg)                  '制御要素入力すべてEnable
-            Flg = True
-            MenuEnable(Flg)
-            Flg = True
-            TimerPositionEnable(Flg)
+            TimerIOEnable(True)              'Set Timer Enable True for all
+            CtlEnable(True)                  '制御要素入力すべてEnable
+            MenuEnable(True)
+            TimerPositionEnable(True)
         End If
         Actflg = False
     End Sub
@@ -365,18 +310,11 @@ Partial Friend Class frmMain
             Exit Sub
         End If
 
-        Dim Flg As Boolean
-
-        Flg = False
-        TimerIOEnable(Flg)              'Disable all timers
-        Flg = False
-        CtlEnable(Flg)                  '制御要素入力をすべてDisable
-        Flg = False
-        MenuEnable(Flg)
-        Flg = False
-        DispShapeReady(AxesNo, Flg)
-        Flg = False
-        TimerPositionEnable(Flg)         '前回現在位置更新用Timerはすべて止める
+        TimerIOEnable(False)              'Disable all timers
+        CtlEnable(False)                  '制御要素入力をすべてDisable
+        MenuEnable(False)
+        DispShapeReady(AxesNo, False)
+        TimerPositionEnable(False)         '前回現在位置更新用Timerはすべて止める
 
         ' Note! 
         ' 原点復帰と現在位置Reset関数には間に「遅れ」を入れないと正確に動作しないことに注意する
@@ -395,14 +333,10 @@ Partial Friend Class frmMain
 
         ' Check the movement
         If (System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80) Then
-            Flg = True
-            TimerIOEnable(Flg)              'Set Timer Enable True for all
-            Flg = True
-            CtlEnable(Flg)                  '制御要素入力すべてEnable
-            Flg = True
-            MenuEnable(Flg)
-            Flg = True
-            TimerPositionEnable(Flg)
+            TimerIOEnable(True)              'Set Timer Enable True for all
+            CtlEnable(True)                  '制御要素入力すべてEnable
+            MenuEnable(True)
+            TimerPositionEnable(True)
         End If
         Actflg = False
     End Sub
