@@ -20,7 +20,7 @@ Partial Friend Class frmMain
                 ' In CTL mode only axes 0 to 3 exist; 4 to 7 are always disabled below.
                 Option_CH(i).Enabled = Mode
                 '軸の状態がAlarmの時は選択不可にする
-                If ColorTranslator.ToOle(ObjShapeAlarm(i).BackColor) = &H80FF80 Then
+                If ColorTranslator.ToOle(ObjShapeAlarm(i).BackColor) = COLOR_ALARM_OFF Then
                     Option_CH(i).Enabled = Mode
                 Else
                     Option_CH(i).Enabled = False
@@ -36,7 +36,7 @@ Partial Friend Class frmMain
             '機能改造	On 2000/02/09  chg start
             For i = 0 To 7
                 '軸の状態がAlarmの時は選択不可にする
-                If ColorTranslator.ToOle(ObjShapeAlarm(i).BackColor) = &H80FF80 Then
+                If ColorTranslator.ToOle(ObjShapeAlarm(i).BackColor) = COLOR_ALARM_OFF Then
                     Option_CH(i).Enabled = Mode
                 Else
                     Option_CH(i).Enabled = False
@@ -382,19 +382,19 @@ Partial Friend Class frmMain
 
         'Shapeの変更
         '=================================================
-        If ColorTranslator.ToOle(ObjShapeAlarm.BackColor) = &H80FF80 Then    'Alarm?
+        If ColorTranslator.ToOle(ObjShapeAlarm.BackColor) = COLOR_ALARM_OFF Then    'Alarm?
             'ReadyかBusyか
             If Flg = True Then
-                ObjShapeBusy.BackColor = ColorTranslator.FromOle(&H8000000F)
-                ObjShapeReady.BackColor = ColorTranslator.FromOle(&H80FF80)
+                ObjShapeBusy.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
+                ObjShapeReady.BackColor = ColorTranslator.FromOle(COLOR_READY_ON)
             Else
-                ObjShapeBusy.BackColor = ColorTranslator.FromOle(&H8080FF)
-                ObjShapeReady.BackColor = ColorTranslator.FromOle(&H8000000F)
+                ObjShapeBusy.BackColor = ColorTranslator.FromOle(COLOR_BUSY_ON)
+                ObjShapeReady.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
             End If
         Else
             '背景色でShape非表示(Alarmだけ表示)
-            ObjShapeBusy.BackColor = ColorTranslator.FromOle(&H8000000F)
-            ObjShapeReady.BackColor = ColorTranslator.FromOle(&H8000000F)
+            ObjShapeBusy.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
+            ObjShapeReady.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
         End If
 
         ObjShapeAlarm = Nothing
@@ -648,46 +648,46 @@ Partial Friend Class frmMain
             CmdEnd.Enabled = True
 
             'Reset all shapes
-            _ShapeAlarm_0.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeAlarm_1.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeAlarm_2.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeAlarm_3.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeAlarm_4.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeAlarm_5.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeAlarm_6.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeAlarm_7.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeLimitM_0.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeLimitM_1.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeLimitM_2.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeLimitM_3.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeLimitM_4.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeLimitM_5.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeLimitM_6.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeLimitM_7.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeLimitP_0.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeLimitP_1.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeLimitP_2.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeLimitP_3.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeLimitP_4.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeLimitP_5.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeLimitP_6.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeLimitP_7.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeBusy_0.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeBusy_1.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeBusy_2.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeBusy_3.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeBusy_4.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeBusy_5.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeBusy_6.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeBusy_7.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeReady_0.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeReady_1.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeReady_2.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeReady_3.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeReady_4.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeReady_5.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeReady_6.BackColor = ColorTranslator.FromOle(&H8000000F)
-            _ShapeReady_7.BackColor = ColorTranslator.FromOle(&H8000000F)
+            _ShapeAlarm_0.BackColor = ColorTranslator.FromOle(COLOR_ALARM_NONE)
+            _ShapeAlarm_1.BackColor = ColorTranslator.FromOle(COLOR_ALARM_NONE)
+            _ShapeAlarm_2.BackColor = ColorTranslator.FromOle(COLOR_ALARM_NONE)
+            _ShapeAlarm_3.BackColor = ColorTranslator.FromOle(COLOR_ALARM_NONE)
+            _ShapeAlarm_4.BackColor = ColorTranslator.FromOle(COLOR_ALARM_NONE)
+            _ShapeAlarm_5.BackColor = ColorTranslator.FromOle(COLOR_ALARM_NONE)
+            _ShapeAlarm_6.BackColor = ColorTranslator.FromOle(COLOR_ALARM_NONE)
+            _ShapeAlarm_7.BackColor = ColorTranslator.FromOle(COLOR_ALARM_NONE)
+            _ShapeLimitM_0.BackColor = ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+            _ShapeLimitM_1.BackColor = ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+            _ShapeLimitM_2.BackColor = ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+            _ShapeLimitM_3.BackColor = ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+            _ShapeLimitM_4.BackColor = ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+            _ShapeLimitM_5.BackColor = ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+            _ShapeLimitM_6.BackColor = ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+            _ShapeLimitM_7.BackColor = ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+            _ShapeLimitP_0.BackColor = ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+            _ShapeLimitP_1.BackColor = ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+            _ShapeLimitP_2.BackColor = ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+            _ShapeLimitP_3.BackColor = ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+            _ShapeLimitP_4.BackColor = ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+            _ShapeLimitP_5.BackColor = ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+            _ShapeLimitP_6.BackColor = ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+            _ShapeLimitP_7.BackColor = ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+            _ShapeBusy_0.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
+            _ShapeBusy_1.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
+            _ShapeBusy_2.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
+            _ShapeBusy_3.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
+            _ShapeBusy_4.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
+            _ShapeBusy_5.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
+            _ShapeBusy_6.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
+            _ShapeBusy_7.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
+            _ShapeReady_0.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
+            _ShapeReady_1.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
+            _ShapeReady_2.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
+            _ShapeReady_3.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
+            _ShapeReady_4.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
+            _ShapeReady_5.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
+            _ShapeReady_6.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
+            _ShapeReady_7.BackColor = ColorTranslator.FromOle(COLOR_BR_OFF)
         End If
 
         'Updated in version 1.1.2

@@ -38,8 +38,8 @@ Partial Friend Class frmMain
                 If Actflg = False Then
                     ChangeAxisFlg = False
                     ' Readiness is read back from the lamp colour set by DispAxisReadyBusy.
-                    ' Controls and polling stay enabled only while that lamp shows &H80FF80.
-                    If System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80 Then
+                    ' Controls and polling stay enabled only while that lamp shows COLOR_READY_ON.
+                    If System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON Then
                         TimerIOEnable(True)
                         CtlEnableNotCH(True)
                         MenuEnable(True)
@@ -362,20 +362,20 @@ EventExitSub:
                 DispAlarmCondition(Ano)
                 ' The lamp colour doubles as state: button face means no status was read, so the
                 ' axis cannot be selected.
-                If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(Ano - 1).BackColor) = &H8000000F Then
+                If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(Ano - 1).BackColor) = COLOR_ALARM_NONE Then
                     Option_CH(Ano - 1).Enabled = False
                 Else
                     Option_CH(Ano - 1).Enabled = True
                 End If
 
-                ' Ready is lit only when the alarm lamp is plain &H80FF80, meaning no alarm bits
+                ' Ready is lit only when the alarm lamp is COLOR_ALARM_OFF, meaning no alarm bits
                 ' and not both limits. Busy is always reset here.
-                If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(Ano - 1).BackColor) = &H80FF80 Then
-                    ObjShapeBusy(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-                    ObjShapeReady(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+                If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(Ano - 1).BackColor) = COLOR_ALARM_OFF Then
+                    ObjShapeBusy(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
+                    ObjShapeReady(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_READY_ON)
                 Else
-                    ObjShapeBusy(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-                    ObjShapeReady(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                    ObjShapeBusy(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
+                    ObjShapeReady(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
                 End If
 
             Next Ano
@@ -384,18 +384,18 @@ EventExitSub:
                 DispSpeedCondition_HIT(Ano)
                 DispDivideCondition_HIT(Ano)
                 DispAlarmCondition(Ano)
-                If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(Ano - 1).BackColor) = &H8000000F Then
+                If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(Ano - 1).BackColor) = COLOR_ALARM_NONE Then
                     Option_CH(Ano - 1).Enabled = False
                 Else
                     Option_CH(Ano - 1).Enabled = True
                 End If
 
-                If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(Ano - 1).BackColor) = &H80FF80 Then
-                    ObjShapeBusy(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-                    ObjShapeReady(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+                If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(Ano - 1).BackColor) = COLOR_ALARM_OFF Then
+                    ObjShapeBusy(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
+                    ObjShapeReady(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_READY_ON)
                 Else
-                    ObjShapeBusy(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-                    ObjShapeReady(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                    ObjShapeBusy(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
+                    ObjShapeReady(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
                 End If
 
             Next Ano
@@ -492,9 +492,9 @@ EventExitSub:
         ' An empty status turns every lamp to the button-face system colour (&H8000000F).
         ' DispAllAxisCondition then reads that colour as "axis unavailable".
         If SensorIn = "" Then
-            ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeLimitP(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+            ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_NONE)
+            ObjShapeLimitP(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+            ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF)
             LabelAlarmCode(Ano - 1).Text = ""
         Else
             ' The status is hex text, so the "&H" prefix makes CShort read it as hex. For example
@@ -502,15 +502,15 @@ EventExitSub:
             ' override the colour and code with 10.
             ioval = CShort("&H" & SensorIn)
 
-            ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+            ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_OFF)
             LabelAlarmCode(Ano - 1).Text = ""
             ' Bit &H40 wins over &H20, so only one alarm code is shown. Bit 1 drives the
             ' minus-limit lamp and bit 2 the plus-limit lamp.
             If (ioval And &H40S) = &H40S Then
-                ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8080FF)
+                ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_ON)
                 LabelAlarmCode(Ano - 1).Text = 40
             ElseIf (ioval And &H20S) = &H20S Then
-                ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8080FF)
+                ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_ON)
                 LabelAlarmCode(Ano - 1).Text = 20
             End If
 
@@ -521,14 +521,14 @@ EventExitSub:
                 LabelAlarmCode(Ano - 1).Text = 10
             Else
                 If (ioval And &H1S) = &H1S Then
-                    ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8080FF)
+                    ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_ON)
                 Else
-                    ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                    ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF)
                 End If
                 If (ioval And &H2S) = &H2S Then
-                    ObjShapeLimitP(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8080FF)
+                    ObjShapeLimitP(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_ON)
                 Else
-                    ObjShapeLimitP(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                    ObjShapeLimitP(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF)
                 End If
             End If
 
@@ -567,30 +567,30 @@ EventExitSub:
         ' Values outside 0–15 blank all four lamps. Otherwise bit n lights lamp n, so 5 lights
         ' lamps 0 and 2.
         If (InVal < 0) Or (InVal > 15) Then
-            ObjShapeIN(0).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeIN(1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeIN(2).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeIN(3).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+            ObjShapeIN(0).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
+            ObjShapeIN(1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
+            ObjShapeIN(2).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
+            ObjShapeIN(3).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
         Else
             If (InVal And &H1S) = &H1S Then
                 ObjShapeIN(0).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_IN)
             Else
-                ObjShapeIN(0).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeIN(0).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
             If (InVal And &H2S) = &H2S Then
                 ObjShapeIN(1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_IN)
             Else
-                ObjShapeIN(1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeIN(1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
             If (InVal And &H4S) = &H4S Then
                 ObjShapeIN(2).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_IN)
             Else
-                ObjShapeIN(2).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeIN(2).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
             If (InVal And &H8S) = &H8S Then
                 ObjShapeIN(3).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_IN)
             Else
-                ObjShapeIN(3).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeIN(3).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
         End If
 
@@ -598,32 +598,32 @@ EventExitSub:
     '================================================
     '出力ステータス表示関数
     Private Sub DispOutputCondition(ByRef OutVal As Short)
-        ' Same rule as the input lamps, lit in &H80FF80.
+        ' Same rule as the input lamps, lit in COLOR_IO_OUT.
         If (OutVal < 0) Or (OutVal > 15) Then
-            ObjShapeOUT(0).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeOUT(1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeOUT(2).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeOUT(3).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+            ObjShapeOUT(0).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
+            ObjShapeOUT(1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
+            ObjShapeOUT(2).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
+            ObjShapeOUT(3).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
         Else
             If (OutVal And &H1S) = &H1S Then
-                ObjShapeOUT(0).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+                ObjShapeOUT(0).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OUT)
             Else
-                ObjShapeOUT(0).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeOUT(0).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
             If (OutVal And &H2S) = &H2S Then
-                ObjShapeOUT(1).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+                ObjShapeOUT(1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OUT)
             Else
-                ObjShapeOUT(1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeOUT(1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
             If (OutVal And &H4S) = &H4S Then
-                ObjShapeOUT(2).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+                ObjShapeOUT(2).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OUT)
             Else
-                ObjShapeOUT(2).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeOUT(2).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
             If (OutVal And &H8S) = &H8S Then
-                ObjShapeOUT(3).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+                ObjShapeOUT(3).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OUT)
             Else
-                ObjShapeOUT(3).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeOUT(3).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
         End If
 

@@ -87,7 +87,7 @@ Partial Friend Class frmMain
         Call DispAxisReadyBusy(AxesNo)
 
         ' Check the movement status.
-        If (System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80) Then
+        If (System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON) Then
             TimerIOEnable(True)              'Set Timer Enable True for all
             CtlEnable(True)                  '制御要素入力すべてEnable
             MenuEnable(True)
@@ -139,7 +139,7 @@ Partial Friend Class frmMain
         Call DispAxisReadyBusy(AxesNo)
 
         ' Check the movement status.
-        If (System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80) Then
+        If (System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON) Then
             TimerIOEnable(True)              'Set Timer Enable True for all
             CtlEnable(True)                  '制御要素入力すべてEnable
             MenuEnable(True)
@@ -191,7 +191,7 @@ Partial Friend Class frmMain
         Call DispAxisReadyBusy(AxesNo)
 
         ' Check the movement status.
-        If (System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80) Then
+        If (System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON) Then
             TimerIOEnable(True)              'Set Timer Enable True for all
             CtlEnable(True)                  '制御要素入力すべてEnable
             MenuEnable(True)
@@ -243,7 +243,7 @@ Partial Friend Class frmMain
         Call DispAxisReadyBusy(AxesNo)
 
         ' Check the movement status.
-        If (System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80) Then
+        If (System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON) Then
             TimerIOEnable(True)              'Set Timer Enable True for all
             CtlEnable(True)                  '制御要素入力すべてEnable
             MenuEnable(True)
@@ -287,7 +287,7 @@ Partial Friend Class frmMain
         Call DispAxisReadyBusy(AxesNo)
 
         ' check when executing the movement 
-        If (System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80) Then
+        If (System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON) Then
             TimerIOEnable(True)              'Set Timer Enable True for all
             CtlEnable(True)                  '制御要素入力すべてEnable
             MenuEnable(True)
@@ -332,7 +332,7 @@ Partial Friend Class frmMain
 
 
         ' Check the movement
-        If (System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80) Then
+        If (System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON) Then
             TimerIOEnable(True)              'Set Timer Enable True for all
             CtlEnable(True)                  '制御要素入力すべてEnable
             MenuEnable(True)
