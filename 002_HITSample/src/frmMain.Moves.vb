@@ -345,15 +345,15 @@ Partial Friend Class frmMain
     Private Sub CommandSpeed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CommandSpeed.Click
         ' Saves the three speed texts under SpeedNo. A move reads them back under its button's
         ' place in the button array.
-        Dim qq As Integer
-        Dim cc As Integer
+        Dim SlowSpeed As Integer
+        Dim FastSpeed As Integer
 
-        qq = CInt(TextSpeedS.Text)
-        cc = CInt(TextSpeedF.Text)
+        SlowSpeed = CInt(TextSpeedS.Text)
+        FastSpeed = CInt(TextSpeedF.Text)
 
         ' Equal start and top speeds are accepted; only a start above the top speed is rejected.
         ' The rate value is not checked.
-        If (qq > cc) Then               'judge condition
+        If (SlowSpeed > FastSpeed) Then               'judge condition
             If (Language = True) Then
                 MsgBox("速度エラー (初速度≦最大速度)", MsgBoxStyle.Critical, My.Application.Info.Title)
             Else
