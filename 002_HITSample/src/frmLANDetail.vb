@@ -481,7 +481,7 @@ ErrTR:
     End Sub
 
     Private Sub TextMask_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TextMask.Validating
-        Dim Cancel2 As Boolean = eventArgs.Cancel
+        Dim Cancel As Boolean = eventArgs.Cancel
 
         If CheckMask(TextMask.Text) = False Then
             If Language = True Then
@@ -489,10 +489,10 @@ ErrTR:
             Else
                 MsgBox("Subnet mask error", MsgBoxStyle.Critical, My.Application.Info.Title)
             End If
-            Cancel2 = True
+            Cancel = True
         End If
 
-        eventArgs.Cancel = Cancel2
+        eventArgs.Cancel = Cancel
 
     End Sub
 
