@@ -333,15 +333,9 @@ Partial Public Class frmStart
         Dim FileNumber As Short
         Dim ItemStr As String
         Dim ValStr As String
-        Dim CommPort As String
         Dim BaudRate As String
-        Dim DeviceID As String
-        Dim Timeout As String
-        Dim RHost As String
-        Dim Rport As String
         Dim IntStr As String
-        Dim LANipform As Short
-        Dim LANipto As Short
+        Dim CommaPos As Short
 
         ' A missing file, a bad number or an out-of-range axis index all end up at
         ' ReadSetFile_Err.
@@ -394,8 +388,8 @@ Partial Public Class frmStart
                     ' Only the part before the first comma is used. For example, "38400,N,8,1"
                     ' gives 38400. A value with no comma makes Mid$ get a negative length, which
                     ' raises an error and ends reading.
-                    LANipform = InStr(1, IntStr, ",")
-                    BaudRate = Mid$(IntStr, 1, LANipform - 1)
+                    CommaPos = InStr(1, IntStr, ",")
+                    BaudRate = Mid$(IntStr, 1, CommaPos - 1)
                     RSobj.Baudrate = Val(BaudRate)
 
                 Case "[Comm_Flow]"                      'RS232Cのフロー制御設定
