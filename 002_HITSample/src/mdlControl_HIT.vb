@@ -1294,9 +1294,9 @@ PGStp_Error:
         '   Return Value : Without garbage MS data
         '------------------------------------------------------------------------------
         '----- for USB -----
-        Dim m_POF As Integer, m_POF2 As Integer, i As Integer
-        Dim m_BS As Integer, m_BS2 As Integer
-        Dim Bf As String
+        Dim BlockStart As Integer, CutPos As Integer, i As Integer
+        Dim m_BS As Integer, BlockCount As Integer
+        Dim Block As String
         Dim BufDelG As String
         Dim DataBuf As String
         Dim ASCII As Integer
@@ -1306,45 +1306,45 @@ PGStp_Error:
         BufDelG = ""
         ' USB replies are cut into 8-character blocks, and each block is truncated at its first
         ' CR. A 20-character reply gives two 8-character blocks and a 4-character remainder.
-        m_BS2 = m_BS \ 8                                     'Quotient
+        BlockCount = m_BS \ 8                                     'Quotient
         '            In case of the one character at end delimiter
         m_BS = m_BS Mod 8                                  'Remainder
         '-------------- Garbage data ASCII code without deletion -------------------*
 
         If Interface_Renamed = 2 Then
-            '                                   'Is character <m_POF> this end LF, CR?
+            '                                   'Is character <BlockStart> this end LF, CR?
 
-            m_POF = 1
-            For i = 1 To m_BS2              'Data length
-                Bf = Mid(Buf, m_POF, 8)
-                m_POF2 = InStr(Bf, vbCr, vbBinaryCompare)
-                If m_POF2 = 0 Then
-                    BufDelG = BufDelG & Bf
+            BlockStart = 1
+            For i = 1 To BlockCount              'Data length
+                Block = Mid(Buf, BlockStart, 8)
+                CutPos = InStr(Block, vbCr, vbBinaryCompare)
+                If CutPos = 0 Then
+                    BufDelG = BufDelG & Block
                 Else
-                    Bf = Left(Bf, m_POF2 - 1)
-                    BufDelG = BufDelG & Bf
+                    Block = Left(Block, CutPos - 1)
+                    BufDelG = BufDelG & Block
                 End If
 
-                m_POF = m_POF + 8  'Argument of loop 1 byte increase
+                BlockStart = BlockStart + 8  'Argument of loop 1 byte increase
             Next i
             If m_BS = 0 Then GoTo De_2
 
             '        End LF CR Delete
             '----------Until character 7 collected----------------
-            Bf = Mid$(Buf, m_POF, m_BS)
-            m_POF2 = InStr(Bf, vbCr, vbBinaryCompare)
-            If m_POF2 = 0 Then
-                BufDelG = BufDelG & Bf
+            Block = Mid$(Buf, BlockStart, m_BS)
+            CutPos = InStr(Block, vbCr, vbBinaryCompare)
+            If CutPos = 0 Then
+                BufDelG = BufDelG & Block
             Else
-                Bf = Left(Bf, m_POF2 - 1)
-                BufDelG = BufDelG & Bf          'Holding in reception character string
+                Block = Left(Block, CutPos - 1)
+                BufDelG = BufDelG & Block          'Holding in reception character string
             End If
 
 De_2:
             '        ----------- Garbage is deleted to the back from Z code reception -----------
-            m_POF2 = InStr(BufDelG, Chr(26), vbBinaryCompare)
-            If m_POF2 Then
-                BufDelG = Left(BufDelG, m_POF2)
+            CutPos = InStr(BufDelG, Chr(26), vbBinaryCompare)
+            If CutPos Then
+                BufDelG = Left(BufDelG, CutPos)
             End If
             Return BufDelG
         Else
@@ -1377,10 +1377,10 @@ De_2:
         '   Return Value : Without garbage MS data
         '------------------------------------------------------------------------------
         '----- for USB -----
-        Dim Cal As Integer, CRLF As Integer, i As Integer, Index As Integer, ASCII As Integer
-        Dim Rem_Cal As Integer, Rem_CRLF As Integer
-        Dim Byte2 As String
-        Dim Bs As String
+        Dim BlockCount As Integer, BlockStart As Integer, i As Integer, Index As Integer, ASCII As Integer
+        Dim RestLen As Integer, CutPos As Integer
+        Dim Block As String
+        Dim Part As String
         Dim BufDel As String, BufDelG As String
         Dim DataBuf$
 
@@ -1391,40 +1391,40 @@ De_2:
         ' This uses the same block scheme with 64-character blocks. Every block that contains a CR
         ' is cut there and closed with CrLf. A 130-character reply gives two blocks and a
         ' 2-character remainder.
-        Cal = Index \ 64                                     'Quotient
+        BlockCount = Index \ 64                                     'Quotient
         '            In case of the one character at end delimiter
-        Rem_Cal = Index Mod 64                                  'Remainder
+        RestLen = Index Mod 64                                  'Remainder
         '-------------- Garbage data ASCII code without deletion -------------------*
 
         If Interface_Renamed = 2 Then
             '                                   'Is character <m_POF> this end LF, CR?
-            CRLF = 1
-            For i = 1 To Cal              'Data length
-                Byte2 = Mid(Buf, CRLF, 64)
-                Rem_CRLF = InStr(Byte2, vbCr, vbBinaryCompare)
-                If Rem_CRLF = 0 Then
-                    BufDel = BufDel & Byte2
+            BlockStart = 1
+            For i = 1 To BlockCount              'Data length
+                Block = Mid(Buf, BlockStart, 64)
+                CutPos = InStr(Block, vbCr, vbBinaryCompare)
+                If CutPos = 0 Then
+                    BufDel = BufDel & Block
                 Else
-                    Bs = Left(Byte2, Rem_CRLF - 1)
-                    BufDel = BufDel & Bs
+                    Part = Left(Block, CutPos - 1)
+                    BufDel = BufDel & Part
                     '        Add delimiter at the end of each row (mmc)
                     BufDel = BufDel & vbCrLf
                     '    End LfCR Delete
                 End If
 
-                CRLF = CRLF + 64  'Argument of loop 1 byte increase
+                BlockStart = BlockStart + 64  'Argument of loop 1 byte increase
             Next i
-            If Rem_Cal = 0 Then GoTo De_PG2
+            If RestLen = 0 Then GoTo De_PG2
 
             '        End LF CR Delete
             '            Until character 7 collected
-            Bs = Mid$(Buf, CRLF, Rem_Cal)
-            Rem_CRLF = InStr(Bs, vbCr, vbBinaryCompare)
-            If Rem_CRLF = 0 Then
-                BufDel = BufDel & Bs
+            Part = Mid$(Buf, BlockStart, RestLen)
+            CutPos = InStr(Part, vbCr, vbBinaryCompare)
+            If CutPos = 0 Then
+                BufDel = BufDel & Part
             Else
-                Bs = Left(Bs, Rem_CRLF - 1)
-                BufDel = BufDel & Bs          'Holding in reception character string
+                Part = Left(Part, CutPos - 1)
+                BufDel = BufDel & Part          'Holding in reception character string
 
                 '        Add delimiter at the end of each row (mmc)
                 BufDel = BufDel & vbCrLf
@@ -1432,9 +1432,9 @@ De_2:
             End If
 
 De_PG2:
-            Rem_CRLF = InStr(BufDel, Chr(26), vbBinaryCompare)
-            If Rem_CRLF Then
-                BufDel = Left(BufDel, Rem_CRLF)
+            CutPos = InStr(BufDel, Chr(26), vbBinaryCompare)
+            If CutPos Then
+                BufDel = Left(BufDel, CutPos)
             End If
 
             Return BufDel
