@@ -64,8 +64,8 @@ Partial Friend Class frmMain
         ElseIf (Unittype = 1) Then            'micron
             ' One micron is 100 units, so 15 becomes 1500.
             NewValue = CInt(TextMove.Text) * 100
-        ElseIf (Unittype = 2) Then            'mm
-            ' One millimetre is 10000 units, so 2.5 becomes CInt 2 and then 20000. Above 214748 mm
+        ElseIf (Unittype = 2) Then            'degree
+            ' One degree is 10000 units, so 2.5 becomes CInt 2 and then 20000. Above 214748 degrees
             ' the multiplication overflows Integer and throws OverflowException.
             NewValue = CInt(TextMove.Text) * 10000
         End If
@@ -121,7 +121,7 @@ Partial Friend Class frmMain
             NewValue = CInt(TextMove.Text)
         ElseIf (Unittype = 1) Then            'micron
             NewValue = CInt(TextMove.Text) * 100
-        ElseIf (Unittype = 2) Then            'mm
+        ElseIf (Unittype = 2) Then            'degree
             NewValue = CInt(TextMove.Text) * 10000
         End If
 
@@ -173,7 +173,7 @@ Partial Friend Class frmMain
             NewValue = CInt(TextMove.Text)
         ElseIf (Unittype = 1) Then            'micron
             NewValue = CInt(TextMove.Text) * 100
-        ElseIf (Unittype = 2) Then            'mm
+        ElseIf (Unittype = 2) Then            'degree
             NewValue = CInt(TextMove.Text) * 10000
         End If
 
@@ -225,7 +225,7 @@ Partial Friend Class frmMain
             NewValue = CInt(TextMove.Text)
         ElseIf (Unittype = 1) Then            'micron
             NewValue = CInt(TextMove.Text) * 100
-        ElseIf (Unittype = 2) Then            'mm
+        ElseIf (Unittype = 2) Then            'degree
             NewValue = CInt(TextMove.Text) * 10000
         End If
 
