@@ -304,7 +304,7 @@ Here:
     End Function
 
     ' 軸の OFFLINE REMOTE のI/O処理。起動時及び軸動作直後に実行
-    Public Function EndPorc(Optional ByVal SpdFlg As Boolean = False) As Boolean
+    Public Function EndProc(Optional ByVal SpdFlg As Boolean = False) As Boolean
         Dim varr() As String                                    '###200720
         Dim loopcnt As Integer                                  '###200720
         Dim cBlock As Integer = 0
@@ -484,7 +484,7 @@ Here:
             End If
             Thread.Sleep(50) '「いい加減」IOエラー防止
 
-            If EndPorc() = False Then
+            If EndProc() = False Then
                 Throw New System.Exception
             End If
         Catch ex As Exception
@@ -545,7 +545,7 @@ Here:
         Dim tDev() As Integer
         Dim Mode As Integer
         Dim CmdCnt As Integer
-        ' As in StopStageEmergency. EndPorc below frees the guard for GetLimit, so a guard held
+        ' As in StopStageEmergency. EndProc below frees the guard for GetLimit, so a guard held
         ' by another operation is set again when this ends.
         Dim Owned As Boolean = Check_2Acc()
         Try
@@ -575,7 +575,7 @@ Here:
             End If
             Thread.Sleep(50) '「いい加減」IOエラー防止
 
-            If EndPorc() = False Then
+            If EndProc() = False Then
                 Throw New System.Exception
             End If
         Catch ex As Exception
@@ -652,7 +652,7 @@ Here:
                 Throw New System.Exception
             End If
             Thread.Sleep(50) '「いい加減」IOエラー防止
-            If EndPorc() = False Then
+            If EndProc() = False Then
                 Throw New System.Exception
             End If
         Catch ex As Exception
@@ -732,7 +732,7 @@ Here:
             End If
             Thread.Sleep(50) '「いい加減」IOエラー防止
 
-            If EndPorc(SpdFlg) = False Then
+            If EndProc(SpdFlg) = False Then
                 Throw New System.Exception
             End If
         Catch ex As Exception
@@ -783,7 +783,7 @@ Here:
             End If
             Thread.Sleep(50) '「いい加減」IOエラー防止
 
-            If EndPorc() = False Then
+            If EndProc() = False Then
                 Throw New System.Exception
             End If
         Catch ex As Exception
@@ -834,7 +834,7 @@ Here:
             End If
             Thread.Sleep(50) '「いい加減」IOエラー防止
 
-            If EndPorc(SpdFlg) = False Then
+            If EndProc(SpdFlg) = False Then
                 Throw New System.Exception
             End If
         Catch ex As Exception
@@ -883,7 +883,7 @@ Here:
             End If
             Thread.Sleep(50) '「いい加減」IOエラー防止
 
-            If EndPorc() = False Then
+            If EndProc() = False Then
                 Throw New System.Exception
             End If
         Catch ex As Exception

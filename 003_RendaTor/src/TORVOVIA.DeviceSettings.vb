@@ -1,5 +1,5 @@
 Partial Class TORVOVIA
-Public Function MFS(ByVal Value As Boolean) As String
+Public Function MSF(ByVal Value As Boolean) As String
     Dim Memory As String = ""
     Dim Mode As String = ""
     Try

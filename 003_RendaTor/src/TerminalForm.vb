@@ -16,7 +16,7 @@ Partial Friend Class TerminalForm
 		TimCnt = 0
 		Timer1.Enabled = False '//All timer stop
 		
-		' Must be true before the first Enter, or MultiRecive exits at once.
+		' Must be true before the first Enter, or MultiReceive exits at once.
 		Rcv_Loop = True
 		Looping = False
 
@@ -53,10 +53,10 @@ Partial Friend Class TerminalForm
             ' The parentheses pass a copy of the text, so clearing SendText inside MultiSend
             ' leaves SendStr unchanged.
             MultiSend(0, (SendText.Text))
-            ' Looping is true while MultiRecive runs, so later sends reuse that loop instead of
+            ' Looping is true while MultiReceive runs, so later sends reuse that loop instead of
             ' nesting a second one inside DoEvents.
             If Looping = False Then
-                MultiRecive()
+                MultiReceive()
             End If
         End If
     End Sub
@@ -101,7 +101,7 @@ Partial Friend Class TerminalForm
 	''' Polls for replies until Rcv_Loop is cleared; DoEvents keeps the form responsive, so further
 	''' Enter presses can send while this loop runs.
 	''' </summary>
-	Public Function MultiRecive() As Boolean
+	Public Function MultiReceive() As Boolean
         Try
 
             Do
@@ -137,14 +137,14 @@ Partial Friend Class TerminalForm
             Loop While Rcv_Loop
 
         Catch ex As Exception
-            MultiRecive = False
+            MultiReceive = False
             Exit Function
         Finally
             Looping = False
             IOobj.IO_Read_Stop = False
             IOobj.Msg_Show = True
         End Try
-		MultiRecive = True
+		MultiReceive = True
 	End Function
 	
 	Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
