@@ -136,7 +136,7 @@ Public Class SGRS232C
             ' Values of 0 or less, and any change while the port is open, are ignored without
             ' error.
             If Value > 0 And Not RSPort.IsOpen Then
-                RSPort.PortName = "COM" & CType(Value, String)
+                RSPort.PortName = "COM" & Value
             End If
         End Set
     End Property
@@ -227,7 +227,7 @@ Public Class SGRS232C
         End Get
         Set(ByVal Value As Integer)
             ' Applied only while the current threshold is 0.
-            If Value >= 0 And CBool(RSPort.ReceivedBytesThreshold = 0) Then
+            If Value >= 0 And RSPort.ReceivedBytesThreshold = 0 Then
                 RSPort.ReceivedBytesThreshold = Value
             End If
         End Set
@@ -481,8 +481,7 @@ Public Class SGRS232C
             ' 0 selects delimiter text mode. Any other value selects binary mode, where Wcmd is
             ' hex text.
             If IO_InputMode = 0 Then   'Delimiter Mode
-                Dim Dlm As String = Delimiter
-                RSPort.Write(CType(If(IO_WrtAddDelimiter, Wcmd & Dlm, Wcmd), String))
+                RSPort.Write(If(IO_WrtAddDelimiter, Wcmd & Delimiter, Wcmd))
             Else                     'Binary Mode
                 If Wcmd = "" Then
                     ' An empty command still sends one zero byte.
@@ -500,10 +499,8 @@ Public Class SGRS232C
         Return True
     End Function
     Public Function SGIOWrite2(ByVal Wcmd As String) As Boolean          'Write to RS232C port
-        Dim Dlm As String
         Try
             IO_Error = 0
-            Dlm = Delimiter
             ' WriteLine appends RSPort.NewLine. That is set from Delimiter only in the constructor
             ' and in SGIORead2, so a later Delimiter change reaches this method only after
             ' SGIORead2 runs.

@@ -35,10 +35,7 @@ Partial Friend Class TerminalForm
 	End Sub
 	
 	Private Sub TerminalForm_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-		Dim Cancel As Boolean = eventArgs.Cancel
-		Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 		Rcv_Loop = False
-		eventArgs.Cancel = Cancel
 	End Sub
 	
 	Private Sub TerminalForm_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
@@ -46,10 +43,7 @@ Partial Friend Class TerminalForm
 	End Sub
 	
     Private Sub SendText_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles SendText.KeyDown
-        Dim KeyCode As Short = eventArgs.KeyCode
-        Dim Shift As Short = eventArgs.KeyData \ &H10000
-
-        If KeyCode = 13 Then
+        If eventArgs.KeyCode = Keys.Enter Then
             ' The parentheses pass a copy of the text, so clearing SendText inside MultiSend
             ' leaves SendStr unchanged.
             MultiSend(0, (SendText.Text))

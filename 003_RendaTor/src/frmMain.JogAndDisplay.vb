@@ -679,9 +679,7 @@ Partial Public Class frmMain
             End If
 
             For i = 0 To Dev_Num - 1
-                ' The converted return value is overwritten on the next line; only the contents of
-                ' aSPD reach the label.
-                str = CStr(DevCtl(0).GetSpeed(CtlNum(i), aSPD, iBlock))
+                DevCtl(0).GetSpeed(CtlNum(i), aSPD, iBlock)
                 ' Builds the "S…F…R…" form that Get_SFR parses back, e.g. aSPD =
                 ' {"100","500","200"} gives "S100F500R200".
                 str = "S" + aSPD(0) + "F" + aSPD(1) + "R" + aSPD(2)

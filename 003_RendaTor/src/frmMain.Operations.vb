@@ -665,7 +665,7 @@ Partial Public Class frmMain
         Dim n As Integer = CInt(TextSpeed_S.Text)
         ' Start speed accepts values from 1 to 800000.
         If n < 1 OrElse n > 800000 Then TextSpeed_S.Text = tSpeed(0).ToString : Exit Sub
-        tSpeed(0) = CInt(TextSpeed_S.Text)
+        tSpeed(0) = n
     End Sub
     '### 19)速度入力確定関数(速度 高速速度)
     '################################################################################
@@ -675,7 +675,7 @@ Partial Public Class frmMain
         Dim n As Integer = CInt(TextSpeed_F.Text)
         ' Top speed accepts values from 1 to 800000, with no check against the start speed.
         If n < 1 OrElse n > 800000 Then TextSpeed_F.Text = tSpeed(1).ToString : Exit Sub
-        tSpeed(1) = CInt(TextSpeed_F.Text)
+        tSpeed(1) = n
     End Sub
     '### 20)速度入力確定関数(速度 レート)
     '################################################################################
@@ -685,7 +685,7 @@ Partial Public Class frmMain
         Dim n As Integer = CInt(TextSpeed_R.Text)
         ' The rate accepts values from 1 to 1000.
         If n < 1 OrElse n > 1000 Then TextSpeed_R.Text = tSpeed(2).ToString : Exit Sub
-        tSpeed(2) = CInt(TextSpeed_R.Text)
+        tSpeed(2) = n
     End Sub
 
     '### 21)移動量入力確定関数
@@ -706,7 +706,7 @@ Partial Public Class frmMain
         ' Zero is accepted. Direction comes from the button pressed, so the stored distance is
         ' never negative.
         If num < 0 OrElse num > 134217727 Then tTextBoxDist(N).Text = tDist(N).ToString : Exit Sub
-        tDist(N) = CInt(tTextBoxDist(N).Text)               '移動量設定
+        tDist(N) = num               '移動量設定
     End Sub
 #End Region
 #Region "動作モード"

@@ -219,7 +219,7 @@ Public Class frmMemorySw2
             If intDev < 1 OrElse intDev > 99 Then
                 TextBox_Device.Text = DevNo.ToString
             Else
-                DevNo = CInt(TextBox_Device.Text)
+                DevNo = intDev
             End If
         End If
     End Sub
