@@ -15,7 +15,7 @@ Partial Public Class IAxis
         Dim Rcnt As Integer = 0
         Dim i As Integer
         Try
-            If Num < 1 OrElse Num > 99 Then
+            If Num < 1 OrElse Num > Dev_Max Then
                 Throw New System.Exception                          'Error Handler
             End If
 
@@ -68,7 +68,7 @@ Partial Public Class IAxis
         Dim buf As String
         [Get_Position] = ""
         Try
-            If Num < 1 OrElse Num > 99 Then
+            If Num < 1 OrElse Num > Dev_Max Then
                 Throw New System.Exception                      'Error Handler
             End If
 
@@ -116,7 +116,7 @@ Partial Public Class IAxis
         Dim Rcnt As Integer = 0
         Dim i As Integer
         Try
-            If Num < 1 OrElse Num > 99 Then
+            If Num < 1 OrElse Num > Dev_Max Then
                 Throw New System.Exception
             End If
 
@@ -166,7 +166,7 @@ Partial Public Class IAxis
     Private Function Check_OKNG2(ByVal Num As Integer) As Integer
         Dim ret As Integer = 0
         Try
-            If Num < 1 OrElse Num > 99 Then
+            If Num < 1 OrElse Num > Dev_Max Then
                 Throw New System.Exception
             End If
             Dim strBuf As String = ""

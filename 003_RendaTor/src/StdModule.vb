@@ -148,7 +148,7 @@ Module StdModule
     ' 変数
     Public DevInfo As DevInfoClass = New DevInfoClass()
     ''' <summary>
-    ''' Upper bound on the reply count accepted by std_Check_OKNG.
+    ''' Upper bound on the reply count accepted by std_Check_OKNG and by IAxis's reply checks.
     ''' </summary>
     Public Const Dev_Max As Integer = 99
     Public DevCtl() As IAxis
