@@ -913,7 +913,7 @@ Module StdModule
         Return True
     End Function
 
-    Public Language As Boolean  ' true English flase is Japanese
+    Public Language As Boolean  ' true Japanese, false English
     Public BelmeZoMode As Boolean    ' true StandardMode/ false SigmaMode
 
     Public MSMaker As Boolean   ' true SigmaMode/ false WELBETOR
