@@ -203,8 +203,8 @@ Partial Public Class IAxis
         Dim varr() As String
         Try
             WR_Doing = True         '####260620
-            Timer2Count = 0
-            Timer2.Enabled = True
+            WaitSeconds = 0
+            WaitTimer.Enabled = True
             Dim loopcnt As Integer
             Dim Axes As Integer
             ' DevNumber 0 polls all Dev_Num axes and expects one reply line per axis; otherwise
@@ -277,7 +277,7 @@ Partial Public Class IAxis
                 ' Not every axis is ready yet, so poll again. A TimeOut of 0 disables the limit
                 ' and the wait can last indefinitely.
                 If RetNum <> 1 Then
-                    If (IOobj.TimeOut <> 0) AndAlso (Timer2Count >= IOobj.TimeOut) Then
+                    If (IOobj.TimeOut <> 0) AndAlso (WaitSeconds >= IOobj.TimeOut) Then
                         If Language = True Then
                             MsgBox("コマンドタイムアウト", MsgBoxStyle.Critical, My.Application.Info.Title)
                         Else
@@ -298,7 +298,7 @@ Here:
             ' one.
             WR_Doing = False            '####260620
             WR_Move_Stp = False         '####260620
-            Timer2.Enabled = False
+            WaitTimer.Enabled = False
         End Try
         Return (True)                                       'Return True
     End Function

@@ -28,8 +28,8 @@ Public Class IAxis
     ''' </summary>
     Public WR_Doing As Boolean      '####260620
     Public WR_Move_Stp As Boolean   '####260620
-    Dim Timer2Count As Integer
-    Private WithEvents Timer2 As New System.Windows.Forms.Timer
+    Dim WaitSeconds As Integer
+    Private WithEvents WaitTimer As New System.Windows.Forms.Timer
 
     Private Sub Class_Initialize()
         ' -1 means no axis is chosen yet. 0 addresses all axes. A positive value addresses one
@@ -40,7 +40,7 @@ Public Class IAxis
         ' axis.
         m_Dev = Nothing
         Acc_Flg = False
-        Timer2.Interval = 1000
+        WaitTimer.Interval = 1000
     End Sub
 
     Public Sub New()
@@ -175,10 +175,10 @@ Public Class IAxis
         End If
     End Function
 
-    Private Sub Timer2_Tick(eventSender As Object, eventArgs As EventArgs) Handles Timer2.Tick
+    Private Sub WaitTimer_Tick(eventSender As Object, eventArgs As EventArgs) Handles WaitTimer.Tick
         ' Wait_Ready resets this count at the start of each wait and compares it with
         ' IOobj.TimeOut.
-        Timer2Count = Timer2Count + 1
+        WaitSeconds = WaitSeconds + 1
     End Sub
 
 End Class
