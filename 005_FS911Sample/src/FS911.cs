@@ -61,25 +61,25 @@ namespace FS_911Sample
 		{
 			if (Axis >= 1 && Axis <= 2)
 			{
-				if (Unit == (int) UnitKind.UmitPulse)
+				if (Unit == (int) UnitKind.UnitPulse)
 				{
 					// ToString() uses the invariant culture, so a fractional value such as 2.5
 					// is written as "2.5" whatever the machine's regional settings are.
 					return "M:" + Axis + SGRS232C.GetAxisDir1(Value1) + "P" + Math.Abs(Value1).ToString(CultureInfo.InvariantCulture);
 				}
-				else if (Unit == (int) UnitKind.UmitMicrometer)
+				else if (Unit == (int) UnitKind.UnitNanometer)
 				{
 					return "M:" + Axis + SGRS232C.GetAxisDir1(Value1) + "N" + Math.Abs(Value1).ToString(CultureInfo.InvariantCulture);
 				}
-				else if (Unit == (int) UnitKind.UmitDiv)
+				else if (Unit == (int) UnitKind.UnitMicrometer)
 				{
 					return "M:" + Axis + SGRS232C.GetAxisDir1(Value1) + "U" + Math.Abs(Value1).ToString(CultureInfo.InvariantCulture);
 				}
-				else if (Unit == (int) UnitKind.UmitMillimeter)
+				else if (Unit == (int) UnitKind.UnitMillimeter)
 				{
 					return "M:" + Axis + SGRS232C.GetAxisDir1(Value1) + "M" + Math.Abs(Value1).ToString(CultureInfo.InvariantCulture);
 				}
-				else if (Unit == (int) UnitKind.UmitMillideg)
+				else if (Unit == (int) UnitKind.UnitDegree)
 				{
 					return "M:" + Axis + SGRS232C.GetAxisDir1(Value1) + "D" + Math.Abs(Value1).ToString(CultureInfo.InvariantCulture);
 				}
@@ -103,23 +103,23 @@ namespace FS_911Sample
 		{
 			if (Axis >= 1 && Axis <= 2)
 			{
-				if (Unit == (int) UnitKind.UmitPulse)
+				if (Unit == (int) UnitKind.UnitPulse)
 				{
 					return "A:" + Axis + SGRS232C.GetAxisDir(Value1) + "P" + Math.Abs(Value1).ToString();
 				}
-				else if (Unit == (int) UnitKind.UmitMicrometer)
+				else if (Unit == (int) UnitKind.UnitNanometer)
 				{
 					return "A:" + Axis + SGRS232C.GetAxisDir(Value1) + "N" + Math.Abs(Value1).ToString();
 				}
-				else if (Unit == (int) UnitKind.UmitDiv)
+				else if (Unit == (int) UnitKind.UnitMicrometer)
 				{
 					return "A:" + Axis + SGRS232C.GetAxisDir(Value1) + "U" + Math.Abs(Value1).ToString();
 				}
-				else if (Unit == (int) UnitKind.UmitMillimeter)
+				else if (Unit == (int) UnitKind.UnitMillimeter)
 				{
 					return "A:" + Axis + SGRS232C.GetAxisDir(Value1) + "M" + Math.Abs(Value1).ToString();
 				}
-				else if (Unit == (int) UnitKind.UmitMillideg)
+				else if (Unit == (int) UnitKind.UnitDegree)
 				{
 					return "A:" + Axis + SGRS232C.GetAxisDir(Value1) + "D" + Math.Abs(Value1).ToString();
 				}
@@ -295,23 +295,23 @@ namespace FS_911Sample
             }
             else if (Axis >= 1 && Axis <= 2)
             {
-                if (Unit == (int) UnitKind.UmitPulse)
+                if (Unit == (int) UnitKind.UnitPulse)
                 {
                     return "D:" + Axis + "P" + Math.Abs(Rate).ToString(CultureInfo.InvariantCulture);
                 }
-                else if (Unit == (int) UnitKind.UmitMicrometer)
+                else if (Unit == (int) UnitKind.UnitNanometer)
                 {
                     return "D:" + Axis + "N" + Math.Abs(Rate).ToString(CultureInfo.InvariantCulture);
                 }
-                else if (Unit == (int) UnitKind.UmitDiv)
+                else if (Unit == (int) UnitKind.UnitMicrometer)
                 {
                     return "D:" + Axis + "U" + Math.Abs(Rate).ToString(CultureInfo.InvariantCulture);
                 }
-                else if (Unit == (int) UnitKind.UmitMillimeter)
+                else if (Unit == (int) UnitKind.UnitMillimeter)
                 {
                     return "D:" + Axis + "M" + Math.Abs(Rate).ToString(CultureInfo.InvariantCulture);
                 }
-                else if (Unit == (int) UnitKind.UmitMillideg)
+                else if (Unit == (int) UnitKind.UnitDegree)
                 {
                     return "D:" + Axis + "D" + Math.Abs(Rate).ToString(CultureInfo.InvariantCulture);
                 }
@@ -337,15 +337,15 @@ namespace FS_911Sample
         {
             switch (Unit)
             {
-                case (int) UnitKind.UmitPulse:
+                case (int) UnitKind.UnitPulse:
                     return "DR:1P";
-                case (int) UnitKind.UmitMicrometer:
+                case (int) UnitKind.UnitNanometer:
                     return "DR:1N";
-                case (int) UnitKind.UmitDiv:
+                case (int) UnitKind.UnitMicrometer:
                     return "DR:1U";
-                case (int) UnitKind.UmitMillimeter:
+                case (int) UnitKind.UnitMillimeter:
                     return "DR:1M";
-                case (int) UnitKind.UmitMillideg:
+                case (int) UnitKind.UnitDegree:
                     return "DR:1D";
                 default:
                     return "DR:1F";
@@ -361,15 +361,15 @@ namespace FS_911Sample
         {
             switch (Unit)
             {
-                case (int) UnitKind.UmitPulse:
+                case (int) UnitKind.UnitPulse:
                     return "DR:2P";
-                case (int) UnitKind.UmitMicrometer:
+                case (int) UnitKind.UnitNanometer:
                     return "DR:2N";
-                case (int) UnitKind.UmitDiv:
+                case (int) UnitKind.UnitMicrometer:
                     return "DR:2U";
-                case (int) UnitKind.UmitMillimeter:
+                case (int) UnitKind.UnitMillimeter:
                     return "DR:2M";
-                case (int) UnitKind.UmitMillideg:
+                case (int) UnitKind.UnitDegree:
                     return "DR:2D";
                 default:
                     return "DR:2F";
@@ -403,15 +403,15 @@ namespace FS_911Sample
         {
             switch (Unit)
             {
-                case (int) UnitKind.UmitPulse:
+                case (int) UnitKind.UnitPulse:
                     return "Q:SP";
-                case (int) UnitKind.UmitMicrometer:
+                case (int) UnitKind.UnitNanometer:
                     return "Q:SN";
-                case (int) UnitKind.UmitDiv:
+                case (int) UnitKind.UnitMicrometer:
                     return "Q:SU";
-                case (int) UnitKind.UmitMillimeter:
+                case (int) UnitKind.UnitMillimeter:
                     return "Q:SM";
-                case (int) UnitKind.UmitMillideg:
+                case (int) UnitKind.UnitDegree:
                     return "Q:SD";
                 default:
                     return "";

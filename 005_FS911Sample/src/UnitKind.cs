@@ -5,10 +5,10 @@ namespace FS_911Sample
     /// </summary>
     public enum UnitKind
     {
-        UmitPulse,
-        UmitMicrometer,
-        UmitDiv,
-        UmitMillimeter,
-        UmitMillideg
+        UnitPulse,
+        UnitNanometer,
+        UnitMicrometer,
+        UnitMillimeter,
+        UnitDegree
     }
 }
