@@ -48,12 +48,12 @@ namespace FS_911Sample
         /// </summary>
         public static bool SGWrite(string Wcmd)
         {
-            if (SGRS232C.Interface_Renamed == 1)
+            if (SGRS232C.Interface == 1)
             {
                 SGRS232C.SGWrite(Wcmd);
                 return true;
             }
-            if (SGRS232C.Interface_Renamed == 2)
+            if (SGRS232C.Interface == 2)
             {
                 SGLANC.SGIOWrite(Wcmd);
                 return true;
@@ -64,12 +64,12 @@ namespace FS_911Sample
 
         public static bool SGRead(ref string Rcmd)
         {
-            if (SGRS232C.Interface_Renamed == 1)
+            if (SGRS232C.Interface == 1)
             {
                 SGRS232C.SGRead(ref Rcmd, 0, false);
                 return true;
             }
-            if (SGRS232C.Interface_Renamed == 2)
+            if (SGRS232C.Interface == 2)
             {
                 // The network read takes its buffer as an object by ref, so the string is boxed
                 // and converted back.
@@ -98,7 +98,7 @@ namespace FS_911Sample
             {
                 fl.progressBar1.Value = 3;
 
-                if (SGRS232C.Interface_Renamed == 1)
+                if (SGRS232C.Interface == 1)
                 {
 
                     if (SGRS232C.SGOpen() == false)

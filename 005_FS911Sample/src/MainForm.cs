@@ -99,7 +99,7 @@ namespace FS_911Sample
         {
             if (!SGRS232C.std_IsTestable)
             {
-                SGRS232C.Interface_Renamed = RadioLAN.Checked ? SGRS232C.IF_LAN : SGRS232C.IF_RS232C;
+                SGRS232C.Interface = RadioLAN.Checked ? SGRS232C.IF_LAN : SGRS232C.IF_RS232C;
                 var port = SGRS232C.SerialPort1;
                 if (!port.IsOpen)
                 {

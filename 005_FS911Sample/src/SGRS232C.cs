@@ -22,7 +22,7 @@ namespace FS_911Sample
         public static int Unit;
         public static string LastSaveUnit;
 
-        public static int Interface_Renamed;
+        public static int Interface;
         public const int IF_RS232C = 1;
         public const int IF_LAN = 2;
 

@@ -268,7 +268,7 @@ namespace FS_911Sample.Tests
             Assert.Equal(7, SGLANC.TimeOut);
             main.RadioLAN.Checked = true;
             Connect();
-            Assert.Equal(SGRS232C.IF_LAN, SGRS232C.Interface_Renamed);
+            Assert.Equal(SGRS232C.IF_LAN, SGRS232C.Interface);
             // Over LAN the control window reads the axes and their speeds like over the serial link.
             long before = 0;
             OpenControl(f =>
