@@ -48,12 +48,12 @@ namespace FS_911Sample
         /// </summary>
         public static bool SGWrite(string Wcmd)
         {
-            if (SGRS232C.Interface == 1)
+            if (SGRS232C.Interface == SGRS232C.IF_RS232C)
             {
                 SGRS232C.SGWrite(Wcmd);
                 return true;
             }
-            if (SGRS232C.Interface == 2)
+            if (SGRS232C.Interface == SGRS232C.IF_LAN)
             {
                 SGLANC.SGIOWrite(Wcmd);
                 return true;
@@ -64,12 +64,12 @@ namespace FS_911Sample
 
         public static bool SGRead(ref string Rcmd)
         {
-            if (SGRS232C.Interface == 1)
+            if (SGRS232C.Interface == SGRS232C.IF_RS232C)
             {
                 SGRS232C.SGRead(ref Rcmd, 0, false);
                 return true;
             }
-            if (SGRS232C.Interface == 2)
+            if (SGRS232C.Interface == SGRS232C.IF_LAN)
             {
                 // The network read takes its buffer as an object by ref, so the string is boxed
                 // and converted back.
@@ -98,7 +98,7 @@ namespace FS_911Sample
             {
                 fl.progressBar1.Value = 3;
 
-                if (SGRS232C.Interface == 1)
+                if (SGRS232C.Interface == SGRS232C.IF_RS232C)
                 {
 
                     if (SGRS232C.SGOpen() == false)
@@ -275,7 +275,7 @@ namespace FS_911Sample
                     {
                         // For controller 38 the first ready match is skipped and polled again. The
                         // continue also skips the timeout check for that pass.
-                        if (SGRS232C.Controller == 38 && status2Cnt <1)
+                        if (SGRS232C.Controller == SGRS232C.mFS_911Sample && status2Cnt <1)
                         {
                             status2Cnt++;
                             continue;

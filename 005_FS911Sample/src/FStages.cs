@@ -87,12 +87,12 @@ namespace FS_911Sample
 
         private void RadioStage_Ax1_G_CheckedChanged(object sender, EventArgs e)
         {
-            SGRS232C.StageType = 94;
+            SGRS232C.StageType = SGRS232C.stOTHER;
         }
 
         private void RadioStage_Ax2_G_CheckedChanged(object sender, EventArgs e)
         {
-            SGRS232C.StageType1 = 95;
+            SGRS232C.StageType1 = SGRS232C.stOTHER1;
         }
        
         private void FStages_Load(object sender, EventArgs e)

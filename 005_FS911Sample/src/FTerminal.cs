@@ -208,7 +208,7 @@ namespace FS_911Sample
 				TemTextBox.ScrollToCaret();
 				
 				//送りたい文字列を送信。ターミネータを付加する。
-				if (SGRS232C.Interface == 1) { //RS-232C
+				if (SGRS232C.Interface == SGRS232C.IF_RS232C) { //RS-232C
 					// The wire delimiter is added only to the sent text. The local echo above
 					// always ends in CR LF.
 					SGRS232C.SerialPort1.Write(SendStr + SGRS232C.Comm_Delimiter);
@@ -250,7 +250,7 @@ namespace FS_911Sample
 					}
 					
 					// A value of 1 selects the serial port. Any other value reads through SGLANC.
-					if (SGRS232C.Interface == 1) { //RS-232C
+					if (SGRS232C.Interface == SGRS232C.IF_RS232C) { //RS-232C
 						//受信バッファを読み出し
 						ReciveStr = SGRS232C.SerialPort1.BytesToRead > 0 ? SGRS232C.SerialPort1.ReadExisting() : "";
 						

@@ -270,7 +270,7 @@ namespace FS_911Sample
 			// next open.
 			SGRS232C.std_IsTestable = false;
 			
-			if (SGRS232C.Interface == 1) { //RS-232C
+			if (SGRS232C.Interface == SGRS232C.IF_RS232C) { //RS-232C
 				//通信ポートCLOSE
 				if (SGRS232C.SGClose()) {
 					OFFPicture.Visible = true;
