@@ -16,7 +16,7 @@ namespace FS_911Sample
         private void InitializeComponent()
         {
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(FStages));
-            this.CancelBOfutton = new System.Windows.Forms.Button();
+            this.ButtonCancel = new System.Windows.Forms.Button();
             this.OKButton = new System.Windows.Forms.Button();
             this.comboBox1 = new System.Windows.Forms.ComboBox();
             this.Unit = new System.Windows.Forms.Label();
@@ -38,19 +38,19 @@ namespace FS_911Sample
             this.ButtonSetmpp_Ax2.Text = "Axis 2 per pulse";
             this.ButtonSetmpp_Ax2.Click += new System.EventHandler(this.ButtonSetmpp_Ax2_Click);
             // 
-            // CancelBOfutton
+            // ButtonCancel
             // 
-            this.CancelBOfutton.BackColor = System.Drawing.SystemColors.Control;
-            this.CancelBOfutton.Cursor = System.Windows.Forms.Cursors.Default;
-            this.CancelBOfutton.ForeColor = System.Drawing.SystemColors.ControlText;
-            this.CancelBOfutton.Location = new System.Drawing.Point(320, 83);
-            this.CancelBOfutton.Name = "CancelBOfutton";
-            this.CancelBOfutton.RightToLeft = System.Windows.Forms.RightToLeft.No;
-            this.CancelBOfutton.Size = new System.Drawing.Size(81, 25);
-            this.CancelBOfutton.TabIndex = 6;
-            this.CancelBOfutton.Text = "Cancel";
-            this.CancelBOfutton.UseVisualStyleBackColor = false;
-            this.CancelBOfutton.Click += new System.EventHandler(this.ButtonCancel_Click);
+            this.ButtonCancel.BackColor = System.Drawing.SystemColors.Control;
+            this.ButtonCancel.Cursor = System.Windows.Forms.Cursors.Default;
+            this.ButtonCancel.ForeColor = System.Drawing.SystemColors.ControlText;
+            this.ButtonCancel.Location = new System.Drawing.Point(320, 83);
+            this.ButtonCancel.Name = "ButtonCancel";
+            this.ButtonCancel.RightToLeft = System.Windows.Forms.RightToLeft.No;
+            this.ButtonCancel.Size = new System.Drawing.Size(81, 25);
+            this.ButtonCancel.TabIndex = 6;
+            this.ButtonCancel.Text = "Cancel";
+            this.ButtonCancel.UseVisualStyleBackColor = false;
+            this.ButtonCancel.Click += new System.EventHandler(this.ButtonCancel_Click);
             // 
             // OKButton
             // 
@@ -110,7 +110,7 @@ namespace FS_911Sample
             this.Controls.Add(this.ButtonSetmpp_Ax2);
             this.Controls.Add(this.Unit);
             this.Controls.Add(this.comboBox1);
-            this.Controls.Add(this.CancelBOfutton);
+            this.Controls.Add(this.ButtonCancel);
             this.Controls.Add(this.OKButton);
             this.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog;
             this.Icon = ((System.Drawing.Icon)(resources.GetObject("$this.Icon")));
@@ -124,7 +124,7 @@ namespace FS_911Sample
 
         }
 
-        public System.Windows.Forms.Button CancelBOfutton;
+        public System.Windows.Forms.Button ButtonCancel;
         public System.Windows.Forms.Button OKButton;
         private System.Windows.Forms.ComboBox comboBox1;
         private System.Windows.Forms.Label Unit;

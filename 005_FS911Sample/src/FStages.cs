@@ -110,7 +110,7 @@ namespace FS_911Sample
             {
 
                 this.OKButton.Text = "設定";
-                this.CancelBOfutton.Text = "ｷｬﾝｾﾙ";
+                this.ButtonCancel.Text = "ｷｬﾝｾﾙ";
                 this.Text = "自動ステージユニット";
             }
 

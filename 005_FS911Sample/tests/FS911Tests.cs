@@ -338,7 +338,7 @@ namespace FS_911Sample.Tests
                     Find<TextBox>(p, "TextDivide").Text = "4";
                     Click(p, "ButtonOK");
                 });
-                f.CancelBOfutton.PerformClick();
+                f.ButtonCancel.PerformClick();
             });
             // The move boxes start at 100 pulses.
             OpenControl(f => Assert.Equal("0.05", Find<TextBox>(f, "TextBox_Move_0").Text));
