@@ -15,7 +15,7 @@ namespace FS_911Sample
 		/// <summary>
 		/// Cancel closes without writing anything to SGLANC.
 		/// </summary>
-		private void CancelButton_Renamed_Click(Object eventSender, EventArgs eventArgs)
+		private void ButtonCancel_Click(Object eventSender, EventArgs eventArgs)
 		{
 			Close();
 		}
@@ -70,7 +70,7 @@ namespace FS_911Sample
 			this.Frame4 = new System.Windows.Forms.GroupBox();
 			this.TextHostDisp = new System.Windows.Forms.TextBox();
 			this.OKButton = new System.Windows.Forms.Button();
-			this.CancelButton_Renamed = new System.Windows.Forms.Button();
+			this.ButtonCancel = new System.Windows.Forms.Button();
 			this.Frame7 = new System.Windows.Forms.GroupBox();
 			this.TextTimOut = new System.Windows.Forms.TextBox();
 			this.Frame6 = new System.Windows.Forms.GroupBox();
@@ -248,19 +248,19 @@ namespace FS_911Sample
 			this.OKButton.UseVisualStyleBackColor = false;
 			this.OKButton.Click += new System.EventHandler(this.OKButton_Click);
 			// 
-			// CancelButton_Renamed
+			// ButtonCancel
 			// 
-			this.CancelButton_Renamed.BackColor = System.Drawing.SystemColors.Control;
-			this.CancelButton_Renamed.Cursor = System.Windows.Forms.Cursors.Default;
-			this.CancelButton_Renamed.ForeColor = System.Drawing.SystemColors.ControlText;
-			this.CancelButton_Renamed.Location = new System.Drawing.Point(213, 240);
-			this.CancelButton_Renamed.Name = "CancelButton_Renamed";
-			this.CancelButton_Renamed.RightToLeft = System.Windows.Forms.RightToLeft.No;
-			this.CancelButton_Renamed.Size = new System.Drawing.Size(81, 25);
-			this.CancelButton_Renamed.TabIndex = 18;
-			this.CancelButton_Renamed.Text = "Cancel";
-			this.CancelButton_Renamed.UseVisualStyleBackColor = false;
-			this.CancelButton_Renamed.Click += new System.EventHandler(this.CancelButton_Renamed_Click);
+			this.ButtonCancel.BackColor = System.Drawing.SystemColors.Control;
+			this.ButtonCancel.Cursor = System.Windows.Forms.Cursors.Default;
+			this.ButtonCancel.ForeColor = System.Drawing.SystemColors.ControlText;
+			this.ButtonCancel.Location = new System.Drawing.Point(213, 240);
+			this.ButtonCancel.Name = "ButtonCancel";
+			this.ButtonCancel.RightToLeft = System.Windows.Forms.RightToLeft.No;
+			this.ButtonCancel.Size = new System.Drawing.Size(81, 25);
+			this.ButtonCancel.TabIndex = 18;
+			this.ButtonCancel.Text = "Cancel";
+			this.ButtonCancel.UseVisualStyleBackColor = false;
+			this.ButtonCancel.Click += new System.EventHandler(this.ButtonCancel_Click);
 			// 
 			// Frame7
 			// 
@@ -328,7 +328,7 @@ namespace FS_911Sample
 			this.Controls.Add(this.GroupBox4);
 			this.Controls.Add(this.Frame3);
 			this.Controls.Add(this.OKButton);
-			this.Controls.Add(this.CancelButton_Renamed);
+			this.Controls.Add(this.ButtonCancel);
 			this.Controls.Add(this.Frame7);
 			this.Controls.Add(this.Frame6);
 			this.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog;
@@ -365,7 +365,7 @@ namespace FS_911Sample
 		public System.Windows.Forms.GroupBox Frame4;
 		public System.Windows.Forms.TextBox TextHostDisp;
 		public System.Windows.Forms.Button OKButton;
-		public System.Windows.Forms.Button CancelButton_Renamed;
+		public System.Windows.Forms.Button ButtonCancel;
 		public System.Windows.Forms.GroupBox Frame7;
 		public System.Windows.Forms.TextBox TextTimOut;
 		public System.Windows.Forms.GroupBox Frame6;

@@ -37,7 +37,7 @@ namespace FS_911Sample
 		public System.Windows.Forms.PictureBox NGPicture;
 		public System.Windows.Forms.Button ButtonDisconnect;
 		public System.Windows.Forms.Button TestCommand;
-		public System.Windows.Forms.Button CancelButton_Renamed;
+		public System.Windows.Forms.Button ButtonCancel;
 		public System.Windows.Forms.Button OKButton;
 		public System.Windows.Forms.ProgressBar progressBar1;
 
@@ -52,7 +52,7 @@ namespace FS_911Sample
 			this.NGPicture = new System.Windows.Forms.PictureBox();
 			this.ButtonDisconnect = new System.Windows.Forms.Button();
 			this.TestCommand = new System.Windows.Forms.Button();
-			this.CancelButton_Renamed = new System.Windows.Forms.Button();
+			this.ButtonCancel = new System.Windows.Forms.Button();
 			this.OKButton = new System.Windows.Forms.Button();
 			this.Frame1.SuspendLayout();
 			((System.ComponentModel.ISupportInitialize)this.OFFPicture).BeginInit();
@@ -132,17 +132,17 @@ namespace FS_911Sample
 			this.TestCommand.Text = "Connect";
 			this.TestCommand.UseVisualStyleBackColor = false;
 			this.TestCommand.Click += new System.EventHandler(this.TestCommand_Click);
-			this.CancelButton_Renamed.BackColor = System.Drawing.SystemColors.Control;
-			this.CancelButton_Renamed.Cursor = System.Windows.Forms.Cursors.Default;
-			this.CancelButton_Renamed.ForeColor = System.Drawing.SystemColors.ControlText;
-			this.CancelButton_Renamed.Location = new System.Drawing.Point(193, 206);
-			this.CancelButton_Renamed.Name = "CancelButton_Renamed";
-			this.CancelButton_Renamed.RightToLeft = System.Windows.Forms.RightToLeft.No;
-			this.CancelButton_Renamed.Size = new System.Drawing.Size(81, 25);
-			this.CancelButton_Renamed.TabIndex = 14;
-			this.CancelButton_Renamed.Text = "Cancel";
-			this.CancelButton_Renamed.UseVisualStyleBackColor = false;
-			this.CancelButton_Renamed.Click += new System.EventHandler(this.CancelButton_Renamed_Click);
+			this.ButtonCancel.BackColor = System.Drawing.SystemColors.Control;
+			this.ButtonCancel.Cursor = System.Windows.Forms.Cursors.Default;
+			this.ButtonCancel.ForeColor = System.Drawing.SystemColors.ControlText;
+			this.ButtonCancel.Location = new System.Drawing.Point(193, 206);
+			this.ButtonCancel.Name = "ButtonCancel";
+			this.ButtonCancel.RightToLeft = System.Windows.Forms.RightToLeft.No;
+			this.ButtonCancel.Size = new System.Drawing.Size(81, 25);
+			this.ButtonCancel.TabIndex = 14;
+			this.ButtonCancel.Text = "Cancel";
+			this.ButtonCancel.UseVisualStyleBackColor = false;
+			this.ButtonCancel.Click += new System.EventHandler(this.ButtonCancel_Click);
 			this.OKButton.BackColor = System.Drawing.SystemColors.Control;
 			this.OKButton.Cursor = System.Windows.Forms.Cursors.Default;
 			this.OKButton.ForeColor = System.Drawing.SystemColors.ControlText;
@@ -160,7 +160,7 @@ namespace FS_911Sample
 			this.AutoScaleDimensions = new System.Drawing.SizeF(6F, 12F);
 			this.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font;
 			this.ClientSize = new System.Drawing.Size(388, 254);
-			this.Controls.Add(this.CancelButton_Renamed);
+			this.Controls.Add(this.ButtonCancel);
 			this.Controls.Add(this.OKButton);
 			this.Controls.Add(this.ButtonDisconnect);
 			this.Controls.Add(this.TestCommand);
@@ -187,7 +187,7 @@ namespace FS_911Sample
 		public bool rtn;
 		public Int32 comport;
 		
-		private void CancelButton_Renamed_Click(System.Object sender, System.EventArgs e)
+		private void ButtonCancel_Click(System.Object sender, System.EventArgs e)
 		{
 			this.Dispose();
 		}
@@ -241,7 +241,7 @@ namespace FS_911Sample
 				ButtonDisconnect.Text = "切断";
 				Frame1.Text = "結果";
 				OKButton.Text = "設定";
-				CancelButton_Renamed.Text = "ｷｬﾝｾﾙ";
+				ButtonCancel.Text = "ｷｬﾝｾﾙ";
 			}
 			
 			if (SGRS232C.std_IsTestable) {
