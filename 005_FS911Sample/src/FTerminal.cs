@@ -150,7 +150,7 @@ namespace FS_911Sample
 		}
 
 		/// <summary>
-		/// Set on Load and by each successful send. Cleared by End, by closing the form, or by a send failure. MultiRecive
+		/// Set on Load and by each successful send. Cleared by End, by closing the form, or by a send failure. MultiReceive
 		/// keeps polling until it is false.
 		/// </summary>
 		bool Rcv_Loop; //受信ループ
@@ -190,9 +190,9 @@ namespace FS_911Sample
 		{
 			if (e.KeyCode == System.Windows.Forms.Keys.Return) {
 				MultiSend(0, SendText.Text);
-				// MultiRecive returns only after Rcv_Loop is cleared. An Enter pressed during its
+				// MultiReceive returns only after Rcv_Loop is cleared. An Enter pressed during its
 				// DoEvents reaches this handler again and nests a second send and receive loop.
-				MultiRecive();
+				MultiReceive();
 			}
 		}
 
@@ -221,7 +221,7 @@ namespace FS_911Sample
 				return true;
 			} catch (Exception) {
 				MessageBox.Show("Communication error occurred!", "Transmission prosessing", MessageBoxButtons.OK, MessageBoxIcon.Error);
-				// Clearing the flag makes the following MultiRecive leave at once.
+				// Clearing the flag makes the following MultiReceive leave at once.
 				Rcv_Loop = false;
 				return false;
 			}
@@ -232,10 +232,10 @@ namespace FS_911Sample
 		/// handlers clear Rcv_Loop, which is the only normal way out. Returns false only when a
 		/// read throws.
 		/// </summary>
-		bool MultiRecive()
+		bool MultiReceive()
 		{
 			
-			string ReciveStr;
+			string ReceiveStr;
 			
 			try {
 				//受信ループフラグがFalseになるまでループ
@@ -252,13 +252,13 @@ namespace FS_911Sample
 					// A value of 1 selects the serial port. Any other value reads through SGLANC.
 					if (SGRS232C.Interface == SGRS232C.IF_RS232C) { //RS-232C
 						//受信バッファを読み出し
-						ReciveStr = SGRS232C.SerialPort1.BytesToRead > 0 ? SGRS232C.SerialPort1.ReadExisting() : "";
+						ReceiveStr = SGRS232C.SerialPort1.BytesToRead > 0 ? SGRS232C.SerialPort1.ReadExisting() : "";
 						
 						//受信文字がなければ無視する
-						if (! ReciveStr.Equals("")) {
+						if (! ReceiveStr.Equals("")) {
 							//受信文字をテキストBoxに追加
-							TemTextBox.Text = TemTextBox.Text + ReciveStr;
-							ReciveStr = "";
+							TemTextBox.Text = TemTextBox.Text + ReceiveStr;
+							ReceiveStr = "";
 							TemTextBox.SelectionStart = TemTextBox.Text.Length;
 							TemTextBox.ScrollToCaret();
 							// Any received text stops the timer that MultiSend started.
@@ -274,14 +274,14 @@ namespace FS_911Sample
 						//受信バッファを読み出して、ターミネータ検出により終端検出
 						object retdata = string.Empty;
 						SGLANC.SGIORead(ref retdata, 0);
-						ReciveStr = Convert.ToString(retdata);
+						ReceiveStr = Convert.ToString(retdata);
 						
 						//受信文字がなければ無視する
-						if (! ReciveStr.Equals("")) {
+						if (! ReceiveStr.Equals("")) {
 							TemTextBox.ScrollToCaret();
 							//受信文字をテキストBoxに追加
-							TemTextBox.Text = TemTextBox.Text + ReciveStr;
-							ReciveStr = "";
+							TemTextBox.Text = TemTextBox.Text + ReceiveStr;
+							ReceiveStr = "";
 							TemTextBox.SelectionStart = TemTextBox.Text.Length;
 							TemTextBox.ScrollToCaret();
 							timer1.Enabled = false;

@@ -383,23 +383,23 @@ namespace FS_911Sample
             //'デリミタ→文字列で取得
             string Delimiter = SGLANC.Delimiter;
             //'★★書込区切り付加制御★★
-            object WCommend;
+            object WCommand;
             // This is off by default: callers pass the command with its terminator (Comm_Delimiter, or
             // Delimiter in the terminal).
             if ((IO_WrtAddDelimiter))
             {
-                WCommend = AddObject(Wcmd, Delimiter);
+                WCommand = AddObject(Wcmd, Delimiter);
             }
             else
             {
-                WCommend = Wcmd;
+                WCommand = Wcmd;
             }
 
             // There is no try here. GetStream on an unconnected client throws to the caller
             // instead of setting IO_Error.
             NetworkStream ns = TcpLan.GetStream();
             // ASCII encoding turns any character above 0x7F into '?'.
-            byte[] sendBytes = System.Text.Encoding.ASCII.GetBytes(WCommend.ToString());
+            byte[] sendBytes = System.Text.Encoding.ASCII.GetBytes(WCommand.ToString());
             if ((ns.CanWrite))
             {
                 ns.Write(sendBytes, 0, sendBytes.Length);
