@@ -10,7 +10,7 @@ namespace FS_911Sample
     double dataT, dataT1;
     double RateF;                                                       
     double RateF1;
-    string sss;
+    string stageNum;
     bool Actflg = false;
 
       public FAxisCtl()
@@ -132,12 +132,12 @@ namespace FS_911Sample
 			// failed write, leaves both groups as the designer set them and the speed boxes empty.
 			if (CtlClass.SGWrite(SGRS232C.SGobj.CheckStageNum() + SGRS232C.Comm_Delimiter) == true)
     	{
-				sss = String.Empty;
-				CtlClass.SGRead(ref sss);
-      	sss = sss.Replace("\r\n", String.Empty);
+				stageNum = String.Empty;
+				CtlClass.SGRead(ref stageNum);
+      	stageNum = stageNum.Replace("\r\n", String.Empty);
  
 				// For an absent axis the whole group is hidden and its controls disabled.
-				if(sss == "1") 
+				if(stageNum == "1") 
         {
           GroupBox_Axis_1.Visible = false;                              
           Button_Speed_1.Enabled = false;
@@ -159,17 +159,17 @@ namespace FS_911Sample
           Button_Return0_1.Enabled = false;
           Button_Stop_1.Enabled = false;
           CtlClass.std_GetSpeed1();
-          string star = String.Empty;                                   
-          CtlClass.SGRead(ref star);
-          star = star.Replace("\r\n", String.Empty);
+          string speed0 = String.Empty;                                   
+          CtlClass.SGRead(ref speed0);
+          speed0 = speed0.Replace("\r\n", String.Empty);
           // The speed reply loses its first character before display. A reply with no characters
           // after trimming throws here.
-          Label_Speed_0.Text = star.Substring(1);
+          Label_Speed_0.Text = speed0.Substring(1);
           // int.Parse throws FormatException on text with a decimal point, while the two-axis
           // branch below uses float.Parse.
           RateF = int.Parse(Label_Speed_0.Text);
         }
-				if(sss == "2") 
+				if(stageNum == "2") 
         {
           GroupBox_Axis_0.Visible = false;                              
           Button_Speed_0.Enabled = false;
@@ -191,15 +191,15 @@ namespace FS_911Sample
           Button_Return0_0.Enabled = false;
           Button_Stop_0.Enabled = false;
           CtlClass.std_GetSpeed2();
-          string star = String.Empty;                                   
-          CtlClass.SGRead(ref star);
-          star = star.Replace("\r\n", String.Empty);
-          Label_Speed_1.Text = star.Substring(1);
+          string speed1 = String.Empty;                                   
+          CtlClass.SGRead(ref speed1);
+          speed1 = speed1.Replace("\r\n", String.Empty);
+          Label_Speed_1.Text = speed1.Substring(1);
           RateF1 = int.Parse(Label_Speed_1.Text);
         }
 				// Both groups are enabled and both speeds are read, axis 1 first and then axis 2,
 				// each reply handled as in the single-axis branches.
-				if(sss == "1,2") 
+				if(stageNum == "1,2") 
 				{
           GroupBox_Axis_0.Enabled = true;                               
           Label_SpeedUnit_0.Enabled = true;
@@ -216,19 +216,19 @@ namespace FS_911Sample
           Label_Speed_1.Enabled = true;
 
           CtlClass.std_GetSpeed1();
-          string star = String.Empty;                                   
-          CtlClass.SGRead(ref star);
-          star = star.Replace("\r\n", String.Empty);
-          star = star.Substring(1);
-          Label_Speed_0.Text = star;
+          string speed0 = String.Empty;                                   
+          CtlClass.SGRead(ref speed0);
+          speed0 = speed0.Replace("\r\n", String.Empty);
+          speed0 = speed0.Substring(1);
+          Label_Speed_0.Text = speed0;
           RateF = float.Parse(Label_Speed_0.Text);
 
           CtlClass.std_GetSpeed2();
-          string wind = String.Empty;                                   
-          CtlClass.SGRead(ref wind);
-          wind = wind.Replace("\r\n", String.Empty);
-          wind = wind.Substring(1);
-          Label_Speed_1.Text = wind;
+          string speed1 = String.Empty;                                   
+          CtlClass.SGRead(ref speed1);
+          speed1 = speed1.Replace("\r\n", String.Empty);
+          speed1 = speed1.Substring(1);
+          Label_Speed_1.Text = speed1;
           RateF1 = float.Parse(Label_Speed_1.Text);
         }
       }
