@@ -73,7 +73,7 @@ namespace FS_911Sample
             {
                 // The network read takes its buffer as an object by ref, so the string is boxed
                 // and converted back.
-                object WRcmd = Rcmd.ToString();
+                object WRcmd = Rcmd;
                 SGLANC.SGIORead(ref WRcmd, 0);
                 Rcmd = WRcmd.ToString();
                 return true;
@@ -216,9 +216,7 @@ namespace FS_911Sample
             WR_Doing = true;
             WR_Stp = false;
            
-            DateTime xTime3 = System.DateTime.Now;
-
-            DateTime TmLim = xTime3.AddSeconds(CmdTimOut);
+            DateTime TmLim = System.DateTime.Now.AddSeconds(CmdTimOut);
 
             while (true)
             {
@@ -296,7 +294,6 @@ namespace FS_911Sample
                 }
             }
             WR_Doing = false;
-            xTime3 = System.DateTime.Now;
             return false;
         }
 
@@ -324,9 +321,7 @@ namespace FS_911Sample
             WR_Doing = true;
             WR_Stp = false;
 
-            DateTime xTime2 = System.DateTime.Now;
-
-            DateTime TmLim = xTime2.AddSeconds(StpTimOut);
+            DateTime TmLim = System.DateTime.Now.AddSeconds(StpTimOut);
 
             do
             {
@@ -450,7 +445,6 @@ namespace FS_911Sample
 
             string Rcvcmd = "";
             SGWrite(SGRS232C.SGobj.Status2() + SGRS232C.Comm_Delimiter);
-            Rcvcmd = "";
             SGRead(ref Rcvcmd); 
             if (Rcvcmd != "")
             {
@@ -458,7 +452,7 @@ namespace FS_911Sample
             }
             else
             {
-                return (Rcvcmd = "B");
+                return "B";
             }
         }
 

@@ -199,10 +199,9 @@ namespace FS_911Sample
             try
             {
                 Rstr = string.Empty;
-                DateTime LimitTime1 = DateTime.Now;
                 // Comm_Timeout is in whole seconds from the start of the call. 0 disables the
                 // limit, and the loop then ends only on delimiter or length.
-                DateTime LimitTime = LimitTime1.AddSeconds(SGRS232C.Comm_Timeout);
+                DateTime LimitTime = DateTime.Now.AddSeconds(SGRS232C.Comm_Timeout);
 
                 do
                 {
@@ -491,7 +490,7 @@ namespace FS_911Sample
 
             if (Unit == 0)
             {
-                return (double)Pulse;
+                return Pulse;
             }
             lPulse = (Decimal)Pulse;
             lMovePerPulse = (Decimal)MovePerPulse;
