@@ -291,18 +291,18 @@ namespace FS_911Sample
 					TestCommand.Enabled = true;
 				} catch (Exception) {
 					
-					string ErrStr3;
-					string ErrStr4;
-					ErrStr3 = "Error occurred at the time of the device close.";
-					ErrStr4 = "Communication Error";
+					string ErrMsg;
+					string ErrTitle;
+					ErrMsg = "Error occurred at the time of the device close.";
+					ErrTitle = "Communication Error";
 					
 					//日本語
 					if (SGRS232C.Language) {
-						ErrStr3 = "デバイスCLOSE時にエラーが発生しました。";
-						ErrStr4 = "通信エラー";
+						ErrMsg = "デバイスCLOSE時にエラーが発生しました。";
+						ErrTitle = "通信エラー";
 					}
 					
-					MessageBox.Show(ErrStr3, ErrStr4, MessageBoxButtons.OK, MessageBoxIcon.Error);
+					MessageBox.Show(ErrMsg, ErrTitle, MessageBoxButtons.OK, MessageBoxIcon.Error);
 					// Disconnect stays available for a retry. Connect and the result images are
 					// left as they are.
 					ButtonDisconnect.Enabled = true;
