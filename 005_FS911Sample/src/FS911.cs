@@ -42,7 +42,7 @@ namespace FS_911Sample
 			}
 			else if (Axis >= 1 && Axis <= 2)
 			{
-				return "H:" + Axis.ToString() + "";
+				return "H:" + Axis.ToString();
 			}
 			else
 			{
