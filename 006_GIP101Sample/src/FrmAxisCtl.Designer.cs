@@ -584,7 +584,7 @@ namespace GIP101Sample
             this.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen;
             this.Text = "FrmAxisCtl";
             this.Load += new System.EventHandler(this.FrmAxisCtl_Load);
-            this.FormClosing += new System.Windows.Forms.FormClosingEventHandler(this.Form1_FormClosing);
+            this.FormClosing += new System.Windows.Forms.FormClosingEventHandler(this.FrmAxisCtl_FormClosing);
             this.GroupBox_Axis_0.ResumeLayout(false);
             this.GroupBox_Move2_0.ResumeLayout(false);
             this.GroupBox_Move1_0.ResumeLayout(false);

@@ -140,7 +140,7 @@ namespace GIP101Sample
             StdClass.AxesNo = 1;
         }
 
-        private void Form1_FormClosing(object sender, FormClosingEventArgs e)
+        private void FrmAxisCtl_FormClosing(object sender, FormClosingEventArgs e)
         {
             CtlClass.AxisCtl_Flg = false;
         }
