@@ -212,7 +212,7 @@ namespace GIP101Sample
 					{
 						// For controller 38, Ready must be seen on two polls before returning.
 						// Tim2Count is not reset between them, so the two need not be consecutive.
-						if (StdClass.Controller == 38  && Tim2Count < 1)
+						if (StdClass.Controller == StdClass.mNEWGIP101  && Tim2Count < 1)
 						{
 							Tim2Count = Tim2Count + 1;
 							continue;

@@ -564,7 +564,7 @@ public FrmMain()
 			//メインフォームで設定したポート番号を使用する。
 			StdClass.SerialPort1 = new SerialPort();
 			// This is the same 38 that ButtonSetDrive_Click passes to ValteFen.exe as MID=38.
-			StdClass.Controller = 38;
+			StdClass.Controller = StdClass.mNEWGIP101;
 
 			//ＡＣＫ通知　Ｔｒｕｅ：通知あり　Ｆａｌｓｅ：なし　通知ありのほうがよいでしょう。
 			StdClass.Mode_ACK = true;

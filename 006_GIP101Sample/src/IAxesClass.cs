@@ -318,7 +318,7 @@ namespace GIP101Sample
 		public bool SetPosition(int PNo, int Value)
 		{
 			// Only controller 38 is handled; any other returns false without sending anything.
-			if (StdClass.Controller != 38 ) return false; // GIP-101以外は対応しない
+			if (StdClass.Controller != StdClass.mNEWGIP101 ) return false; // GIP-101以外は対応しない
 
 			if (!Check_2Acc())
 			{
@@ -347,7 +347,7 @@ namespace GIP101Sample
 
 		public bool MovePosition(int PNo)
 		{
-			if (StdClass.Controller != 38 ) return false; // GIP-101以外は対応しない
+			if (StdClass.Controller != StdClass.mNEWGIP101 ) return false; // GIP-101以外は対応しない
 
 			if (!Check_2Acc())
 			{
@@ -399,7 +399,7 @@ namespace GIP101Sample
 		public string StatusP(int PNo)
 		{
 			// Returns the raw reply, or null when unsupported, busy or on a port failure.
-			if (StdClass.Controller != 38) return null; // GIP-101以外は対応しない
+			if (StdClass.Controller != StdClass.mNEWGIP101) return null; // GIP-101以外は対応しない
 
 			if (!Check_2Acc()) return null;
 

@@ -21,7 +21,7 @@ namespace GIP101Sample
 			StdClass.Language = false;
 			CtlClass.MSMaker = false;
 			StdClass.ValteFenMode = false;
-			StdClass.Controller = 38;
+			StdClass.Controller = StdClass.mNEWGIP101;
 			CtlClass.CtsHoldingChkFlg = true;
 			
 			LNum = args.Length;

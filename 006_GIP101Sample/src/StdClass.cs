@@ -7,7 +7,7 @@ namespace GIP101Sample
 	public static class StdClass
 	{
 
-		/* EXCEL Defines */
+		/* Controller number of the New GIP-101, as the launcher passes it in /MID= */
 		public const int mNEWGIP101 = 38;
 	
 		/* Stage Type defines */
@@ -567,9 +567,7 @@ namespace GIP101Sample
 							pos = 36;
 							break;
 						default:
-							// mNEWGIP101 also serves as the 3-axis reply length, so changing it
-							// moves both.
-							pos = mNEWGIP101;
+							pos = 38;
 							break;
 					}
 					break;
@@ -616,7 +614,7 @@ namespace GIP101Sample
 					sup_length = 49;
 					break;
 				case 3:
-					sup_length = mNEWGIP101;
+					sup_length = 38;
 					break;
 				case 2:
 					sup_length = 27;
