@@ -68,7 +68,7 @@ namespace GIP101Sample
 
             // Disabling the group box also disables every control inside it, regardless of their
             // own Enabled values.
-            if (StdClass.StageType == 0)
+            if (StdClass.StageType == StdClass.stNONE)
             {
                 GroupBox_Axis_0.Enabled = false;
                 Label_SpeedUnit_0.Enabled = false;

@@ -602,7 +602,7 @@ public FrmMain()
 			CtlClass.StpTimOut = 60;
 
 			//ステージタイプ：標準
-			StdClass.StageType = 1;
+			StdClass.StageType = StdClass.stSGSP15;
 
 			//パルスタイプ：２相
 			StdClass.PulseType = 1;

@@ -245,11 +245,11 @@ namespace GIP101Sample
 
 			switch (StdClass.StageType)
 			{
-				case 0:
+				case StdClass.stNONE:
 					vStr = "";
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(25);
 					break;
-				case 1:
+				case StdClass.stSGSP15:
 					if (StdClass.UnitType == 0)
 					{
 						vMaxSpeed1 = StdClass.ConvUnitToPulse_2(15);
@@ -271,7 +271,7 @@ namespace GIP101Sample
 					// the returned text instead.
 					LabelStr1.Text += " (" + LabelUnit.Text + ")";
 					break;
-				case 2:
+				case StdClass.stSGSP26:
 					if (StdClass.UnitType == 0)	{vMaxSpeed1 = StdClass.ConvUnitToPulse_2(40);vMaxSpeed2 = StdClass.ConvUnitToPulse_2(10);}
 					else						{vMaxSpeed1 = 40; vMaxSpeed2 = 10;}
 					vStr = "OSMS26-(X) : " + vMaxSpeed1 + " , OSMS26-(Z) : " + vMaxSpeed2;
@@ -283,19 +283,19 @@ namespace GIP101Sample
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(40);
 					LabelStr1.Text += " (" + LabelUnit.Text + ")";
 					break;
-				case 3:
+				case StdClass.stSGSP40ZF:
 					if (StdClass.UnitType == 0) vMaxSpeed1 = StdClass.ConvUnitToPulse_2(2); else vMaxSpeed1 = 2;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(2);
 					break;
-				case 4:
+				case StdClass.stSGSP60ZF:
 					if (StdClass.UnitType == 0) vMaxSpeed1 = StdClass.ConvUnitToPulse_2(4);	else vMaxSpeed1 = 4;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(4);
 					break;
-				case 5:
+				case StdClass.stSGSP80ZF:
 					if (StdClass.UnitType == 0)	vMaxSpeed1 = StdClass.ConvUnitToPulse_2(1);		else vMaxSpeed1 = 1;
 					vStr = "OSMS80-20ZF : " + vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
@@ -304,147 +304,147 @@ namespace GIP101Sample
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(2);
 					break;
-				case 6:
+				case StdClass.stSGSP40YAW:
 					if (StdClass.UnitType == 0) vMaxSpeed1 = StdClass.ConvUnitToPulse_2(30);	else vMaxSpeed1 = 30;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(30);
 					break;
-				case 7:
+				case StdClass.stSGSPACT:
 					vStr = "";
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(25);
 					break;
-				case 8:
+				case StdClass.stTSDM:
 					if (StdClass.UnitType == 0) vMaxSpeed1 = StdClass.ConvUnitToPulse_2(5); else vMaxSpeed1 = 5;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(5);
 					break;
-				case 9:
+				case StdClass.stTAMM:
 					if (StdClass.UnitType == 0)	vMaxSpeed1 = StdClass.ConvUnitToPulse_2(10);	else vMaxSpeed1 = 10;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(10);
 					break;
-				case 90:
+				case StdClass.stGOHTM:
 					if (StdClass.Language) vStr = "ステージ毎の値";
 					else vStr = "Value of each stage";
 					
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(25);
 					break;
-				case 10:
+				case StdClass.stSGSP33:
 					if (StdClass.UnitType == 0)	{ vMaxSpeed1 = StdClass.ConvUnitToPulse_2(80); vMaxSpeed2 = StdClass.ConvUnitToPulse_2(30); }
 					else						{ vMaxSpeed1 = 80; vMaxSpeed2 = 30; }
 					vStr = "(X) : " + vMaxSpeed1 + " (" + LabelUnit.Text + ")" + "\r\n(Z) : " + vMaxSpeed2;
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(80);
 					break;
-				case 11:
+				case StdClass.stSGSP80YAW:
 					if (StdClass.UnitType == 0)	vMaxSpeed1 = StdClass.ConvUnitToPulse_2(30);	else vMaxSpeed1 = 30;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(30);
 					break;
-				case 12:
+				case StdClass.stSGSP46:
 					if (StdClass.UnitType == 0)	{ vMaxSpeed1 = StdClass.ConvUnitToPulse_2(120); vMaxSpeed2 = StdClass.ConvUnitToPulse_2(40); }
 					else						{ vMaxSpeed1 = 120; vMaxSpeed2 = 40; }
 					vStr = "(X) : " + vMaxSpeed1 + " (" + LabelUnit.Text + ")" + "\r\n(Z) : " + vMaxSpeed2;
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(120);
 					break;
-				case 13:
+				case StdClass.stSGSP65:
 					if (StdClass.UnitType == 0)	vMaxSpeed1 = StdClass.ConvUnitToPulse_2(120);	else vMaxSpeed1 = 120;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(120);
 					break;
-				case 14:
+				case StdClass.stKST50:
 					if (StdClass.UnitType == 0)	vMaxSpeed1 = StdClass.ConvUnitToPulse_2(10);	else vMaxSpeed1 = 10;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(10);
 					break;
-				case 15:
+				case StdClass.stKST200:
 					if (StdClass.UnitType == 0)	vMaxSpeed1 = StdClass.ConvUnitToPulse_2(20);	else vMaxSpeed1 = 20;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(20);
 					break;
-				case 16:
+				case StdClass.stKSTYAW:
 					if (StdClass.UnitType == 0)	vMaxSpeed1 = StdClass.ConvUnitToPulse_2(30);	else vMaxSpeed1 = 30;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(30);
 					break;
-				case 17:
+				case StdClass.stTSDMGS:
 					if (StdClass.UnitType == 0) { vMaxSpeed1 = StdClass.ConvUnitToPulse_2(5); vMaxSpeed2 = StdClass.ConvUnitToPulse_2(2); }
 					else { vMaxSpeed1 = 5; vMaxSpeed2 = 2; }
 					vStr = "X : " + vMaxSpeed1 + " (" + LabelUnit.Text + ")" + "\r\nZF : " + vMaxSpeed2;
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(5);
 					break;
-				case 18:
+				case StdClass.stSGSPGS:
 					if (StdClass.UnitType == 0) vMaxSpeed1 = StdClass.ConvUnitToPulse_2(30);	else vMaxSpeed1 = 30;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(30);
 					break;
-				case 19:
+				case StdClass.stKSTGS50:
 					if (StdClass.UnitType == 0)	vMaxSpeed1 = StdClass.ConvUnitToPulse_2(10);	else vMaxSpeed1 = 10;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(10);
 					break;
-				case 20:
+				case StdClass.stKSTGS200:
 					if (StdClass.UnitType == 0)	vMaxSpeed1 = StdClass.ConvUnitToPulse_2(20);	else vMaxSpeed1 = 20;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(20);
 					break;
-				case 21:
+				case StdClass.stHPS:
 					if (StdClass.UnitType == 0)	vMaxSpeed1 = StdClass.ConvUnitToPulse_2(10);	else vMaxSpeed1 = 10;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(10);
 					break;
-				case 22:
+				case StdClass.stHDS:
 					if (StdClass.UnitType == 0)	vMaxSpeed1 = StdClass.ConvUnitToPulse_2(60);	else vMaxSpeed1 = 60;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(60);
 					break;
-				case 23:
+				case StdClass.stOSMS33:
 					if (StdClass.UnitType == 0) { vMaxSpeed1 = StdClass.ConvUnitToPulse_2(120); vMaxSpeed2 = StdClass.ConvUnitToPulse_2(30); }
 					else { vMaxSpeed1 = 120; vMaxSpeed2 = 30; }
 					vStr = "(X) : " + vMaxSpeed1 + " (" + LabelUnit.Text + ")" + "\r\n(Z) : " + vMaxSpeed2;
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(120);
 					break;
-				case 24:
+				case StdClass.stKLSA100:
 					if (StdClass.UnitType == 0)	vMaxSpeed1 = StdClass.ConvUnitToPulse_2(30);	else vMaxSpeed1 = 30;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(30);
 					break;
-				case 25:
+				case StdClass.stKLSA200:
 					if (StdClass.UnitType == 0)	vMaxSpeed1 = StdClass.ConvUnitToPulse_2(50);	else vMaxSpeed1 = 50;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(50);
 					break;
-				case 26:
+				case StdClass.stOSMSCS20:
 					if (StdClass.UnitType == 0)	vMaxSpeed1 = StdClass.ConvUnitToPulse_2(25);	else vMaxSpeed1 = 25;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(25);
 					break;
-				case 27:
+				case StdClass.stOSMSCS26:
 					if (StdClass.UnitType == 0)	vMaxSpeed1 = StdClass.ConvUnitToPulse_2(40);	else vMaxSpeed1 = 40;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 
 					TrackBarFastMax = StdClass.ConvUnitToPulse_2(40);
 					break;
-				case 28:
+				case StdClass.stOSMSCS33:
 					if (StdClass.UnitType == 0)	vMaxSpeed1 = StdClass.ConvUnitToPulse_2(100);	else vMaxSpeed1 = 100;
 					vStr = vMaxSpeed1 + " (" + LabelUnit.Text + ")";
 

@@ -33,127 +33,127 @@ namespace GIP101Sample
         {
             if (this.RadioStage_Ax1_0.Checked)
             {
-                StdClass.StageType = 0;
+                StdClass.StageType = StdClass.stNONE;
             }
             if (this.RadioStage_Ax1_A_1.Checked)
             {
-                StdClass.StageType = 1;
+                StdClass.StageType = StdClass.stSGSP15;
             }
             if (this.RadioStage_Ax1_A_2.Checked)
             {
-                StdClass.StageType = 2;
+                StdClass.StageType = StdClass.stSGSP26;
             }
             if (this.RadioStage_Ax1_A_3.Checked)
             {
-                StdClass.StageType = 3;
+                StdClass.StageType = StdClass.stSGSP40ZF;
             }
             if (this.RadioStage_Ax1_A_4.Checked)
             {
-                StdClass.StageType = 4;
+                StdClass.StageType = StdClass.stSGSP60ZF;
             }
             if (this.RadioStage_Ax1_A_5.Checked)
             {
-                StdClass.StageType = 5;
+                StdClass.StageType = StdClass.stSGSP80ZF;
             }
             if (this.RadioStage_Ax1_A_6.Checked)
             {
-                StdClass.StageType = 6;
+                StdClass.StageType = StdClass.stSGSP40YAW;
             }
             if (this.RadioStage_Ax1_A_7.Checked)
             {
-                StdClass.StageType = 7;
+                StdClass.StageType = StdClass.stSGSPACT;
             }
             if (this.RadioStage_Ax1_A_8.Checked)
             {
-                StdClass.StageType = 8;
+                StdClass.StageType = StdClass.stTSDM;
             }
             if (this.RadioStage_Ax1_B_1.Checked)
             {
-                StdClass.StageType = 9;
+                StdClass.StageType = StdClass.stTAMM;
             }
             if (this.RadioStage_Ax1_B_2.Checked)
             {
-                StdClass.StageType = 90;
+                StdClass.StageType = StdClass.stGOHTM;
             }
             if (this.RadioStage_Ax1_B_3.Checked)
             {
-                StdClass.StageType = 21;
+                StdClass.StageType = StdClass.stHPS;
             }
             if (this.RadioStage_Ax1_B_4.Checked)
             {
-                StdClass.StageType = 22;
+                StdClass.StageType = StdClass.stHDS;
             }
             if (this.RadioStage_Ax1_C_1.Checked)
             {
-                StdClass.StageType = 10;
+                StdClass.StageType = StdClass.stSGSP33;
             }
             if (this.RadioStage_Ax1_C_2.Checked)
             {
-                StdClass.StageType = 11;
+                StdClass.StageType = StdClass.stSGSP80YAW;
             }
             if (this.RadioStage_Ax1_C_3.Checked)
             {
-                StdClass.StageType = 23;
+                StdClass.StageType = StdClass.stOSMS33;
             }
             if (this.RadioStage_Ax1_C_4.Checked)
             {
-                StdClass.StageType = 24;
+                StdClass.StageType = StdClass.stKLSA100;
             }
             if (this.RadioStage_Ax1_C_5.Checked)
             {
-                StdClass.StageType = 25;
+                StdClass.StageType = StdClass.stKLSA200;
             }
             if (this.RadioStage_Ax1_D_1.Checked)
             {
-                StdClass.StageType = 12;
+                StdClass.StageType = StdClass.stSGSP46;
             }
             if (this.RadioStage_Ax1_D_2.Checked)
             {
-                StdClass.StageType = 13;
+                StdClass.StageType = StdClass.stSGSP65;
             }
             if (this.RadioStage_Ax1_D_3.Checked)
             {
-                StdClass.StageType = 14;
+                StdClass.StageType = StdClass.stKST50;
             }
             if (this.RadioStage_Ax1_D_4.Checked)
             {
-                StdClass.StageType = 15;
+                StdClass.StageType = StdClass.stKST200;
             }
             if (this.RadioStage_Ax1_D_5.Checked)
             {
-                StdClass.StageType = 16;
+                StdClass.StageType = StdClass.stKSTYAW;
             }
             if (this.RadioStage_Ax1_E_1.Checked)
             {
-                StdClass.StageType = 17;
+                StdClass.StageType = StdClass.stTSDMGS;
             }
             if (this.RadioStage_Ax1_E_2.Checked)
             {
-                StdClass.StageType = 18;
+                StdClass.StageType = StdClass.stSGSPGS;
             }
             if (this.RadioStage_Ax1_E_3.Checked)
             {
-                StdClass.StageType = 26;
+                StdClass.StageType = StdClass.stOSMSCS20;
             }
             if (this.RadioStage_Ax1_E_4.Checked)
             {
-                StdClass.StageType = 27;
+                StdClass.StageType = StdClass.stOSMSCS26;
             }
             if (this.RadioStage_Ax1_E_5.Checked)
             {
-                StdClass.StageType = 28;
+                StdClass.StageType = StdClass.stOSMSCS33;
             }
             if (this.RadioStage_Ax1_F_1.Checked)
             {
-                StdClass.StageType = 19;
+                StdClass.StageType = StdClass.stKSTGS50;
             }
             if (this.RadioStage_Ax1_F_2.Checked)
             {
-                StdClass.StageType = 20;
+                StdClass.StageType = StdClass.stKSTGS200;
             }
             if (this.RadioStage_Ax1_G.Checked)
             {
-                StdClass.StageType = 94;
+                StdClass.StageType = StdClass.stOTHER;
             }
             Close();
         }
@@ -183,97 +183,97 @@ namespace GIP101Sample
 			// 0.
 			switch (StdClass.StageType)
 			{
-            case 0:
+            case StdClass.stNONE:
                 this.RadioStage_Ax1_0.Checked = true;
                 return;
-            case 1:
+            case StdClass.stSGSP15:
                 this.RadioStage_Ax1_A_1.Checked = true;
                 return;
-            case 2:
+            case StdClass.stSGSP26:
                 this.RadioStage_Ax1_A_2.Checked = true;
                 return;
-            case 3:
+            case StdClass.stSGSP40ZF:
                 this.RadioStage_Ax1_A_3.Checked = true;
                 return;
-            case 4:
+            case StdClass.stSGSP60ZF:
                 this.RadioStage_Ax1_A_4.Checked = true;
                 return;
-            case 5:
+            case StdClass.stSGSP80ZF:
                 this.RadioStage_Ax1_A_5.Checked = true;
                 return;
-            case 6:
+            case StdClass.stSGSP40YAW:
                 this.RadioStage_Ax1_A_6.Checked = true;
                 return;
-            case 7:
+            case StdClass.stSGSPACT:
                 this.RadioStage_Ax1_A_7.Checked = true;
                 return;
-            case 8:
+            case StdClass.stTSDM:
                 this.RadioStage_Ax1_A_8.Checked = true;
                 return;
-            case 9:
+            case StdClass.stTAMM:
                 this.RadioStage_Ax1_B_1.Checked = true;
                 return;
-            case 21:
+            case StdClass.stHPS:
                 this.RadioStage_Ax1_B_3.Checked = true;
                 return;
-            case 22:
+            case StdClass.stHDS:
                 this.RadioStage_Ax1_B_4.Checked = true;
                 return;
-            case 90:
+            case StdClass.stGOHTM:
                 this.RadioStage_Ax1_B_2.Checked = true;
                 return;
-            case 10:
+            case StdClass.stSGSP33:
                 this.RadioStage_Ax1_C_1.Checked = true;
                 return;
-            case 11:
+            case StdClass.stSGSP80YAW:
                 this.RadioStage_Ax1_C_2.Checked = true;
                 return;
-            case 23:
+            case StdClass.stOSMS33:
                 this.RadioStage_Ax1_C_3.Checked = true;
                 return;
-            case 24:
+            case StdClass.stKLSA100:
                 this.RadioStage_Ax1_C_4.Checked = true;
                 return;
-            case 25:
+            case StdClass.stKLSA200:
                 this.RadioStage_Ax1_C_5.Checked = true;
                 return;
-            case 12:
+            case StdClass.stSGSP46:
                 this.RadioStage_Ax1_D_1.Checked = true;
                 return;
-            case 13:
+            case StdClass.stSGSP65:
                 this.RadioStage_Ax1_D_2.Checked = true;
                 return;
-            case 14:
+            case StdClass.stKST50:
                 this.RadioStage_Ax1_D_3.Checked = true;
                 return;
-            case 15:
+            case StdClass.stKST200:
                 this.RadioStage_Ax1_D_4.Checked = true;
                 return;
-            case 16:
+            case StdClass.stKSTYAW:
                 this.RadioStage_Ax1_D_5.Checked = true;
                 return;
-            case 17:
+            case StdClass.stTSDMGS:
                 this.RadioStage_Ax1_E_1.Checked = true;
                 return;
-            case 18:
+            case StdClass.stSGSPGS:
                 this.RadioStage_Ax1_E_2.Checked = true;
                 return;
-            case 19:
+            case StdClass.stKSTGS50:
                 this.RadioStage_Ax1_F_1.Checked = true;
                 return;
-            case 20:
+            case StdClass.stKSTGS200:
                 this.RadioStage_Ax1_F_2.Checked = true;
                 return;
-            case 26:
+            case StdClass.stOSMSCS20:
                 this.RadioStage_Ax1_E_3.Checked = true;
                 return;
-            case 27:
+            case StdClass.stOSMSCS26:
                 this.RadioStage_Ax1_E_4.Checked = true;
                 return;
-            case 28:
+            case StdClass.stOSMSCS33:
                 this.RadioStage_Ax1_E_5.Checked = true;
                 return;
-            case 94:
+            case StdClass.stOTHER:
                 this.RadioStage_Ax1_G.Checked = true;
                 return;
             default:
