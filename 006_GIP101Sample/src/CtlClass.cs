@@ -135,7 +135,7 @@ namespace GIP101Sample
 			DateTime sTimer = DateTime.Now;
 
 			// コマンドタイムアウトをここで使用する
-			DateTime sTimerCmd = sTimer.AddSeconds((double)(CmdTimOut));
+			DateTime sTimerCmd = sTimer.AddSeconds(CmdTimOut);
 
 			// ＧＩＰ－１０１のＲｅａｄｙ判定文字列をセット
 			CmpSts = "R";
@@ -265,7 +265,7 @@ namespace GIP101Sample
 			string Rbuf, cpos;
 
 			DateTime sTimer = DateTime.Now;
-			DateTime sTimerCmd = sTimer.AddSeconds((double)(StpTimOut));
+			DateTime sTimerCmd = sTimer.AddSeconds(StpTimOut);
 
 			while (true)
 			{
@@ -560,7 +560,7 @@ namespace GIP101Sample
 			DateTime sTimer;
 			// 1秒待機
 			sTimer = DateTime.Now;
-			DateTime sTimerCmd = sTimer.AddSeconds((double)(1));
+			DateTime sTimerCmd = sTimer.AddSeconds(1);
 
 			// This busy-wait blocks the UI thread for one second before the completion reply is
 			// read.

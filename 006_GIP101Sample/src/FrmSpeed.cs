@@ -194,13 +194,11 @@ namespace GIP101Sample
 
 		private void TrackBarSpeed_Scroll(object sender, EventArgs e)
 		{
-			int temp;
 			// The slider works in display units while FastS is held in pulses, so the value is
 			// converted before it is stored.
 			TextSpeed.Text = TrackBarSpeed.Value.ToString();
 
-			temp = StdClass.ConvUnitToPulse(TrackBarSpeed.Value);
-			FastS = temp;
+			FastS = StdClass.ConvUnitToPulse(TrackBarSpeed.Value);
 			SlowS = FastS / 100;
 			RateS = 200;
 

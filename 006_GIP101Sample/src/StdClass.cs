@@ -402,7 +402,7 @@ namespace GIP101Sample
 				str = string.Empty;
 				DateTime start_time = System.DateTime.Now;
 				DateTime now_time;
-				DateTime timeout_time = start_time.AddSeconds((double) Comm_Timeout);
+				DateTime timeout_time = start_time.AddSeconds(Comm_Timeout);
 				loop = true;
 				// Polls ReadExisting without pausing until the delimiter appears, Rnum characters
 				// have arrived, or Comm_Timeout seconds pass. At least one of these must be set
@@ -721,7 +721,7 @@ namespace GIP101Sample
 			decimal pulse_dec;
 			decimal result;
 			
-			pulse_dec = (decimal)Pulse;
+			pulse_dec = Pulse;
 			per_pulse = (decimal)MovePerPulse;
 			result = pulse_dec * per_pulse;
 			convVal = (double)result;
