@@ -52,11 +52,11 @@ namespace GIP101Sample
 		
 		public int GetPosition()
 		{
-			// Setting WR_Stp makes any Wait_Ready or Wait_Stop loop that is already polling return
-			// on its next pass. The wait started below clears it again before it polls.
 			if (!Check_2Acc()) {
 				return 0;
 			}
+			// Setting WR_Stp makes any Wait_Ready or Wait_Stop loop that is already polling return
+			// on its next pass. The wait started below clears it again before it polls.
 			CtlClass.WR_Stp = true;
 			if (!CtlClass.Wait_Ready()) {
 				Acc_Flg = false;
