@@ -1,5 +1,3 @@
-Imports SGCTRLLib
-
 Partial Class AxisCtlForm
     Inherits System.Windows.Forms.Form
 

@@ -2,13 +2,6 @@ Option Explicit On
 
 Imports System
 
-Imports SGLibrary.Ctl_Module
-Imports SGLibrary.Comp_Module
-Imports SGLibrary.Com_Module
-Imports CtlModule
-Imports BelmeZo.Body_Module
-Imports BelmeZo.HCom_Module
-
 Partial Friend Class frmMemorySw
     Inherits System.Windows.Forms.Form
 
