@@ -223,9 +223,9 @@ Friend Class CommDialog
 
     Private Sub CommDialog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim cheql As Short
+        Dim portIndex As Short
         Dim GetComList As String()
-        cheql = 0
+        portIndex = 0
 
         'ポート選択コンボボックスにリストを追加
         GetComList = System.IO.Ports.SerialPort.GetPortNames()
@@ -234,9 +234,9 @@ Friend Class CommDialog
             If AlreadyComListIndexConnected = False Then
                 ' Each added port becomes the selection, so the last port stays selected unless
                 ' Chg_Port_Data finds Comm_Port.
-                ComList.SelectedIndex = cheql
+                ComList.SelectedIndex = portIndex
             End If
-            cheql = cheql + 1
+            portIndex = portIndex + 1
             For_Each_COM = True
         Next
 
@@ -263,23 +263,23 @@ Friend Class CommDialog
 
     Private Sub Chg_Port_Data()
         '230102 SetDevice メソッドのDevice プロパティ設定部分を流用
-        Dim cheql As Short
-        Dim GetDetal As Boolean
+        Dim portIndex As Short
+        Dim portFound As Boolean
 
         If ComList.Items.Count > 0 Then
-            cheql = 0
-            GetDetal = False
+            portIndex = 0
+            portFound = False
             For Each s As String In ComList.Items
                 If Val(s.Replace("COM", "")) = Comm_Port Then
-                    ComList.SelectedIndex = cheql
-                    GetDetal = True
+                    ComList.SelectedIndex = portIndex
+                    portFound = True
                 End If
-                cheql = cheql + 1
+                portIndex = portIndex + 1
             Next
 
             ' If the stored port is no longer present, the selection is cleared and the list is
             ' opened so the user picks one.
-            If GetDetal = False Then
+            If portFound = False Then
                 ComList.SelectedIndex = -1
                 ComList.DroppedDown = True
             End If

@@ -27,7 +27,7 @@ Partial Friend Class frmMemorySw
 		' Returns True only if every selected step is sent and no checked reply is NG. Any failed
 		' write, failed read, NG reply or exception returns False through ERR_THROUGH. Steps
 		' already sent are not undone.
-		Dim Retorce As String = ""
+		Dim Reply As String = ""
         Dim repno, nam As Short
 		Dim loopcount As Short = 1
 		Dim result As Boolean = True
@@ -57,8 +57,8 @@ Partial Friend Class frmMemorySw
                 System.Threading.Thread.Sleep(100)
                 ' Cleared before each read so that an earlier reply cannot be mistaken for this
                 ' one.
-                Retorce = ""
-                If SGRead(Retorce) = True Then
+                Reply = ""
+                If SGRead(Reply) = True Then
                 Else
                     GoTo ERR_THROUGH
                 End If
@@ -68,13 +68,13 @@ Partial Friend Class frmMemorySw
                     GoTo ERR_THROUGH
                 End If
                 System.Threading.Thread.Sleep(100)
-                Retorce = ""
-                If SGRead(Retorce) = True Then
+                Reply = ""
+                If SGRead(Reply) = True Then
                 Else
                     GoTo ERR_THROUGH
                 End If
                 ''2014.11.06 機種の選択ミスを警告
-                If Mid(Retorce, 1, 12) = "TORVORIO-02A" Then
+                If Mid(Reply, 1, 12) = "TORVORIO-02A" Then
                     If t_systype = 0 Then
                         flgSysTypeChg = False
                     Else
@@ -82,7 +82,7 @@ Partial Friend Class frmMemorySw
                     End If
                 End If
 
-                If Mid(Retorce, 1, 12) = "TORVORIO-02B" Then
+                If Mid(Reply, 1, 12) = "TORVORIO-02B" Then
                     If t_systype = 1 Then
                         flgSysTypeChg = False
                     Else
@@ -99,14 +99,14 @@ Partial Friend Class frmMemorySw
                 ' that the controller accepted the command.
                 If GlobalVariables.ACK_type = 1 Then
 
-                    Retorce = ""
-                    If SGRead(Retorce) = True Then
+                    Reply = ""
+                    If SGRead(Reply) = True Then
                         ' Substring(1, 2) skips the first character of the reply. A reply shorter
                         ' than three characters throws, and the Catch sends that to ERR_THROUGH. A
                         ' reply that is neither OK nor NG counts as success.
-                        If Retorce.Substring(1, 2) = "OK" Then
+                        If Reply.Substring(1, 2) = "OK" Then
 
-                        ElseIf Retorce.Substring(1, 2) = "NG" Then
+                        ElseIf Reply.Substring(1, 2) = "NG" Then
                             GoTo ERR_THROUGH
                         End If
                     Else
@@ -135,11 +135,11 @@ Partial Friend Class frmMemorySw
 
                     If GlobalVariables.ACK_type = 1 Then
 
-                        Retorce = ""
-                        If SGRead(Retorce) = True Then
-                            If Retorce.Substring(1, 2) = "OK" Then
+                        Reply = ""
+                        If SGRead(Reply) = True Then
+                            If Reply.Substring(1, 2) = "OK" Then
 
-                            ElseIf Retorce.Substring(1, 2) = "NG" Then
+                            ElseIf Reply.Substring(1, 2) = "NG" Then
                                 GoTo ERR_THROUGH
                             End If
                         Else
@@ -159,11 +159,11 @@ Partial Friend Class frmMemorySw
 
                     If GlobalVariables.ACK_type = 1 Then
 
-                        Retorce = ""
-                        If SGRead(Retorce) = True Then
-                            If Retorce.Substring(1, 2) = "OK" Then
+                        Reply = ""
+                        If SGRead(Reply) = True Then
+                            If Reply.Substring(1, 2) = "OK" Then
 
-                            ElseIf Retorce.Substring(1, 2) = "NG" Then
+                            ElseIf Reply.Substring(1, 2) = "NG" Then
                                 GoTo ERR_THROUGH
                             End If
                         Else
@@ -184,11 +184,11 @@ Partial Friend Class frmMemorySw
 
                     If GlobalVariables.ACK_type = 1 Then
 
-                        Retorce = ""
-                        If SGRead(Retorce) = True Then
-                            If Retorce.Substring(1, 2) = "OK" Then
+                        Reply = ""
+                        If SGRead(Reply) = True Then
+                            If Reply.Substring(1, 2) = "OK" Then
 
-                            ElseIf Retorce.Substring(1, 2) = "NG" Then
+                            ElseIf Reply.Substring(1, 2) = "NG" Then
                                 GoTo ERR_THROUGH
                             End If
                         Else
@@ -209,11 +209,11 @@ Partial Friend Class frmMemorySw
 
                     If GlobalVariables.ACK_type = 1 Then
 
-                        Retorce = ""
-                        If SGRead(Retorce) = True Then
-                            If Retorce.Substring(1, 2) = "OK" Then
+                        Reply = ""
+                        If SGRead(Reply) = True Then
+                            If Reply.Substring(1, 2) = "OK" Then
 
-                            ElseIf Retorce.Substring(1, 2) = "NG" Then
+                            ElseIf Reply.Substring(1, 2) = "NG" Then
                                 GoTo ERR_THROUGH
                             End If
                         Else
@@ -234,11 +234,11 @@ Partial Friend Class frmMemorySw
 
                     If GlobalVariables.ACK_type = 1 Then
 
-                        Retorce = ""
-                        If SGRead(Retorce) = True Then
-                            If Retorce.Substring(1, 2) = "OK" Then
+                        Reply = ""
+                        If SGRead(Reply) = True Then
+                            If Reply.Substring(1, 2) = "OK" Then
 
-                            ElseIf Retorce.Substring(1, 2) = "NG" Then
+                            ElseIf Reply.Substring(1, 2) = "NG" Then
                                 GoTo ERR_THROUGH
                             End If
                         Else
@@ -259,11 +259,11 @@ Partial Friend Class frmMemorySw
 
                     If GlobalVariables.ACK_type = 1 Then
 
-                        Retorce = ""
-                        If SGRead(Retorce) = True Then
-                            If Retorce.Substring(1, 2) = "OK" Then
+                        Reply = ""
+                        If SGRead(Reply) = True Then
+                            If Reply.Substring(1, 2) = "OK" Then
 
-                            ElseIf Retorce.Substring(1, 2) = "NG" Then
+                            ElseIf Reply.Substring(1, 2) = "NG" Then
                                 GoTo ERR_THROUGH
                             End If
                         Else
@@ -285,11 +285,11 @@ Partial Friend Class frmMemorySw
 
                     If GlobalVariables.ACK_type = 1 Then
 
-                        Retorce = ""
-                        If SGRead(Retorce) = True Then
-                            If Retorce.Substring(1, 2) = "OK" Then
+                        Reply = ""
+                        If SGRead(Reply) = True Then
+                            If Reply.Substring(1, 2) = "OK" Then
 
-                            ElseIf Retorce.Substring(1, 2) = "NG" Then
+                            ElseIf Reply.Substring(1, 2) = "NG" Then
                                 GoTo ERR_THROUGH
                             End If
                         Else
@@ -310,11 +310,11 @@ Partial Friend Class frmMemorySw
 
                     If GlobalVariables.ACK_type = 1 Then
 
-                        Retorce = ""
-                        If SGRead(Retorce) = True Then
-                            If Retorce.Substring(1, 2) = "OK" Then
+                        Reply = ""
+                        If SGRead(Reply) = True Then
+                            If Reply.Substring(1, 2) = "OK" Then
 
-                            ElseIf Retorce.Substring(1, 2) = "NG" Then
+                            ElseIf Reply.Substring(1, 2) = "NG" Then
                                 GoTo ERR_THROUGH
                             End If
                         Else
@@ -335,11 +335,11 @@ Partial Friend Class frmMemorySw
 
                     If GlobalVariables.ACK_type = 1 Then
 
-                        Retorce = ""
-                        If SGRead(Retorce) = True Then
-                            If Retorce.Substring(1, 2) = "OK" Then
+                        Reply = ""
+                        If SGRead(Reply) = True Then
+                            If Reply.Substring(1, 2) = "OK" Then
 
-                            ElseIf Retorce.Substring(1, 2) = "NG" Then
+                            ElseIf Reply.Substring(1, 2) = "NG" Then
                                 GoTo ERR_THROUGH
                             End If
                         Else
@@ -360,11 +360,11 @@ Partial Friend Class frmMemorySw
 
                     If GlobalVariables.ACK_type = 1 Then
 
-                        Retorce = ""
-                        If SGRead(Retorce) = True Then
-                            If Retorce.Substring(1, 2) = "OK" Then
+                        Reply = ""
+                        If SGRead(Reply) = True Then
+                            If Reply.Substring(1, 2) = "OK" Then
 
-                            ElseIf Retorce.Substring(1, 2) = "NG" Then
+                            ElseIf Reply.Substring(1, 2) = "NG" Then
                                 GoTo ERR_THROUGH
                             End If
                         Else
@@ -385,11 +385,11 @@ Partial Friend Class frmMemorySw
 
                     If GlobalVariables.ACK_type = 1 Then
 
-                        Retorce = ""
-                        If SGRead(Retorce) = True Then
-                            If Retorce.Substring(1, 2) = "OK" Then
+                        Reply = ""
+                        If SGRead(Reply) = True Then
+                            If Reply.Substring(1, 2) = "OK" Then
 
-                            ElseIf Retorce.Substring(1, 2) = "NG" Then
+                            ElseIf Reply.Substring(1, 2) = "NG" Then
                                 GoTo ERR_THROUGH
                             End If
                         Else
@@ -410,11 +410,11 @@ Partial Friend Class frmMemorySw
 
                     If GlobalVariables.ACK_type = 1 Then
 
-                        Retorce = ""
-                        If SGRead(Retorce) = True Then
-                            If Retorce.Substring(1, 2) = "OK" Then
+                        Reply = ""
+                        If SGRead(Reply) = True Then
+                            If Reply.Substring(1, 2) = "OK" Then
 
-                            ElseIf Retorce.Substring(1, 2) = "NG" Then
+                            ElseIf Reply.Substring(1, 2) = "NG" Then
                                 GoTo ERR_THROUGH
                             End If
                         Else
@@ -448,11 +448,11 @@ Partial Friend Class frmMemorySw
 
                     If GlobalVariables.ACK_type = 1 Then
 
-                        Retorce = ""
-                        If SGRead(Retorce) = True Then
-                            If Retorce.Substring(1, 2) = "OK" Then
+                        Reply = ""
+                        If SGRead(Reply) = True Then
+                            If Reply.Substring(1, 2) = "OK" Then
 
-                            ElseIf Retorce.Substring(1, 2) = "NG" Then
+                            ElseIf Reply.Substring(1, 2) = "NG" Then
                                 GoTo ERR_THROUGH
                             End If
                         Else
@@ -474,11 +474,11 @@ Partial Friend Class frmMemorySw
 
                     If GlobalVariables.ACK_type = 1 Then
 
-                        Retorce = ""
-                        If SGRead(Retorce) = True Then
-                            If Retorce.Substring(1, 2) = "OK" Then
+                        Reply = ""
+                        If SGRead(Reply) = True Then
+                            If Reply.Substring(1, 2) = "OK" Then
 
-                            ElseIf Retorce.Substring(1, 2) = "NG" Then
+                            ElseIf Reply.Substring(1, 2) = "NG" Then
                                 GoTo ERR_THROUGH
                             End If
                         Else

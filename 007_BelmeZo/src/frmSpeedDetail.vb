@@ -239,8 +239,8 @@ Public Class frmSpeedDetail
 jmp_ErrorHandle:
         'O7 検証時指摘対応認識  2005-10-12
         strErr = My.Resources.ResourceManager.GetString("str" & CStr(ResId + 901))
-        Dim strthinkout As String = My.Resources.ResourceManager.GetString("str" & CStr(ResId + 902))
-        MsgBox(strErr, MsgBoxStyle.Critical, strthinkout)
+        Dim strTitle As String = My.Resources.ResourceManager.GetString("str" & CStr(ResId + 902))
+        MsgBox(strErr, MsgBoxStyle.Critical, strTitle)
         ' The box is reset to the last accepted SlowS, but CInt rounds the unit value to a whole
         ' number. For example, 2.5 shows as 2, unlike the unrounded text shown at load.
         V_Int = CInt(ConvPulseToUnit(AxesNo, SlowS))
@@ -304,8 +304,8 @@ jmp_ErrorHandle:
 jmp_ErrorHandle:
         'O7 検証時指摘対応認識  2005-10-12
         strErr = My.Resources.ResourceManager.GetString("str" & CStr(ResId + 901))
-        Dim strthinkout As String = My.Resources.ResourceManager.GetString("str" & CStr(ResId + 902))
-        MsgBox(strErr, MsgBoxStyle.Critical, strthinkout)
+        Dim strTitle As String = My.Resources.ResourceManager.GetString("str" & CStr(ResId + 902))
+        MsgBox(strErr, MsgBoxStyle.Critical, strTitle)
         ' Same reset as for Slow, rounded to a whole unit.
         V_Int = CInt(ConvPulseToUnit(AxesNo, FastS))
         TextF.Text = CStr(V_Int)
@@ -347,8 +347,8 @@ jmp_ErrorHandle:
 jmp_ErrorHandle:
         'O7 検証時指摘対応認識  2005-10-12
         strErr = My.Resources.ResourceManager.GetString("str" & CStr(ResId + 901))
-        Dim strthinkout As String = My.Resources.ResourceManager.GetString("str" & CStr(ResId + 902))
-        MsgBox(strErr, MsgBoxStyle.Critical, strthinkout)
+        Dim strTitle As String = My.Resources.ResourceManager.GetString("str" & CStr(ResId + 902))
+        MsgBox(strErr, MsgBoxStyle.Critical, strTitle)
         ' On a range error the box goes back to the last accepted RateS.
         TextR.Text = CStr(RateS)
         e.Cancel = True
