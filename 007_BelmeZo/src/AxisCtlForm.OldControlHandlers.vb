@@ -281,8 +281,6 @@ ExitSub:
     End Sub
 
     Private Sub AxisCtlForm_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         '-----------------------------------------------------------------------
         '   機能 : フォームアンロード
         '  引数 : cancel 中断確認
@@ -299,8 +297,6 @@ ExitSub:
 
         ' 軸制御画面が閉じる時に軸制御画面を開いていた時の機種に戻す 07/11/06
         Controller = SaveController
-        ' Cancel is written back as read, so closing is never cancelled here.
-        eventArgs.Cancel = Cancel
     End Sub
 
     Private Sub HOption_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles HOption.CheckedChanged

@@ -47,9 +47,6 @@ Friend Class TerminalForm
         TORVORIO02A_object.SetTo_System_type_by_command()
         TORVORIO02A_object.SetTo_System_type_by_command()
         TORVORIO02A_object.SetTo_Mode_ACK_by_command()
-        Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
-        eventArgs.Cancel = Cancel
     End Sub
     '=================================================================================
     '   機能  :ターミナルフォームがリサイズされた時の処理
