@@ -6,13 +6,13 @@ Public Class GlobalVariables
     ''' <summary>
     ''' Short holds only -32768 to 32767, so a larger value cannot be stored here.
     ''' </summary>
-    Public Shared Property System_type() As Short = CType(0, Short)
+    Public Shared Property System_type() As Short = 0
     ''' <summary>
     ''' Members without an initializer start at the type default: 0 for Short and Int32, False for
     ''' Boolean.
     ''' </summary>
     Public Shared Property ACK_type As Short
-    Public Shared Property ResId() As Int32 = CType(1000, Int32)
+    Public Shared Property ResId() As Int32 = 1000
     Public Shared Property For_Each_COM() As Boolean = False
     Public Shared Property AlreadyComListIndexSelected() As Boolean = False
     Public Shared Property AlreadyComListIndexConnected() As Boolean = False

@@ -102,7 +102,7 @@ Friend Class TestDialog
                Controller = 29 Or _
                Controller = 42 Or _
                Controller = 45 Then
-                Text = SGobj.insideinformation(TORVORIO02A.xInsideInformation2.TORVORIO02A_Division, CShort(0)) & Comm_Delimiter
+                Text = SGobj.insideinformation(TORVORIO02A.xInsideInformation2.TORVORIO02A_Division, 0) & Comm_Delimiter
                 If SGWrite(Text) = True Then                            '分割数要求コマンドの書込み
                     Text = ""
                     If SGRead(Text, 0, False) = True Then  '分割数要求コマンドの読込み
