@@ -673,18 +673,18 @@ AcsErr:
     End Function
 
     '**********************************************
-    '* メソッド MoveWhithBackLush                 *
+    '* メソッド MoveWithBacklash                 *
     '*       【戻値】Boolen                       *
     '*      バックラッシュ補正移動                *
     '*       【15.02.04】バグ修正                 *
     '**********************************************
-    Public Function MoveWhithBackLush(ByRef Vdata As Integer, ByRef rData As Integer) As Boolean
+    Public Function MoveWithBacklash(ByRef Vdata As Integer, ByRef rData As Integer) As Boolean
         Dim Temp As String
         Dim i As Short
 
         ' Check_OPT_Dev controllers are refused before Acc_Flg is taken.
         If Check_OPT_Dev(Controller) Then       'TC,FC,1W,2W,US系のコントローラの場合
-            MoveWhithBackLush = False
+            MoveWithBacklash = False
             Exit Function
         End If
         WR_Stp = True 'ストップフラグを落とす
@@ -764,13 +764,13 @@ AcsErr:
                 GoTo AcsErr
             End If
             Acc_Flg = False
-            MoveWhithBackLush = True
+            MoveWithBacklash = True
             Exit Function
 AcsErr:
             'Acc_Flgを0にしてFalseを返す
         End If
         Acc_Flg = False
-        MoveWhithBackLush = False
+        MoveWithBacklash = False
         Exit Function
     End Function
 
