@@ -875,7 +875,7 @@ AcsErr:
     '* 2005/09/07 機能追加
     '* 2005/10/02 P-RTシリーズにも対応
     '**********************************************
-    Public Function ReturnOrigin(Optional ByRef Dir_Renamed As Boolean = False) As Boolean
+    Public Function ReturnOrigin(Optional ByRef Direction As Boolean = False) As Boolean
         Dim Temp As String
         Dim Wno As Short 'Insertion at 05.10.25
         WR_Stp = True 'ストップフラグを落とす
@@ -904,9 +904,9 @@ AcsErr:
                         GoTo AcsErr
                     End If
                 Else
-                    ' Dir_Renamed is used only in this branch. All other controller types ignore
+                    ' Direction is used only in this branch. All other controller types ignore
                     ' it.
-                    Temp = SGobj.ReturnOrigin(AxisNumber, Dir_Renamed) & Comm_Delimiter
+                    Temp = SGobj.ReturnOrigin(AxisNumber, Direction) & Comm_Delimiter
                     If Not SGWrite(Temp) Then
                         GoTo AcsErr
                     End If
@@ -1238,9 +1238,9 @@ AcsErr:
     '*       【戻値】Boolen                       *
     '*      機能名称：ジョグ駆動
     ' ステージをジョグ駆動
-    ' Dir_Renamed 駆動方向 TRUE:X＋ FALSE：X＋
+    ' Direction 駆動方向 TRUE:X＋ FALSE：X＋
     '**********************************************
-    Public Function JogDrive(ByRef Dir_Renamed As Boolean) As Boolean
+    Public Function JogDrive(ByRef Direction As Boolean) As Boolean
         Dim Temp As String
         ' WR_Stp is raised before the Check_OPT_Dev refusal, so it changes even when no jog is
         ' sent.
@@ -1257,7 +1257,7 @@ AcsErr:
         Else
             ' Only the start is confirmed. There is no Wait_Stop here, so a True result does not
             ' mean the stage has stopped.
-            Temp = SGobj.Jog(AxisNumber, Dir_Renamed) & Comm_Delimiter
+            Temp = SGobj.Jog(AxisNumber, Direction) & Comm_Delimiter
             If Not SGWrite(Temp) Then                   ' コマンド送信
             Else
                 If Mode_ACK Or Mode_102 Then
@@ -1614,12 +1614,12 @@ AcsErr:
     '*************************************************************************
     'モジュール名 : SetStepDivision
     '機能         : Use to SetStepDivision
-    'パラメータ   : Step_Renamed
+    'パラメータ   : DivisionValue
     '
     'V1.2.1.1  AddFor Ver.1.2.1.1  05/07/29
     '   機能追加19
     '*************************************************************************
-    Public Function SetStepDivision(ByVal Step_Renamed As TORVORIO02A.Division) As Boolean
+    Public Function SetStepDivision(ByVal DivisionValue As TORVORIO02A.Division) As Boolean
         Dim Temp As String
         Dim Wno As Short 'Insertion at 05.10.25
         If Not Check_StageType(Controller) Then
@@ -1628,7 +1628,7 @@ AcsErr:
         End If
         ' Only the numeric range 0..80 is checked. Values inside that range that are not
         ' DivisionEnum steps, such as 3, are still sent.
-        If Step_Renamed < 0 Or Step_Renamed > 80 Then    '2006/03/09 変更
+        If DivisionValue < 0 Or DivisionValue > 80 Then    '2006/03/09 変更
         Else
             '返り値が0以外もしくは指令送信フラグが該当軸分すべてfalse
             If Not Check_2Acc() Then
@@ -1637,7 +1637,7 @@ AcsErr:
                 If Wait_Ready(Wno) = False Then    ' ステージがレディー状態かをチェックします
                     GoTo AcsErr
                 End If
-                If Not SGWrite(SGobj.DivisionCount(AxisNumber, Step_Renamed)) Then
+                If Not SGWrite(SGobj.DivisionCount(AxisNumber, DivisionValue)) Then
                     GoTo AcsErr
                 End If
 
