@@ -80,8 +80,8 @@ Partial Friend Class frmMain
 		Actflg = False
 		Call DispAxisReadyBusy(AxesNo)
 		' The rest of the screen is unlocked only if DispAxisReadyBusy left this axis's indicator
-		' at OLE color 8454016. Any other color leaves the timers, menu and controls disabled.
-		If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = 8454016 Then
+		' at COLOR_READY_ON. Any other color leaves the timers, menu and controls disabled.
+		If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON Then
 			Call TimerIOEnable(True)
 			' メニューバーを動作可能状態に戻す
 			Call MenuEnable(True)
@@ -145,7 +145,7 @@ Partial Friend Class frmMain
 		Call DispAxisReadyBusy(AxesNo)
 		' Same unlock rule as the home handler: any other indicator color leaves the screen
 		' locked.
-		If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = 8454016 Then
+		If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON Then
 			Call TimerIOEnable(True)
 			'メニューバーを動作可能状態に戻す
 			Call MenuEnable(True)
@@ -196,7 +196,7 @@ Partial Friend Class frmMain
 		Call DispAxisReadyBusy(AxesNo)
 		' Same unlock rule as the home handler: any other indicator color leaves the screen
 		' locked.
-		If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = 8454016 Then
+		If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON Then
 			Call TimerIOEnable(True)
 			' メニューバーを動作可能状態に戻す
 			Call MenuEnable(True)

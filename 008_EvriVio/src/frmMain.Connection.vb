@@ -279,11 +279,11 @@ Partial Friend Class frmMain
             TimerPositionEnable(False)
             ' 接続できなければランプをすべて消す
             For i = 0 To 2
-                ObjShapeAlarm(i).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-                ObjShapeLimitM(i).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-                ObjShapeLimitP(i).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-                ObjShapeBusy(i).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-                ObjShapeReady(i).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeAlarm(i).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_NONE)
+                ObjShapeLimitM(i).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+                ObjShapeLimitP(i).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+                ObjShapeBusy(i).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
+                ObjShapeReady(i).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
             Next
         End If
         CmdEnd.Enabled = True

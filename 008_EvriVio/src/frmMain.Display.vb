@@ -55,9 +55,9 @@ Partial Friend Class frmMain
 		If driveStatus = "" Then
 			' A system color, not a fixed RGB value, marks "no state". It follows the Windows
 			' theme.
-			ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-			ObjShapeLimitP(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-			ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+			ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_NONE)
+			ObjShapeLimitP(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF)
+			ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF)
 			LabelAlarmCode(Ano - 1).Text = ""
 
 		Else
@@ -67,20 +67,20 @@ Partial Friend Class frmMain
 
 			' Green is the no-alarm state. CtlEnable and DispShapeReady read this color back to
 			' decide whether the axis can be used.
-			ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80) 'GREEN
+			ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_OFF) 'GREEN
 			LabelAlarmCode(Ano - 1).Text = ""
 
 			' The driver bit is tested first, so when &H40 and &H80 are both set only DRIVER is
 			' shown.
 			If (AxisStatus And &H40) = &H40 Then
-				ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8080FF)
+				ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_ON)
 				If Language Then
 					LabelAlarmCode(Ano - 1).Text = "ﾄﾞﾗｲﾊﾞ"
 				Else
 					LabelAlarmCode(Ano - 1).Text = "DRIVER"
 				End If
 			ElseIf (AxisStatus And &H80) = &H80 Then
-				ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8080FF)
+				ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_ON)
 				If Language Then
 					LabelAlarmCode(Ano - 1).Text = "ﾘﾄﾗｲｵｰﾊﾞｰ"
 				Else
@@ -100,14 +100,14 @@ Partial Friend Class frmMain
 				End If
 			Else
 				If (AxisStatus And &H1) = &H1 Then
-					ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8080FF)
+					ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_ON)
 				Else
-					ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+					ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF)
 				End If
 				If (AxisStatus And &H2) = &H2 Then
-					ObjShapeLimitP(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8080FF)
+					ObjShapeLimitP(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_ON)
 				Else
-					ObjShapeLimitP(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+					ObjShapeLimitP(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF)
 				End If
 			End If
 
@@ -171,31 +171,31 @@ Partial Friend Class frmMain
         ' Negative values or values above 15 clear all four lamps instead of showing a partial
         ' pattern.
         If (InVal < 0) Or (InVal > &HF) Then
-            ObjShapeIN(0).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeIN(1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeIN(2).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeIN(3).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+            ObjShapeIN(0).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
+            ObjShapeIN(1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
+            ObjShapeIN(2).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
+            ObjShapeIN(3).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
         Else
             ' Each of the four low bits drives one lamp. For example, 5 lights lamps 0 and 2.
             If (InVal And &H1) = &H1 Then
                 ObjShapeIN(0).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_IN)
             Else
-                ObjShapeIN(0).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeIN(0).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
             If (InVal And &H2) = &H2 Then
                 ObjShapeIN(1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_IN)
             Else
-                ObjShapeIN(1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeIN(1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
             If (InVal And &H4) = &H4 Then
                 ObjShapeIN(2).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_IN)
             Else
-                ObjShapeIN(2).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeIN(2).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
             If (InVal And &H8) = &H8 Then
                 ObjShapeIN(3).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_IN)
             Else
-                ObjShapeIN(3).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeIN(3).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
         End If
     End Sub
@@ -208,30 +208,30 @@ Partial Friend Class frmMain
 
         ' Out-of-range values clear all four output lamps, the same as for inputs.
         If (OutVal < 0) Or (OutVal > &HF) Then
-            ObjShapeOUT(0).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeOUT(1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeOUT(2).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeOUT(3).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+            ObjShapeOUT(0).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
+            ObjShapeOUT(1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
+            ObjShapeOUT(2).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
+            ObjShapeOUT(3).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
         Else
             If (OutVal And &H1) = &H1 Then
-                ObjShapeOUT(0).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+                ObjShapeOUT(0).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OUT)
             Else
-                ObjShapeOUT(0).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeOUT(0).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
             If (OutVal And &H2) = &H2 Then
-                ObjShapeOUT(1).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+                ObjShapeOUT(1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OUT)
             Else
-                ObjShapeOUT(1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeOUT(1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
             If (OutVal And &H4) = &H4 Then
-                ObjShapeOUT(2).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+                ObjShapeOUT(2).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OUT)
             Else
-                ObjShapeOUT(2).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeOUT(2).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
             If (OutVal And &H8) = &H8 Then
-                ObjShapeOUT(3).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+                ObjShapeOUT(3).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OUT)
             Else
-                ObjShapeOUT(3).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeOUT(3).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
         End If
     End Sub
@@ -332,7 +332,7 @@ Partial Friend Class frmMain
 				' The alarm lamp's green color is the axis health flag. Only an axis whose lamp is
 				' green keeps its group enabled, so the green value must match the one
 				' DispAlarmCondition sets.
-				If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(i).BackColor) = &H80FF80 Then
+				If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(i).BackColor) = COLOR_ALARM_OFF Then
 					GroupBox_Axis(i).Enabled = Mode
 				Else
 					GroupBox_Axis(i).Enabled = False
@@ -340,7 +340,7 @@ Partial Friend Class frmMain
 			Next i
 		Else
 			For i = 0 To 2
-				If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(i).BackColor) = &H80FF80 Then
+				If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(i).BackColor) = COLOR_ALARM_OFF Then
 					GroupBox_Axis(i).Enabled = Mode
 				Else
 					GroupBox_Axis(i).Enabled = False
@@ -547,21 +547,21 @@ Partial Friend Class frmMain
 
         ' The alarm lamp color read back here is the only input, besides Flg, that decides whether
         ' ready or busy is shown. It must be the same green that DispAlarmCondition writes.
-        If System.Drawing.ColorTranslator.ToOle(shapeAlarm.BackColor) = &H80FF80 Then
+        If System.Drawing.ColorTranslator.ToOle(shapeAlarm.BackColor) = COLOR_ALARM_OFF Then
             'アラームが解除されていれば待機中（レディー）or ビジーを表示する
             If Flg = True Then
                 '待機中（レディー）
-                shapeBusy.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-                shapeReady.BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+                shapeBusy.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
+                shapeReady.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_READY_ON)
             Else
                 'ビジー
-                shapeBusy.BackColor = System.Drawing.ColorTranslator.FromOle(&H8080FF)
-                shapeReady.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                shapeBusy.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BUSY_ON)
+                shapeReady.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
             End If
         Else
             'アラームがオンのときはビジー、待機中（レディー）とも表示しない
-            shapeBusy.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            shapeReady.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+            shapeBusy.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
+            shapeReady.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
         End If
         ' Clearing the locals does not affect the labels. It only drops these references.
         shapeAlarm = Nothing

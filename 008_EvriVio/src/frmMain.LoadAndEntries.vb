@@ -66,9 +66,9 @@ Partial Friend Class frmMain
 		Actflg = False
 		
 		DispAxisReadyBusy(AxesNo)
-		' Controls, menus and timers come back only if the Ready lamp shows &H80FF80 after
+		' Controls, menus and timers come back only if the Ready lamp shows COLOR_READY_ON after
 		' DispAxisReadyBusy; otherwise they stay disabled when this method returns.
-		If System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80 Then
+		If System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON Then
 			TimerIOEnable(True)
 			MenuEnable(True)
 			TimerPositionEnable(True)
@@ -340,7 +340,7 @@ ERRLOOP1:
 		If Mode_Ctl = False Then
 			If Actflg = False Then
 				ChangeAxisFlg = False
-				If System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80 Then
+				If System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON Then
 					TimerIOEnable(True)
 					CtlEnableNotCH(True)
 					MenuEnable(True)
@@ -669,12 +669,12 @@ FTS_exit:
 
 				' The Ready lamp copies the alarm lamp: it is green only when the alarm lamp is
 				' green. Busy is always reset.
-				If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(Ai - 1).BackColor) = &H80FF80 Then
-					ObjShapeBusy(Ai - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'コントロールカラー
-					ObjShapeReady(Ai - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+				If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(Ai - 1).BackColor) = COLOR_ALARM_OFF Then
+					ObjShapeBusy(Ai - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF) 'コントロールカラー
+					ObjShapeReady(Ai - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_READY_ON)
 				Else
-					ObjShapeBusy(Ai - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'コントロールカラー
-					ObjShapeReady(Ai - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'コントロールカラー
+					ObjShapeBusy(Ai - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF) 'コントロールカラー
+					ObjShapeReady(Ai - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF) 'コントロールカラー
 				End If
 			Next Ai
 		Else 'HITの場合
@@ -682,12 +682,12 @@ FTS_exit:
 				DispSpeedCondition_HIT(Ai)
 				DispAlarmCondition(Ai)
 
-				If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(Ai - 1).BackColor) = &H80FF80 Then
-					ObjShapeBusy(Ai - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'コントロールカラー
-					ObjShapeReady(Ai - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+				If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(Ai - 1).BackColor) = COLOR_ALARM_OFF Then
+					ObjShapeBusy(Ai - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF) 'コントロールカラー
+					ObjShapeReady(Ai - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_READY_ON)
 				Else
-					ObjShapeBusy(Ai - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'コントロールカラー
-					ObjShapeReady(Ai - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'コントロールカラー
+					ObjShapeBusy(Ai - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF) 'コントロールカラー
+					ObjShapeReady(Ai - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF) 'コントロールカラー
 				End If
 			Next Ai
 		End If

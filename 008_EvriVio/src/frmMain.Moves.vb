@@ -115,7 +115,7 @@ Partial Friend Class frmMain
         Call DispAxisReadyBusy(AxesNo)
 
         'Ready状態?
-        If System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80 Then
+        If System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON Then
             TimerIOEnable(True)
             MenuEnable(True)
             TimerPositionEnable(True)
@@ -182,7 +182,7 @@ Partial Friend Class frmMain
         Call DispAxisReadyBusy(AxesNo)
 
         'Ready状態?
-        If System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80 Then
+        If System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON Then
             TimerIOEnable(True)
             MenuEnable(True)
             TimerPositionEnable(True)
@@ -253,7 +253,7 @@ Partial Friend Class frmMain
         Call DispAxisReadyBusy(AxesNo)
 
         'Ready状態?
-        If System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80 Then
+        If System.Drawing.ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON Then
             TimerIOEnable(True)
             MenuEnable(True)
             TimerPositionEnable(True)

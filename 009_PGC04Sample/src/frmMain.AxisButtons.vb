@@ -218,7 +218,7 @@ Partial Friend Class frmMain
         DispAxisReadyBusy(AxesNo)
 
         ' 動作対象のreadyチェック、readyならFunctionの操作可能にする。
-        If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80 Then
+        If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON Then
             'タイマスタート
             TimerIOEnable(True)
             ' Ready is read back from the LED colour. ToOle packs colours as &HBBGGRR, so &H80FF80
@@ -315,7 +315,7 @@ Partial Friend Class frmMain
         DispAxisReadyBusy(AxesNo)
 
         ' 動作対象のreadyチェック、readyならFunctionの操作可能にする。
-        If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80 Then
+        If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON Then
             'タイマスタート
             TimerIOEnable(True)
 
@@ -394,7 +394,7 @@ Partial Friend Class frmMain
         DispAxisReadyBusy(AxesNo)
 
         ' 動作対象のreadyチェック、readyならFunctionの操作可能にする。
-        If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80 Then
+        If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON Then
             'タイマスタート(動作対象のreadyチェック、readyならFunctionの操作可能にする返し)
             TimerIOEnable(True)
 

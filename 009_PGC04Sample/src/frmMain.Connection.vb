@@ -82,24 +82,24 @@ Partial Friend Class frmMain
                 tmpShapeReady = _ShapeReady_3
         End Select
 
-        ' The busy and ready lamps are lit only while this axis's alarm lamp shows colour 8454016.
+        ' The busy and ready lamps are lit only while this axis's alarm lamp shows COLOR_ALARM_OFF.
         ' Any other alarm colour, including the button face set after a failed connect, leaves
         ' both lamps dark whatever Flg says.
-        If System.Drawing.ColorTranslator.ToOle(tmpShapeAlarm.BackColor) = 8454016 Then
+        If System.Drawing.ColorTranslator.ToOle(tmpShapeAlarm.BackColor) = COLOR_ALARM_OFF Then
             If (Flg = True) Then
-                ' -2147483633 is &H8000000F, the same button-face value the connect failure path
+                ' COLOR_BR_OFF is &H8000000F, the same button-face value the connect failure path
                 ' uses, so an unlit lamp looks the same on both paths.
-                tmpShapeBusy.BackColor = System.Drawing.ColorTranslator.FromOle(-2147483633)
-                tmpShapeReady.BackColor = System.Drawing.ColorTranslator.FromOle(8454016)
+                tmpShapeBusy.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
+                tmpShapeReady.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_READY_ON)
             Else
-                ' While busy, the busy lamp takes colour 8421631 and the ready lamp goes back to
+                ' While busy, the busy lamp takes COLOR_BUSY_ON and the ready lamp goes back to
                 ' button face. Only one of the two is ever lit at a time.
-                tmpShapeBusy.BackColor = System.Drawing.ColorTranslator.FromOle(8421631)
-                tmpShapeReady.BackColor = System.Drawing.ColorTranslator.FromOle(-2147483633)
+                tmpShapeBusy.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BUSY_ON)
+                tmpShapeReady.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
             End If
         Else
-            tmpShapeBusy.BackColor = System.Drawing.ColorTranslator.FromOle(-2147483633)
-            tmpShapeReady.BackColor = System.Drawing.ColorTranslator.FromOle(-2147483633)
+            tmpShapeBusy.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
+            tmpShapeReady.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
         End If
 
         tmpShapeAlarm = Nothing
@@ -609,30 +609,30 @@ Partial Friend Class frmMain
 
             ' On failure every lamp is reset to button face &H8000000F. This also keeps
             ' DispShapeReady from lighting ready or busy until an alarm lamp is repainted.
-            _ShapeAlarm_0.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
-            _ShapeAlarm_1.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
-            _ShapeAlarm_2.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
-            _ShapeAlarm_3.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
+            _ShapeAlarm_0.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_NONE) 'ボタンの表面
+            _ShapeAlarm_1.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_NONE) 'ボタンの表面
+            _ShapeAlarm_2.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_NONE) 'ボタンの表面
+            _ShapeAlarm_3.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_NONE) 'ボタンの表面
 
-            _ShapeLimitM_0.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
-            _ShapeLimitM_1.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
-            _ShapeLimitM_2.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
-            _ShapeLimitM_3.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
+            _ShapeLimitM_0.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF) 'ボタンの表面
+            _ShapeLimitM_1.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF) 'ボタンの表面
+            _ShapeLimitM_2.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF) 'ボタンの表面
+            _ShapeLimitM_3.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF) 'ボタンの表面
 
-            _ShapeLimitP_0.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
-            _ShapeLimitP_1.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
-            _ShapeLimitP_2.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
-            _ShapeLimitP_3.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
+            _ShapeLimitP_0.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF) 'ボタンの表面
+            _ShapeLimitP_1.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF) 'ボタンの表面
+            _ShapeLimitP_2.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF) 'ボタンの表面
+            _ShapeLimitP_3.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF) 'ボタンの表面
 
-            _ShapeBusy_0.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
-            _ShapeBusy_1.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
-            _ShapeBusy_2.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
-            _ShapeBusy_3.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
+            _ShapeBusy_0.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF) 'ボタンの表面
+            _ShapeBusy_1.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF) 'ボタンの表面
+            _ShapeBusy_2.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF) 'ボタンの表面
+            _ShapeBusy_3.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF) 'ボタンの表面
 
-            _ShapeReady_0.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
-            _ShapeReady_1.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
-            _ShapeReady_2.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
-            _ShapeReady_3.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'ボタンの表面
+            _ShapeReady_0.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF) 'ボタンの表面
+            _ShapeReady_1.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF) 'ボタンの表面
+            _ShapeReady_2.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF) 'ボタンの表面
+            _ShapeReady_3.BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF) 'ボタンの表面
 
         End If
 

@@ -289,12 +289,12 @@ InputError:
 
                 ' This must run after DispAlarmCondition for the same axis, because the Ready lamp
                 ' copies the alarm lamp's just-set colour. Busy is always reset to grey here.
-                If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(i - 1).BackColor) = &H80FF80 Then
-                    ObjShapeBusy(i - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-                    ObjShapeReady(i - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+                If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(i - 1).BackColor) = COLOR_ALARM_OFF Then
+                    ObjShapeBusy(i - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
+                    ObjShapeReady(i - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_READY_ON)
                 Else
-                    ObjShapeBusy(i - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-                    ObjShapeReady(i - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                    ObjShapeBusy(i - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
+                    ObjShapeReady(i - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
                 End If
             Next i
         Else
@@ -303,12 +303,12 @@ InputError:
                 Call DispSpeedCondition_HIT(i)
                 Call DispAlarmCondition(i)
 
-                If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(i - 1).BackColor) = &H80FF80 Then
-                    ObjShapeBusy(i - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-                    ObjShapeReady(i - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+                If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(i - 1).BackColor) = COLOR_ALARM_OFF Then
+                    ObjShapeBusy(i - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
+                    ObjShapeReady(i - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_READY_ON)
                 Else
-                    ObjShapeBusy(i - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-                    ObjShapeReady(i - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                    ObjShapeBusy(i - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
+                    ObjShapeReady(i - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_BR_OFF)
                 End If
             Next i
         End If
@@ -440,9 +440,9 @@ ObjLabelSet:
 
         '処理部
         If retstr = "" Then
-            ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) 'アラーム解除
-            ObjShapeLimitP(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)        '+ﾘﾐｯﾄ解除
-            ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)        '-ﾘﾐｯﾄ解除
+            ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_NONE) 'アラーム解除
+            ObjShapeLimitP(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF)        '+ﾘﾐｯﾄ解除
+            ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF)        '-ﾘﾐｯﾄ解除
             LabelAlarmCode(Ano - 1).Text = ""
         Else
             ' The status is read as hexadecimal, e.g. "62" gives &H62: the driver bit &H40 wins
@@ -450,24 +450,24 @@ ObjLabelSet:
             ' (&H80). Text that is not hex makes CShort throw.
             AlmYes = CShort("&H" + retstr)
             'アラーム状態表示
-            ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)    'アラーム解除
+            ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_OFF)    'アラーム解除
             LabelAlarmCode(Ano - 1).Text = ""
             If (AlmYes And &H40S) = &H40S Then
-                ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8080FF)
+                ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_ON)
                 If Language = True Then
                     LabelAlarmCode(Ano - 1).Text = "ﾄﾞﾗｲﾊﾞ"
                 Else
                     LabelAlarmCode(Ano - 1).Text = "DRIVER"
                 End If
             ElseIf (AlmYes And &H20S) = &H20S Then
-                ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8080FF)
+                ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_ON)
                 If Language = True Then
                     LabelAlarmCode(Ano - 1).Text = "ｽｹｰﾙ"
                 Else
                     LabelAlarmCode(Ano - 1).Text = "SCALE"
                 End If
             ElseIf (AlmYes And &H80S) = &H80S Then
-                ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8080FF)
+                ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_ON)
                 If Language = True Then
                     LabelAlarmCode(Ano - 1).Text = "ﾘﾄﾗｲｵｰﾊﾞｰ"
                 Else
@@ -487,14 +487,14 @@ ObjLabelSet:
                 End If
             Else
                 If (AlmYes And &H1S) = &H1S Then
-                    ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8080FF)
+                    ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_ON)
                 Else
-                    ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                    ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF)
                 End If
                 If (AlmYes And &H2S) = &H2S Then
-                    ObjShapeLimitP(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8080FF)
+                    ObjShapeLimitP(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_ON)
                 Else
-                    ObjShapeLimitP(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                    ObjShapeLimitP(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_OFF)
                 End If
 
             End If
@@ -552,33 +552,33 @@ ObjLabelSet:
         ' Values outside 0 to 15 turn all four lamps grey. Inside the range, bit n lights lamp n,
         ' e.g. 5 lights lamps 0 and 2.
         If (InVal < 0 Or InVal > &HFS) Then
-            ObjShapeIN(0).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeIN(1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeIN(2).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeIN(3).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+            ObjShapeIN(0).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
+            ObjShapeIN(1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
+            ObjShapeIN(2).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
+            ObjShapeIN(3).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
         Else
             If (InVal And &H1S) = &H1S Then
                 ObjShapeIN(0).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_IN)
             Else
-                ObjShapeIN(0).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeIN(0).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
 
             If (InVal And &H2S) = &H2S Then
                 ObjShapeIN(1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_IN)
             Else
-                ObjShapeIN(1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeIN(1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
 
             If (InVal And &H4S) = &H4S Then
                 ObjShapeIN(2).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_IN)
             Else
-                ObjShapeIN(2).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeIN(2).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
 
             If (InVal And &H8S) = &H8S Then
                 ObjShapeIN(3).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_IN)
             Else
-                ObjShapeIN(3).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeIN(3).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
         End If
     End Sub
@@ -588,33 +588,33 @@ ObjLabelSet:
         ' Same rule as the inputs: values outside 0 to 15 give all grey, and bit n lights output
         ' lamp n in green.
         If (OutVal < 0 Or OutVal > &HFS) Then
-            ObjShapeOUT(0).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeOUT(1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeOUT(2).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
-            ObjShapeOUT(3).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+            ObjShapeOUT(0).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
+            ObjShapeOUT(1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
+            ObjShapeOUT(2).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
+            ObjShapeOUT(3).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
         Else
             If (OutVal And &H1S) = &H1S Then
-                ObjShapeOUT(0).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+                ObjShapeOUT(0).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OUT)
             Else
-                ObjShapeOUT(0).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeOUT(0).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
 
             If (OutVal And &H2S) = &H2S Then
-                ObjShapeOUT(1).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+                ObjShapeOUT(1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OUT)
             Else
-                ObjShapeOUT(1).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeOUT(1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
 
             If (OutVal And &H4S) = &H4S Then
-                ObjShapeOUT(2).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+                ObjShapeOUT(2).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OUT)
             Else
-                ObjShapeOUT(2).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeOUT(2).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
 
             If (OutVal And &H8S) = &H8S Then
-                ObjShapeOUT(3).BackColor = System.Drawing.ColorTranslator.FromOle(&H80FF80)
+                ObjShapeOUT(3).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OUT)
             Else
-                ObjShapeOUT(3).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                ObjShapeOUT(3).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_IO_OFF)
             End If
         End If
     End Sub
@@ -717,7 +717,7 @@ ObjLabelSet:
         If Mode_Ctl = True Then
             For ent = 0 To 3
                 GroupBox_Axis(ent).Enabled = Mode
-                If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(ent).BackColor) = &H80FF80 Then
+                If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(ent).BackColor) = COLOR_ALARM_OFF Then
                     GroupBox_Axis(ent).Enabled = Mode
                 Else
                     GroupBox_Axis(ent).Enabled = False
@@ -726,7 +726,7 @@ ObjLabelSet:
         Else
             For ent = 0 To 3
 
-                If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(ent).BackColor) = &H80FF80 Then
+                If System.Drawing.ColorTranslator.ToOle(ObjShapeAlarm(ent).BackColor) = COLOR_ALARM_OFF Then
                     GroupBox_Axis(ent).Enabled = Mode
                 Else
                     GroupBox_Axis(ent).Enabled = False

@@ -72,7 +72,7 @@ Partial Friend Class frmMain
 
         ' Controls and timers come back only if DispAxisReadyBusy painted the ready shape this
         ' colour. Otherwise they stay off when this method returns.
-        If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80 Then
+        If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON Then
             TimerIOEnable((1))
             CtlEnable((1))
             MenuEnable((1))
@@ -129,7 +129,7 @@ Partial Friend Class frmMain
         DispAlarmCondition(AxesNo)
         DispAxisReadyBusy(AxesNo)
 
-        If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80 Then
+        If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON Then
             TimerIOEnable((1))
             CtlEnable((1))
             MenuEnable((1))
@@ -187,7 +187,7 @@ Partial Friend Class frmMain
 
         DispAxisReadyBusy(AxesNo)
 
-        If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80 Then
+        If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON Then
             TimerIOEnable((1))
             CtlEnable((1))
             MenuEnable((1))
@@ -246,7 +246,7 @@ Partial Friend Class frmMain
 
         DispAxisReadyBusy(AxesNo)
 
-        If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80 Then
+        If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON Then
             TimerIOEnable((1))
             CtlEnable((1))
             MenuEnable((1))
@@ -538,7 +538,7 @@ error_handler: 'Input Error Handling
                 If Mode_Ctl = False Then
                     If Actflg = False Then
                         ChangeAxisFlg = False
-                        If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = &H80FF80 Then
+                        If ColorTranslator.ToOle(ObjShapeReady(AxesNo - 1).BackColor) = COLOR_READY_ON Then
                             TimerIOEnable((1))
                             CtlEnableNotCH((1))
                             MenuEnable((1))
