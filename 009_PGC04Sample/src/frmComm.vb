@@ -33,9 +33,9 @@ Public Class frmComm
 
         ' Interface code 1 is serial and 3 is LAN. Any other value leaves both buttons unchecked,
         ' and the Settings button then does nothing.
-        If Interface_Renamed = 1 Then
+        If Interface_Renamed = Comid_RS232C Then
             RadioButtonIF_0.Checked = True
-        ElseIf Interface_Renamed = 3 Then
+        ElseIf Interface_Renamed = Comid_LAN Then
             RadioButtonIF_1.Checked = True
         End If
 
@@ -52,11 +52,11 @@ Public Class frmComm
     Private Sub RadioButtonIF_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonIF_0.Click
         ' This value is read by Load and by ButtonSet_Click. Setting Checked in code does not
         ' raise Click.
-        Interface_Renamed = 1
+        Interface_Renamed = Comid_RS232C
     End Sub
 
     Private Sub RadioButtonIF_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonIF_1.Click
-        Interface_Renamed = 3
+        Interface_Renamed = Comid_LAN
     End Sub
 
     '/*<FUNC>********************************************************************************************************/
@@ -86,7 +86,7 @@ Public Class frmComm
         Dim RS As New RS232C_Settings       'RS232C設定画面フォーム
         Dim USB As New USB_Settings       'USB設定画面フォーム
 
-        If Interface_Renamed = 1 Then
+        If Interface_Renamed = Comid_RS232C Then
 
             RS.CommPort = RSobj.CommPort        'ポート
             RS.BaudRate = CInt(RSobj.Baudrate)  'ボーレート
@@ -137,7 +137,7 @@ Public Class frmComm
             End If
 
 
-        ElseIf Interface_Renamed = 3 Then
+        ElseIf Interface_Renamed = Comid_LAN Then
             'LAN設定用ダイアログを表示
             My.Forms.frmLAN.ShowDialog()
         End If

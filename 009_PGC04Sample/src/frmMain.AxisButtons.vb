@@ -46,9 +46,9 @@ Partial Friend Class frmMain
         ' Nothing, so Result stays False and the error message is shown.
         strTermination = ""
         strHost = ""
-        If Interface_Renamed = 1 Then
+        If Interface_Renamed = Comid_RS232C Then
             IOobj = RSobj
-        ElseIf Interface_Renamed = 3 Then
+        ElseIf Interface_Renamed = Comid_LAN Then
             IOobj = LANobj
             ' The LAN settings are read before the close because the object is replaced by a new
             ' instance further down.
@@ -70,7 +70,7 @@ Partial Friend Class frmMain
         ' LANはインスタンスごとに設定リセットされてしまう
         ' このため、初期化してプロパティセットしなおし
         ' 正式移行の際は、こんなことを行わないようにすること（mdlRS232CのOpen()部参照）
-        If Interface_Renamed = 3 Then
+        If Interface_Renamed = Comid_LAN Then
             ' Delimiter, time-out, port and host are the only settings carried over to the new
             ' instance.
             LANobj = New SGLAN
