@@ -529,17 +529,17 @@ FTS_exit:
 		Dim Cancel As Boolean = eventArgs.Cancel
 		Dim Rate As Double
 		Dim MsgStr As String
-		Dim vlahgval As Integer
+		Dim MaxRate As Integer
 		
 		' 加減速時間の最大値の設定
-		vlahgval = 1000
+		MaxRate = 1000
 
 		
 		' エラーメッセージ作成
 		If Language = True Then
-			MsgStr = "加減速時間エラー (0～" & vlahgval & ")"
+			MsgStr = "加減速時間エラー (0～" & MaxRate & ")"
 		Else
-			MsgStr = "Rate time error (0->" & vlahgval & ")"
+			MsgStr = "Rate time error (0->" & MaxRate & ")"
 		End If
 		
 		
@@ -551,7 +551,7 @@ FTS_exit:
 		
 		Rate = CDbl(TextSpeedR.Text)
 		' Fractional times pass here; CInt rounds them when the profile is stored.
-		If Rate < 0 Or Rate > vlahgval Then
+		If Rate < 0 Or Rate > MaxRate Then
 			MsgBox(MsgStr, MsgBoxStyle.Critical, My.Application.Info.Title)
 			Cancel = True
 			GoTo FTS_exit

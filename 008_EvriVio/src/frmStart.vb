@@ -409,17 +409,17 @@ ReadSetFileErr:
     ''' and "1000". A line with no "[" or no closing "]" leaves both empty.
     ''' </summary>
     Public Sub SeparateReadStr(ByRef WkStr As String, ByRef ItemStr As String, ByRef ValStr As String)
-        Dim gst As Short
-        Dim gen As Short
+        Dim KeyStart As Short
+        Dim KeyEnd As Short
         ItemStr = ""
         ValStr = ""
         ' [Key.]
-        gst = InStr(WkStr, "[")
-        If gst <> 0 Then
-            gen = InStr(gst, WkStr, "]")
-            If gen <> 0 Then
-                ItemStr = Mid$(WkStr, gst, gen - gst + 1)
-                ValStr = Mid$(WkStr, gen + 1, Len(WkStr) - gen)
+        KeyStart = InStr(WkStr, "[")
+        If KeyStart <> 0 Then
+            KeyEnd = InStr(KeyStart, WkStr, "]")
+            If KeyEnd <> 0 Then
+                ItemStr = Mid$(WkStr, KeyStart, KeyEnd - KeyStart + 1)
+                ValStr = Mid$(WkStr, KeyEnd + 1, Len(WkStr) - KeyEnd)
             End If
         End If
     End Sub
@@ -430,7 +430,7 @@ ReadSetFileErr:
     ''' </summary>
     Private Sub WriteSetFile(ByRef filename As String)
         On Error GoTo WriteSetFileErr
-        Dim SetyeiStr As String
+        Dim SettingLine As String
         Dim FN As Short
 
         'ファイルを開く
@@ -439,61 +439,61 @@ ReadSetFileErr:
 
         ' ReadSetFile only checks that the title appears in this header line. The version text is
         ' for reading only.
-        SetyeiStr = "[Program]" & My.Application.Info.Title & "(Ver." & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Revision & ")"
-        PrintLine(FN, SetyeiStr)
+        SettingLine = "[Program]" & My.Application.Info.Title & "(Ver." & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Revision & ")"
+        PrintLine(FN, SettingLine)
 
-        SetyeiStr = "[Comm_Port]" & RSobj.CommPort
-        PrintLine(FN, SetyeiStr)
+        SettingLine = "[Comm_Port]" & RSobj.CommPort
+        PrintLine(FN, SettingLine)
 
         ' The ",N,8,1" suffix is fixed. On reading, only the number before the first comma is
         ' used.
-        SetyeiStr = "[Comm_Settings]" & RSobj.Baudrate & ",N,8,1"
-        PrintLine(FN, SetyeiStr)
+        SettingLine = "[Comm_Settings]" & RSobj.Baudrate & ",N,8,1"
+        PrintLine(FN, SettingLine)
 
-        SetyeiStr = "[Comm_Flow]" & RSobj.Handshaking
-        PrintLine(FN, SetyeiStr)
+        SettingLine = "[Comm_Flow]" & RSobj.Handshaking
+        PrintLine(FN, SettingLine)
 
-        SetyeiStr = "[Comm_Timeout]" & RSobj.TimeOut
-        PrintLine(FN, SetyeiStr)
+        SettingLine = "[Comm_Timeout]" & RSobj.TimeOut
+        PrintLine(FN, SettingLine)
 
-        SetyeiStr = "[LAN_RemoteHost]" & LAN_RemoteHost
-        PrintLine(FN, SetyeiStr)
+        SettingLine = "[LAN_RemoteHost]" & LAN_RemoteHost
+        PrintLine(FN, SettingLine)
 
-        SetyeiStr = "[LAN_RemotePort]" & LAN_RemotePort
-        PrintLine(FN, SetyeiStr)
+        SettingLine = "[LAN_RemotePort]" & LAN_RemotePort
+        PrintLine(FN, SettingLine)
 
-        SetyeiStr = "[LAN_TimeOut]" & LAN_TimeOut
-        PrintLine(FN, SetyeiStr)
+        SettingLine = "[LAN_TimeOut]" & LAN_TimeOut
+        PrintLine(FN, SettingLine)
 
-        SetyeiStr = "[Interface]" & Interface_Renamed
-        PrintLine(FN, SetyeiStr)
+        SettingLine = "[Interface]" & Interface_Renamed
+        PrintLine(FN, SettingLine)
 
-        SetyeiStr = "[Mode_Ctl]" & Mode_Ctl
-        PrintLine(FN, SetyeiStr)
+        SettingLine = "[Mode_Ctl]" & Mode_Ctl
+        PrintLine(FN, SettingLine)
 
-        SetyeiStr = "[CmdTimOut]" & CmdTimOut
-        PrintLine(FN, SetyeiStr)
+        SettingLine = "[CmdTimOut]" & CmdTimOut
+        PrintLine(FN, SettingLine)
 
-        SetyeiStr = "[StpTimOut]" & StpTimOut
-        PrintLine(FN, SetyeiStr)
+        SettingLine = "[StpTimOut]" & StpTimOut
+        PrintLine(FN, SettingLine)
 
-        SetyeiStr = "[LAN_l_ip]" & LAN_l_ip
-        PrintLine(FN, SetyeiStr)
+        SettingLine = "[LAN_l_ip]" & LAN_l_ip
+        PrintLine(FN, SettingLine)
 
-        SetyeiStr = "[LAN_mask]" & LAN_mask
-        PrintLine(FN, SetyeiStr)
+        SettingLine = "[LAN_mask]" & LAN_mask
+        PrintLine(FN, SettingLine)
 
-        SetyeiStr = "[LAN_gwip]" & LAN_gwip
-        PrintLine(FN, SetyeiStr)
+        SettingLine = "[LAN_gwip]" & LAN_gwip
+        PrintLine(FN, SettingLine)
 
-        SetyeiStr = "[LAN_l_pt]" & LAN_l_pt
-        PrintLine(FN, SetyeiStr)
+        SettingLine = "[LAN_l_pt]" & LAN_l_pt
+        PrintLine(FN, SettingLine)
 
         Dim i As Short
         ' The eight entries 0 to 7 match the LAN_ip cases in ReadSetFile.
         For i = 0 To 7
-            SetyeiStr = "[LAN_ip(" & i & ")]" & LAN_ip(i)
-            PrintLine(FN, SetyeiStr)
+            SettingLine = "[LAN_ip(" & i & ")]" & LAN_ip(i)
+            PrintLine(FN, SettingLine)
         Next
 
         'Close file

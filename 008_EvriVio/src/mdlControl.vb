@@ -680,7 +680,7 @@ L1:
 		Dim Rbuf As String
         Dim IIstr As String
         Dim WR As Object
-        Dim bchechar As Short
+        Dim DelimiterPos As Short
 		
 		' Interface_Renamed 1, 2 and 3 select the serial, USB and LAN delimiter. Any other value
 		' leaves it empty; InStr then returns 1 and the result is an empty string.
@@ -710,13 +710,13 @@ L1:
             If mdlRS232C.SGRead(Rbuf, 0, False) = False Then GoTo L0
             
             '応答を全数読む
-            bchechar = CShort(InStr(Rbuf, Delimiter))
+            DelimiterPos = CShort(InStr(Rbuf, Delimiter))
 			' The reply is cut at the first delimiter, and without one it is returned whole.
 			' Example: with delimiter vbCr, "ABC" & vbCr & "X" returns "ABC".
-			If bchechar = 0 Then
+			If DelimiterPos = 0 Then
                 IIstr = Rbuf
             Else
-                IIstr = Mid(Rbuf, 1, bchechar - 1)
+                IIstr = Mid(Rbuf, 1, DelimiterPos - 1)
             End If
 			
 			Act_Flg = False

@@ -99,7 +99,7 @@ L0:
         Dim RecStr As String
         Dim EndPos As Short
         Dim RetFlg As Short
-        Dim Cplt As Boolean
+        Dim ShowTimeout As Boolean
         MultiRecive = True
 
         Do While True
@@ -118,7 +118,7 @@ L0:
             End Select
 
             RecStr = ""
-            RetFlg = SGRead(RecStr, 0, Cplt)
+            RetFlg = SGRead(RecStr, 0, ShowTimeout)
             If RetFlg = 0 Then GoTo L1
             If RecStr <> "" Then
                 ' Only the text before the first delimiter is logged. For example, "1.23" & vbCrLf

@@ -34,7 +34,7 @@ Module mdlControl
     Public Function std_ConnectTest(ByRef IOobj As Object, Optional ByRef tNum As Short = 1) As Boolean
         Dim LineBuf As String
         Dim AnswerBuf As String = ""
-        Dim Vansel As String
+        Dim ModelName As String
         Dim Ret As Boolean
 
         On Error GoTo ErrTrap
@@ -50,7 +50,7 @@ Module mdlControl
         System.Windows.Forms.Application.DoEvents()
         frmTest.ProgressBar.Value = 5
 
-        Vansel = "PGC-04"
+        ModelName = "PGC-04"
         'Command 書込み
         If IOobj.SGIOWrite(SGobj.InsideInformation(CShort(7))) = False Then GoTo ErrTrap
         'Answer 読込み
@@ -79,7 +79,7 @@ Module mdlControl
         ' Success needs the upper-cased reply to contain "PGC-04". Any other answer goes to the
         ' failure path.
         LineBuf = UCase(AnswerBuf)
-        If InStr(LineBuf, Vansel, vbBinaryCompare) Then
+        If InStr(LineBuf, ModelName, vbBinaryCompare) Then
             std_ConnectTest = True
         Else
             GoTo ErrTrap
