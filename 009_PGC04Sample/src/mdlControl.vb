@@ -7,7 +7,7 @@ Module mdlControl
     Public Timer2Count As Integer
     Public CmdTimOut As Integer
     Public StpTimOut As Integer
-    Public MS_Data(99) As Integer
+    Public MS_Data(MSPGC) As Integer
     Public Act_Flg As Boolean
     Public MemorySwitchCount As Short
     Public PG_Stp As Boolean
@@ -787,7 +787,7 @@ ErrTrap:
 
         ' Switches are numbered 1..99, and MS_Data(0) is never used. Nothing converts to 0 for
         ' Integer, so an out-of-range index reads as 0.
-        If (Index < 1) Or (Index > 99) Then
+        If (Index < 1) Or (Index > MSPGC) Then
             Return Nothing
         Else
             vNewValue = MS_Data(Index)
@@ -798,7 +798,7 @@ ErrTrap:
     '@UΪ Sets a value of an arbitrary memory switch.
     Public Sub WriteMemorySwitch(ByVal Index As Short, ByVal vNewValue As Integer)
         ' An index outside 1..99 is ignored without any signal.
-        If (Index < 1) Or (Index > 99) Then
+        If (Index < 1) Or (Index > MSPGC) Then
             Exit Sub
         Else
             MS_Data(Index) = vNewValue
@@ -919,19 +919,19 @@ ErrTrap:
         ' Values are packed comma-separated into chunks that grow until longer than 80 characters.
         ' If every value is "0", a chunk closes at 41 values (82 characters), so the 99 switches
         ' go out as 41, 41 and 17 values. The last value gets no trailing comma.
-        Do While (num <= 99)
+        Do While (num <= MSPGC)
             AnswerBuf = ""
             Do
                 AnswerBuf = AnswerBuf & CStr(MS_Data(num))
-                If (num <> 99) Then AnswerBuf = AnswerBuf & ","
+                If (num <> MSPGC) Then AnswerBuf = AnswerBuf & ","
                 num = num + 1
-                If (num > 99) Then Exit Do
+                If (num > MSPGC) Then Exit Do
             Loop While (Len(AnswerBuf) <= 80)
 
             ' The final chunk ends with character 26 as the end marker. The RS232C or LAN
             ' delimiter is emptied first so nothing is written after the marker. USB is left as it
             ' is.
-            If (num > 99) Then
+            If (num > MSPGC) Then
                 AnswerBuf = AnswerBuf & Chr(26)
                 If (Interface_Renamed = Comid_RS232C) Then
                     Comm_Delimiter = ""
@@ -1322,7 +1322,7 @@ ErrTrap:
         ' after 99 values. For "5,10,3" & Chr(26), switches 1..3 become 5, 10 and 3. Text after
         ' the last separator is ignored, and switches not reached keep their old values.
         For cnt = 1 To NumberOfCommaDlmt
-            If (MS_DataNumber > 99) Then Exit For
+            If (MS_DataNumber > MSPGC) Then Exit For
 
             If (Mid(MSd, cnt, 1) = ",") Or (Mid(MSd, cnt, 1) = Chr(26)) Then
                 CommaDlmtPosition = cnt
