@@ -216,7 +216,7 @@ Friend Class frmLANDetail
             LANobj.SGIOWrite(strlan)
             System.Windows.Forms.Application.DoEvents()
 
-            Flg_Tel_Ret = RcvData(CShort(5))
+            Flg_Tel_Ret = RcvData(5)
             If Flg_Tel_Ret = False Then
                 MsgBox(strError_Telnet & " (l_ip)", MsgBoxStyle.Critical, My.Application.Info.Title)
                 GoTo SubEnd0
@@ -229,7 +229,7 @@ Friend Class frmLANDetail
             LANobj.SGIOWrite(strlan)
 
             System.Windows.Forms.Application.DoEvents()
-            Flg_Tel_Ret = RcvData(CShort(5))
+            Flg_Tel_Ret = RcvData(5)
             If Flg_Tel_Ret = False Then
                 MsgBox(strError_Telnet & " (mask)", MsgBoxStyle.Critical, My.Application.Info.Title)
                 GoTo SubEnd0
@@ -242,7 +242,7 @@ Friend Class frmLANDetail
             LANobj.SGIOWrite(strlan)
 
             System.Windows.Forms.Application.DoEvents()
-            Flg_Tel_Ret = RcvData(CShort(5))
+            Flg_Tel_Ret = RcvData(5)
             If Flg_Tel_Ret = False Then
                 MsgBox(strError_Telnet & " (gwip)", MsgBoxStyle.Critical, My.Application.Info.Title)
                 GoTo SubEnd0
@@ -255,7 +255,7 @@ Friend Class frmLANDetail
             LANobj.SGIOWrite(strlan)
 
             System.Windows.Forms.Application.DoEvents()
-            Flg_Tel_Ret = RcvData(CShort(5))
+            Flg_Tel_Ret = RcvData(5)
             If Flg_Tel_Ret = False Then
                 MsgBox(strError_Telnet & " (l_pt)", MsgBoxStyle.Critical, My.Application.Info.Title)
                 GoTo SubEnd0
@@ -269,7 +269,7 @@ Friend Class frmLANDetail
                 LANobj.SGIOWrite(strlan)
 
                 System.Windows.Forms.Application.DoEvents()
-                Flg_Tel_Ret = RcvData(CShort(5))
+                Flg_Tel_Ret = RcvData(5)
                 If Flg_Tel_Ret = False Then
                     MsgBox(strError_Telnet & " (ip)", MsgBoxStyle.Critical, My.Application.Info.Title)
                     GoTo SubEnd0
@@ -286,7 +286,7 @@ Friend Class frmLANDetail
             Sleep(1000)
 
             System.Windows.Forms.Application.DoEvents()
-            Flg_Tel_Ret = RcvData(CShort(5))
+            Flg_Tel_Ret = RcvData(5)
             If Flg_Tel_Ret = False Then
                 MsgBox(strError_Telnet & " (save)", MsgBoxStyle.Critical, My.Application.Info.Title)
                 GoTo SubEnd0
