@@ -1,4 +1,4 @@
-' Job 2, LAN: FrmLANDetail changes the controller's own network settings through the LAN adapter's set-up menu
+' LAN: FrmLANDetail changes the controller's own network settings through the LAN adapter's set-up menu
 ' on TCP 9999 (of the host typed in FrmLAN), and hands the new address and port back to FrmLAN.
 Public Class LanSettingsTests
 

@@ -1,4 +1,4 @@
-' Job 9 over RS-232C: memory switches upload, edit, download; the screen needs the HIT command format.
+' Memory switches over RS-232C: upload, edit, download; the screen needs the HIT command format.
 Public Class MemorySwitchTests
 
     <Fact>

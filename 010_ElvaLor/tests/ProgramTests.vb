@@ -1,4 +1,4 @@
-' Job 8: programs in FrmProgram: create, download, upload, run with status, stop, init; ESP/G-code delete.
+' Programs in FrmProgram: create, download, upload, run with status, stop, init; ESP/G-code delete.
 Public Class ProgramTests
 
     Private Shared Sub Programs(dev As StandIn, mode As ModeType, act As Action(Of FrmProgram))

@@ -1,4 +1,4 @@
-' Job 6 in the HIT, ESP and G-code dialects: the same stage screen drives each dialect's commands.
+' The HIT, ESP and G-code dialects: the same stage screen drives each dialect's commands.
 Public Class StageDialectTests
 
     Private Shared Function Field(reply As String, i As Integer) As String

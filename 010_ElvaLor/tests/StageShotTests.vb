@@ -1,4 +1,4 @@
-' Job 6, SHOT dialect: stage control in AxisCtlForm2 on the ticked axes, checked against the stand-in's state.
+' SHOT dialect: stage control in AxisCtlForm2 on the ticked axes, checked against the stand-in's state.
 Public Class StageShotTests
 
     ''' <summary>Connects and opens the stage window; perPulse, when given, is typed in Step 2 (units) first.</summary>

@@ -1,4 +1,4 @@
-' Job 1: communication settings and the connection test, which asks *IDN? and accepts OBDETO-203.
+' Communication settings and the connection test, which asks *IDN? and accepts OBDETO-203.
 Public Class ConnectionTests
 
     <Fact>

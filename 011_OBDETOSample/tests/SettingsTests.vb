@@ -1,4 +1,4 @@
-' Job 6: settings saved when the window closes and loaded at the next start, also when a key is missing.
+' Settings saved when the window closes and loaded at the next start, also when a key is missing.
 Public Class SettingsTests
 
     <Fact>

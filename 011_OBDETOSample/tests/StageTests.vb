@@ -1,4 +1,4 @@
-' Job 3 (and 2): stage moves through the part's own IAxes (SHOT) and IAxesHIT (HIT) in FrmStage.
+' Stage moves through the part's own IAxes (SHOT) and IAxesHIT (HIT) in FrmStage.
 Public Class StageTests
 
     ''' <summary>Stage control over RS-232C (the stand-in's serial link).</summary>
