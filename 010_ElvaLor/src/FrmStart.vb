@@ -101,7 +101,7 @@ Public Class FrmStart
         LANobj.PortNum = LAN_RemotePort
         LANobj.TimeOut = LAN_TimeOut
         LANobj.Delimiter = LAN_Delimiter
-        Interface_Renamed = 1
+        Interface_Renamed = IF_RS232C
 
         InitCtlSetting()
         Load_Settings()
