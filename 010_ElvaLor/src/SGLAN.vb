@@ -247,7 +247,7 @@ SGIOClose_Error:
     Function SGIOWrite(ByVal Wcmd As Object) As Boolean
 
         Dim Cmd As Object
-        Dim Auxil As String
+        Dim WriteDelimiter As String
         ' This local bytSendData hides the bytSendData that TelnetByteWrite sends, so SGIOWrite
         ' never changes what TelnetByteWrite writes.
         Dim bytSendData() As Byte
@@ -256,11 +256,11 @@ SGIOClose_Error:
         On Error GoTo SGIOWrite_Error
 
         IO_Error = 0                                                                            '設定動作成功 (for TimeOut Control)
-        Auxil = Delimiter                                                                       '讀取命令結束字元字串
+        WriteDelimiter = Delimiter                                                              '讀取命令結束字元字串
         If IO_WrtAddDelimiter Then
             ' Wcmd should hold a String: with Object operands '+' concatenates only when both
             ' sides are strings, and a numeric Wcmd makes it try arithmetic instead.
-            Cmd = Wcmd + Auxil                                                                  '將命令結束字元字串加入傳送資料
+            Cmd = Wcmd + WriteDelimiter                                                         '將命令結束字元字串加入傳送資料
         Else
             Cmd = Wcmd
         End If
@@ -292,7 +292,7 @@ SGIOWrite_Error:
         ' Static keeps Dcmd across calls on the same instance; it holds whatever arrived after the
         ' delimiter for the next call.
         Static Dcmd As Object
-        Dim Pommand As String
+        Dim ReadDelimiter As String
         Dim intTmp As Integer
         Dim iCount As Long
         ' 3073 bytes (0 to 3072); one Read takes at most that many.
@@ -310,7 +310,7 @@ SGIOWrite_Error:
         IO_Busy = True
         IO_Error = 0                                                                                '設定動作成功 (for TimeOut Control)
         Timer_Check = False
-        Pommand = Delimiter                                                                         '讀取命令結束字元字串
+        ReadDelimiter = Delimiter                                                                   '讀取命令結束字元字串
         Stream = TcpLan.GetStream()                                                                 '取得串流
 
         If Len(Dcmd) = 0 Then
@@ -343,13 +343,13 @@ GOGOGO:
             Exit Function
         End If
 CheckBuffer:
-        If Pommand <> "" Then                                                                       '有指定命令結束字元字串才 InStr
-            iCount = InStr(1, Dcmd, Pommand, CompareMethod.Binary)                                  '尋找是否有收到結束字元
+        If ReadDelimiter <> "" Then                                                                 '有指定命令結束字元字串才 InStr
+            iCount = InStr(1, Dcmd, ReadDelimiter, CompareMethod.Binary)                            '尋找是否有收到結束字元
             If iCount <> 0 Then
                 ' Dcmd "OK" & vbCrLf & "ERR" & vbCrLf (9 characters) with Delimiter vbCrLf: InStr
                 ' gives 3, Rcmd takes 3 - 1 + 2 = 4 characters, intTmp is 5, and "ERR" & vbCrLf is
                 ' kept.
-                Rcmd = Mid(Dcmd, 1, iCount - 1 + Len(Pommand))                                      '全部資料(含結束字元)
+                Rcmd = Mid(Dcmd, 1, iCount - 1 + Len(ReadDelimiter))                                '全部資料(含結束字元)
                 intTmp = Len(Dcmd) - Len(Rcmd)                                                      '取出多餘資料的長度
                 If intTmp >= 1 Then
                     '多餘資料長度大於 1 則是接收到多餘的資料.將保留作為下一次讀取

@@ -227,16 +227,16 @@ SGIOClose_Error:
 
     Function SGIOWrite(ByVal Wcmd As Object) As Boolean
         Dim Cmd As Object
-        Dim Auxil As String
+        Dim WriteDelimiter As String
         Dim bytSendData() As Byte
         Dim Stream As NetworkStream
 
         On Error GoTo SGIOWrite_Error
 
         IO_Error = 0                                                                            '設定動作成功 (for TimeOut Control)
-        Auxil = Delimiter                                                                       '讀取命令結束字元字串
+        WriteDelimiter = Delimiter                                                              '讀取命令結束字元字串
         If IO_WrtAddDelimiter Then
-            Cmd = Wcmd + Auxil                                                                  '將命令結束字元字串加入傳送資料
+            Cmd = Wcmd + WriteDelimiter                                                         '將命令結束字元字串加入傳送資料
         Else
             Cmd = Wcmd
         End If
@@ -263,7 +263,7 @@ SGIOWrite_Error:
     Function SGIORead(ByRef Rcmd As Object, Optional ByVal Rnum As Integer = 0) As Boolean
         Dim Dcmd As String
         Dim Timer_Check As Boolean
-        Dim Pommand As String
+        Dim ReadDelimiter As String
         ' 3073 bytes (0 to 3072); an Rnum above 3073 makes the copy loop below index outside it,
         ' ending in the error path with -4.
         Dim bytReceiveData(3072) As Byte
@@ -276,7 +276,7 @@ SGIOWrite_Error:
         IO_Error = 0                                                                            '設定動作成功 (for TimeOut Control)
         Timer_Check = False
         Dcmd = ""
-        Pommand = Delimiter                                                                     '讀取命令結束字元字串
+        ReadDelimiter = Delimiter                                                               '讀取命令結束字元字串
         Stream = TcpLan.GetStream()                                                             '取得串流
         Dcmd = Nothing
         ' An empty stream is not an error: True with Rcmd "".
@@ -315,10 +315,10 @@ SGIOWrite_Error:
                 SGIORead = False                                                                'Return False
                 Exit Function
             End If
-            If Pommand <> "" Then                                                               '有指定命令結束字元字串才 InStr
-                iCount = InStr(1, Dcmd, Pommand, CompareMethod.Binary)                          '檢查是否有指定命令結束字元字串
+            If ReadDelimiter <> "" Then                                                         '有指定命令結束字元字串才 InStr
+                iCount = InStr(1, Dcmd, ReadDelimiter, CompareMethod.Binary)                    '檢查是否有指定命令結束字元字串
                 If iCount <> 0 Then
-                    Rcmd = Mid(Dcmd, 1, iCount - 1 + Len(Pommand))                              '從讀取回來得資料中擷取到找到命令結束字元字串
+                    Rcmd = Mid(Dcmd, 1, iCount - 1 + Len(ReadDelimiter))                        '從讀取回來得資料中擷取到找到命令結束字元字串
                     GoTo GOGOGO_Exit:                                                           '結束讀取,到結束的地方
                 End If
             End If
