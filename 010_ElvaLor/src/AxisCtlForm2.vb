@@ -2546,13 +2546,13 @@ Public Class AxisCtlForm2
                 Next n
                 If Mode_Ctl = ModeType.MODE_SHOT Then
                     DevCtl_SHOT.SetSpeed(ecm, slow, fast, rate)
-                    DevCtl_SHOT.EndPorc(ecm)
+                    DevCtl_SHOT.EndProc(ecm)
                 ElseIf Mode_Ctl = ModeType.MODE_HIT Then
                     DevCtl_HIT.SetSpeed(ecm, slow, fast, rate)
-                    DevCtl_HIT.EndPorc()
+                    DevCtl_HIT.EndProc()
                 ElseIf Mode_Ctl = ModeType.MODE_ESP Then
                     DevCtl_ESP.SetSpeed(ecm, spd, acc)
-                    DevCtl_ESP.EndPorc()
+                    DevCtl_ESP.EndProc()
                 End If
             End If
             Actflg = False

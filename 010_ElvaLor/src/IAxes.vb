@@ -195,7 +195,7 @@ Friend Class IAxes
 
     ''' <summary>
     ''' Sends the relative move, then Go. Each must be answered with a reply containing "OK"
-    ''' before the code waits for the axes and runs EndPorc. Any failure surfaces as a plain
+    ''' before the code waits for the axes and runs EndProc. Any failure surfaces as a plain
     ''' Exception rather than False, so callers must catch it; the return value is always True.
     ''' </summary>
     Public Function Move(ByVal Axis As Integer, ByRef Vdata() As Double, Optional ByVal SpdFlg As Boolean = False) As Boolean
@@ -225,7 +225,7 @@ Friend Class IAxes
             ChangeAxisFlg = False
             If Wait_Ready(Axis) = False Then Throw New Exception
             System.Threading.Thread.Sleep(50)
-            If EndPorc(Axis, SpdFlg) = False Then Throw New Exception
+            If EndProc(Axis, SpdFlg) = False Then Throw New Exception
         Catch ex As Exception
             Throw New Exception
         Finally
@@ -265,7 +265,7 @@ Friend Class IAxes
             ChangeAxisFlg = False
             If Wait_Ready(Axis) = False Then Throw New Exception
             System.Threading.Thread.Sleep(50)
-            If EndPorc(Axis, SpdFlg) = False Then Throw New Exception
+            If EndProc(Axis, SpdFlg) = False Then Throw New Exception
         Catch ex As Exception
             Throw New Exception()
         Finally
@@ -320,7 +320,7 @@ Friend Class IAxes
             ChangeAxisFlg = False
             If Wait_Ready(Axis) = False Then Throw New Exception
             System.Threading.Thread.Sleep(100)
-            If EndPorc(Axis) = False Then Throw New Exception
+            If EndProc(Axis) = False Then Throw New Exception
         Catch ex As Exception
             Return False
         Finally
@@ -347,7 +347,7 @@ Friend Class IAxes
             If Wait_Ready(Axis) = False Then Throw New Exception
             System.Threading.Thread.Sleep(100)
 
-            If EndPorc(Axis) = False Then Throw New Exception
+            If EndProc(Axis) = False Then Throw New Exception
         Catch ex As Exception
             Return False
         Finally
@@ -474,7 +474,7 @@ Friend Class IAxes
     End Function
 
     ''' <summary>
-    ''' Does not take the access guard, because EndPorc calls it while Move or MoveAbs still
+    ''' Does not take the access guard, because EndProc calls it while Move or MoveAbs still
     ''' holds it; Check_2Acc would refuse there.
     ''' </summary>
     Public Function SetSpeed(ByVal Axis As Integer, ByVal Slow() As Integer, ByVal Fast() As Integer, ByVal Rate() As Integer) As Boolean
@@ -833,7 +833,7 @@ Fail:
     ''' labels, restores the speeds from CurrentSpeed when SpdFlg is set, and then writes the
     ''' limit labels.
     ''' </summary>
-    Public Function EndPorc(ByVal axis As Integer, Optional ByVal SpdFlg As Boolean = False) As Boolean
+    Public Function EndProc(ByVal axis As Integer, Optional ByVal SpdFlg As Boolean = False) As Boolean
         Dim sRet As String
         Dim vRet() As String
         Dim ii As Integer
@@ -861,7 +861,7 @@ Fail:
 
             ' m_Limit starts with three empty slots and its setter ignores Nothing, so this
             ' test always passes. All three labels must be assigned, or the Text writes throw
-            ' and EndPorc returns False.
+            ' and EndProc returns False.
             If Not Limit Is Nothing Then
                 sRet = GetLimit()
                 If sRet = "" Then Throw New Exception
@@ -881,7 +881,7 @@ Fail:
     End Function
 
     ''' <summary>
-    ''' Takes no access guard because EndPorc calls it inside a held one.
+    ''' Takes no access guard because EndProc calls it inside a held one.
     ''' </summary>
     Public Function GetLimit() As String
         Dim sRet As String

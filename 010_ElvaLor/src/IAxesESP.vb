@@ -14,7 +14,7 @@ Friend Class IAxesESP
     'RAM
     Private m_Hold(2) As Boolean
     ''' <summary>
-    ''' The wait loops and EndPorc write these labels at indexes 0-2, so three labels are needed.
+    ''' The wait loops and EndProc write these labels at indexes 0-2, so three labels are needed.
     ''' </summary>
     Private m_CurPos(2) As System.Windows.Forms.Label
     Private m_Limit(2) As System.Windows.Forms.Label
@@ -282,7 +282,7 @@ Friend Class IAxesESP
     ''' Relative move by Vdata(0..2) of the axes selected by Axis (1-3 single, 4 = 1+2, 5 = 1+3, 6 =
     ''' 2+3, 0 and 7 = all three). Failure is signalled only by throwing a plain Exception; this
     ''' function never returns False. After sending, it waits for the stage to stop and runs
-    ''' EndPorc, which restores stored speeds when SpdFlg is True.
+    ''' EndProc, which restores stored speeds when SpdFlg is True.
     ''' </summary>
     Public Function Move(ByVal Axis As Integer, ByRef Vdata() As Double, Optional ByVal SpdFlg As Boolean = False) As Boolean
         Dim ESPdta, tmpesp As String
@@ -354,7 +354,7 @@ Friend Class IAxesESP
                 Throw New Exception
             End If
             Threading.Thread.Sleep(100)
-            If EndPorc(SpdFlg) = False Then
+            If EndProc(SpdFlg) = False Then
                 Throw New Exception
             End If
             Move = True
@@ -429,7 +429,7 @@ Friend Class IAxesESP
                 Throw New Exception
             End If
             Threading.Thread.Sleep(100)
-            If EndPorc(SpdFlg) = False Then
+            If EndProc(SpdFlg) = False Then
                 Throw New Exception
             End If
             MoveAbs = True
@@ -442,7 +442,7 @@ Friend Class IAxesESP
 
     ''' <summary>
     ''' Same flow as Move, but only the sign of each Vdata entry is used: negative sends "-", zero
-    ''' or positive sends "+". The magnitudes are still range-checked. EndPorc is called without a
+    ''' or positive sends "+". The magnitudes are still range-checked. EndProc is called without a
     ''' speed restore.
     ''' </summary>
     Public Function JOG(ByVal Axis As Integer, ByRef Vdata() As Double, Optional ByVal SpdFlg As Boolean = False) As Boolean
@@ -506,7 +506,7 @@ Friend Class IAxesESP
                 Throw New Exception
             End If
             Threading.Thread.Sleep(100)
-            If EndPorc() = False Then
+            If EndProc() = False Then
                 Throw New Exception
             End If
             JOG = True
@@ -588,7 +588,7 @@ Friend Class IAxesESP
 
     ''' <summary>
     ''' Absolute move to 0 on each selected axis using Esp_SetPA with "0", then waits and runs
-    ''' EndPorc.
+    ''' EndProc.
     ''' </summary>
     Public Function ReturnLogicalOrigin(ByVal Axis As Integer) As Boolean
         Dim ESPdta As String
@@ -648,7 +648,7 @@ Friend Class IAxesESP
                 Throw New Exception
             End If
             Threading.Thread.Sleep(100)
-            If EndPorc() = False Then
+            If EndProc() = False Then
                 Throw New Exception
             End If
         Catch ex As Exception
@@ -767,7 +767,7 @@ Friend Class IAxesESP
                 Throw New Exception
             End If
             Threading.Thread.Sleep(100)
-            If EndPorc() = False Then
+            If EndProc() = False Then
                 Throw New Exception
             End If
         Catch ex As Exception
@@ -1571,7 +1571,7 @@ Friend Class IAxesESP
     ''' mdlCommon.CurrentSpeed when SpdFlg is True, and writes the limit status text for each axis
     ''' in the Axis_Flg mask. Errors show a message box and return False.
     ''' </summary>
-    Public Function EndPorc(Optional ByVal SpdFlg As Boolean = False) As Boolean
+    Public Function EndProc(Optional ByVal SpdFlg As Boolean = False) As Boolean
         Dim TMPDta As String
         Dim TDResult() As String
         Dim n As Integer
@@ -1683,7 +1683,7 @@ Friend Class IAxesESP
             MessageBox.Show("Endproc Error !" & ex.ToString & vbCrLf & ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
-        EndPorc = True
+        EndProc = True
     End Function
 
     ''' <summary>

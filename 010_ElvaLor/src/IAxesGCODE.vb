@@ -234,10 +234,10 @@ Class IAxesGCODE
                 ChangeAxisFlg = False
                 If Wait_Ready_GCODE() = False Then Throw New Exception
             Next j
-            ' Short pause before EndPorc reads the final position and limits.
+            ' Short pause before EndProc reads the final position and limits.
             Threading.Thread.Sleep(100)
 
-            If EndPorc(SpdFlg) = False Then Throw New Exception
+            If EndProc(SpdFlg) = False Then Throw New Exception
 
         Catch ex As Exception
             Throw New Exception
@@ -271,7 +271,7 @@ Class IAxesGCODE
                 If Wait_Ready_GCODE() = False Then Throw New Exception
             Next j
             Threading.Thread.Sleep(100)
-            If EndPorc(SpdFlg) = False Then Throw New Exception
+            If EndProc(SpdFlg) = False Then Throw New Exception
         Catch ex As Exception
             Throw New Exception
         Finally
@@ -344,7 +344,7 @@ Class IAxesGCODE
 
             Next j
             Threading.Thread.Sleep(100)
-            If EndPorc() = False Then Throw New Exception
+            If EndProc() = False Then Throw New Exception
 
         Catch ex As Exception
             Return False
@@ -377,7 +377,7 @@ Class IAxesGCODE
             If Wait_Ready_GCODE() = False Then Throw New Exception
 
             Threading.Thread.Sleep(100)
-            If EndPorc() = False Then Throw New Exception
+            If EndProc() = False Then Throw New Exception
 
         Catch ex As Exception
             Return False
@@ -635,7 +635,7 @@ WAIT_GOTO:
         Return True
     End Function
 
-    Public Function [EndPorc](Optional ByVal SpdFlg As Boolean = False) As Boolean
+    Public Function [EndProc](Optional ByVal SpdFlg As Boolean = False) As Boolean
         Dim RdStr As String
         Dim Stat() As String
         Dim i As Integer

@@ -219,7 +219,7 @@ Class IAxesHIT
     ''' <summary>
     ''' Unlike most other commands here, this one does not return False on failure. It throws
     ''' instead, so callers must catch. True is returned only after the controller is ready and
-    ''' EndPorc has succeeded.
+    ''' EndProc has succeeded.
     ''' </summary>
     Public Function Move(Axis As Integer, ByRef Vdata() As Double, Optional SpdFlg As Boolean = False) As Boolean
         Dim Value As String
@@ -239,7 +239,7 @@ Class IAxesHIT
             ChangeAxisFlg = False
             If Not Wait_Ready_HIT() Then Throw New Exception
             System.Threading.Thread.Sleep(100)
-            If Not EndPorc(SpdFlg) Then Throw New Exception
+            If Not EndProc(SpdFlg) Then Throw New Exception
         Catch ex As Exception
             Throw New Exception
         Finally
@@ -270,7 +270,7 @@ Class IAxesHIT
             ChangeAxisFlg = False
             If Not Wait_Ready_HIT() Then Throw New Exception
             System.Threading.Thread.Sleep(100)
-            If Not EndPorc(SpdFlg) Then Throw New Exception
+            If Not EndProc(SpdFlg) Then Throw New Exception
         Catch ex As Exception
             Throw New Exception
         Finally
@@ -334,7 +334,7 @@ Class IAxesHIT
             ChangeAxisFlg = False
             If Not Wait_Ready_HIT() Then Throw New Exception
             System.Threading.Thread.Sleep(100)
-            If Not EndPorc() Then Throw New Exception
+            If Not EndProc() Then Throw New Exception
         Catch ex As Exception
             ReturnLogicalOrigin = False
             Exit Function
@@ -367,7 +367,7 @@ Class IAxesHIT
             ChangeAxisFlg = False
             If Not Wait_Ready_HIT() Then Throw New Exception
             System.Threading.Thread.Sleep(100)
-            If Not EndPorc() Then Throw New Exception
+            If Not EndProc() Then Throw New Exception
         Catch ex As Exception
             ReturnOrigin = False
             Exit Function
@@ -511,7 +511,7 @@ Class IAxesHIT
     ''' <summary>
     ''' The Axis code selects the axes to send. Codes 1 to 3 send one axis. Code 4 sends axes 1 and
     ''' 2, code 5 sends axes 1 and 3, and code 6 sends axes 2 and 3. Codes 0 and 7 send all three.
-    ''' Any other code sends nothing and returns True. Check_2Acc is not called, so EndPorc can call
+    ''' Any other code sends nothing and returns True. Check_2Acc is not called, so EndProc can call
     ''' this while its caller holds Acc_Flg.
     ''' </summary>
     Public Function SetSpeed(Axis As Integer, Slow() As Integer, Fast() As Integer, Rate() As Integer) As Boolean
@@ -1055,7 +1055,7 @@ Class IAxesHIT
     ''' Runs after a move or homing. It refreshes the position labels, optionally restores the
     ''' speeds, and refreshes the limit labels.
     ''' </summary>
-    Public Function EndPorc(Optional ByVal SpdFlg As Boolean = False) As Boolean
+    Public Function EndProc(Optional ByVal SpdFlg As Boolean = False) As Boolean
 
         Dim sMsg As String
         Dim Pos() As String
@@ -1104,7 +1104,7 @@ Class IAxesHIT
                 Limitdata = GetLimit()
                 ' A failed limit read is not an error. The limit labels simply keep their old
                 ' text.
-                If Limitdata = "" Then EndPorc = True : Exit Function
+                If Limitdata = "" Then EndProc = True : Exit Function
                 Limitdata = Limitdata.TrimEnd
                 Pos = Limitdata.Split(",")
                 ' Each of the three limit fields is turned into label text by LimitValue_HIT.
@@ -1119,11 +1119,11 @@ Class IAxesHIT
 
         Catch ex As Exception
             MessageBox.Show("Endproc Error !" + ex.ToString + vbCrLf + ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            EndPorc = False
+            EndProc = False
             Exit Function
         End Try
 
-        EndPorc = True
+        EndProc = True
 
     End Function
 
@@ -1163,7 +1163,7 @@ Class IAxesHIT
 
     ''' <summary>
     ''' Reads the first three fields of the "Q:S" reply. It does not take Acc_Flg, because it is
-    ''' called from EndPorc while a move or homing call still holds the flag, and Check_2Acc would
+    ''' called from EndProc while a move or homing call still holds the flag, and Check_2Acc would
     ''' refuse it there. It returns "" on any failure.
     ''' </summary>
     Public Function GetLimit() As String

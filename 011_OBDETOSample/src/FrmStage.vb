@@ -32,7 +32,7 @@ Public Class FrmStage
         If Mode_Ctl Then
             DevCtl_SHOT.CurPos = LabelPos
             DevCtl_SHOT.Limit = LabelLimit
-            DevCtl_SHOT.EndPorc(7)
+            DevCtl_SHOT.EndProc(7)
         Else
             DevCtl_HIT.CurPos = LabelPos
             DevCtl_HIT.Limit = LabelLimit
@@ -40,9 +40,9 @@ Public Class FrmStage
             ' during a move stops those axes.
             Dim Cnt As Integer = DevCtl_HIT.GetAxisCnt()
             If Cnt >= 0 Then Axis_Flg = Cnt
-            DevCtl_HIT.EndPorc()
+            DevCtl_HIT.EndProc()
         End If
-        ' EndPorc has shown the positions and limits; the speed and Free/Hold follow.
+        ' EndProc has shown the positions and limits; the speed and Free/Hold follow.
         ShowSpeedHold()
     End Sub
 

@@ -107,7 +107,7 @@ Friend Class IAxes
     End Property
 
     ''' <summary>
-    ''' Wait_Ready, Wait_Stop, xWait_Stop and EndPorc write CurPos(0) to CurPos(2), so three Labels
+    ''' Wait_Ready, Wait_Stop, xWait_Stop and EndProc write CurPos(0) to CurPos(2), so three Labels
     ''' must be assigned before any motion call. The default array holds Nothing entries.
     ''' </summary>
     Public Property CurPos As Windows.Forms.Label()
@@ -257,7 +257,7 @@ Friend Class IAxes
 
             System.Threading.Thread.Sleep(50)
             'End Processing
-            If Not EndPorc(Axis, SpdFlg) Then Throw New Exception
+            If Not EndProc(Axis, SpdFlg) Then Throw New Exception
         Catch ex As Exception
             Move = False
             Exit Function
@@ -293,7 +293,7 @@ Friend Class IAxes
 
             System.Threading.Thread.Sleep(50)
             'End Processing
-            If Not EndPorc(Axis, SpdFlg) Then Throw New Exception
+            If Not EndProc(Axis, SpdFlg) Then Throw New Exception
         Catch ex As Exception
             MoveAbs = False
             Exit Function
@@ -354,7 +354,7 @@ Friend Class IAxes
             If Not Wait_Ready(Axis) Then Throw New Exception
 
             System.Threading.Thread.Sleep(100)
-            If Not EndPorc(Axis, False) Then Throw New Exception
+            If Not EndProc(Axis, False) Then Throw New Exception
         Catch ex As Exception
             ReturnLogicalOrigin = False
             Exit Function
@@ -385,7 +385,7 @@ Friend Class IAxes
 
             If Not Wait_Ready(Axis) Then Throw New Exception
             System.Threading.Thread.Sleep(100)
-            If Not EndPorc(Axis, False) Then Throw New Exception
+            If Not EndProc(Axis, False) Then Throw New Exception
         Catch ex As Exception
             ReturnOrigin = False
             Exit Function
@@ -530,7 +530,7 @@ Friend Class IAxes
     End Function
 
     ''' <summary>
-    ''' SetSpeed does not call Check_2Acc, so EndPorc can call it while Move or MoveAbs still hold
+    ''' SetSpeed does not call Check_2Acc, so EndProc can call it while Move or MoveAbs still hold
     ''' Acc_Flg. Its Finally clears the flag all the same.
     ''' </summary>
     Function SetSpeed(ByVal Axis As Integer, ByVal Slow() As Integer, ByVal Fast() As Integer, ByVal Rate() As Integer) As Boolean
@@ -936,10 +936,10 @@ Err1:
 
     ''' <summary>
     ''' Refreshes the position labels, restores speeds from CurrentSpeed when SpdFlg is set, then
-    ''' updates the limit labels. A failed limit query makes EndPorc return False, and with it Move,
+    ''' updates the limit labels. A failed limit query makes EndProc return False, and with it Move,
     ''' MoveAbs, ReturnOrigin and ReturnLogicalOrigin, even though the motion has already finished.
     ''' </summary>
-    Public Function EndPorc(ByVal axis As Integer, Optional SpdFlg As Boolean = False) As Boolean
+    Public Function EndProc(ByVal axis As Integer, Optional SpdFlg As Boolean = False) As Boolean
         'Purpose:終了処理
         Dim Pos() As String = Nothing
         Dim i As Integer
@@ -995,7 +995,7 @@ Err1:
     End Function
 
     ''' <summary>
-    ''' Returns "" on any failure, including a reply with fewer than two fields. EndPorc treats ""
+    ''' Returns "" on any failure, including a reply with fewer than two fields. EndProc treats ""
     ''' as failure.
     ''' </summary>
     Function GetLimit() As String

@@ -259,7 +259,7 @@ Friend Class IAxesHIT
 
 			' When SpdFlg is True, the speeds stored in CurrentSpeed are also restored after the
 			' move.
-			If (Not EndPorc(SpdFlg)) Then
+			If (Not EndProc(SpdFlg)) Then
 				Throw (New Exception())	 'モータ速度戻す
 			End If
 
@@ -307,7 +307,7 @@ Friend Class IAxesHIT
 			End If
 			Threading.Thread.Sleep(100)
 
-			If (Not EndPorc(SpdFlg)) Then
+			If (Not EndProc(SpdFlg)) Then
 				Throw (New Exception())	 'モータ速度戻す
 			End If
 
@@ -404,7 +404,7 @@ Friend Class IAxesHIT
 			End If
 
 			System.Threading.Thread.Sleep(100)
-			If (Not EndPorc()) Then
+			If (Not EndProc()) Then
 				Throw (New Exception())	'モータ速度戻す
 			End If
 
@@ -454,7 +454,7 @@ Friend Class IAxesHIT
 			End If
 
 			System.Threading.Thread.Sleep(100)
-			If (Not EndPorc()) Then
+			If (Not EndProc()) Then
 				Throw (New Exception())	'モータ速度戻す
 			End If
 		Catch ex As Exception
@@ -639,7 +639,7 @@ Friend Class IAxesHIT
 	Public Function SetSpeed(ByVal Axis As Integer, ByVal Slow As Integer(), ByVal Fast As Integer(), ByVal Rate As Integer()) As Boolean
 		Dim tmpRSBuf As String = ""
 		Try
-			' No Acc_Flg is taken here either, so EndPorc can call this while a move holds the
+			' No Acc_Flg is taken here either, so EndProc can call this while a move holds the
 			' flag.
 			WR_Stp = True
 			'待機
@@ -1255,7 +1255,7 @@ Friend Class IAxesHIT
 	'     False - 失敗
 	'機能説明：
 	'================================================================
-	Public Function EndPorc(Optional ByVal SpdFlg As Boolean = False) As Boolean
+	Public Function EndProc(Optional ByVal SpdFlg As Boolean = False) As Boolean
 		Dim tmpRSBuf As String
 		Dim L As Integer
 
@@ -1304,7 +1304,7 @@ Friend Class IAxesHIT
 				' True.
 				PR = GetLimit()
 				If (PR = "") Then
-					EndPorc = True
+					EndProc = True
 					Exit Function
 				End If
 
@@ -1321,10 +1321,10 @@ Friend Class IAxesHIT
 			End If
 		Catch ex As Exception
 			MessageBox.Show("Endproc Error !" + ex.ToString + vbCrLf + ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
-			EndPorc = False
+			EndProc = False
 			Exit Function
 		End Try
-		EndPorc = True
+		EndProc = True
 	End Function
 	''================================================================
 	''機能：リミットステータス
@@ -1391,7 +1391,7 @@ Friend Class IAxesHIT
 		Dim RSBuf_Limit_All As String
 
 		Try
-			' No Acc_Flg is taken here, because EndPorc calls this while the calling move still
+			' No Acc_Flg is taken here, because EndProc calls this while the calling move still
 			' holds the flag.
 			Dim tmpIN = "Q:S"
 			'コマンドテイクアウト
@@ -1418,7 +1418,7 @@ Friend Class IAxesHIT
 			tmpIN = tmpIN.TrimEnd()
 			RSBuf_Limit = tmpIN.Split(",")
 
-			' Fields 0 to 2 of the "Q:S" reply are used. EndPorc passes each one to
+			' Fields 0 to 2 of the "Q:S" reply are used. EndProc passes each one to
 			' LimitValue_HIT.
 			RSBuf_Limit_All = RSBuf_Limit(0) + "," + RSBuf_Limit(1) + "," + RSBuf_Limit(2)
 
