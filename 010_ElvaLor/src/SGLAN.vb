@@ -217,8 +217,7 @@ Public Class SGLAN
 SGIOOpen_Error:
         IO_Error = -1                                                                           '設定動作失敗
         If Msg_Show Then
-            Dim intA As Integer
-            intA = MessageBox.Show("Error occured in SGIOOpen(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Error occured in SGIOOpen(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
         SGIOOpen = False
     End Function
@@ -234,8 +233,7 @@ SGIOOpen_Error:
 SGIOClose_Error:
         IO_Error = -2                                                                           '設定動作失敗
         If Msg_Show Then
-            Dim intA As Integer
-            intA = MessageBox.Show("Error occured in SGIOClose(TCP/IP) !", "TCP/IP" & vbCrLf, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Error occured in SGIOClose(TCP/IP) !", "TCP/IP" & vbCrLf, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
         SGIOClose = False
     End Function
@@ -276,8 +274,7 @@ SGIOClose_Error:
 SGIOWrite_Error:
         IO_Error = -3                                                                           '設定動作失敗 (for TimeOut Control)
         If Msg_Show Then
-            Dim intA As Integer
-            intA = MessageBox.Show("Error occured in SGIOWrite(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Error occured in SGIOWrite(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
         SGIOWrite = False
     End Function
@@ -382,8 +379,7 @@ CheckBuffer:
                 '是否已超時
                 If Msg_Show Then
                     '顯示錯誤訊息
-                    Dim intA As Integer
-                    intA = MessageBox.Show("Comunnication is TimeOut in SGIORead(TCP/IP) !", "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show("Comunnication is TimeOut in SGIORead(TCP/IP) !", "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If
                 ' Partial data is handed back on timeout and Dcmd is not cleared, so the next call
                 ' starts from these same characters.
@@ -413,8 +409,7 @@ SGIORead_Error:
         IO_Error = -4                                                                               '設定動作失敗 (for TimeOut Control)
         If Msg_Show Then
             '顯示錯誤訊息
-            Dim intA As Integer
-            intA = MessageBox.Show("Error occured in SGIORead(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Error occured in SGIORead(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
         SGIORead = False                                                                            'Return False
     End Function
@@ -492,8 +487,7 @@ SGIORead_Error:
             End If
         End While
         If Msg_Show Then                                                                            '顯示錯誤訊息
-            Dim intA As Integer
-            intA = MessageBox.Show("Comunnication is TimeOut in Telnet_Read(TCP/IP) !", "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Comunnication is TimeOut in Telnet_Read(TCP/IP) !", "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
         Telnet_Read = False                                                                         'Return False
         Exit Function
@@ -504,8 +498,7 @@ GOGOGO_Exit:
 RdError:
         Stop_Timer()                                                                                '關閉計時器
         If Msg_Show Then                                                                            '顯示錯誤訊息
-            Dim intA As Integer
-            intA = MessageBox.Show("Error occured in Telnet_Read(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Error occured in Telnet_Read(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
         Telnet_Read = False                                                                         'Return False
         Exit Function
@@ -532,8 +525,7 @@ RdError:
         End If
 WrtError:
         If Msg_Show Then
-            Dim intA As Integer
-            intA = MessageBox.Show("Error occured in TelnetByteWrite(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Error occured in TelnetByteWrite(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
         TelnetByteWrite = False
     End Function

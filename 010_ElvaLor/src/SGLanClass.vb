@@ -202,8 +202,7 @@ Public Class SGLANClass
 SGIOOpen_Error:
         IO_Error = -1                                                                           '設定動作失敗
         If Msg_Show Then
-            Dim intA As Integer
-            intA = MessageBox.Show("Error occured in SGIOOpen(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Error occured in SGIOOpen(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
         SGIOOpen = False
     End Function
@@ -219,8 +218,7 @@ SGIOOpen_Error:
 SGIOClose_Error:
         IO_Error = -2                                                                           '設定動作失敗
         If Msg_Show Then
-            Dim intA As Integer
-            intA = MessageBox.Show("Error occured in SGIOClose(TCP/IP) !", "TCP/IP" & vbCrLf, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Error occured in SGIOClose(TCP/IP) !", "TCP/IP" & vbCrLf, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
         SGIOClose = False
     End Function
@@ -250,8 +248,7 @@ SGIOClose_Error:
 SGIOWrite_Error:
         IO_Error = -3                                                                           '設定動作失敗 (for TimeOut Control)
         If Msg_Show Then
-            Dim intA As Integer
-            intA = MessageBox.Show("Error occured in SGIOWrite(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Error occured in SGIOWrite(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
         SGIOWrite = False
     End Function
@@ -340,8 +337,7 @@ SGIOWrite_Error:
             End If
         End While
         If Msg_Show Then                                                                        '顯示錯誤訊息
-            Dim intA As Integer
-            intA = MessageBox.Show("Comunnication is TimeOut in SGIORead(TCP/IP) !", "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Comunnication is TimeOut in SGIORead(TCP/IP) !", "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
         ' Partial data is handed back on timeout.
         Rcmd = Dcmd
@@ -365,8 +361,7 @@ SGIORead_Error:
         ' Exceptions and timeouts share -4; only the message box text tells them apart.
         IO_Error = -4                                                                           '設定動作失敗 (for TimeOut Control)
         If Msg_Show Then                                                                        '顯示錯誤訊息
-            Dim intA As Integer
-            intA = MessageBox.Show("Error occured in SGIORead(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Error occured in SGIORead(TCP/IP) !" & vbCrLf, "TCP/IP", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
         SGIORead = False                                                                        'Return False
     End Function
