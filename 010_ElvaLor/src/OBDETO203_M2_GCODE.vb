@@ -109,7 +109,7 @@ Public Class OBDETO203_M2_GCODE
         Get
             ' CType of an array to its own type returns the same array, so callers get the stored
             ' array. Writing into it changes the speeds used by later moves.
-            Speed = CType(m_Speed, Double(,))
+            Speed = m_Speed
 
         End Get
         Set(Value As Double(,))
