@@ -38,10 +38,10 @@ Friend Class TerminalForm
 		Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 		Timer1.Enabled = False
 		Select Case Interface_Renamed
-			Case 1                 ' RS232C
+			Case IF_RS232C
 				RSobj.IO_Read_Stop = True
 				RSobj.Msg_Show = False
-			Case 3                 ' USER
+			Case IF_LAN
 				LANobj.IO_Read_Stop = True
 				LANobj.Msg_Show = False
 		End Select
@@ -130,10 +130,10 @@ Friend Class TerminalForm
                 Delim = ""
 
                 Select Case Interface_Renamed
-                    Case 1 ' RS232C
+                    Case IF_RS232C
                         Delim = RSobj.Delimiter
                         RSobj.Msg_Show = False
-                    Case 3 ' USER
+                    Case IF_LAN
                         Delim = LANobj.Delimiter
                         LANobj.Msg_Show = False
                 End Select
