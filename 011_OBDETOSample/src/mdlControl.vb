@@ -437,7 +437,7 @@ Module mdlControl
         Dim strBuf As String = ""
         Dim ComSend As String
         Dim i As Short
-        Dim strPar1 As Object
+        Dim StartTime As Object
         Dim SndDummy As String
         Dim Question As String = "Download Memory Switch Data"
         Dim Ans As String = "Memory Switch Data have been stored completely"
@@ -511,11 +511,11 @@ Module mdlControl
         End If
 
         ' Interface:Async_Manual 対策 1秒後に結果チェック
-        strPar1 = DateAndTime.Timer
+        StartTime = DateAndTime.Timer
         ' Busy-waits on Timer (seconds since midnight) for at least one second without yielding.
         ' DoEvents runs only after the wait, before the completion reply is read.
         Do
-        Loop While DateAndTime.Timer < strPar1 + 1
+        Loop While DateAndTime.Timer < StartTime + 1
         Application.DoEvents()
         If SGRead(strBuf, 0, False) = True Then
             ' Success needs the reply to contain Ans. Any other reply causes one more read, to
@@ -832,7 +832,7 @@ ERRORMsg:
     End Function
 
     Public Function SetProgram(ByRef ProgramNumber As Short, ByRef ProgramString As String) As Boolean
-        Dim TimDummy As Object
+        Dim StartTime As Object
         Dim Ln2Code, ProgramLen As Short
         Dim ComSend As String
         Dim strBuf As String
@@ -912,9 +912,9 @@ ERRORMsg:
             End If
 
             ' Interface:Async_Manual 対策 1秒後に結果チェック
-            TimDummy = DateAndTime.Timer
+            StartTime = DateAndTime.Timer
             Do
-            Loop While DateAndTime.Timer < TimDummy + 1
+            Loop While DateAndTime.Timer < StartTime + 1
 
             Application.DoEvents()
             '通信
