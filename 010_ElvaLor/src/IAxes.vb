@@ -286,8 +286,7 @@ Friend Class IAxes
             WR_Stp = True
             If Not Check_2Acc() Then Throw New Exception
             If Wait_Ready(Axis) = False Then Throw New Exception
-            Dim newcmd As String = Cmd_SHOT.ReturnLogicalOrigin(Axis)
-            If SGWrite(newcmd) = False Then Throw New Exception
+            If SGWrite(Cmd_SHOT.ReturnLogicalOrigin(Axis)) = False Then Throw New Exception
             swUD = 0
             swDoing = True
             If SGRead(sDevice, swUD, swDoing) = False Then Throw New Exception
@@ -311,8 +310,7 @@ Friend Class IAxes
             If Not Check_2Acc() Then Throw New Exception
 
             If Wait_Ready(Axis) = False Then Throw New Exception
-            Dim newcmd As String = Cmd_SHOT.ClearOrigin(Axis)
-            If SGWrite(newcmd) = False Then Throw New Exception
+            If SGWrite(Cmd_SHOT.ClearOrigin(Axis)) = False Then Throw New Exception
             swUD = 0
             swDoing = True
             If SGRead(sDevice, swUD, swDoing) = False Then Throw New Exception
@@ -337,8 +335,7 @@ Friend Class IAxes
             If Not Check_2Acc() Then Throw New Exception
 
             If Wait_Ready(Axis) = False Then Throw New Exception
-            Dim newcmd As String = Cmd_SHOT.ReturnOrigin(Axis, -1)
-            If SGWrite(newcmd) = False Then Throw New Exception
+            If SGWrite(Cmd_SHOT.ReturnOrigin(Axis, -1)) = False Then Throw New Exception
             System.Threading.Thread.Sleep(10)
             Dim swUD As Short = 0
             swDoing = True
@@ -524,8 +521,7 @@ Friend Class IAxes
         WR_Stp = True
         If Not Check_2Acc() Then Return False
         If Wait_Ready(Axis) = True Then
-            Dim newcmd As String = Cmd_SHOT.ResetAlarm(Axis)
-            sCmd = newcmd
+            sCmd = Cmd_SHOT.ResetAlarm(Axis)
             If SGWrite(sCmd) = True Then
                 swUD = 0
                 swDoing = True
