@@ -245,29 +245,29 @@ Friend Class IAxesESP
             Dim kindata As Char = Data(Data.Length - 1 - i)
             kadou += Asc(kindata)
         Next
-        Dim Kensa As Integer() = New Integer(2) {}
+        Dim AxisUsed As Integer() = New Integer(2) {}
         If Axis = 6 Then
-            Kensa(0) = 1
-            Kensa(1) = 1
-            Kensa(2) = 1
+            AxisUsed(0) = 1
+            AxisUsed(1) = 1
+            AxisUsed(2) = 1
         ElseIf Axis = 0 Then
-            Kensa(0) = 1
+            AxisUsed(0) = 1
         ElseIf Axis = 1 Then
-            Kensa(1) = 1
+            AxisUsed(1) = 1
         ElseIf Axis = 2 Then
-            Kensa(2) = 1
+            AxisUsed(2) = 1
         ElseIf Axis = 3 Then
-            Kensa(0) = 1
-            Kensa(1) = 1
+            AxisUsed(0) = 1
+            AxisUsed(1) = 1
         ElseIf Axis = 4 Then
-            Kensa(0) = 1
-            Kensa(2) = 1
+            AxisUsed(0) = 1
+            AxisUsed(2) = 1
         ElseIf Axis = 5 Then
-            Kensa(1) = 1
-            Kensa(2) = 1
+            AxisUsed(1) = 1
+            AxisUsed(2) = 1
         End If
         For i As Integer = 0 To 2
-            If Kensa(i) = 1 Then
+            If AxisUsed(i) = 1 Then
                 If (kadou And (&H400 << i)) Then
                     IsFreeHold = True
                 Else
@@ -286,7 +286,7 @@ Friend Class IAxesESP
     ''' </summary>
     Public Function Move(ByVal Axis As Integer, ByRef Vdata() As Double, Optional ByVal SpdFlg As Boolean = False) As Boolean
         Dim ESPdta, tmpesp As String
-        Dim Kensa(2) As Integer
+        Dim AxisUsed(2) As Integer
         Try
             ESPdta = ""
             WR_Stp = True
@@ -302,27 +302,27 @@ Friend Class IAxesESP
                 Throw New Exception
             End If
             If Axis = 0 Or Axis = 7 Then
-                Kensa(0) = 1
-                Kensa(1) = 1
-                Kensa(2) = 1
+                AxisUsed(0) = 1
+                AxisUsed(1) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 1 Then
-                Kensa(0) = 1
+                AxisUsed(0) = 1
             ElseIf Axis = 2 Then
-                Kensa(1) = 1
+                AxisUsed(1) = 1
             ElseIf Axis = 3 Then
-                Kensa(2) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 4 Then
-                Kensa(0) = 1
-                Kensa(1) = 1
+                AxisUsed(0) = 1
+                AxisUsed(1) = 1
             ElseIf Axis = 5 Then
-                Kensa(0) = 1
-                Kensa(2) = 1
+                AxisUsed(0) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 6 Then
-                Kensa(1) = 1
-                Kensa(2) = 1
+                AxisUsed(1) = 1
+                AxisUsed(2) = 1
             End If
             For i As Integer = 0 To 2
-                If Kensa(i) = 1 Then
+                If AxisUsed(i) = 1 Then
                     'フリーホールド状態チェック
                     ESPdta = GetFreeHold()
                     ' Move must not hold the guard at this point. GetFreeHold takes it itself and
@@ -372,7 +372,7 @@ Friend Class IAxesESP
     ''' </summary>
     Public Function MoveAbs(ByVal Axis As Integer, ByRef Vdata() As Double, Optional ByVal SpdFlg As Boolean = False) As Boolean
         Dim ESPdta, tmpesp As String
-        Dim Kensa(2) As Integer
+        Dim AxisUsed(2) As Integer
         Try
             ESPdta = ""
             WR_Stp = True
@@ -385,27 +385,27 @@ Friend Class IAxesESP
                 Throw New Exception
             End If
             If Axis = 0 Or Axis = 7 Then
-                Kensa(0) = 1
-                Kensa(1) = 1
-                Kensa(2) = 1
+                AxisUsed(0) = 1
+                AxisUsed(1) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 1 Then
-                Kensa(0) = 1
+                AxisUsed(0) = 1
             ElseIf Axis = 2 Then
-                Kensa(1) = 1
+                AxisUsed(1) = 1
             ElseIf Axis = 3 Then
-                Kensa(2) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 4 Then
-                Kensa(0) = 1
-                Kensa(1) = 1
+                AxisUsed(0) = 1
+                AxisUsed(1) = 1
             ElseIf Axis = 5 Then
-                Kensa(0) = 1
-                Kensa(2) = 1
+                AxisUsed(0) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 6 Then
-                Kensa(1) = 1
-                Kensa(2) = 1
+                AxisUsed(1) = 1
+                AxisUsed(2) = 1
             End If
             For i As Integer = 0 To 2
-                If Kensa(i) = 1 Then
+                If AxisUsed(i) = 1 Then
                     'フリーホールド状態チェック
                     ESPdta = GetFreeHold()
                     If IsFreeHold(Axis - 1, ESPdta) = False Then
@@ -447,7 +447,7 @@ Friend Class IAxesESP
     ''' </summary>
     Public Function JOG(ByVal Axis As Integer, ByRef Vdata() As Double, Optional ByVal SpdFlg As Boolean = False) As Boolean
         Dim TMPESP, ESPdta As String
-        Dim Kensa(2) As Integer
+        Dim AxisUsed(2) As Integer
         Try
             ESPdta = ""
             WR_Stp = True
@@ -460,27 +460,27 @@ Friend Class IAxesESP
                 Throw New Exception
             End If
             If Axis = 0 Or Axis = 7 Then
-                Kensa(0) = 1
-                Kensa(1) = 1
-                Kensa(2) = 1
+                AxisUsed(0) = 1
+                AxisUsed(1) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 1 Then
-                Kensa(0) = 1
+                AxisUsed(0) = 1
             ElseIf Axis = 2 Then
-                Kensa(1) = 1
+                AxisUsed(1) = 1
             ElseIf Axis = 3 Then
-                Kensa(2) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 4 Then
-                Kensa(0) = 1
-                Kensa(1) = 1
+                AxisUsed(0) = 1
+                AxisUsed(1) = 1
             ElseIf Axis = 5 Then
-                Kensa(0) = 1
-                Kensa(2) = 1
+                AxisUsed(0) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 6 Then
-                Kensa(1) = 1
-                Kensa(2) = 1
+                AxisUsed(1) = 1
+                AxisUsed(2) = 1
             End If
             For i As Integer = 0 To 2
-                If Kensa(i) = 1 Then
+                If AxisUsed(i) = 1 Then
                     'フリーホールド状態チェック
                     ESPdta = GetFreeHold()
                     If IsFreeHold(Axis - 1, ESPdta) = False Then
@@ -524,7 +524,7 @@ Friend Class IAxesESP
     Public Function ResetPosition(ByVal Axis As Integer) As Boolean
         Dim i As Integer
         Dim ESPdta, TMPESP As String
-        Dim Kensa(2) As Integer
+        Dim AxisUsed(2) As Integer
         Dim msg(2) As String
         Try
             ESPdta = ""
@@ -539,27 +539,27 @@ Friend Class IAxesESP
                 Throw New Exception
             End If
             If Axis = 0 Or Axis = 7 Then
-                Kensa(0) = 1
-                Kensa(1) = 1
-                Kensa(2) = 1
+                AxisUsed(0) = 1
+                AxisUsed(1) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 1 Then
-                Kensa(0) = 1
+                AxisUsed(0) = 1
             ElseIf Axis = 2 Then
-                Kensa(1) = 1
+                AxisUsed(1) = 1
             ElseIf Axis = 3 Then
-                Kensa(2) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 4 Then
-                Kensa(0) = 1
-                Kensa(1) = 1
+                AxisUsed(0) = 1
+                AxisUsed(1) = 1
             ElseIf Axis = 5 Then
-                Kensa(0) = 1
-                Kensa(2) = 1
+                AxisUsed(0) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 6 Then
-                Kensa(1) = 1
-                Kensa(2) = 1
+                AxisUsed(1) = 1
+                AxisUsed(2) = 1
             End If
             For i = 0 To 2
-                If Kensa(i) = 1 Then
+                If AxisUsed(i) = 1 Then
                     TMPESP = Cmd_ESP.Esp_SetDH(i + 1, "0")
                     If SGWrite(TMPESP) = False Then
                         Throw New Exception
@@ -592,7 +592,7 @@ Friend Class IAxesESP
     ''' </summary>
     Public Function ReturnLogicalOrigin(ByVal Axis As Integer) As Boolean
         Dim ESPdta As String
-        Dim Kensa(2) As Integer
+        Dim AxisUsed(2) As Integer
         Try
             Dim i As Integer
             Dim TMPESP As String
@@ -608,27 +608,27 @@ Friend Class IAxesESP
                 Throw New Exception
             End If
             If Axis = 0 Or Axis = 7 Then
-                Kensa(0) = 1
-                Kensa(1) = 1
-                Kensa(2) = 1
+                AxisUsed(0) = 1
+                AxisUsed(1) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 1 Then
-                Kensa(0) = 1
+                AxisUsed(0) = 1
             ElseIf Axis = 2 Then
-                Kensa(1) = 1
+                AxisUsed(1) = 1
             ElseIf Axis = 3 Then
-                Kensa(2) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 4 Then
-                Kensa(0) = 1
-                Kensa(1) = 1
+                AxisUsed(0) = 1
+                AxisUsed(1) = 1
             ElseIf Axis = 5 Then
-                Kensa(0) = 1
-                Kensa(2) = 1
+                AxisUsed(0) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 6 Then
-                Kensa(1) = 1
-                Kensa(2) = 1
+                AxisUsed(1) = 1
+                AxisUsed(2) = 1
             End If
             For i = 0 To 2
-                If Kensa(i) = 1 Then
+                If AxisUsed(i) = 1 Then
                     TMPESP = Cmd_ESP.Esp_SetPA(i + 1, "0")
                     If SGWrite(TMPESP) = False Then
                         Throw New Exception
@@ -667,7 +667,7 @@ Friend Class IAxesESP
     Public Function ReturnOrigin(ByVal Axis As Integer) As Boolean
         Dim TMPESP, ESPdta As String
         Dim tmpi As Integer
-        Dim Kensa(2) As Integer
+        Dim AxisUsed(2) As Integer
         Try
             ESPdta = ""
             WR_Stp = True
@@ -678,24 +678,24 @@ Friend Class IAxesESP
                 Throw New Exception
             End If
             If Axis = 0 Or Axis = 7 Then
-                Kensa(0) = 1
-                Kensa(1) = 1
-                Kensa(2) = 1
+                AxisUsed(0) = 1
+                AxisUsed(1) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 1 Then
-                Kensa(0) = 1
+                AxisUsed(0) = 1
             ElseIf Axis = 2 Then
-                Kensa(1) = 1
+                AxisUsed(1) = 1
             ElseIf Axis = 3 Then
-                Kensa(2) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 4 Then
-                Kensa(0) = 1
-                Kensa(1) = 1
+                AxisUsed(0) = 1
+                AxisUsed(1) = 1
             ElseIf Axis = 5 Then
-                Kensa(0) = 1
-                Kensa(2) = 1
+                AxisUsed(0) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 6 Then
-                Kensa(1) = 1
-                Kensa(2) = 1
+                AxisUsed(1) = 1
+                AxisUsed(2) = 1
             End If
             ' === 07.01.31 ADD ===
             If Axis = 0 Or Axis = 7 Then
@@ -730,7 +730,7 @@ Friend Class IAxesESP
                 End If
             Else
                 For tmpi = 0 To 2
-                    If Kensa(tmpi) = 1 Then
+                    If AxisUsed(tmpi) = 1 Then
                         ' 軸S/W原点位置original位置復帰パラメータを変更
                         TMPESP = Cmd_ESP.Esp_SetSH(tmpi + 1, "0")
                         If SGWrite(TMPESP) = False Then
@@ -785,7 +785,7 @@ Friend Class IAxesESP
     ''' </summary>
     Public Function StopStage(ByVal Axis As Integer) As Boolean
         Dim ESPdta, TMPESP As String
-        Dim Kensa(2) As Integer
+        Dim AxisUsed(2) As Integer
         Try
             ESPdta = ""
             If WR_Doing = True Then
@@ -796,24 +796,24 @@ Friend Class IAxesESP
                 Throw New Exception
             End If
             If Axis = 0 Or Axis = 7 Then
-                Kensa(0) = 1
-                Kensa(1) = 1
-                Kensa(2) = 1
+                AxisUsed(0) = 1
+                AxisUsed(1) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 1 Then
-                Kensa(0) = 1
+                AxisUsed(0) = 1
             ElseIf Axis = 2 Then
-                Kensa(1) = 1
+                AxisUsed(1) = 1
             ElseIf Axis = 3 Then
-                Kensa(2) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 4 Then
-                Kensa(0) = 1
-                Kensa(1) = 1
+                AxisUsed(0) = 1
+                AxisUsed(1) = 1
             ElseIf Axis = 5 Then
-                Kensa(0) = 1
-                Kensa(2) = 1
+                AxisUsed(0) = 1
+                AxisUsed(2) = 1
             ElseIf Axis = 6 Then
-                Kensa(1) = 1
-                Kensa(2) = 1
+                AxisUsed(1) = 1
+                AxisUsed(2) = 1
             End If
             ' Axis 7 sends one Esp_SetST(0), while Axis 0 sends a separate ST for each of the
             ' three axes.
@@ -831,7 +831,7 @@ Friend Class IAxesESP
                 End If
             Else
                 For i As Integer = 0 To 2
-                    If Kensa(i) = 1 Then
+                    If AxisUsed(i) = 1 Then
                         TMPESP = Cmd_ESP.Esp_SetST(i + 1)
                         If SGWrite(TMPESP) = False Then
                             Throw New Exception
@@ -1257,31 +1257,31 @@ Friend Class IAxesESP
                     Wait_Ready_ESP = True
                     WR_Move_Stp = False
                     WR_Doing = False
-                    Dim Kensa(2) As Integer
+                    Dim AxisUsed(2) As Integer
                     ' CurPos_Axis uses the zero-based Axis_Flg code: 0-2 one axis, 3 = axes 1+2, 4
                     ' = 1+3, 5 = 2+3, 6 = all three.
                     If CurPos_Axis = 6 Then
-                        Kensa(0) = 1
-                        Kensa(1) = 1
-                        Kensa(2) = 1
+                        AxisUsed(0) = 1
+                        AxisUsed(1) = 1
+                        AxisUsed(2) = 1
                     ElseIf CurPos_Axis = 0 Then
-                        Kensa(0) = 1
+                        AxisUsed(0) = 1
                     ElseIf CurPos_Axis = 1 Then
-                        Kensa(1) = 1
+                        AxisUsed(1) = 1
                     ElseIf CurPos_Axis = 2 Then
-                        Kensa(2) = 1
+                        AxisUsed(2) = 1
                     ElseIf CurPos_Axis = 3 Then
-                        Kensa(0) = 1
-                        Kensa(1) = 1
+                        AxisUsed(0) = 1
+                        AxisUsed(1) = 1
                     ElseIf CurPos_Axis = 4 Then
-                        Kensa(0) = 1
-                        Kensa(2) = 1
+                        AxisUsed(0) = 1
+                        AxisUsed(2) = 1
                     ElseIf CurPos_Axis = 5 Then
-                        Kensa(1) = 1
-                        Kensa(2) = 1
+                        AxisUsed(1) = 1
+                        AxisUsed(2) = 1
                     End If
                     For n = 0 To 2
-                        If Kensa(n) = 1 Then
+                        If AxisUsed(n) = 1 Then
                             Dim tmpESP5 As String
                             tmpESP5 = Cmd_ESP.Esp_SetST(n + 1)
                             If SGWrite(tmpESP5) = False Then
@@ -1402,35 +1402,35 @@ Friend Class IAxesESP
             WR_Stp = False
             Timer2Count = 0
             Timer2.Enabled = True
-            Dim Kensa(2) As Integer
+            Dim AxisUsed(2) As Integer
             If CurPos_Axis = 6 Then
-                Kensa(0) = 1
-                Kensa(1) = 1
-                Kensa(2) = 1
+                AxisUsed(0) = 1
+                AxisUsed(1) = 1
+                AxisUsed(2) = 1
             ElseIf CurPos_Axis = 0 Then
-                Kensa(0) = 1
-                Kensa(1) = 0
-                Kensa(2) = 0
+                AxisUsed(0) = 1
+                AxisUsed(1) = 0
+                AxisUsed(2) = 0
             ElseIf CurPos_Axis = 1 Then
-                Kensa(1) = 1
-                Kensa(0) = 0
-                Kensa(2) = 0
+                AxisUsed(1) = 1
+                AxisUsed(0) = 0
+                AxisUsed(2) = 0
             ElseIf CurPos_Axis = 2 Then
-                Kensa(2) = 1
-                Kensa(0) = 0
-                Kensa(1) = 0
+                AxisUsed(2) = 1
+                AxisUsed(0) = 0
+                AxisUsed(1) = 0
             ElseIf CurPos_Axis = 3 Then
-                Kensa(0) = 1
-                Kensa(1) = 1
-                Kensa(2) = 0
+                AxisUsed(0) = 1
+                AxisUsed(1) = 1
+                AxisUsed(2) = 0
             ElseIf CurPos_Axis = 4 Then
-                Kensa(0) = 1
-                Kensa(2) = 1
-                Kensa(1) = 0
+                AxisUsed(0) = 1
+                AxisUsed(2) = 1
+                AxisUsed(1) = 0
             ElseIf CurPos_Axis = 5 Then
-                Kensa(1) = 1
-                Kensa(2) = 1
-                Kensa(0) = 0
+                AxisUsed(1) = 1
+                AxisUsed(2) = 1
+                AxisUsed(0) = 0
             End If
             Application.DoEvents()
             If ChangeAxisFlg Then
@@ -1448,7 +1448,7 @@ Friend Class IAxesESP
                 WR_Move_Stp = False
                 WR_Doing = False
                 For n = 0 To 2
-                    If Kensa(n) = 1 Then
+                    If AxisUsed(n) = 1 Then
                         Dim tmpESP5 As String
                         tmpESP5 = Cmd_ESP.Esp_SetST(CurPos_Axis)
                         If SGWrite(tmpESP5) = False Then
@@ -1490,7 +1490,7 @@ Friend Class IAxesESP
             Dim AlarmSTR As String = "Error : "
             AlarmExist = False
             For n = 0 To 2
-                If Kensa(n) = 1 Then
+                If AxisUsed(n) = 1 Then
                     'DSP.Endを出す
                     RSBuf_Clear()
                     Dim DSPData As String = DevCtl_ESP.GetLimit(n + 1)
@@ -1581,36 +1581,36 @@ Friend Class IAxesESP
         ' Converts the zero-based Axis_Flg code to the numbering SetSpeed uses: 0-2 become axes
         ' 1-3, 3 becomes 4 (1+2), 4 becomes 5 (1+3), 5 becomes 6 (2+3), and 6 becomes 7 (all).
         Dim Axis As Integer = Axis_Flg + 1
-        Dim Kensa(2) As Integer
+        Dim AxisUsed(2) As Integer
 
         If Axis_Flg = 6 Then
-            Kensa(0) = 1
-            Kensa(1) = 1
-            Kensa(2) = 1
+            AxisUsed(0) = 1
+            AxisUsed(1) = 1
+            AxisUsed(2) = 1
         ElseIf Axis_Flg = 0 Then
-            Kensa(0) = 1
-            Kensa(1) = 0
-            Kensa(2) = 0
+            AxisUsed(0) = 1
+            AxisUsed(1) = 0
+            AxisUsed(2) = 0
         ElseIf Axis_Flg = 1 Then
-            Kensa(0) = 0
-            Kensa(1) = 1
-            Kensa(2) = 0
+            AxisUsed(0) = 0
+            AxisUsed(1) = 1
+            AxisUsed(2) = 0
         ElseIf Axis_Flg = 2 Then
-            Kensa(0) = 0
-            Kensa(1) = 0
-            Kensa(2) = 1
+            AxisUsed(0) = 0
+            AxisUsed(1) = 0
+            AxisUsed(2) = 1
         ElseIf Axis_Flg = 3 Then
-            Kensa(0) = 1
-            Kensa(1) = 1
-            Kensa(2) = 0
+            AxisUsed(0) = 1
+            AxisUsed(1) = 1
+            AxisUsed(2) = 0
         ElseIf Axis_Flg = 4 Then
-            Kensa(0) = 1
-            Kensa(1) = 0
-            Kensa(2) = 1
+            AxisUsed(0) = 1
+            AxisUsed(1) = 0
+            AxisUsed(2) = 1
         ElseIf Axis_Flg = 5 Then
-            Kensa(0) = 0
-            Kensa(1) = 1
-            Kensa(2) = 1
+            AxisUsed(0) = 0
+            AxisUsed(1) = 1
+            AxisUsed(2) = 1
         End If
 
         Try
@@ -1651,7 +1651,7 @@ Friend Class IAxesESP
                 ' the selected axes must be real labels, or the Text assignment throws and the
                 ' catch below reports it. An empty GetLimit reply returns True at once and leaves
                 ' the remaining labels as they were.
-                If Kensa(0) = 1 Then
+                If AxisUsed(0) = 1 Then
                     tmpstr = DevCtl_ESP.GetLimit(1)
                     If tmpstr = "" Then
                         Return True
@@ -1660,7 +1660,7 @@ Friend Class IAxesESP
                     TMPDta = LimitValue_ESP(tmpstr)
                     Limit(0).Text = "Status：" & TMPDta
                 End If
-                If Kensa(1) = 1 Then
+                If AxisUsed(1) = 1 Then
                     tmpstr = DevCtl_ESP.GetLimit(2)
                     If tmpstr = "" Then
                         Return True
@@ -1669,7 +1669,7 @@ Friend Class IAxesESP
                     TMPDta = LimitValue_ESP(tmpstr)
                     Limit(1).Text = "Status：" & TMPDta
                 End If
-                If Kensa(2) = 1 Then
+                If AxisUsed(2) = 1 Then
                     tmpstr = DevCtl_ESP.GetLimit(3)
                     If tmpstr = "" Then
                         Return True
@@ -1857,36 +1857,36 @@ Friend Class IAxesESP
     ''' </summary>
     Public Function GetSpeed(ByVal tSpeed(,) As String) As Boolean
         Dim TMPdta, TMPESP As String
-        Dim Kensa(2) As Integer
+        Dim AxisUsed(2) As Integer
 
         If Axis_Flg = 6 Then
-            Kensa(0) = 1
-            Kensa(1) = 1
-            Kensa(2) = 1
+            AxisUsed(0) = 1
+            AxisUsed(1) = 1
+            AxisUsed(2) = 1
         ElseIf Axis_Flg = 0 Then
-            Kensa(0) = 1
-            Kensa(1) = 0
-            Kensa(2) = 0
+            AxisUsed(0) = 1
+            AxisUsed(1) = 0
+            AxisUsed(2) = 0
         ElseIf Axis_Flg = 1 Then
-            Kensa(0) = 0
-            Kensa(1) = 1
-            Kensa(2) = 0
+            AxisUsed(0) = 0
+            AxisUsed(1) = 1
+            AxisUsed(2) = 0
         ElseIf Axis_Flg = 2 Then
-            Kensa(0) = 0
-            Kensa(1) = 0
-            Kensa(2) = 1
+            AxisUsed(0) = 0
+            AxisUsed(1) = 0
+            AxisUsed(2) = 1
         ElseIf Axis_Flg = 3 Then
-            Kensa(0) = 1
-            Kensa(1) = 1
-            Kensa(2) = 0
+            AxisUsed(0) = 1
+            AxisUsed(1) = 1
+            AxisUsed(2) = 0
         ElseIf Axis_Flg = 4 Then
-            Kensa(0) = 1
-            Kensa(1) = 0
-            Kensa(2) = 1
+            AxisUsed(0) = 1
+            AxisUsed(1) = 0
+            AxisUsed(2) = 1
         ElseIf Axis_Flg = 5 Then
-            Kensa(0) = 0
-            Kensa(1) = 1
-            Kensa(2) = 1
+            AxisUsed(0) = 0
+            AxisUsed(1) = 1
+            AxisUsed(2) = 1
         End If
 
         Try
@@ -1904,7 +1904,7 @@ Friend Class IAxesESP
             End If
             Dim i As Integer
             For i = 0 To 2
-                If Kensa(i) = 1 Then
+                If AxisUsed(i) = 1 Then
                     'コマンド編集①現在速度
                     TMPESP = Cmd_ESP.Esp_GetVA(i + 1)
                     If TMPESP Is Nothing Then
