@@ -1,5 +1,5 @@
 ''' <summary>
-''' Values the forms compare with Interface_Renamed (IF_RS232C, IF_LAN), tMode_Ctl (ModeType) and
+''' Values the forms compare with InterfaceType (IF_RS232C, IF_LAN), tMode_Ctl (ModeType) and
 ''' the program grid's columns.
 ''' </summary>
 Public Enum SGInterfaceSelect

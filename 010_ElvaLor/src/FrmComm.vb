@@ -15,9 +15,9 @@ Public Class FrmComm
 
         ' 1 means USB serial and 3 means LAN. Any other value leaves USB checked, and ButtonSet
         ' then opens nothing.
-        If Interface_Renamed = IF_RS232C Then
+        If InterfaceType = IF_RS232C Then
             Me.RadioButtonIF_0.Checked = True
-        ElseIf Interface_Renamed = IF_LAN Then
+        ElseIf InterfaceType = IF_LAN Then
             Me.RadioButtonIF_1.Checked = True
         End If
 
@@ -42,11 +42,11 @@ Public Class FrmComm
     ''' Setting Checked in Load raises no Click, so it does not write back here.
     ''' </summary>
     Private Sub RadioButtonIF_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonIF_0.Click
-        Interface_Renamed = IF_RS232C
+        InterfaceType = IF_RS232C
     End Sub
 
     Private Sub RadioButtonIF_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButtonIF_1.Click
-        Interface_Renamed = IF_LAN
+        InterfaceType = IF_LAN
     End Sub
 
     Private Sub ButtonExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonExit.Click
@@ -54,7 +54,7 @@ Public Class FrmComm
     End Sub
 
     Private Sub ButtonSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSet.Click
-        If Interface_Renamed = IF_RS232C Then
+        If InterfaceType = IF_RS232C Then
             Dim fRS232C As New RS232C_Settings()
 
             fRS232C.CommPort = RSobj.CommPort
@@ -98,7 +98,7 @@ Public Class FrmComm
             Else
                 HighSpeedFlg = False
             End If
-        ElseIf Interface_Renamed = IF_LAN Then
+        ElseIf InterfaceType = IF_LAN Then
             My.Forms.FrmLAN.ShowDialog()
         End If
     End Sub

@@ -101,7 +101,7 @@ Public Class FrmStart
         LANobj.PortNum = LAN_RemotePort
         LANobj.TimeOut = LAN_TimeOut
         LANobj.Delimiter = LAN_Delimiter
-        Interface_Renamed = IF_RS232C
+        InterfaceType = IF_RS232C
 
         InitCtlSetting()
         Load_Settings()
@@ -329,7 +329,7 @@ Public Class FrmStart
                     LAN_TimeOut = CShort(ValStr)
 
                 Case "[Interface]"
-                    Interface_Renamed = CShort(ValStr)
+                    InterfaceType = CShort(ValStr)
 
                 Case "[Mode_Ctl]"
                     ' WriteSetFile writes Mode_Ctl with CStr, which gives the enum's number, so
@@ -506,7 +506,7 @@ ReadCatch:
         WkStr = "[LAN_TimeOut]" & CStr(LAN_TimeOut)
         PrintLine(FileNumber, WkStr)
 
-        WkStr = "[Interface]" & CStr(Interface_Renamed)
+        WkStr = "[Interface]" & CStr(InterfaceType)
         PrintLine(FileNumber, WkStr)
 
         WkStr = "[Mode_Ctl]" & CStr(Mode_Ctl)

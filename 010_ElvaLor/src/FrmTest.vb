@@ -43,11 +43,11 @@ Friend Class FrmTest
 		ProgressBar.Value = 1
 		
 		Obj = Nothing
-		If Interface_Renamed = SGInterfaceSelect.SG_InterfaceSelect_RS232C_FTDI Then
+		If InterfaceType = SGInterfaceSelect.SG_InterfaceSelect_RS232C_FTDI Then
 			Obj = RSobj
 			Comm_Timeout = RSobj.TimeOut
 			Comm_Delimiter = RSobj.Delimiter
-		ElseIf Interface_Renamed = SGInterfaceSelect.SG_InterfaceSelect_LAN Then 
+		ElseIf InterfaceType = SGInterfaceSelect.SG_InterfaceSelect_LAN Then 
 			Obj = LANobj
 			LAN_TimeOut = LANobj.TimeOut
 			LAN_Delimiter = LANobj.Delimiter
@@ -60,7 +60,7 @@ Friend Class FrmTest
 		IsConnect = Std_ConnectTest(Obj)
 		If IsConnect = False Then
 			Obj.SGIOClose()
-			If Interface_Renamed = SGInterfaceSelect.SG_InterfaceSelect_LAN Then
+			If InterfaceType = SGInterfaceSelect.SG_InterfaceSelect_LAN Then
 				' Replace the LAN object with a new one after a failed test, carrying over the
 				' settings saved above so the next attempt uses the same host, port, delimiter and
 				' timeout.
@@ -101,9 +101,9 @@ Friend Class FrmTest
         Dim host As String = ""
 
         Obj = Nothing
-        If Interface_Renamed = SGInterfaceSelect.SG_InterfaceSelect_RS232C_FTDI Then
+        If InterfaceType = SGInterfaceSelect.SG_InterfaceSelect_RS232C_FTDI Then
             Obj = RSobj
-        ElseIf Interface_Renamed = SGInterfaceSelect.SG_InterfaceSelect_LAN Then
+        ElseIf InterfaceType = SGInterfaceSelect.SG_InterfaceSelect_LAN Then
             Obj = LANobj
             delimiter = LANobj.Delimiter
             timeout = LANobj.TimeOut
@@ -119,7 +119,7 @@ Friend Class FrmTest
             End If
         End If
 
-        If Interface_Renamed = SGInterfaceSelect.SG_InterfaceSelect_LAN Then
+        If InterfaceType = SGInterfaceSelect.SG_InterfaceSelect_LAN Then
             ' The LAN object is always replaced after a disconnect; the settings must be read from
             ' the old object before this point.
             LANobj = New SGLAN

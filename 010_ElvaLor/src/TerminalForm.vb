@@ -37,7 +37,7 @@ Friend Class TerminalForm
 		Dim Cancel As Boolean = eventArgs.Cancel
 		Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 		Timer1.Enabled = False
-		Select Case Interface_Renamed
+		Select Case InterfaceType
 			Case IF_RS232C
 				RSobj.IO_Read_Stop = True
 				RSobj.Msg_Show = False
@@ -129,7 +129,7 @@ Friend Class TerminalForm
 
                 Delim = ""
 
-                Select Case Interface_Renamed
+                Select Case InterfaceType
                     Case IF_RS232C
                         Delim = RSobj.Delimiter
                         RSobj.Msg_Show = False

@@ -53,7 +53,7 @@ Module mdlCommon
     End Structure
 
     Public Language As Boolean          '0:日本語,1:英語
-    Public Interface_Renamed As Short            '通信種類
+    Public InterfaceType As Short                '通信種類
     Public Comm_Delimiter As String         '区切り文字(RECOVED DATA）
     Public Comm_Timeout As Short            'Timeout time
 
@@ -437,7 +437,7 @@ Module mdlCommon
             SaveSetting("BelmeZo", "IniData", "OBDETO_M2_Lan_Timeout", LANobj.TimeOut)
             SaveSetting("BelmeZo", "IniData", "OBDETO_M2_CmdTimOut", CmdTimOut)
             SaveSetting("BelmeZo", "IniData", "OBDETO_M2_StpTimOut", StpTimOut)
-            SaveSetting("BelmeZo", "IniData", "OBDETO_M2_InterfaceType", Interface_Renamed)
+            SaveSetting("BelmeZo", "IniData", "OBDETO_M2_InterfaceType", InterfaceType)
             SaveSetting("BelmeZo", "IniData", "OBDETO_M2_Mode_Ctl", Mode_Ctl)
             SaveSetting("BelmeZo", "IniData", "OBDETO_M2_UnitStr1", UnitStr(0))
             SaveSetting("BelmeZo", "IniData", "OBDETO_M2_UnitStr2", UnitStr(1))
@@ -488,7 +488,7 @@ Module mdlCommon
             LANobj.TimeOut = GetSetting("BelmeZo", "IniData", "OBDETO_M2_Lan_Timeout", "20")
             CmdTimOut = GetSetting("BelmeZo", "IniData", "OBDETO_M2_CmdTimOut", 30)
             StpTimOut = GetSetting("BelmeZo", "IniData", "OBDETO_M2_StpTimOut", 60)
-            Interface_Renamed = CInt(GetSetting("BelmeZo", "IniData", "OBDETO_M2_InterfaceType", "1"))
+            InterfaceType = CInt(GetSetting("BelmeZo", "IniData", "OBDETO_M2_InterfaceType", "1"))
             ' The mode is stored as the ModeType integer, so reordering ModeType would change what
             ' saved values mean.
             Mode_Ctl = GetSetting("BelmeZo", "IniData", "OBDETO_M2_Mode_Ctl", "0")

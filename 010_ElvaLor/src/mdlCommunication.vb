@@ -427,10 +427,10 @@ Module mdlMarkCOM
         Dim Dlmt As String
 
         Dlmt = ""
-        If (Interface_Renamed = IF_RS232C) Then
+        If (InterfaceType = IF_RS232C) Then
             Dlmt = Comm_Delimiter
 
-        ElseIf Interface_Renamed = IF_LAN Then
+        ElseIf InterfaceType = IF_LAN Then
             Dlmt = LAN_Delimiter
 
         End If
@@ -467,10 +467,10 @@ Module mdlMarkCOM
         Dim Dlmt As String
 
         Dlmt = ""
-        If (Interface_Renamed = IF_RS232C) Then
+        If (InterfaceType = IF_RS232C) Then
             Dlmt = Comm_Delimiter
 
-        ElseIf Interface_Renamed = IF_LAN Then
+        ElseIf InterfaceType = IF_LAN Then
             Dlmt = LAN_Delimiter
 
         End If
@@ -506,10 +506,10 @@ Module mdlMarkCOM
         Dim Dlmt As String
 
         Dlmt = ""
-        If (Interface_Renamed = IF_RS232C) Then
+        If (InterfaceType = IF_RS232C) Then
             Dlmt = Comm_Delimiter
 
-        ElseIf Interface_Renamed = IF_LAN Then
+        ElseIf InterfaceType = IF_LAN Then
             Dlmt = LAN_Delimiter
 
         End If
@@ -552,10 +552,10 @@ Module mdlMarkCOM
         Dim Dlmt As String
 
         Dlmt = ""
-        If (Interface_Renamed = IF_RS232C) Then
+        If (InterfaceType = IF_RS232C) Then
             Dlmt = Comm_Delimiter
 
-        ElseIf Interface_Renamed = IF_LAN Then
+        ElseIf InterfaceType = IF_LAN Then
             Dlmt = LAN_Delimiter
 
         End If
@@ -597,10 +597,10 @@ Module mdlMarkCOM
         Dim Dlmt As String
 
         Dlmt = ""
-        If (Interface_Renamed = IF_RS232C) Then
+        If (InterfaceType = IF_RS232C) Then
             Dlmt = Comm_Delimiter
 
-        ElseIf Interface_Renamed = IF_LAN Then
+        ElseIf InterfaceType = IF_LAN Then
             Dlmt = LAN_Delimiter
 
         End If
@@ -642,10 +642,10 @@ Module mdlMarkCOM
         Dim Dlmt As String
 
         Dlmt = ""
-        If (Interface_Renamed = IF_RS232C) Then
+        If (InterfaceType = IF_RS232C) Then
             Dlmt = Comm_Delimiter
 
-        ElseIf Interface_Renamed = IF_LAN Then
+        ElseIf InterfaceType = IF_LAN Then
             Dlmt = LAN_Delimiter
 
         End If
@@ -700,9 +700,9 @@ Module mdlRS232C
 
         ' Interface 1 is serial and 3 is LAN. Any other value sends nothing and still returns
         ' True.
-        If (Interface_Renamed = IF_RS232C) Then
+        If (InterfaceType = IF_RS232C) Then
             Call RSobj.SGIOWrite(Wcmd)
-        ElseIf (Interface_Renamed = IF_LAN) Then
+        ElseIf (InterfaceType = IF_LAN) Then
             Call LANobj.SGIOWrite(Wcmd)
             System.Windows.Forms.Application.DoEvents()
         End If
@@ -746,10 +746,10 @@ LocalError:
         Read_Data = ""
         buff = ""
         Dlmt = ""
-        If (Interface_Renamed = IF_RS232C) Then
+        If (InterfaceType = IF_RS232C) Then
             Dlmt = Comm_Delimiter
             Timeout2 = Comm_Timeout         '2003.11.16Add
-        ElseIf (Interface_Renamed = IF_LAN) Then
+        ElseIf (InterfaceType = IF_LAN) Then
             Dlmt = LAN_Delimiter
             Timeout2 = LAN_TimeOut
         End If
@@ -765,12 +765,12 @@ LocalError:
             'ｽﾃｰｼｮｽに停止指示がきた場合
             If (TerminalEnd_Flg = True) Then
 
-                If (Interface_Renamed = IF_RS232C) Then
+                If (InterfaceType = IF_RS232C) Then
                     RSobj.IO_Read_Stop = True
                     RSobj.Msg_Show = False
                     GoTo Exit_Loop
 
-                ElseIf (Interface_Renamed = IF_LAN) Then
+                ElseIf (InterfaceType = IF_LAN) Then
                     LANobj.IO_Read_Stop = True
                     LANobj.Msg_Show = False
                     GoTo Exit_Loop
@@ -781,7 +781,7 @@ LocalError:
             '*********
             '* 受信処理
             '*********
-            If (Interface_Renamed = IF_RS232C) Then
+            If (InterfaceType = IF_RS232C) Then
                 buff = ""
                 If (RSobj.SGIORead(buff, 0) = True) Then
                     If buff <> "" Then
@@ -789,7 +789,7 @@ LocalError:
                         buff = ""
                     End If
                 End If
-            ElseIf (Interface_Renamed = IF_LAN) Then
+            ElseIf (InterfaceType = IF_LAN) Then
                 buff = ""
                 If (LANobj.SGIORead(buff, 0) = True) Then
                     System.Windows.Forms.Application.DoEvents()
@@ -884,7 +884,7 @@ Exit_Loop1:                                 'Communication Time Out?
 
         On Error GoTo LocalError
 
-        If (Interface_Renamed = IF_RS232C) Then              'RS-232C
+        If (InterfaceType = IF_RS232C) Then                  'RS-232C
             ' The stop flag is cleared before the open-state check, so serial reads are re-enabled
             ' even when the port is already open.
             RSobj.IO_Read_Stop = False '2007.10.4Add
@@ -892,7 +892,7 @@ Exit_Loop1:                                 'Communication Time Out?
             If (RSobj.IO_Open_State = True) Then GoTo Exit_Loop   '2003.8.28Add
             If (RSobj.SGIOOpen = False) Then GoTo LocalError
 
-        ElseIf (Interface_Renamed = IF_LAN) Then
+        ElseIf (InterfaceType = IF_LAN) Then
             If (LANobj.IO_Open_State = True) Then GoTo Exit_Loop   '2005.7.6Add
             If (LANobj.SGIOOpen = False) Then GoTo LocalError       '2005.8.25add
 
@@ -923,11 +923,11 @@ LocalError:
 
         On Error GoTo LocalError
 
-        If (Interface_Renamed = IF_RS232C) Then
+        If (InterfaceType = IF_RS232C) Then
             Call RSobj.SGIOClose()
             RSobj.IO_Read_DoEvents = True
 
-        ElseIf (Interface_Renamed = IF_LAN) Then
+        ElseIf (InterfaceType = IF_LAN) Then
             ' The settings are copied because LANobj is replaced below. Only Delimiter, TimeOut,
             ' PortNum and Host carry over to the new object, and IO_Read_DoEvents is set on the
             ' object being discarded.
@@ -1046,7 +1046,7 @@ LocalError:
     ''' Only the serial input buffer is cleared; the LAN link is not touched.
     ''' </summary>
     Public Sub RSBuf_Clear()
-        If (Interface_Renamed = IF_RS232C) Then
+        If (InterfaceType = IF_RS232C) Then
             RSobj.InBufClear()
         End If
     End Sub

@@ -26,7 +26,7 @@ Public Class FrmSample
         LANobj.PortNum = LAN_RemotePort
         LANobj.TimeOut = LAN_TimeOut
         LANobj.Delimiter = LAN_Delimiter
-        Interface_Renamed = IF_RS232C
+        InterfaceType = IF_RS232C
         InitCtlSetting()
         Load_Settings()
         If Mode_Ctl Then InitSHOTMode() Else InitHITMode()
@@ -51,7 +51,7 @@ Public Class FrmSample
     ''' <summary>Shows dialect and interface; the functions open only after a passed connection test.</summary>
     Private Sub ShowState()
         LabelState.Text = If(Mode_Ctl, "SHOT", "HIT") & " / " &
-            If(Interface_Renamed = IF_LAN, "LAN " & LANobj.Host & ":" & LANobj.PortNum, "RS-232C COM" & RSobj.CommPort)
+            If(InterfaceType = IF_LAN, "LAN " & LANobj.Host & ":" & LANobj.PortNum, "RS-232C COM" & RSobj.CommPort)
         If std_IsTestable Then LabelState.Text &= If(Language, " / 接続中 IP ", " / connected, IP ") & MemIP
         ButtonComm.Enabled = Not std_IsTestable
         ButtonUnit.Enabled = Not std_IsTestable

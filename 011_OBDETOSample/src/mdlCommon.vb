@@ -8,7 +8,7 @@ Module mdlCommon
     '通信インターフェース
     Public Const IF_RS232C As Short = 1
     ''' <summary>
-    ''' Interface_Renamed holds one of these codes. Load_Settings falls back to IF_RS232C when
+        ''' InterfaceType holds one of these codes. Load_Settings falls back to IF_RS232C when
     ''' nothing has been stored.
     ''' </summary>
     Public Const IF_LAN As Short = 3
@@ -23,7 +23,7 @@ Module mdlCommon
     '******************************************************
     '   言語フラグ
     Public Language As Boolean      '   言語フラグ ( True:JAPANESE / False:ENGLISH )
-    Public Interface_Renamed As Short
+    Public InterfaceType As Short
     Public Comm_Delimiter As String
     Public Comm_Timeout As Short
 
@@ -423,7 +423,7 @@ Module mdlCommon
 
             SaveSetting("BelmeZo", "IniData", "OBDETO_CmdTimOut", CmdTimOut)
             SaveSetting("BelmeZo", "IniData", "OBDETO_StpTimOut", StpTimOut)
-            SaveSetting("BelmeZo", "IniData", "OBDETO_InterfaceType", Interface_Renamed)
+            SaveSetting("BelmeZo", "IniData", "OBDETO_InterfaceType", InterfaceType)
             SaveSetting("BelmeZo", "IniData", "OBDETO_Mode_Ctl", Mode_Ctl)
             SaveSetting("BelmeZo", "IniData", "OBDETO_UnitStr1", UnitStr(0))
             SaveSetting("BelmeZo", "IniData", "OBDETO_UnitStr2", UnitStr(1))
@@ -463,7 +463,7 @@ Module mdlCommon
             StpTimOut = GetSetting("BelmeZo", "IniData", "OBDETO_StpTimOut", CStr(60))
             ' The value passes through CInt and is then stored in a Short. A stored number outside
             ' the Short range therefore throws and ends the load.
-            Interface_Renamed = CInt(GetSetting("BelmeZo", "IniData", "OBDETO_InterfaceType", CStr(IF_RS232C))) 'RS232CとLANをControlから選択する。
+            InterfaceType = CInt(GetSetting("BelmeZo", "IniData", "OBDETO_InterfaceType", CStr(IF_RS232C))) 'RS232CとLANをControlから選択する。
             Mode_Ctl = GetSetting("BelmeZo", "IniData", "OBDETO_Mode_Ctl", CStr(True)) 'RS232CとLANをControlから選択する。
             UnitStr(0) = GetSetting("BelmeZo", "IniData", "OBDETO_UnitStr1", "") 'for frmVarConstの値を引き継ぐ
             UnitStr(1) = GetSetting("BelmeZo", "IniData", "OBDETO_UnitStr2", "") 'for frmVarConstの値を引き継ぐ

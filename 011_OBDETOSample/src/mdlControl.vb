@@ -140,9 +140,9 @@ Module mdlControl
 
         ' 1 selects the serial delimiter and 3 the LAN one. The reply is cut at the first
         ' occurrence of that delimiter.
-        If Interface_Renamed = IF_RS232C Then
+        If InterfaceType = IF_RS232C Then
             strDelimiter = Comm_Delimiter
-        ElseIf Interface_Renamed = IF_LAN Then
+        ElseIf InterfaceType = IF_LAN Then
             strDelimiter = LAN_Delimiter
         End If
 
@@ -310,11 +310,11 @@ Module mdlControl
             ' The command goes out with the normal delimiter; only afterwards is Chr(26) put in
             ' front of it, so the read below runs past the comma-separated values up to the
             ' Chr(26) that ends the block.
-            If Interface_Renamed = IF_RS232C Then
+            If InterfaceType = IF_RS232C Then
                 strDelimiter = Comm_Delimiter 'デリミタの保存
                 Comm_Delimiter = Chr(26) & Comm_Delimiter  '[EOT]追加
                 RSobj.Delimiter = Comm_Delimiter  ' delimiterの再定義（クラスのプロパティ）
-            ElseIf Interface_Renamed = IF_LAN Then
+            ElseIf InterfaceType = IF_LAN Then
                 strDelimiter = LAN_Delimiter
                 LAN_Delimiter = Chr(26) & LAN_Delimiter  ' Chr(26)追加
                 LANobj.Delimiter = LAN_Delimiter
@@ -325,10 +325,10 @@ Module mdlControl
             ReadResult = SGRead(strREC, 0, False)
             ' The saved delimiter is put back before ReadResult is checked, so a failed read also
             ' leaves RSobj/LANobj with their normal delimiter.
-            If Interface_Renamed = IF_RS232C Then
+            If InterfaceType = IF_RS232C Then
                 Comm_Delimiter = strDelimiter 'ASCII(26)をCommunicationDelimiterから除去
                 RSobj.Delimiter = Comm_Delimiter ' delimiterの再定義（クラスのプロパティ）
-            ElseIf Interface_Renamed = IF_LAN Then
+            ElseIf InterfaceType = IF_LAN Then
                 LAN_Delimiter = strDelimiter
                 LANobj.Delimiter = LAN_Delimiter
             End If
@@ -444,9 +444,9 @@ Module mdlControl
 
         'MEMORY SWITCHの転送
 
-        If Interface_Renamed = IF_RS232C Then
+        If InterfaceType = IF_RS232C Then
             strDelimiter = Comm_Delimiter 'デリミタの保存
-        ElseIf Interface_Renamed = IF_LAN Then
+        ElseIf InterfaceType = IF_LAN Then
             strDelimiter = LAN_Delimiter
         End If
 
@@ -491,10 +491,10 @@ Module mdlControl
             ' is emptied just before that final write, so its only end marker is Chr(26).
             If i > MSHSC Then
                 strBuf = strBuf & Chr(26)  '転送の最後に[EOT]を付加する
-                If Interface_Renamed = IF_RS232C Then
+                If InterfaceType = IF_RS232C Then
                     Comm_Delimiter = ""
                     RSobj.Delimiter = Comm_Delimiter  ' delimiterの再定義（クラスのプロパティ）
-                ElseIf Interface_Renamed = IF_LAN Then
+                ElseIf InterfaceType = IF_LAN Then
                     LAN_Delimiter = ""
                     LANobj.Delimiter = LAN_Delimiter
                 End If
@@ -502,10 +502,10 @@ Module mdlControl
             If SGWrite(strBuf) = False Then GoTo ERRORMsg
         Loop
         ' The delimiter saved at entry is restored only after all chunks have been written.
-        If Interface_Renamed = IF_RS232C Then
+        If InterfaceType = IF_RS232C Then
             Comm_Delimiter = strDelimiter 'デリミタを元に戻す
             RSobj.Delimiter = Comm_Delimiter ' delimiterの再定義（クラスのプロパティ）
-        ElseIf Interface_Renamed = IF_LAN Then
+        ElseIf InterfaceType = IF_LAN Then
             LAN_Delimiter = strDelimiter
             LANobj.Delimiter = LAN_Delimiter
         End If
@@ -727,14 +727,14 @@ ERRORMsg:
             Threading.Thread.Sleep(10)
             strBuf = ""
             'デリミタの保存
-            If Interface_Renamed = IF_RS232C Then
+            If InterfaceType = IF_RS232C Then
                 ' As in GetMemorySwitch, Chr(26) is put in front of the delimiter only after the
                 ' request is written, and the saved delimiter is restored before ReadResult is
                 ' checked.
                 strDelimiter = Comm_Delimiter
                 Comm_Delimiter = Chr(26) & Comm_Delimiter
                 RSobj.Delimiter = Comm_Delimiter ' delimiterの再定義（クラスのプロパティ）
-            ElseIf Interface_Renamed = IF_LAN Then
+            ElseIf InterfaceType = IF_LAN Then
                 strDelimiter = LAN_Delimiter
                 LAN_Delimiter = Chr(26) & LAN_Delimiter ' Chr(26)追加
                 LANobj.Delimiter = LAN_Delimiter
@@ -743,10 +743,10 @@ ERRORMsg:
             '通信
             ReadResult = SGRead(strBuf, 0, True)
             'ASCII(26)をCommunicationDelimiterから除去
-            If Interface_Renamed = IF_RS232C Then
+            If InterfaceType = IF_RS232C Then
                 Comm_Delimiter = strDelimiter
                 RSobj.Delimiter = Comm_Delimiter ' delimiterの再定義（クラスのプロパティ）
-            ElseIf Interface_Renamed = IF_LAN Then
+            ElseIf InterfaceType = IF_LAN Then
                 LAN_Delimiter = strDelimiter
                 LANobj.Delimiter = LAN_Delimiter
             End If
@@ -883,30 +883,30 @@ ERRORMsg:
                 If SGWrite(strBuf) = False Then Throw New Exception()
                 ' Only for serial with HighSpeedFlg set, each line is followed by a 50 ms pause
                 ' and DoEvents. Otherwise lines are sent back to back.
-                If Interface_Renamed = IF_RS232C AndAlso HighSpeedFlg = True Then
+                If InterfaceType = IF_RS232C AndAlso HighSpeedFlg = True Then
                     Threading.Thread.Sleep(50)
                     Application.DoEvents()
                 End If
             Loop
 
             'Chr(26)
-            If Interface_Renamed = IF_RS232C Then
+            If InterfaceType = IF_RS232C Then
                 ' The delimiter is emptied so the Chr(26) below goes out as the end marker alone.
                 ' It is restored right after that write.
                 strDelimiter = Comm_Delimiter
                 Comm_Delimiter = ""
                 RSobj.Delimiter = Comm_Delimiter ' delimiterの再定義（クラスのプロパティ）
-            ElseIf Interface_Renamed = IF_LAN Then
+            ElseIf InterfaceType = IF_LAN Then
                 strDelimiter = LAN_Delimiter
                 LAN_Delimiter = ""
                 LANobj.Delimiter = LAN_Delimiter
             End If
             strBuf = Chr(26)
             If SGWrite(strBuf) = False Then Throw New Exception()
-            If Interface_Renamed = IF_RS232C Then
+            If InterfaceType = IF_RS232C Then
                 Comm_Delimiter = strDelimiter
                 RSobj.Delimiter = Comm_Delimiter
-            ElseIf Interface_Renamed = IF_LAN Then
+            ElseIf InterfaceType = IF_LAN Then
                 LAN_Delimiter = strDelimiter
                 LANobj.Delimiter = LAN_Delimiter
             End If
