@@ -114,7 +114,7 @@ namespace GIP101Sample
 				e.SuppressKeyPress = true;
 				if (MultiSend(SendText.Text))
 				{
-					MultiRecive();
+					MultiReceive();
 				}
 			}
 		}
@@ -140,7 +140,7 @@ namespace GIP101Sample
 		/// Polls the port on the UI thread and appends what arrives, until Rcv_Loop is cleared.
 		/// A nested call (Enter pressed again) leaves the polling to the outer one.
 		/// </summary>
-		bool MultiRecive()
+		bool MultiReceive()
 		{
 			if (Receiving)
 			{

@@ -13,7 +13,7 @@ Friend Class TerminalForm
         TORVORIO02A_object = New TORVORIO02A
         TORVORIO02A_object.SetTo_Mode_ACK_by_command()
         Timer1.Enabled = False  'タイマーストップ
-        ' An open MultiRecive loop under this click returns once it sees False.
+        ' An open MultiReceive loop under this click returns once it sees False.
         Rcv_Loop = False
         Me.Close()
     End Sub
@@ -25,7 +25,7 @@ Friend Class TerminalForm
     '================================================================================
 
     Private Sub TerminalForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        ' MultiRecive returns at once if Rcv_Loop is False, so it is set True here.
+        ' MultiReceive returns at once if Rcv_Loop is False, so it is set True here.
         TimCnt = 0             '各変数の初期化
         Timer1.Enabled = False
         Rcv_Loop = True
@@ -81,7 +81,7 @@ Friend Class TerminalForm
             Call Me.MultiSend(0, (SendText.Text)) 'シリアル送信
             ' This blocks until Rcv_Loop turns False. Further Enter presses are handled inside its
             ' DoEvents, nesting another send and receive.
-            Call MultiRecive()         ' シリアル受信
+            Call MultiReceive()         ' シリアル受信
         End If
     End Sub
     '================================================================================
@@ -105,7 +105,7 @@ Friend Class TerminalForm
 
         ' Ticks count from the send; a reply disables the timer again.
         Timer1.Enabled = True   'タイマ有効
-        ' A good send lets MultiRecive show the reply again after an earlier failed send.
+        ' A good send lets MultiReceive show the reply again after an earlier failed send.
         Rcv_Loop = True
         ' This Return keeps success from falling through into the error handler.
         Return (True)           '正常終了
@@ -127,7 +127,7 @@ ErrorHandler:
     '               メニューボタン押されたときはRcv_LoopがFalseになるのでループが解除される
     '   備考      :
     '=================================================================================
-    Public Function MultiRecive() As Boolean
+    Public Function MultiReceive() As Boolean
 
         On Error GoTo ErrorHandlerr
         '送信したデータを読み込み-----------------------------

@@ -56,7 +56,7 @@ Friend Class TerminalForm
 
         TerminalEnd_Flg = True
 
-        ' Clearing the flag ends a running MultiRecive loop on its next pass.
+        ' Clearing the flag ends a running MultiReceive loop on its next pass.
         Rcv_Loop = False
 
         eventArgs.Cancel = Cancel
@@ -78,7 +78,7 @@ Friend Class TerminalForm
         If KeyCode = 13 Then
 
             MultiSend(0, (SendText.Text))
-            MultiRecive()
+            MultiReceive()
 
         End If
 
@@ -122,12 +122,12 @@ EndSection:
 
     End Function
 
-    Public Function MultiRecive() As Boolean
+    Public Function MultiReceive() As Boolean
         On Error GoTo EndSection
 
         Dim TerminatorDelimiter As String
 
-        MultiRecive = True                                                          'Return Value
+        MultiReceive = True                                                          'Return Value
 
         ' Runs until Rcv_Loop is cleared by the form's closing or a send error. DoEvents keeps the
         ' form responsive, so keys and clicks are handled inside this loop.
@@ -183,7 +183,7 @@ EndSection:
 
 EndSection:
 
-        MultiRecive = False
+        MultiReceive = False
 
     End Function
 

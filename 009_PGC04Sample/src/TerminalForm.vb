@@ -45,7 +45,7 @@ Friend Class TerminalForm
                 LANobj.Msg_Show = False
         End Select
         TerminalEnd_Flg = True
-        ' MultiRecive checks this after each DoEvents, so clearing it ends its loop.
+        ' MultiReceive checks this after each DoEvents, so clearing it ends its loop.
         Rcv_Loop = False
         eventArgs.Cancel = Cancel
     End Sub
@@ -58,10 +58,10 @@ Friend Class TerminalForm
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
         If KeyCode = System.Windows.Forms.Keys.Enter Then
-            ' MultiRecive returns only when Rcv_Loop is cleared or a read fails; later keystrokes
+            ' MultiReceive returns only when Rcv_Loop is cleared or a read fails; later keystrokes
             ' are handled through its DoEvents.
             MultiSend(0, (SendText.Text))
-            MultiRecive()
+            MultiReceive()
         End If
     End Sub
 
@@ -93,14 +93,14 @@ L0:
     ''' Returns True when polling ends through Rcv_Loop, False when SGRead fails or times out (0) or an
     ''' error is raised.
     ''' </summary>
-    Function MultiRecive() As Boolean
+    Function MultiReceive() As Boolean
         On Error GoTo L1
         Dim Dlm As String
         Dim RecStr As String
         Dim EndPos As Short
         Dim RetFlg As Short
         Dim ShowTimeout As Boolean
-        MultiRecive = True
+        MultiReceive = True
 
         Do While True
             ' Lets the close button and timer ticks run while this loop holds the UI thread.
@@ -144,7 +144,7 @@ L0:
         Loop
         Exit Function
 L1:
-        MultiRecive = False
+        MultiReceive = False
     End Function
 
     Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick

@@ -2,7 +2,7 @@ Friend Class TerminalForm
 	Inherits System.Windows.Forms.Form
 	
 	''' <summary>
-	''' Set on load; cleared on closing or by a failed send, which stops MultiRecive.
+	''' Set on load; cleared on closing or by a failed send, which stops MultiReceive.
 	''' </summary>
 	Public Rcv_Loop As Boolean
 	''' <summary>
@@ -48,7 +48,7 @@ Friend Class TerminalForm
 		TerminalEnd_Flg = True
 		Rcv_Loop = False
 		' Rcv_Loop is cleared, whether the close button or the title bar's X closes the form, so
-		' that when the close returns into MultiRecive's DoEvents, the loop exits.
+		' that when the close returns into MultiReceive's DoEvents, the loop exits.
 
         eventArgs.Cancel = Cancel
 	End Sub
@@ -72,7 +72,7 @@ Friend Class TerminalForm
 
             ' Runs even after a failed send; Rcv_Loop is then False, so the loop exits on its
             ' first pass.
-            MultiRecive()
+            MultiReceive()
 
         End If
     End Sub
@@ -109,7 +109,7 @@ Friend Class TerminalForm
         Return True
     End Function
 
-    Public Function MultiRecive() As Boolean
+    Public Function MultiReceive() As Boolean
         Dim RetStr As String
         Dim Delim As String
         Dim Chk As Short
