@@ -120,7 +120,7 @@ Public Class CommDialog
         If IsNumeric(TextRange.Text) = False Then
             MsgBox(MSG_TEXT, MsgBoxStyle.Critical, My.Application.Info.Title)
             e.Cancel = True
-        ElseIf Val(TextRange.Text) < 0 Or Val(TextRange.Text) > 10 Then
+        ElseIf CDbl(TextRange.Text) < 0 Or CDbl(TextRange.Text) > 10 Then
             MsgBox(MSG_TEXT, MsgBoxStyle.Critical, My.Application.Info.Title)
             e.Cancel = True
         End If
