@@ -591,7 +591,8 @@ Err:
         If (ECC_controlMove(ECC_Handle, Axis, 0, 1) = NCB_Ok) Then
             If (ECC_Function.ECC_setReset(ECC_Handle, Axis) = NCB_Ok) Then
                 If (ECC_controlAutoReset(ECC_Handle, Axis, 1, 1) = NCB_Ok) Then
-                    ECC_controlContinousFwd(ECC_Handle, Axis, 1, 1)
+                    If ECC_controlContinousFwd(ECC_Handle, Axis, 1, 1) Then GoTo Err
+                    ECC_MoveType = 2
                     ' The loops below end when moving status reads 0, so this pause gives the
                     ' motion time to start before the first poll.
                     Thread.Sleep(ECC_SLEEP)
@@ -617,6 +618,7 @@ Err:
                         ' is still turned off and the function returns True.
                         If Not WR_Move_Stp Then
                             If ECC_controlContinousBkwd(ECC_Handle, Axis, 1, 1) Then GoTo Err
+                            ECC_MoveType = 3
                             Thread.Sleep(ECC_SLEEP)
                             WR_Doing = True
                             While True
@@ -657,6 +659,7 @@ Err:
                                     ECC_d_InposiMin = ECC_d_TargetPosition - InPosition
                                     ECC_d_InposiMax = ECC_d_TargetPosition + InPosition
                                     If (ECC_controlMove(ECC_Handle, Axis, 1, 1)) Then GoTo Err
+                                    ECC_MoveType = 1
                                     Thread.Sleep(ECC_SLEEP)
                                     ' A failed wait is only reported and does not change the
                                     ' result of this function.
@@ -673,6 +676,8 @@ Err:
             End If
         End If
 Err:
+        If ECC_MoveType <> 0 Then ECC_Stop(Axis)
+        ECC_controlAutoReset(ECC_Handle, Axis, 0, 1)
         IO_Error = -3
         If ECC_DispMsg Then MessageBox.Show("Error occured in ECC_ReturnOrigin!", My.Application.Info.Title, _
                                             MessageBoxButtons.OK, MessageBoxIcon.Error)
