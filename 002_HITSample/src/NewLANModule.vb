@@ -630,6 +630,7 @@ SET_ERROR:
         Get_CurrentValue = IP_Num
         Exit Function
 Error_Point:
+        If sip IsNot Nothing Then sip.SGIOClose()
         sip = Nothing
         Get_CurrentValue = ""
     End Function
