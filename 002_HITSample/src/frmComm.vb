@@ -122,6 +122,8 @@ Public Class frmComm
         ElseIf Interface_Renamed = 3 Then
             My.Forms.frmLAN.ShowDialog()
         End If
+        RS232C_Stng.Dispose()
+        USB_Stng.Dispose()
     End Sub
 
     ' ツールチップの設定
