@@ -30,7 +30,7 @@ Friend Class frmTest
 	Private Sub TestCommand_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TestCommand.Click
 		
 		Dim Ret As Boolean
-		Dim one_sec As Single
+		Dim one_sec As Double
 		Dim iftype As Object
 		Dim iftype1 As String = ""
         Dim Timeout, portnum As Integer
@@ -76,10 +76,10 @@ Friend Class frmTest
                 USB_Success_Flg = Ret
             End If
             If USB_Success_Flg = True Then
-                one_sec = CSng(DateAndTime.Timer)
+                one_sec = DateAndTime.Timer
                 ' Waits about two seconds after the driver connects, pumping messages so the form
                 ' keeps redrawing.
-                Do While DateAndTime.Timer < one_sec + 2
+                Do While DateAndTime.Timer >= one_sec AndAlso DateAndTime.Timer < one_sec + 2
                     System.Windows.Forms.Application.DoEvents()
                 Loop
                 Ret = std_ConnectTest(iftype, 1)
@@ -157,7 +157,7 @@ Friend Class frmTest
             End If
         End If
 		
-        If Interface_Renamed = 3 Then
+        If Interface_Renamed = 3 And LANobj.IO_Open_State = False Then
             LANobj = New SGLAN
             LANobj.Delimiter = iftype1
             LANobj.TimeOut = Timeout
