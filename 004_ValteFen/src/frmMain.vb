@@ -59,7 +59,7 @@ Public Class frmMain
 
             ' An ID of 0 or above 51 gives an index outside 0 to 50. That throws here and the
             ' empty Catch leaves no option checked.
-            PictureMark(MachinID - 1).Visible = True
+            If MachinID = 40 Then PictureMark(31).Visible = True Else PictureMark(MachinID - 1).Visible = True
             OptionMark(MachinID - 1).Checked = True
 
         Catch ex As Exception
