@@ -162,12 +162,12 @@ Partial Friend Class AxisCtlForm
 		
 		' AxesNo is saved and restored around DisableControl, so the move uses the axis that was
 		' selected before the call.
+		If Check2Act = False Then Exit Sub
 		n = AxesNo
 		DisableControl(Me)
 		AxesNo = n
 		_Stop_0.Enabled = True
 		_Stop_0.Focus()
-		If Check2Act = False Then Exit Sub
 		If AxesCtl(AxesNo).MovePosition(1) = True Then
 			e = AxesCtl(AxesNo).StatusP(1)
 			' If the controller gives no reply, the position is left unchanged, but the busy flag
@@ -586,9 +586,9 @@ Jump:
 			End If
 		Next 
 		
-		If Check2Act = False Then Exit Sub
-		
 		If std_IsTestable = False Then Return
+		
+		If Check2Act = False Then Exit Sub
 		
 		'ver0.7.0
 		n = AxesNo
@@ -613,9 +613,9 @@ Jump:
 			End If
 		Next 
 		
-		If Check2Act = False Then Exit Sub
-		
 		If std_IsTestable = False Then Return
+		
+		If Check2Act = False Then Exit Sub
 		
 		'ver0.7.0
 		n = AxesNo
@@ -680,9 +680,9 @@ Jump:
 			End If
 		Next k
 		
-		If Check2Act = False Then Exit Sub
-		
 		If std_IsTestable = False Then Return
+		
+		If Check2Act = False Then Exit Sub
 		
 		'ver0.7.0
 		n = AxesNo
@@ -713,9 +713,9 @@ Jump:
 			End If
 		Next k
 		
-		If Check2Act = False Then Exit Sub
-		
 		If std_IsTestable = False Then Return
+		
+		If Check2Act = False Then Exit Sub
 		
 		'ver0.7.0
 		n = AxesNo
