@@ -181,7 +181,7 @@ Friend Class MainForm
         Comm_Flow64 = CShort(GetSetting("BelmeZo", "IniData", "Comm_Flow", 2))
         Comm_Delimiter = GetSetting("BelmeZo", "IniData", "Comm_Delimiter", vbCrLf)
         Comm_Timeout = GetSetting("BelmeZo", "IniData", "Comm_Timeout", 30)
-        Start_Wiz = False
+        Start_Wiz = GetSetting("BelmeZo", "IniData", "Start_Wiz", False)
 
         CmdTimOut = GetSetting("BelmeZo", "IniData", "CmdTimOut", 30)
         StpTimOut = GetSetting("BelmeZo", "IniData", "StpTimOut", 60)
@@ -221,7 +221,7 @@ Friend Class MainForm
         ' relaunching ValteFen.exe.
         If Ret = 0 Then
             ValteFenMode = False
-            OpeMode = Mid(tmpCmd, Ret + 5, 2)
+            OpeMode = CStr(cl)
         Else
             ValteFenMode = True
             OpeMode = Mid(tmpCmd, Ret + 5, 2)
@@ -817,6 +817,15 @@ Friend Class MainForm
                 PictureStage_3.Visible = False
                 GroupBoxStage.Enabled = False
                 LabelStage.Text = "PDM Series"
+            ElseIf Controller = 37 Then
+                PictureStage_0.Visible = False
+                PictureStage_1.Visible = False
+                PictureStage_2.Visible = False
+                PictureStage_3.Visible = False
+                PictureStage_4.Visible = True
+                PictureStage_5.Visible = False
+                GroupBoxStage.Enabled = False
+                LabelStage.Text = "RMH Series"
             Else
                 PictureStage_0.Visible = True
                 PictureStage_1.Visible = False
