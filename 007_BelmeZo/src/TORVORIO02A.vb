@@ -479,7 +479,7 @@ Friend Class TORVORIO02A
     ''' <summary>
     ''' Expects Division_number values, so 0 gives "S:x1" and 1 gives "S:x2". The class constants
     ''' Div1 = 1 and Div2 = 2 do not match: passing Div2 returns "-1". On a type A device the result
-    ''' is Nothing, because nothing is assigned.
+    ''' is "-1".
     ''' </summary>
     Public Function DivisionSet(ByRef DivisionSetNumber As Short, ByRef Axis As Short) As String
 
@@ -494,6 +494,8 @@ Friend Class TORVORIO02A
             Else
                 DivisionSet = "-1"
             End If
+        Else
+            DivisionSet = "-1"
         End If
 
 
@@ -533,7 +535,7 @@ Friend Class TORVORIO02A
             If MethodOfReturnToOrigineNumber = Method_of_return.NORM_method Then MethodOfReturnToOrigine = MethodOfReturnToOrigine & "4"
             If MethodOfReturnToOrigineNumber = Method_of_return.MARK_method Then MethodOfReturnToOrigine = MethodOfReturnToOrigine & "5"
             If MethodOfReturnToOrigineNumber = Method_of_return.Not_return_origin Then MethodOfReturnToOrigine = MethodOfReturnToOrigine & "0"
-            If Len(MethodOfReturnToOrigine) < 1 Then MethodOfReturnToOrigine = "-1"
+            If Len(MethodOfReturnToOrigine) < 6 Then MethodOfReturnToOrigine = "-1"
         Else
 
             MethodOfReturnToOrigine = "-1"
