@@ -173,7 +173,7 @@ ErrorHandlerr:
     '   備考      :
     '=================================================================================
     Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
-        TimCnt = TimCnt + 1 'タイムアウト時間カウント
+        If TimCnt < Short.MaxValue Then TimCnt = TimCnt + 1 'タイムアウト時間カウント
     End Sub
     '================================================================================
     '   機能      :TerminalForm 終了後のターミナル関数
