@@ -78,7 +78,7 @@ Friend Class TestDialog
                     Str2 = My.Resources.Resources.ResourceManager.GetString("str" & ResId + 904)  'エラー　 "Error"
                     Str3 = My.Resources.Resources.ResourceManager.GetString("str" & ResId + 910)  '無効な文字列が入力されました。
                 End If
-                MsgBox(Str2, MsgBoxStyle.Exclamation, Str3)
+                MsgBox(Str3, MsgBoxStyle.Exclamation, Str2)
                 MainForm.SerialPort1.Close()
             Finally
             End Try
