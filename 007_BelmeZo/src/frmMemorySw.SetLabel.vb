@@ -568,7 +568,7 @@ Partial Friend Class frmMemorySw
             .Item(1, 6).Value = "MODE SEL"
             .Item(1, 7).Value = "COMM/ACK"
             .Item(1, 8).Value = "SENSOR MODE1"
-            .Item(1, 9).Value = "SENSOR MODE2)"
+            .Item(1, 9).Value = "SENSOR MODE2"
             .Item(1, 10).Value = "SENSOR MODE3"
             .Item(1, 11).Value = "INPOS1"
             .Item(1, 12).Value = "INPOS2"
