@@ -221,50 +221,32 @@ Partial Friend Class frmMemorySw
                         If DGVMem(2, 14).Value <> Setup_value_15 Then
                             Setup_value_15 = DGVMem(2, 14).Value
                             SetupNumberWrite(15) = True
-                        Else
-                            SetupNumberWrite(15) = False
                         End If
-                        Setup_value_15 = CmbInput.SelectedIndex
                     Case 15 * -DataGridViewCellChangeEventEnable
                         If DGVMem(2, 15).Value <> Setup_value_16 Then
                             Setup_value_16 = DGVMem(2, 15).Value
                             SetupNumberWrite(16) = True
-                        Else
-                            SetupNumberWrite(16) = False
                         End If
-                        Setup_value_16 = CmbInput.SelectedIndex
                     Case 16 * -DataGridViewCellChangeEventEnable
                         If DGVMem(2, 16).Value <> Setup_value_17 Then
                             Setup_value_17 = DGVMem(2, 16).Value
                             SetupNumberWrite(17) = True
-                        Else
-                            SetupNumberWrite(17) = False
                         End If
-                        Setup_value_17 = CmbInput.SelectedIndex
                     Case 17 * -DataGridViewCellChangeEventEnable
                         If DGVMem(2, 17).Value <> Setup_value_18 Then
                             Setup_value_18 = DGVMem(2, 17).Value
                             SetupNumberWrite(18) = True
-                        Else
-                            SetupNumberWrite(18) = False
                         End If
-                        Setup_value_18 = CmbInput.SelectedIndex
                     Case 18 * -DataGridViewCellChangeEventEnable
                         If DGVMem(2, 18).Value <> Setup_value_19 Then
                             Setup_value_19 = DGVMem(2, 18).Value
                             SetupNumberWrite(19) = True
-                        Else
-                            SetupNumberWrite(19) = False
                         End If
-                        Setup_value_19 = CmbInput.SelectedIndex
                     Case 19 * -DataGridViewCellChangeEventEnable
                         If DGVMem(2, 19).Value <> Setup_value_20 Then
                             Setup_value_20 = DGVMem(2, 19).Value
                             SetupNumberWrite(20) = True
-                        Else
-                            SetupNumberWrite(20) = False
                         End If
-                        Setup_value_20 = CmbInput.SelectedIndex
                 End Select
             Case Else
                 Select Case DGVMem.CurrentCell.RowIndex
@@ -301,7 +283,7 @@ Partial Friend Class frmMemorySw
                             iData = CmbInput.SelectedIndex
                     End Select
 
-                Case ctlName.PK_501, ctlName.Fine_501, ctlName.FINE_01
+                Case ctlName.PK_501, ctlName.Fine_501, ctlName.FINE_01, ctlName.Fine_01G
                     Select Case DGVMem.CurrentCell.RowIndex
                         Case 0
                             iData = (CmbInput.SelectedIndex + 1)
@@ -349,7 +331,8 @@ Partial Friend Class frmMemorySw
             End Select
 
             ' The switch number is resolved after iData is chosen. SHOT_702 and SHOT_702H go
-            ' through their row tables, and every other controller uses the row plus 1.
+            ' through their row tables, TORVORIO_02A is not written here, and every other
+            ' controller uses the row plus 1.
             If Controller = ctlName.SHOT_702 Then
                 Dim iIndexNo As Short = DGVMem.CurrentCell.RowIndex + 1
                 Dim idx As Short = RowToIdx(iIndexNo)
@@ -360,6 +343,8 @@ Partial Friend Class frmMemorySw
                 Dim idx As Short = RowToIdx_702H(iIndexNo)
 
                 CtlModule.WriteMemorySwitch(idx, iData)
+            ElseIf Controller = ctlName.TORVORIO_02A Then
+                ' The setup value is kept by the selection handler and not written here.
             Else
                 CtlModule.WriteMemorySwitch(DGVMem.CurrentCell.RowIndex + 1, iData)
             End If
@@ -409,8 +394,10 @@ Partial Friend Class frmMemorySw
                 If Not Langage Then StrMsg = StrMsg.Replace("MemorySwitch", "Setup")
                 MsgBox(StrMsg, vbOKOnly + vbCritical, StrTitle)
                 StsBar1.Items(0).Text = My.Resources.ResourceManager.GetString("str" & (ResId + 164))
-                ' This return, like the one below, leaves ReadMemFlg True and the wait cursor
-                ' showing. CmdSaveMemorySw is enabled only at the end of a complete load.
+                ' This return, like the one below, clears ReadMemFlg and restores the cursor.
+                ' CmdSaveMemorySw is enabled only at the end of a complete load.
+                Me.Cursor = Cursors.Default
+                ReadMemFlg = False
                 Exit Sub
             End If
         Else
@@ -423,6 +410,8 @@ Partial Friend Class frmMemorySw
                 StsBar1.Items(0).Text = My.Resources.ResourceManager.GetString("str" & (ResId + 164))  ' メモリスイッチ読込み失敗
                 If Langage Then StsBar1.Items(0).Text = StsBar1.Items(0).Text.Replace("メモリスイッチ", "設定")
                 If Not Langage Then StsBar1.Items(0).Text = StsBar1.Items(0).Text.Replace("MemorySwitch", "Setup")
+                Me.Cursor = Cursors.Default
+                ReadMemFlg = False
                 Exit Sub
             End If
         End If
@@ -506,7 +495,7 @@ Partial Friend Class frmMemorySw
         CmdSaveMemorySw.Enabled = True
         Me.Cursor = Cursors.Default
 
-        ' ReadMemFlg is cleared only on this successful path.
+        ' ReadMemFlg is cleared here on the successful path.
         ReadMemFlg = False
     End Sub
 
