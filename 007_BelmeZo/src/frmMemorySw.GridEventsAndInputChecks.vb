@@ -218,7 +218,7 @@ Partial Friend Class frmMemorySw
                             val = "100"
                         End If
                 End Select
-            Else
+            ElseIf Controller <> 29 AndAlso Controller <> 42 Then
                 Idx = e.RowIndex + 1
 
             End If
@@ -302,7 +302,7 @@ Partial Friend Class frmMemorySw
                 End If
 
             Case 37, 38
-                If val_i >= 0 AndAlso val_i <= 32000 Then
+                If IsNumeric(Value) AndAlso val_i >= 0 AndAlso val_i <= 32000 Then
                     Return True
                 Else
                     Return False
