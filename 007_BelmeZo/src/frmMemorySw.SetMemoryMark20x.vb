@@ -20,7 +20,6 @@ Partial Friend Class frmMemorySw
             DGVMem.Item(1, NumberRows).Style.BackColor = Color.White
             DGVMem.Item(1, NumberRows).Style.ForeColor = Me.ForeColor
             DGVMem.Item(0, NumberRows).Style.BackColor = Color.White
-            DGVMem.Item(1, NumberRows).Value = "test"
         End If
     End Sub
 
