@@ -238,9 +238,9 @@ Public Class frmPulseSet
 
         If RadioPulseType_1.Checked = True Then     '分割数指定時
             PulseType = 0
-            ' The enabled control is the source. Combo-list controllers have the combo enabled,
-            ' and other controllers have only TextDivide enabled.
-            If ComboDivide.Enabled Then
+            ' The visible control is the source. Combo-list controllers show the combo, and other
+            ' controllers show only TextDivide.
+            If ComboDivide.Visible Then
                 UnitDivide = Val(ComboDivide.SelectedItem.ToString)
             Else
                 ' Val gives 0 for text with no leading number. The result is converted to Short,
