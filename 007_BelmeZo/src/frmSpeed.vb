@@ -174,7 +174,7 @@ Public Class frmSpeed
                 TickFre = Speed / 10
             End If
             '　トラックバーの最小速度を設定する
-            TrackBarSpeed.Minimum = FastMin
+            TrackBarSpeed.Minimum = CInt(Math.Ceiling(CDbl(ConvPulseToUnit(AxesNo, FastMin))))
             '　トラックバーの最大速度を設定する
             TrackBarSpeed.Maximum = Speed
 
@@ -243,10 +243,10 @@ Public Class frmSpeed
                     RateS = 200
                 Else
                     FastS = RetSpeed
-                    ' Assigning the quotient to an Integer rounds half to even. FastS 250 gives
-                    ' SlowS 2, 150 also gives 2, and any FastS below 50 gives 0. The slider path
-                    ' divides by 10 instead.
-                    SlowS = FastS / 100
+                    ' Assigning the quotient to an Integer rounds half to even, as on the slider
+                    ' path; a result of 0 is raised to 1.
+                    SlowS = FastS / 10
+                    If SlowS <= 0 Then SlowS = 1
                     RateS = 200
                 End If
                 'Vmax[pps],Ｖｍin[pps]の設定の最低単位は１００ｐｐｓ
@@ -416,7 +416,7 @@ Public Class frmSpeed
         Dim Speed As Double ' フォームの速度(mm/sec, deg/sec)
 
         ' The detail dialog works on copies, so if it is cancelled nothing here changes.
-        Dim bForm2 As frmSpeedDetail = New frmSpeedDetail()
+        Using bForm2 As frmSpeedDetail = New frmSpeedDetail()
         bForm2.SlowS = SlowS
         bForm2.FastS = FastS
         bForm2.RateS = RateS
@@ -433,6 +433,7 @@ Public Class frmSpeed
         FastS = bForm2.FastS
         RateS = bForm2.RateS
         RangeS = bForm2.RangeS
+        End Using
         '　　○テキストボックスの表示速度を変換する
         Speed = ConvPulseToUnit(AxesNo, FastS)
         TextSpeed.Text = CStr(Speed)
