@@ -241,10 +241,9 @@ jmp_ErrorHandle:
         strErr = My.Resources.ResourceManager.GetString("str" & CStr(ResId + 901))
         Dim strTitle As String = My.Resources.ResourceManager.GetString("str" & CStr(ResId + 902))
         MsgBox(strErr, MsgBoxStyle.Critical, strTitle)
-        ' The box is reset to the last accepted SlowS, but CInt rounds the unit value to a whole
-        ' number. For example, 2.5 shows as 2, unlike the unrounded text shown at load.
-        V_Int = CInt(ConvPulseToUnit(AxesNo, SlowS))
-        TextS.Text = CStr(V_Int)
+        ' The box is reset to the last accepted SlowS, shown unrounded as at load.
+        V_Dbl = ConvPulseToUnit(AxesNo, SlowS)
+        TextS.Text = CStr(V_Dbl)
         e.Cancel = True
     End Sub
 
@@ -306,9 +305,9 @@ jmp_ErrorHandle:
         strErr = My.Resources.ResourceManager.GetString("str" & CStr(ResId + 901))
         Dim strTitle As String = My.Resources.ResourceManager.GetString("str" & CStr(ResId + 902))
         MsgBox(strErr, MsgBoxStyle.Critical, strTitle)
-        ' Same reset as for Slow, rounded to a whole unit.
-        V_Int = CInt(ConvPulseToUnit(AxesNo, FastS))
-        TextF.Text = CStr(V_Int)
+        ' Same reset as for Slow, unrounded.
+        V_Dbl = ConvPulseToUnit(AxesNo, FastS)
+        TextF.Text = CStr(V_Dbl)
         e.Cancel = True
     End Sub
 
