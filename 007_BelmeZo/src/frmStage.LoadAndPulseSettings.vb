@@ -486,7 +486,7 @@ Partial Public Class frmStage
     ''' AxNo and in which B_2 radio button they test.
     ''' </summary>
     Private Sub ButtonSetmpp_Ax1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSetmpp_Ax1.Click
-        Dim frmMove As frmPulseSet = New frmPulseSet
+        Using frmMove As frmPulseSet = New frmPulseSet
 
         ' For these controllers the button does nothing, and no per-pulse values change. The
         ' frmPulseSet instance created above is not shown.
@@ -524,10 +524,11 @@ Partial Public Class frmStage
         If PulseType(AxNo) = 0 Then   ' パルスと動作単位の関係が直線、回転の場合
             CalcMovePerPulse(AxNo)
         End If
+        End Using
     End Sub
 
     Private Sub ButtonSetmpp_Ax2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSetmpp_Ax2.Click
-        Dim frmMove As frmPulseSet = New frmPulseSet
+        Using frmMove As frmPulseSet = New frmPulseSet
         If Controller = 13 Or Controller = 11 Or Controller = 12 Or Controller = 19 Or Controller = 20 Or Controller = 21 Or Controller = 22 Or Controller = 30 Then Exit Sub
 
         Dim AxNo As Short = 2
@@ -554,10 +555,11 @@ Partial Public Class frmStage
         If PulseType(AxNo) = 0 Then   ' パルスと動作単位の関係が直線、回転の場合
             CalcMovePerPulse(AxNo)
         End If
+        End Using
     End Sub
 
     Private Sub ButtonSetmpp_Ax3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSetmpp_Ax3.Click
-        Dim frmMove As frmPulseSet = New frmPulseSet
+        Using frmMove As frmPulseSet = New frmPulseSet
 
         If Controller = 13 Or Controller = 11 Or Controller = 12 Or Controller = 19 Or Controller = 20 Or Controller = 21 Or Controller = 22 Or Controller = 30 Then Exit Sub
 
@@ -583,10 +585,11 @@ Partial Public Class frmStage
         If PulseType(AxNo) = 0 Then   ' パルスと動作単位の関係が直線、回転の場合
             CalcMovePerPulse(AxNo)
         End If
+        End Using
     End Sub
 
     Private Sub ButtonSetmpp_Ax4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSetmpp_Ax4.Click
-        Dim frmMove As frmPulseSet = New frmPulseSet
+        Using frmMove As frmPulseSet = New frmPulseSet
 
         If Controller = 13 Or Controller = 11 Or Controller = 12 Or Controller = 19 Or Controller = 20 Or Controller = 21 Or Controller = 22 Or Controller = 30 Then Exit Sub
 
@@ -612,6 +615,7 @@ Partial Public Class frmStage
         If PulseType(AxNo) = 0 Then   ' パルスと動作単位の関係が直線、回転の場合
             CalcMovePerPulse(AxNo)
         End If
+        End Using
     End Sub
 
 End Class
