@@ -563,8 +563,7 @@ Retry1:
         '3'現在位置を原点にする
         AX = AxisNumber
         If Wait_Ready_HIT(AX) = False Then
-            FreeHold = False
-            Exit Function
+            GoTo Retry1
         End If
 
         ' Mode is passed straight to SGobj.FreeHold to choose free or hold.
