@@ -102,6 +102,7 @@ Module NewLANModule
         Dim Kaisuu, iLoop, LoopKai As Integer
         Dim TagKind As Byte
         Dim Ret As Boolean
+        Dim IsOpen As Boolean
         Dim GW_1, GW_2, GW_3, GW_4 As String
         Dim DAT_1, DAT_2, DAT_3, DAT_4 As String
         Dim Tmp_Obj As Object = Nothing
@@ -157,6 +158,7 @@ Module NewLANModule
             .Delimiter = vbCr
             Ret = .SGIOOpen
         End With
+        IsOpen = Ret
         ' If the connection cannot be opened, control falls through to ChgError and the function
         ' returns False.
         If Ret = False Then
@@ -273,6 +275,7 @@ Module NewLANModule
             Return (Ret)
         End If
 ChgError:
+        If IsOpen Then Ret = o_P.SGIOClose
         o_P = Nothing
         Return False
     End Function
@@ -286,6 +289,7 @@ ChgError:
         Dim o_P As SGLANClass = New SGLANClass()
         Dim IP_SET_Port_OUT As String 'IPアドレス、GW、NetマスクもPortNo
         Dim Ret As Boolean
+        Dim IsOpen As Boolean
         Dim Tmp_Obj As Object = Nothing
 
         ' Unlike Chg_NetInfo, this connects to the address passed in.
@@ -295,6 +299,7 @@ ChgError:
             .Delimiter = vbCr
             Ret = .SGIOOpen
         End With
+        IsOpen = Ret
         IP_SET_Port_OUT = CType(Port_Num, System.String)
         System.Threading.Thread.Sleep(300)
         Ret = o_P.SGIORead(Tmp_Obj, 143)
@@ -439,6 +444,7 @@ ChgError:
         o_P = Nothing
         Return (Ret)
 ChangeEnd2:
+        If IsOpen Then Ret = o_P.SGIOClose
         o_P = Nothing
         Return False
     End Function
@@ -449,6 +455,7 @@ ChangeEnd2:
         Dim Tmp_Data As String = Nothing
         Dim InStr_Pos As Integer
         Dim Ret As Boolean
+        Dim IsOpen As Boolean
         Dim o_P As SGLANClass = New SGLANClass()
         With o_P
             .Host = IP
@@ -456,6 +463,7 @@ ChangeEnd2:
             .Delimiter = vbCr
             Ret = .SGIOOpen
         End With
+        IsOpen = Ret
         '
         System.Threading.Thread.Sleep(300)
         ' Any failed read or write, or a label that is not found, returns an empty string.
@@ -518,6 +526,7 @@ ChangeEnd2:
         End If
         Exit Function
 GetCVErr:
+        If IsOpen AndAlso o_P IsNot Nothing Then Ret = o_P.SGIOClose
         o_P = Nothing
         Get_CurrentValue = ""
     End Function
