@@ -328,7 +328,9 @@ S_ERR:
             Rcmd = ""
             Return True
         End If
-        Start_Timer(TimeOut * 10)
+        If TimeOut Then
+            Start_Timer(TimeOut * 10)
+        End If
 
         Do
             If IO_Read_DoEvents = True Then
@@ -348,7 +350,7 @@ S_ERR:
                 ' outside 32 to 127, including CR and LF, become spaces. Because of that, a
                 ' control-character delimiter such as vbCrLf is never found in this mode, and only
                 ' the length ends the read.
-                For Di = 0 To Rnum - 1
+                For Di = 0 To Total - 1
                     If RData(Di) >= 32 And RData(Di) <= 127 Then
                         Tcommand = Tcommand + Chr(RData(Di))
                     Else
@@ -379,7 +381,7 @@ S_ERR:
 
             If Rnum Then                'a length to end
                 ' Rcmd gets all collected text, which can be longer than Rnum.
-                If Len(Tcommand) >= Rnum Then
+                If Len(Tcommand) >= Rnum Or Not LAN_Stream.DataAvailable Then
                     Rcmd = Tcommand
                     Exit Do
                 End If
