@@ -78,6 +78,7 @@ Public Class frmComm
         ElseIf Interface_Renamed = 3 Then
             My.Forms.frmLAN.ShowDialog()
         End If
+        obj.Dispose()
     End Sub
 
     Private Sub SetToolTip()
