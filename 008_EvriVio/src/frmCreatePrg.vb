@@ -125,7 +125,7 @@ Friend Class frmCreatePrg
         End If
 
         'Waitタイムをチェック
-        If TxtInput(4).Text > (256 * 10) Then
+        If Wait > (256 * 10) Then
             If Language = True Then
                 MsgBox("停止時間は256秒までです。", MsgBoxStyle.Critical, My.Application.Info.Title)
             Else
