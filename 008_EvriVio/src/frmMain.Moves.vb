@@ -51,6 +51,15 @@ Partial Friend Class frmMain
         Next
     End Sub
 
+    Private Sub RestoreAfterMoveInputError()
+        Actflg = False
+        Call DispAxisReadyBusy(AxesNo)
+        TimerIOEnable(True)
+        MenuEnable(True)
+        TimerPositionEnable(True)
+        CtlEnable(True)
+    End Sub
+
     ''' <summary>
     ''' Absolute move of the selected axis (AxesNo) to the negated entered value. Index picks the
     ''' speed preset, not the axis.
@@ -83,13 +92,21 @@ Partial Friend Class frmMain
         ' In Mode_Ctl the text is taken as a raw count. Otherwise it is scaled by 100000, e.g. 1.5
         ' becomes 150000. CInt rounds halves to even and throws above Integer.MaxValue
         ' (21474.83647 scaled). Non-numeric text throws.
-        If Mode_Ctl Then
-            MoveData = CInt(TextMove(AxesNo - 1).Text)
-        Else
-            MoveDataM = CDbl(TextMove(AxesNo - 1).Text)
-            MoveDataM = MoveDataM * 100000.0#
-            MoveData = CInt(MoveDataM)
-        End If
+        Try
+            If Mode_Ctl Then
+                MoveData = CInt(TextMove(AxesNo - 1).Text)
+            Else
+                MoveDataM = CDbl(TextMove(AxesNo - 1).Text)
+                MoveDataM = MoveDataM * 100000.0#
+                MoveData = CInt(MoveDataM)
+            End If
+        Catch ex As InvalidCastException
+            RestoreAfterMoveInputError()
+            Exit Sub
+        Catch ex As OverflowException
+            RestoreAfterMoveInputError()
+            Exit Sub
+        End Try
 
         '2017.02.20 ADD ---
         If Mode_Ctl Then
@@ -150,13 +167,21 @@ Partial Friend Class frmMain
 
         WR_Move_Stp = False
 
-        If Mode_Ctl Then
-            MoveData = CInt(TextMove(AxesNo - 1).Text)
-        Else
-            MoveDataM = CDbl(TextMove(AxesNo - 1).Text)
-            MoveDataM = MoveDataM * 100000.0#
-            MoveData = CInt(MoveDataM)
-        End If
+        Try
+            If Mode_Ctl Then
+                MoveData = CInt(TextMove(AxesNo - 1).Text)
+            Else
+                MoveDataM = CDbl(TextMove(AxesNo - 1).Text)
+                MoveDataM = MoveDataM * 100000.0#
+                MoveData = CInt(MoveDataM)
+            End If
+        Catch ex As InvalidCastException
+            RestoreAfterMoveInputError()
+            Exit Sub
+        Catch ex As OverflowException
+            RestoreAfterMoveInputError()
+            Exit Sub
+        End Try
 
         '2017.02.20 ADD ---
         If Mode_Ctl Then
@@ -218,14 +243,22 @@ Partial Friend Class frmMain
 
         WR_Move_Stp = False
 
-        If Mode_Ctl Then
-            MoveData = CInt(TextMove(AxesNo - 1).Text)
-        Else
-            ' Same scaling and conversion rules as in MoveAbsL.
-            MoveDataM = CDbl(TextMove(AxesNo - 1).Text)
-            MoveDataM = MoveDataM * 100000.0#
-            MoveData = CInt(MoveDataM)
-        End If
+        Try
+            If Mode_Ctl Then
+                MoveData = CInt(TextMove(AxesNo - 1).Text)
+            Else
+                ' Same scaling and conversion rules as in MoveAbsL.
+                MoveDataM = CDbl(TextMove(AxesNo - 1).Text)
+                MoveDataM = MoveDataM * 100000.0#
+                MoveData = CInt(MoveDataM)
+            End If
+        Catch ex As InvalidCastException
+            RestoreAfterMoveInputError()
+            Exit Sub
+        Catch ex As OverflowException
+            RestoreAfterMoveInputError()
+            Exit Sub
+        End Try
 
         '2017.02.20 ADD ---
         If Mode_Ctl Then
