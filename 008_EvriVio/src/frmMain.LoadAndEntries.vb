@@ -18,6 +18,18 @@ Partial Friend Class frmMain
 		Dim Move As Integer
 		Dim dblMove As Double
 		
+		If Mode_Ctl = True Then
+			' CInt rounds fractional text to the nearest whole number, with halves going to the
+			' even number.
+			Move = CInt(TextMove(AxesNo - 1).Text) 'mm
+		Else
+			dblMove = CDbl(TextMove(AxesNo - 1).Text)
+			' The text is scaled by 100000 before CInt, e.g. 1.5 becomes 150000. CInt raises
+			' OverflowException for any result above 2147483647, that is input above 21474.83647.
+			dblMove = dblMove * 100000#
+			Move = CInt(dblMove) 'um
+		End If
+		
 		If std_IsTestable = False Then Exit Sub
 		' 再アクセス防止 起動時はTrueへ
 		If Check2Act = False Then Exit Sub
@@ -39,18 +51,6 @@ Partial Friend Class frmMain
 		Button_Stop(AxesNo - 1).Focus()
 		
 		WR_Move_Stp = False
-		
-		If Mode_Ctl = True Then
-			' CInt rounds fractional text to the nearest whole number, with halves going to the
-			' even number.
-			Move = CInt(TextMove(AxesNo - 1).Text) 'mm
-		Else
-			dblMove = CDbl(TextMove(AxesNo - 1).Text)
-			' The text is scaled by 100000 before CInt, e.g. 1.5 becomes 150000. CInt raises
-			' OverflowException for any result above 2147483647, that is input above 21474.83647.
-			dblMove = dblMove * 100000#
-			Move = CInt(dblMove) 'um
-		End If
 		
 		If Mode_Ctl = True Then  'コントローラー
 			std_SetSpeed(CType(AxesNo, Mark204.AxisNumber4W), AxisSpeed(AxesNo).SlowS(Index), AxisSpeed(AxesNo).FastS(Index), AxisSpeed(AxesNo).RateS(Index), 500, 5000, 200, 750, 7500, 200, 1000, 10000, 200)
@@ -324,9 +324,9 @@ ERRLOOP1:
 		TimerPositionEnable(False)
 		
 		If Mode_Ctl = True Then  '制御器の場合
-			Label_Position_0.Text = CStr(AxesCtl(AxesNo).GetPosition())
+			Label_Position(AxesNo - 1).Text = CStr(AxesCtl(AxesNo).GetPosition())
 		Else
-			Label_Position_0.Text = CStr(AxesHit(AxesNo).GetPosition())
+			Label_Position(AxesNo - 1).Text = CStr(AxesHit(AxesNo).GetPosition() / 100000#)
 		End If
 		
 		DispAlarmCondition(AxesNo)
@@ -611,9 +611,15 @@ FTS_exit:
 	'=========================================================================
 	Private Sub DispAxisSet()
 		Dim sw As Short
-		TextSpeedS.Text = CStr(AxisSpeed(AxesNo).SlowS(SpeedNo))
-		TextSpeedF.Text = CStr(AxisSpeed(AxesNo).FastS(SpeedNo))
-		TextSpeedR.Text = CStr(AxisSpeed(AxesNo).RateS(SpeedNo))
+		If Mode_Ctl = True Then
+			TextSpeedS.Text = CStr(AxisSpeed(AxesNo).SlowS(SpeedNo))
+			TextSpeedF.Text = CStr(AxisSpeed(AxesNo).FastS(SpeedNo))
+			TextSpeedR.Text = CStr(AxisSpeed(AxesNo).RateS(SpeedNo))
+		Else
+			TextSpeedS.Text = CStr(AxisSpeed(AxesNo).SlowS(SpeedNo) / 100000#)
+			TextSpeedF.Text = CStr(AxisSpeed(AxesNo).FastS(SpeedNo) / 100000#)
+			TextSpeedR.Text = CStr(AxisSpeed(AxesNo).RateS(SpeedNo))
+		End If
 
 		' Divider values map to combo entries in ascending order from 1 to 250; any other value
 		' leaves the selection unchanged.
