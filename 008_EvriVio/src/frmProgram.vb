@@ -115,7 +115,7 @@ Friend Class frmProgram
                 Exit Do
             End If
             RowCount = RowCount + 1
-            Index = dp + 2
+            Index = dp + CharLen
         Loop
         If RowCount = 0 Then
             CmdNewPrg.Enabled = True
@@ -169,7 +169,7 @@ Friend Class frmProgram
                         ' CmdSavePrg_Click. Example: "1,A,...,c12,,out,wait" puts out into column
                         ' 13.
                         If Fi = 13 Or Fi = 14 Then
-                            DGVGrid(Fi, RowCount).Value = PrgLoadArray(Fi + 1)
+                            If Fi + 1 <= UBound(PrgLoadArray) Then DGVGrid(Fi, RowCount).Value = PrgLoadArray(Fi + 1)
                         Else
                             DGVGrid(Fi, RowCount).Value = PrgLoadArray(Fi)
                         End If
@@ -196,6 +196,10 @@ Friend Class frmProgram
         Exit Sub
 ErrHandler:
         MsgBox("[frmProgram CmdLoadPrg_Click]" & vbCrLf & Err.Number & " " & Err.Description, MsgBoxStyle.Critical, My.Application.Info.Title)
+        CmdNewPrg.Enabled = True
+        CmdRunPrg.Enabled = True
+        CmdSavePrg.Enabled = DGVGrid.RowCount > 0
+        CmdLoadPrg.Enabled = True
 
     End Sub
     Private Sub CmdNewPrg_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdNewPrg.Click
@@ -342,10 +346,9 @@ ErrHandler:
                 Next
                 Line_Data = Mid(Line_Data, 1, I)
                 PrgSaveData = PrgSaveData & Line_Data & vbCrLf
-                ' Sending stops after the first line whose third character is Y. That character is
-                ' the pattern only when the line number has one digit, as in "5,Y". Rows below
-                ' that line are not sent.
-                If Mid(Line_Data, 3, 1) = "Y" Then
+                ' Sending stops after the first line whose pattern is Y. Rows below that line are
+                ' not sent.
+                If UCase(DGVGrid(1, Vi).Value) = "Y" Then
                     Exit For
                 End If
             Next
@@ -354,7 +357,7 @@ ErrHandler:
             For Vi = 0 To DGVGrid.RowCount - 1
                 Line_Data = ""
                 Line_Data = Line_Data & DGVGrid(0, Vi).Value & ","
-                ' A blank pattern is sent as Y, which the third-character test below also checks.
+                ' A blank pattern is sent as Y, which the end test below also checks.
                 If DGVGrid(1, Vi).Value = "" Then
                     Line_Data = Line_Data & "Y"
                 Else
@@ -392,7 +395,7 @@ ErrHandler:
                 Next
                 Line_Data = Mid(Line_Data, 1, I)
                 PrgSaveData = PrgSaveData & Line_Data & vbCrLf
-                If Mid(Line_Data, 3, 1) = "Y" Then
+                If DGVGrid(1, Vi).Value = "" Or UCase(DGVGrid(1, Vi).Value) = "Y" Then
                     Exit For
                 End If
             Next
@@ -519,9 +522,9 @@ ErrHandler:
     End Sub
     Public Sub mnuEditDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuEditDelete.Click
 		Dim DR As Integer
-        ' Cut is refused only when the grid has exactly two rows. The row goes to the clipboard
+        ' Cut is refused when the grid has fewer than two rows. The row goes to the clipboard
         ' before it is removed, so a paste can restore it.
-        If DGVGrid.RowCount = 2 Then
+        If DGVGrid.RowCount <= 1 Then
             Exit Sub
         End If
         DGVGrid.CurrentRow.Selected = True
@@ -557,7 +560,7 @@ ErrHandler:
         data = Split(txt, vbTab)
         '選択されたセルに対応する行へのコピペを行う
         For Vi = 0 To UBound(data)
-            DGVGrid(Vi, DGVGrid.CurrentCell.RowIndex).Value = data(Vi)
+            DGVGrid(Vi, DGVGrid.CurrentCell.RowIndex - 1).Value = data(Vi)
         Next
 
     End Sub
@@ -660,12 +663,11 @@ ErrHandler:
         ' The first line is the [Plan] header, so the grid gets one row fewer than the file has
         ' lines. An empty or header-only file returns without touching the grid.
         Fpgmax = Fpgmax - 1
-        If Fpgmax = 0 Then
+        If Fpgmax <= 0 Then
             Exit Sub
         End If
-        ' The grid is cleared and resized before the header check below. A file without the header
-        ' therefore still leaves the grid emptied.
-        ReadyDGVGrid(Fpgmax)
+        ' The grid is cleared and resized after the header check below, so a file without the
+        ' header leaves the grid as it was.
 
         FileOpen(FileNumber, CDl1Open.FileName, OpenMode.Input)
         inputString = LineInput(FileNumber)
@@ -678,6 +680,7 @@ ErrHandler:
             FileClose(FileNumber)
             Exit Sub
         End If
+        ReadyDGVGrid(Fpgmax)
         'ファイルに入っていたデータを表示
 
         Vi = 0
@@ -1193,7 +1196,7 @@ ErrHandler:
         data = Split(txt, vbTab)
         '選択されたセルに対応する行へのコピペを行う
         For Vi = 0 To UBound(data)
-            DGVGrid(Vi, DGVGrid.CurrentCell.RowIndex).Value = data(Vi)
+            DGVGrid(Vi, DGVGrid.CurrentCell.RowIndex - 1).Value = data(Vi)
         Next
     End Sub
 
