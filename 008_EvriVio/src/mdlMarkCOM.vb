@@ -272,7 +272,7 @@ Module mdlMarkCOM
 		'//デリミタコード(,)で分割
 		Ret = Split(Deltmp, ",")
 		'(0)データー数
-		If UBound(Ret) <> 3 Then
+		If UBound(Ret) < 3 OrElse UBound(Ret) < Axis Then
 			in8Get_SlaveStatus_Value = ""
 			Exit Function
 		End If
