@@ -80,7 +80,8 @@ InputError:
 					LANobj.IO_Read_Stop = True
 					LANobj.Msg_Show = False
 				End If
-				Exit Do
+				Rcmd = Rets
+				Exit Function
 			End If
 			
 			'データーが入ってきていればデーターの読みこみ
