@@ -164,9 +164,9 @@ Public Class LAN_Settings
     '==============================================================================================
 
     Private Sub PortNumText_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles PortNumText.Validating
-        '範囲チェック(0<=PortNumber<=99999)
-        If IsNumeric(PortNumText.Text) = False Or Val(PortNumText.Text) < 0 Or Val(PortNumText.Text) > 99999 Then
-            MsgBox("Invalid value! PortNumber = 0 <- -> 99999", MsgBoxStyle.Critical, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name)
+        '範囲チェック(0<=PortNumber<=65535)
+        If IsNumeric(PortNumText.Text) = False Or Val(PortNumText.Text) < 0 Or Val(PortNumText.Text) > 65535 Then
+            MsgBox("Invalid value! PortNumber = 0 <- -> 65535", MsgBoxStyle.Critical, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name)
             e.Cancel = True
         Else
             'OK設定
