@@ -59,23 +59,29 @@ Module NewLANModule
         If (MK Is Nothing) Then Exit Function ' 初期アドレスではない
         If ((MK = "") And (MK = Nothing)) Then Exit Function
 
-        If (Div_Addr(IP, AA, AB, AC, AD) = False) Then Exit Function
-        ' Each part is converted from String to Byte. Text that is not a number throws
-        ' InvalidCastException, and a value outside 0 to 255 throws OverflowException.
-        IpAddr1 = AA
-        IpAddr2 = AB
-        IpAddr3 = AC
-        IpAddr4 = AD
-        If (Div_Addr(GW, AA, AB, AC, AD) = False) Then Exit Function
-        GwAddr1 = AA
-        GwAddr2 = AB
-        GwAddr3 = AC
-        GwAddr4 = AD
-        If (Div_Addr(MK, AA, AB, AC, AD) = False) Then Exit Function
-        MkAddr1 = AA
-        MkAddr2 = AB
-        MkAddr3 = AC
-        MkAddr4 = AD
+        Try
+            If (Div_Addr(IP, AA, AB, AC, AD) = False) Then Exit Function
+            ' Each part is converted from String to Byte. Text that is not a number throws
+            ' InvalidCastException, and a value outside 0 to 255 throws OverflowException.
+            IpAddr1 = AA
+            IpAddr2 = AB
+            IpAddr3 = AC
+            IpAddr4 = AD
+            If (Div_Addr(GW, AA, AB, AC, AD) = False) Then Exit Function
+            GwAddr1 = AA
+            GwAddr2 = AB
+            GwAddr3 = AC
+            GwAddr4 = AD
+            If (Div_Addr(MK, AA, AB, AC, AD) = False) Then Exit Function
+            MkAddr1 = AA
+            MkAddr2 = AB
+            MkAddr3 = AC
+            MkAddr4 = AD
+        Catch ex As InvalidCastException
+            Return False
+        Catch ex As OverflowException
+            Return False
+        End Try
 
         Ret = Chg_NetInfo(IpAddr1, IpAddr2, IpAddr3, IpAddr4, GwAddr1, GwAddr2, GwAddr3, GwAddr4, MkAddr1, MkAddr2, MkAddr3, MkAddr4)
 
@@ -536,6 +542,7 @@ CHK_Error:
 ' The result becomes False without anything further being sent to the device.
 CHK_Error:
         'エラー通知
+        ret = SGLAN.SGIOClose()
         SGLAN = Nothing
         Return False
     End Function
@@ -632,6 +639,7 @@ CHK_Error:
 ' unknown vKind.
 CHK_Error:
         'エラー通知
+        If (SGLAN IsNot Nothing) Then ret = SGLAN.SGIOClose()
         SGLAN = Nothing
         Return ""
     End Function
