@@ -427,7 +427,7 @@ WriteError:
 
         ' TimeOut seconds become TimeOut * 10 tenths, and Start_Timer multiplies by 100 to get
         ' milliseconds, so 10 gives 10000 ms.
-        Start_Timer(TimeOut * 10)
+        If TimeOut Then Start_Timer(TimeOut * 10)
 
         Do
 
@@ -441,12 +441,11 @@ WriteError:
             If Rnum = 0 Then
                 Temp = Temp + System.Text.Encoding.ASCII.GetString(bytresp, 0, II)
             Else
-                ' With Rnum set, the first Rnum bytes of the buffer are mapped on each pass: 0x20
+                ' With Rnum set, the bytes received on each pass are mapped: 0x20
                 ' to 0x7F as they are, and everything else as a space. For example, O, K, CR, LF,
                 ' 1 with Rnum 5 gives "OK  1", so a CRLF delimiter cannot match in this mode and
-                ' the length test ends the read. An Rnum above 3073 runs past the buffer and ends
-                ' in ReadError.
-                For I = 0 To Rnum - 1
+                ' the length test ends the read, or the end of the bytes waiting when fewer came.
+                For I = 0 To II - 1
                     If bytresp(I) >= &H20 And bytresp(I) <= &H7F Then
                         Temp = Temp + Chr(bytresp(I))
                     Else
@@ -472,7 +471,7 @@ WriteError:
 
             ' The delimiter test runs first and wins when both conditions hold.
             If Rnum <> 0 Then
-                If Len(Temp) >= Rnum Then
+                If Len(Temp) >= Rnum Or Not ns.DataAvailable Then
                     Rcmd = Temp
                     Exit Do
                 End If
