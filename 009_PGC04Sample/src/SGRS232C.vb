@@ -177,7 +177,7 @@ Public Class SGRS232C
             Return RSPort.ReceivedBytesThreshold
         End Get
         Set(Value As Integer)
-            If Value >= 0 And RSPort.ReceivedBytesThreshold = 0 Then
+            If Value >= 0 And RSPort.IsOpen = False Then
                 RSPort.ReceivedBytesThreshold = Value
             End If
         End Set
@@ -526,6 +526,7 @@ TxtCheck:
             If Rnum <> 0 Then
                 If Len(strBuf) >= Rnum Then
                     Rcmd = strBuf
+                    strBuf = ""
                     GoTo TxtEnd
                 End If
             End If
@@ -539,6 +540,7 @@ TxtCheck:
                 If flgTimeOut Then
                     If (Msg_Show) Then MessageBox.Show("Comunnication is TimeOut in SGIORead(RS232C) !", "RS232C", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                     Rcmd = strBuf
+                    strBuf = ""
                     IO_Busy = False
                     IO_Error = -4
                     Return False
