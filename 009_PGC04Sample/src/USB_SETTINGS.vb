@@ -74,7 +74,13 @@ Public Class USB_Settings
 
     Private Sub Chg_ID_Data()
         IDText.Text = ID
-        DlmList.Text = DlmList.Items(1)
+        If Delimiter = vbCrLf Then
+            DlmList.Text = DlmList.Items(0)
+        ElseIf Delimiter = vbLf Then
+            DlmList.Text = DlmList.Items(2)
+        Else
+            DlmList.Text = DlmList.Items(1)
+        End If
         TimOutText.Text = CStr(TimeOut)
     End Sub
 
