@@ -142,6 +142,9 @@ Public Class frmComm
             My.Forms.frmLAN.ShowDialog()
         End If
 
+        RS.Dispose()
+        USB.Dispose()
+
     End Sub
 
     '/*<FUNC>********************************************************************************************************/
