@@ -122,9 +122,9 @@ Friend Class frmCreatePrg
         End If
 
         'ウェイト時間が256秒を超える入力ならば出力
-        If TxtInput(4).Text > 2560 Then
-            ' The wait box is in 0.1 second units, so 2560 means 256 seconds; the text is
-            ' converted to a number for the comparison.
+        If m > 2560 Then
+            ' The wait box is in 0.1 second units, so 2560 means 256 seconds; the value
+            ' already read into m is used for the comparison.
             If Language Then
                 MsgBox("停止時間は256秒までです。", MsgBoxStyle.Critical, My.Application.Info.Title)
             Else
