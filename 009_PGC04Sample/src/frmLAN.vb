@@ -89,7 +89,7 @@ Friend Class frmLAN
     Private Sub TextPort_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TextPort.Validating
         Dim Cancel As Boolean = eventArgs.Cancel
         With Me.TextPort
-            If IsNumeric(.Text) = False Then
+            If IsNumeric(.Text) = False OrElse Val(.Text) < 1 OrElse Val(.Text) > 65535 Then
                 If Language Then
                     MsgBox("ﾎﾟｰﾄ (数値)", vbCritical, My.Application.Info.Title)
                 Else
