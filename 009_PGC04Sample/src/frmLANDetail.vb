@@ -528,8 +528,13 @@ IP_SET_ERR:
 			If UBound(Ary) <> 3 Then
 				b = False
 			Else
-				' Each octet is checked on its own against the nine allowed mask values.
+				' Each octet is checked against the nine allowed mask values, and an octet that
+				' follows one other than 255 must be 0.
 				For ii = 0 To 3
+					If ii > 0 AndAlso Ary(ii - 1) <> "255" AndAlso Ary(ii) <> "0" Then
+						b = False
+						Exit Function
+					End If
 					Select Case Ary(ii)
 						Case "255"
 						Case "254"
