@@ -22,10 +22,23 @@ Partial Friend Class frmMain
         Dim MoveVal As Integer
         Dim temp As Double
 
+        If std_IsTestable = False Then Exit Sub
+
+        If Mode_Ctl = True Then
+            ' The text is converted to Integer implicitly. Non-numeric text throws
+            ' InvalidCastException, and values outside the Integer range throw OverflowException.
+            MoveVal = TextMove(AxesNo - 1).Text
+        Else
+            ' In this mode the entry is scaled by 100000 and rounded to the nearest integer, for
+            ' example 1.5 becomes 150000. Entries beyond about 21474.8 overflow Integer.
+            temp = TextMove(AxesNo - 1).Text
+            temp = temp * 100000
+            MoveVal = temp
+        End If
+
         ' Check2Act returns a Boolean, so comparing it with 0 leaves when another operation
         ' already holds Actflg.
         If Check2Act() = 0 Then Exit Sub
-        If std_IsTestable = False Then Exit Sub
 
         ' Timers, controls and menus are switched off first. Then only the selected axis's group,
         ' position, unit and Stop button are turned back on, so Stop stays usable during the move.
@@ -43,17 +56,6 @@ Partial Friend Class frmMain
         Button_Stop(AxesNo - 1).Focus()
 
         WR_Move_Stp = False
-        If Mode_Ctl = True Then
-            ' The text is converted to Integer implicitly. Non-numeric text throws
-            ' InvalidCastException, and values outside the Integer range throw OverflowException.
-            MoveVal = TextMove(AxesNo - 1).Text
-        Else
-            ' In this mode the entry is scaled by 100000 and rounded to the nearest integer, for
-            ' example 1.5 becomes 150000. Entries beyond about 21474.8 overflow Integer.
-            temp = TextMove(AxesNo - 1).Text
-            temp = temp * 100000
-            MoveVal = temp
-        End If
 
         '    速度Set
         If Mode_Ctl = True Then
@@ -89,8 +91,17 @@ Partial Friend Class frmMain
         Dim MoveVal As Integer
         Dim temp As Double
 
-        If Check2Act() = 0 Then Exit Sub
         If std_IsTestable = False Then Exit Sub
+
+        If Mode_Ctl = True Then
+            MoveVal = TextMove(AxesNo - 1).Text
+        Else
+            temp = TextMove(AxesNo - 1).Text
+            temp = temp * 100000
+            MoveVal = temp
+        End If
+
+        If Check2Act() = 0 Then Exit Sub
 
         TimerIOEnable((0))
         CtlEnable((0))
@@ -106,13 +117,6 @@ Partial Friend Class frmMain
         Button_Stop(AxesNo - 1).Focus()
 
         WR_Move_Stp = False
-        If Mode_Ctl = True Then
-            MoveVal = TextMove(AxesNo - 1).Text
-        Else
-            temp = TextMove(AxesNo - 1).Text
-            temp = temp * 100000
-            MoveVal = temp
-        End If
 
         '    速度Set
 
@@ -147,8 +151,17 @@ Partial Friend Class frmMain
         Dim MoveVal As Integer
         Dim temp As Double
 
-        If Check2Act() = 0 Then Exit Sub
         If std_IsTestable = False Then Exit Sub
+
+        If Mode_Ctl = True Then
+            MoveVal = TextMove(AxesNo - 1).Text
+        Else
+            temp = TextMove(AxesNo - 1).Text
+            temp = temp * 100000
+            MoveVal = temp
+        End If
+
+        If Check2Act() = 0 Then Exit Sub
 
         TimerIOEnable((0))
         CtlEnable((0))
@@ -164,13 +177,6 @@ Partial Friend Class frmMain
         Button_Stop(AxesNo - 1).Focus()
 
         WR_Move_Stp = False
-        If Mode_Ctl = True Then
-            MoveVal = TextMove(AxesNo - 1).Text
-        Else
-            temp = TextMove(AxesNo - 1).Text
-            temp = temp * 100000
-            MoveVal = temp
-        End If
 
         '    速度Set
         If Mode_Ctl = True Then
@@ -203,8 +209,18 @@ Partial Friend Class frmMain
         Dim MoveVal As Integer
         Dim temp As Double
 
-        If Check2Act() = 0 Then Exit Sub
         If std_IsTestable = False Then Exit Sub
+
+        If Mode_Ctl = True Then
+            MoveVal = TextMove(AxesNo - 1).Text
+        Else
+            temp = TextMove(AxesNo - 1).Text
+            temp = temp * 100000
+            MoveVal = temp
+
+        End If
+
+        If Check2Act() = 0 Then Exit Sub
 
         TimerIOEnable((0))
         CtlEnable((0))
@@ -220,14 +236,6 @@ Partial Friend Class frmMain
         Button_Stop(AxesNo - 1).Focus()
 
         WR_Move_Stp = False
-        If Mode_Ctl = True Then
-            MoveVal = TextMove(AxesNo - 1).Text
-        Else
-            temp = TextMove(AxesNo - 1).Text
-            temp = temp * 100000
-            MoveVal = temp
-
-        End If
 
         '    速度Set
         If Mode_Ctl = True Then
@@ -524,7 +532,7 @@ error_handler: 'Input Error Handling
                 If Mode_Ctl = True Then
                     Label_Position_0.Text = AxesCtl(AxesNo).GetPosition()
                 Else
-                    Label_Position_0.Text = AxesHit(AxesNo).GetPosition()
+                    Label_Position_0.Text = AxesHit(AxesNo).GetPosition() / 100000
                 End If
                 DispAlarmCondition(AxesNo)
                 TimerIOEnable((1))
