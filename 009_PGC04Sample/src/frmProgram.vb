@@ -206,6 +206,10 @@ Friend Class frmProgram
 
 EventErrorTrap: 
 
+        CmdNewPrg.Enabled = True
+        CmdRunPrg.Enabled = True
+        CmdLoadPrg.Enabled = True
+
         MsgBox("[frmProgram CmdLoadPrg_Click]" & vbCrLf & Err.Number & " " & Err.Description, MsgBoxStyle.Critical, My.Application.Info.Title)
 
     End Sub
@@ -255,6 +259,7 @@ EventErrorTrap:
             CmdSavePrg.Enabled = True
             CmdLoadPrg.Enabled = True
             CmdStopPrg.Enabled = False
+            FramePrgRun.Visible = False
         Else
             If StopPrgFlg = True Then
                 '停止信号が1のままプログラムが終了した場合
@@ -564,9 +569,9 @@ EventErrorTrap:
 
     Sub mnuEditDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuEditDelete.Click
 
-        ' Cutting is refused when exactly two rows remain. The row is copied to the clipboard
+        ' Cutting is refused when two rows or fewer remain. The row is copied to the clipboard
         ' before removal, so it can be pasted back.
-        If DGVGrid.RowCount = 2 Then Exit Sub
+        If DGVGrid.RowCount <= 2 Then Exit Sub
 
 
         DGVGrid.CurrentRow.Selected = True
@@ -1307,7 +1312,7 @@ EventErrorTrap:
     End Sub
 
     Private Sub ToolStripMenuItemEditDelete_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItemEditDelete.Click
-        If DGVGrid.RowCount = 2 Then Exit Sub
+        If DGVGrid.RowCount <= 2 Then Exit Sub
 
 
         DGVGrid.CurrentRow.Selected = True
