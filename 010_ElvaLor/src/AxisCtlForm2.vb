@@ -722,13 +722,12 @@ Public Class AxisCtlForm2
     End Sub
 
     Private Sub TextSpeed_F_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextSpeed_F.Validated
-        Dim kari As Integer
+        Dim kari As Double
 
         If (Mode_Ctl = ModeType.MODE_GCODE) Then
             If (TextSpeed_F.Text IsNot Nothing) AndAlso (TextSpeed_F.Text <> "") AndAlso (IsNumeric(TextSpeed_F.Text)) Then
-                ' kari is an Integer, so the Double is rounded before the range test. "0.3"
-                ' becomes 0 and is rejected although it is above 0.0001. "2.7" tests as 3 but is
-                ' stored as 2.7 in tSpeed(1). In effect only values that round to 1 or more pass.
+                ' kari is a Double, so the range test sees the value as typed. "0.3" passes
+                ' and "2.7" is tested and stored as 2.7 in tSpeed(1).
                 kari = CDbl(TextSpeed_F.Text)
 
                 If ((kari >= 0.0001) And (kari <= 500000)) = False Then
@@ -744,8 +743,7 @@ Public Class AxisCtlForm2
             tSpeed(1) = CDbl(TextSpeed_F.Text)
         ElseIf (Mode_Ctl = ModeType.MODE_ESP) Then
             If (TextSpeed_F.Text IsNot Nothing) AndAlso (TextSpeed_F.Text <> "") AndAlso (IsNumeric(TextSpeed_F.Text)) Then
-                ' The same Integer rounding applies here, so the 0.0001 lower bound acts as 1
-                ' after rounding.
+                ' The value is tested unrounded here as well, against the 0.0001 lower bound.
                 kari = CDbl(TextSpeed_F.Text)
 
                 If ((kari >= 0.0001) And (kari <= 1000000)) = False Then
@@ -1347,9 +1345,9 @@ Public Class AxisCtlForm2
 
                         Call Get_SA(tLabelSpeed(n).Text, katst, kataa)
 
-                        ' CInt rounds the label parts here, unlike the CDbl used in Ini, so an S
-                        ' part of "5000.5" is stored as 5000 (halves to even).
-                        Call Set_CurSpeedAcceralate(n, CInt(katst), CInt(kataa))
+                        ' CDbl keeps any fraction in the label parts, as in Ini, so an S part of
+                        ' "5000.5" is stored as 5000.5.
+                        Call Set_CurSpeedAcceralate(n, CDbl(katst), CDbl(kataa))
                     Next n
                 ElseIf (Mode_Ctl = ModeType.MODE_GCODE) Then
                     Dim ff As String
@@ -1358,9 +1356,9 @@ Public Class AxisCtlForm2
                     For n = 0 To 2
                         Call Get_FA(tLabelSpeed(n).Text, ff, aa)
 
-                        ' The label parts are rounded by CInt: "F2.36A45.00" stores a feed of 2
-                        ' and an acceleration of 45.
-                        Call Set_CurSpeedAcceralate(n, CInt(ff), CInt(aa))
+                        ' The label parts are converted by CDbl: "F2.36A45.00" stores a feed of
+                        ' 2.36 and an acceleration of 45.
+                        Call Set_CurSpeedAcceralate(n, CDbl(ff), CDbl(aa))
                     Next n
                 End If
 
