@@ -475,10 +475,11 @@ Partial Friend Class FrmMemorySw
         For intCnt = 0 To 8
             strRtn = ReadmemorySwitch3(9, intCnt)
             If (strRtn.Length = 0) Then
-                ' With an empty value, rows 0, 3 and 6 show "500" and every other row shows "200".
+                ' With an empty value, rows 0, 3 and 6 show "500", rows 1, 4 and 7 show "5000" and
+                ' every other row shows "200".
                 If (intCnt Mod 3 = 0) Then
                     DGV_9(2, intCnt).Value = "500" 'Speed
-                ElseIf (intCnt Mod 3 = 0) Then
+                ElseIf (intCnt Mod 3 = 1) Then
                     DGV_9(2, intCnt).Value = "5000"
                 Else
                     DGV_9(2, intCnt).Value = "200" 'Accel/Decel Time
