@@ -141,7 +141,7 @@ Friend Class FrmProgram
                 tStr = InStr(tInStr, ProData, tCrlf)
                 If (tStr = 0) Then Exit Do
                 tCnt = tCnt + 1
-                tInStr = tStr + 2
+                tInStr = tStr + tCrlfLen
             Loop
             ' Only line breaks are counted, so text after the last break is never placed in the
             ' grid. tCnt must be at least 1 because ReadyDGVGrid selects row 0.
@@ -165,7 +165,7 @@ Friend Class FrmProgram
                 ' Mid takes the text between the previous break and this one, without the break
                 ' itself. An empty line splits into one empty field.
                 StrBuf = Split(Mid(ProData, tInStr, tStr - tInStr), Delimiter)
-                For vCol = 0 To Me.DGVGrid.ColumnCount - 1
+                For vCol = 0 To Me.DGVGrid.ColumnCount - 2
                     If (vCol <= UBound(StrBuf)) Then
                         ' Field n goes to column n + 1. Example: the line "1,0,100" puts "1" in
                         ' column 1, "0" in column 2 and "100" in column 3. Column 0 keeps the
@@ -259,7 +259,7 @@ Friend Class FrmProgram
                 tStr = InStr(tInStr, ProData, tCrlf)
                 If (tStr = 0) Then Exit Do
                 tCnt = tCnt + 1
-                tInStr = tStr + 2
+                tInStr = tStr + tCrlfLen
             Loop
             If (tCnt = 0) Then
                 CmdNewPrg.Enabled = True
@@ -354,7 +354,7 @@ Friend Class FrmProgram
                 tStr = InStr(tInStr, ProData, tCrlf)
                 If (tStr = 0) Then Exit Do
                 tCnt = tCnt + 1
-                tInStr = tStr + 2
+                tInStr = tStr + tCrlfLen
             Loop
             If (tCnt = 0) Then
                 CmdNewPrg.Enabled = True
@@ -1121,9 +1121,9 @@ Friend Class FrmProgram
     Public Sub MnuEditDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuEditDelete.Click
         Dim i As Integer
 
-        ' Nothing is cut while the grid holds exactly two rows. Otherwise the current row is
+        ' Nothing is cut while the grid holds only one row. Otherwise the current row is
         ' copied to the clipboard first and then removed, so it can be pasted back.
-        If (Me.DGVGrid.RowCount = 2) Then
+        If (Me.DGVGrid.RowCount = 1) Then
         Else
             Me.DGVGrid.CurrentRow.Selected = True
 
@@ -1154,12 +1154,12 @@ Friend Class FrmProgram
         tRow = Me.DGVGrid.CurrentCell.RowIndex - 1
         Me.DGVGrid(0, tRow).Selected = True
 
-        ' The clipboard text is split on tabs and written from column 0 onward into the row of the
-        ' current cell. An empty clipboard gives a single empty field, which clears only column 0.
+        ' The clipboard text is split on tabs and written from column 0 onward into the new
+        ' row. An empty clipboard gives a single empty field, which clears only column 0.
         StrBuf = Split(System.Windows.Forms.Clipboard.GetText, vbTab)
 
         For sCol = 0 To UBound(StrBuf)
-            Me.DGVGrid.Item(sCol, Me.DGVGrid.CurrentCell.RowIndex).Value = StrBuf(sCol)
+            Me.DGVGrid.Item(sCol, tRow).Value = StrBuf(sCol)
         Next
     End Sub
 
