@@ -281,9 +281,12 @@ Public Class FrmUnit
         ElseIf Unittype(SelAxis) = 11 Then
             RadioButton_URad.Checked = True
         Else
-            ' Any code outside 1 to 11 shows as Pulse. If this check changes the selection, the
-            ' Pulse handler also zeroes the ESP-mode code, so the next line reads 0.
+            ' Any code outside 1 to 11 shows as Pulse. The Pulse handler is skipped here so the
+            ' stored ESP-mode code of the shown axis is kept.
+            Dim WasLoaded As Boolean = IsFrmLoaded
+            IsFrmLoaded = False
             RadioButton_Pulse.Checked = True
+            IsFrmLoaded = WasLoaded
         End If
         NumericUpDown1.Value = UnitType_ESP_Mode(SelAxis)
         ' The 24 names match ESP codes 0 to 23, the same range as NumericUpDown1, so a code above
