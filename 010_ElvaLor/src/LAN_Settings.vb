@@ -114,8 +114,8 @@ Public Class LAN_Settings
         End If
     End Sub
     Private Sub PortNumText_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles PortNumText.Validating
-        If Not IsNumeric(PortNumText.Text) Or Val(PortNumText.Text) < 0 Or Val(PortNumText.Text) > 99999 Then
-            MsgBox("Invalid value! PortNumber = 0 <- -> 99999", MsgBoxStyle.Critical, Assembly.GetExecutingAssembly().GetName().Name)
+        If Not IsNumeric(PortNumText.Text) Or Val(PortNumText.Text) < 0 Or Val(PortNumText.Text) > 65535 Then
+            MsgBox("Invalid value! PortNumber = 0 <- -> 65535", MsgBoxStyle.Critical, Assembly.GetExecutingAssembly().GetName().Name)
             e.Cancel = True
         Else
             e.Cancel = False
