@@ -281,7 +281,7 @@ Friend Class Mark204
     End Function
     Public Function DivisionCount(ByRef Axis As AxisNumber4W, ByRef DivNum As Division) As String
         If Axis = AxisNumber4W.AxisCW Then
-            DivisionCount = "S:1" + CStr(DivNum)
+            DivisionCount = "S:W" + CStr(DivNum)
         Else
             ' CStr on an enum yields its number, and the division is appended straight after the
             ' axis digit. For example, Axis=2 with Division50 gives "S:250".
