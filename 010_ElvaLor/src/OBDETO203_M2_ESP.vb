@@ -489,6 +489,7 @@ Public Class OBDETO203_M2_ESP
                 Case "HOST", "MANUAL", "REMOTE", "TEACHING", "EDIT", "LOAD", "TEST"
                     _ControlMode = _ControlMode & Mode.ToUpper
                 Case Else
+                    Throw New Exception
             End Select
         Catch ex As Exception
             _ControlMode = ""
@@ -1349,7 +1350,7 @@ Public Class OBDETO203_M2_ESP
                 Throw New Exception
             End If
 
-            Esp_SetEX = pgno & "EX"
+            Esp_SetEX = pgno & "EX" & nn
         Catch
             Esp_SetEX = ""
         End Try
