@@ -285,7 +285,7 @@ Public Class OBDETO203_M2_GCODE
             ' s_Sign does not carry a sign into the output, because ToString("F6") already writes
             ' a leading "-". An empty s_Sign only marks an axis as not taking part, and the unit
             ' loop below relies on that.
-            If (Axis = 7) Then
+            If (Axis = 0 OrElse Axis = 7) Then
                 '* s_Value = Move Relative value of All Axises
                 s_Value(0) = Value(0).ToString("F6", Globalization.CultureInfo.InvariantCulture)
                 ' ToString("F6") always writes six decimals, with "." whatever the culture.
@@ -340,7 +340,7 @@ Public Class OBDETO203_M2_GCODE
                 struct(0) = "YZ"
                 s_Sign(0) = ""
             End If
-            ' Axis 7 builds two blocks: X and Y in the G17 plane, then Z in the G19 plane. For
+            ' Axis 0 and 7 build two blocks: X and Y in the G17 plane, then Z in the G19 plane. For
             ' other Axis values nRotate stays 0 and one block is built. struct(1) is read only
             ' when nRotate is 1.
             For c = 0 To nRotate
@@ -504,7 +504,7 @@ Public Class OBDETO203_M2_GCODE
 
             nRotate = 0
 
-            If (Axis = 7) Then
+            If (Axis = 0 OrElse Axis = 7) Then
                 '* s_Value = Move Absolute value of All Axises
                 s_Value(0) = Value(0).ToString("F6", Globalization.CultureInfo.InvariantCulture)
                 s_Value(1) = Value(1).ToString("F6", Globalization.CultureInfo.InvariantCulture)
