@@ -181,8 +181,8 @@ Public Class RS232C_Settings
     Private Sub Chg_Port_Data()
 
         If ComboBox_Com.Items.Count > 0 Then
-            ComboBox_Com.SelectedText = "COM" & CommPort.ToString
-            PortName = ComboBox_Com.SelectedText
+            ComboBox_Com.SelectedIndex = ComboBox_Com.Items.IndexOf("COM" & CommPort.ToString)
+            PortName = "COM" & CommPort.ToString
 
         Else
             PortName = "COM1"
@@ -467,7 +467,7 @@ Public Class RS232C_Settings
         ' Accepts 0 to 600 inclusive. IsNumeric lets decimals through and CInt rounds half to
         ' even, so "2.5" stores 2 and "3.5" stores 4. Cancelling keeps focus in the box until the
         ' text is valid.
-        If Not IsNumeric(TextTimeOut.Text) Or Val(TextTimeOut.Text) < 0 Or Val(TextTimeOut.Text) > 600 Then
+        If Not IsNumeric(TextTimeOut.Text) OrElse CDbl(TextTimeOut.Text) < 0 OrElse CDbl(TextTimeOut.Text) > 600 Then
             MsgBox("Invalid value! TimeOut = 0 <- -> 600", MsgBoxStyle.Critical, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name)
             e.Cancel = True
             Exit Sub
