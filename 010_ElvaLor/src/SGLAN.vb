@@ -22,6 +22,7 @@ Public Class SGLAN
     Public Msg_Show As Boolean = True
     Private WithEvents TimerTrack As New System.Windows.Forms.Timer
     Private Timer_Flag As Boolean
+    Private Timer_Watch As New System.Diagnostics.Stopwatch
 
     Public Sub New()
         ' TcpLan is created only here, and SGIOClose disposes it, so a closed instance cannot
@@ -328,10 +329,12 @@ SGIOWrite_Error:
         End If
 GOGOGO:
         If IO_Read_DoEvents Then Application.DoEvents()                                             '中斷交換權
-        ' Read blocks until at least one byte arrives or ReceiveTimeout elapses, so the timer is
-        ' checked only between reads.
-        bytesRead = Stream.Read(bytReceiveData, 0, bytReceiveData.Length)                           '填入資料到 Byte Array
-        Dcmd = Dcmd + System.Text.Encoding.ASCII.GetString(bytReceiveData, 0, bytesRead)           '轉換並串接資料
+        ' Read is called only when data is waiting, so the timer check stays reachable while the
+        ' device is silent.
+        If Stream.DataAvailable Then
+            bytesRead = Stream.Read(bytReceiveData, 0, bytReceiveData.Length)                       '填入資料到 Byte Array
+            Dcmd = Dcmd + System.Text.Encoding.ASCII.GetString(bytReceiveData, 0, bytesRead)       '轉換並串接資料
+        End If
         ' The bytes just read stay in Dcmd, so a stopped read leaves them for the next call.
         If IO_Read_Stop Then
             IO_Busy = False                                                                         '設定為非忙碌
@@ -421,7 +424,13 @@ SGIORead_Error:
         ' Clearing the flag before enabling keeps a Tick left from an earlier read from ending
         ' this one at once.
         Timer_Flag = False
+        If Interval <= 0 Then
+            TimerTrack.Enabled = False
+            Exit Sub
+        End If
         TimerTrack.Interval = CInt(Interval * 100)
+        Timer_Watch.Reset()
+        Timer_Watch.Start()
         TimerTrack.Enabled = True
     End Sub
 
@@ -430,7 +439,7 @@ SGIORead_Error:
     End Sub
 
     Private Function Check_Timer() As Boolean
-        Return Timer_Flag
+        Return Timer_Flag OrElse (TimerTrack.Enabled AndAlso Timer_Watch.ElapsedMilliseconds >= TimerTrack.Interval)
     End Function
 
     ''' <summary>
