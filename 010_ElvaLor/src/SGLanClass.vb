@@ -261,8 +261,7 @@ SGIOWrite_Error:
         Dim Dcmd As String
         Dim Timer_Check As Boolean
         Dim ReadDelimiter As String
-        ' 3073 bytes (0 to 3072); an Rnum above 3073 makes the copy loop below index outside it,
-        ' ending in the error path with -4.
+        ' 3073 bytes (0 to 3072); the copy loop below takes no more than the bytes of one read.
         Dim bytReceiveData(3072) As Byte
         Dim iCount As Long
         Dim Stream As NetworkStream
@@ -283,21 +282,24 @@ SGIOWrite_Error:
             SGIORead = True                                                                     'Return True
             Exit Function
         End If
-        Start_Timer(TimeOut * 10)                                                               '設定計時器
+        If TimeOut <> 0 Then Start_Timer(TimeOut * 10)                                          '設定計時器
         While True
             If IO_Read_DoEvents Then Application.DoEvents()                                     '中斷交換權
             Dim bytesRead As Int32 = 0
-            ' Read blocks until data arrives or ReceiveTimeout elapses; the timer is checked only
-            ' between reads.
-            bytesRead = Stream.Read(bytReceiveData, 0, bytReceiveData.Length)
+            ' Read is called only when data or a close is pending, so the timer is checked on
+            ' every pass; a closed connection ends in the error path with -4.
+            If TcpLan.Client.Poll(0, SelectMode.SelectRead) Then
+                bytesRead = Stream.Read(bytReceiveData, 0, bytReceiveData.Length)
+                If bytesRead = 0 Then GoTo SGIORead_Error
+            End If
             ' With Rnum 0 the whole read is decoded as ASCII, bytes above 127 becoming '?'.
             If Rnum = 0 Then
                 Dcmd = Dcmd & System.Text.Encoding.ASCII.GetString(bytReceiveData, 0, bytesRead)
             Else
-                ' With Rnum set, exactly Rnum characters are added per read: bytes 32 to 127 are
-                ' kept and all others, CR and LF included, become spaces. A vbCrLf delimiter
-                ' therefore cannot match, and the length test ends the read after the first Read.
-                For iCount = 0 To Rnum - 1
+                ' With Rnum set, the bytes read are added: bytes 32 to 127 are kept and all others,
+                ' CR and LF included, become spaces. A vbCrLf delimiter therefore cannot match, and
+                ' the length test ends the read, or the end of the bytes waiting when fewer came.
+                For iCount = 0 To bytesRead - 1
                     If bytReceiveData(iCount) >= Asc(" ") And bytReceiveData(iCount) <= 127 Then
                         Dcmd = Dcmd + Chr(bytReceiveData(iCount))
                     Else
@@ -321,7 +323,7 @@ SGIOWrite_Error:
             End If
             ' The delimiter test runs first, so with both set the delimiter wins.
             If Rnum <> 0 Then                                                                   '有指定讀取的長度
-                If Len(Dcmd) >= Rnum Then
+                If Len(Dcmd) >= Rnum Or Not Stream.DataAvailable Then
                     Rcmd = Dcmd                                                                 '資料長度足夠
                     GoTo GOGOGO_Exit:                                                           '結束讀取,到結束的地方
                 End If
