@@ -176,9 +176,8 @@ Public Class SGRS232C
       RThreshold = RSPort.ReceivedBytesThreshold
     End Get
     Set(nThre As Integer)
-      ' A new threshold is applied only while the current one is 0, whether or not the port is
-      ' open.
-      If nThre >= 0 And RSPort.ReceivedBytesThreshold = 0 Then
+      ' A new threshold above 0 is applied whether or not the port is open.
+      If nThre > 0 Then
         RSPort.ReceivedBytesThreshold = (nThre)
       End If
     End Set
@@ -587,7 +586,7 @@ READ_LOOP:
       ' The byte count is checked only when no delimiter is buffered. It returns all of RxData,
       ' which may be longer than Rnum.
       If Rnum <> 0 Then   'デリミタが""ならばデータバイト数でチェックする
-        If Len(RxData) >= Rnum Then Rcmd = RxData : GoTo READ_EXIT
+        If Len(RxData) >= Rnum Then Rcmd = RxData : RxData = "" : GoTo READ_EXIT
       End If
       '     タイムアウト秒に０は時間無制限
       If TimeOut = 0 Then GoTo READ_LOOP
@@ -608,6 +607,7 @@ READ_LOOP:
       'タイムアウトエラー
       If Msg_Show Then MessageBox.Show("Comunnication is TimeOut in SGIORead(RS232C) !", "RS232C", MessageBoxButtons.OK, MessageBoxIcon.Error)
       Rcmd = RxData
+      RxData = ""
       IO_Busy = False
       IO_Error = -4
       Return False
@@ -680,6 +680,10 @@ READ_LOOPB:
       'タイムアウトの場合	受信したデータを返す。
       'バイナリ受信
       ' なにか文字列が受信された場合、まだ何もない場合
+      If (Date.Now - sStartTime).TotalSeconds > TimeOut Then
+        Stop_Timer()
+        IOEndFlag = True
+      End If
       If Check_Timer() Then
         Stop_Timer()
         IOEndFlag = True
@@ -788,6 +792,7 @@ RaiseError:
     'タイマーオープン
     Timer_Flag = False
     ' Interval is in tenths of a second, and the timer needs milliseconds.
+    If Interval <= 0 Then Exit Sub
     TimerTrack.Interval = Interval * 100
     TimerTrack.Enabled = True
 
