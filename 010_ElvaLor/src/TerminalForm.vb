@@ -92,6 +92,7 @@ Friend Class TerminalForm
 
             '----- 通信タイムアウト監視制御 -----
             Timer1.Enabled = True
+            Rcv_Loop = True
 
         Catch ex As System.Exception
             If Language Then
@@ -192,6 +193,8 @@ Friend Class TerminalForm
         Return True
     End Function
     Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
-        TimCnt += 1I
+        If TimCnt < Short.MaxValue Then
+            TimCnt += 1I
+        End If
     End Sub
 End Class
