@@ -83,8 +83,6 @@ Partial Friend Class FrmMemorySw
 			CmdLoadMemorySw.Enabled = False
 		End If 
 		
-		CmdLoadMemorySw.Enabled = True
-		
 		
 		StsBar1.Items(0).AutoSize = True
 		
