@@ -150,6 +150,7 @@ Module mdlControl
         Dim Buf As String
         Dim Len As Short
         Dim Fmt_Str As String
+        Dim Owned As Boolean = False
 
         Fmt_Str = "SHOT_FC"
 
@@ -159,6 +160,7 @@ Module mdlControl
             If (0 > mode Or mode > 3) Then Throw (New Exception) ''(0:MSHC-203-M2  1:SHIT 2: ESP 3: G-CODE
 
             If (Check_2Act() = False) Then Throw (New Exception)
+            Owned = True
             Select Case mode
                 Case 0
                     Fmt_Str = "SHOT_FC"
@@ -191,7 +193,7 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
 
@@ -989,14 +991,16 @@ Module mdlControl
         Return True
     End Function
     ''' <summary>
-    ''' The stop functions do not call Check_2Act. They can therefore be sent from a UI event run by
-    ''' DoEvents while a start loop still holds the guard.
+    ''' The stop functions go ahead even when Check_2Act refuses. They can therefore be sent from a
+    ''' UI event run by DoEvents while a start loop still holds the guard.
     ''' </summary>
     Public Function StopProgram2() As Boolean
         Dim Buf As String
         Dim Len As Short
+        Dim Owned As Boolean = False
 
         Try
+            Owned = Check_2Act()
             Buf = "P:E"
             If SGWrite(Buf) = False Then Throw (New Exception)
             Thread.Sleep(MS_General)
@@ -1009,7 +1013,7 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
