@@ -85,10 +85,11 @@ Public Class FrmUnit
     '分解能のパルス換算
     Private Sub TextBox_Pulse_Validated(sender As Object, e As EventArgs) Handles TextBox_Pulse.Validated
 
-        ' Empty or non-numeric text is reset to "1", but AmountPerPulse keeps its previous value
-        ' because the sub exits before assigning it.
-        If IsNothing(TextBox_Pulse.Text) OrElse TextBox_Pulse.Text = "" OrElse Not IsNumeric(TextBox_Pulse.Text) Then
+        ' Empty, non-numeric or zero text is reset to "1", and AmountPerPulse is set to match
+        ' before the sub exits.
+        If IsNothing(TextBox_Pulse.Text) OrElse TextBox_Pulse.Text = "" OrElse Not IsNumeric(TextBox_Pulse.Text) OrElse CDbl(TextBox_Pulse.Text) = 0 Then
             TextBox_Pulse.Text = "1"
+            AmountPerPulse = 1
             Exit Sub
         End If
         AmountPerPulse = CDbl(TextBox_Pulse.Text)
