@@ -29,6 +29,7 @@ Friend Class MainForm
 
     Private Sub ShowDialogOf(dialog As Form)
         dialog.ShowDialog(Me)
+        dialog.Dispose()
     End Sub
 
     Private Sub ButtonStage_Click(sender As Object, e As EventArgs) Handles ButtonStage.Click
