@@ -709,6 +709,11 @@ Friend Class AxisCtlForm
             End If
         Next
 
+        ' The target is absolute: the current position minus the move amount, rounded by
+        ' CType. Position 5000 with amount 1000 gives 4000, and 1234.5 gives 1234. A
+        ' negative amount moves the other way.
+        MovePoint = CType(AxesCtl(AxesNo).GetPosition - MoveDataT(AxesNo), Integer)
+
         If Check2Act() Then
 
             If std_IsTestable Then
@@ -718,11 +723,6 @@ Friend Class AxisCtlForm
                 Button_Stop(AxesNo).Focus()
 
                 Timer1.Enabled = False
-
-                ' The target is absolute: the current position minus the move amount, rounded by
-                ' CType. Position 5000 with amount 1000 gives 4000, and 1234.5 gives 1234. A
-                ' negative amount moves the other way.
-                MovePoint = CType(AxesCtl(AxesNo).GetPosition - MoveDataT(AxesNo), Integer)
 
                 WR_Move_Stp = False
                 AxesCtl(AxesNo).Move(MovePoint)
@@ -746,6 +746,10 @@ Friend Class AxisCtlForm
             End If
         Next
 
+        ' The target is absolute: the current position plus the move amount, rounded by
+        ' CType. Position 5000 with amount 1000 gives 6000.
+        MovePoint = CType(AxesCtl(AxesNo).GetPosition + MoveDataT(AxesNo), Integer)
+
         If Check2Act() Then
 
             If std_IsTestable Then
@@ -755,10 +759,6 @@ Friend Class AxisCtlForm
                 Button_Stop(AxesNo).Focus()
 
                 Timer1.Enabled = False
-
-                ' The target is absolute: the current position plus the move amount, rounded by
-                ' CType. Position 5000 with amount 1000 gives 6000.
-                MovePoint = CType(AxesCtl(AxesNo).GetPosition + MoveDataT(AxesNo), Integer)
 
                 WR_Move_Stp = False
                 AxesCtl(AxesNo).Move(MovePoint)
