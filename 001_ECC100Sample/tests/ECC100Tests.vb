@@ -377,6 +377,8 @@ Public Class ECC100Tests
                              Sub(f)
                                  Find(Of TextBox)(f, "TextRange").Text = "11"
                                  Assert.Equal(1, Messages(Sub() Assert.False(f.ValidateChildren())))
+                                 Find(Of TextBox)(f, "TextRange").Text = "1,000"
+                                 Assert.Equal(1, Messages(Sub() Assert.False(f.ValidateChildren())))
                                  Find(Of TextBox)(f, "TextRange").Text = "1"
                              End Sub)
     End Sub
