@@ -285,6 +285,10 @@ Public Class ECC100Tests
         Assert.Equal(0, mark)
         Assert.InRange(Pos(0), -InPosition, InPosition)
         Assert.Equal(1, ECCObj.ECC_ReferenceFlg(0))
+        ' The final move to the mark ends as any move does: its approach is switched off.
+        Dim approach As Integer
+        ECC_Function.ECC_controlMove(Device, 0, approach, 0)
+        Assert.Equal(0, approach)
     End Sub
 
     <Fact>
