@@ -388,6 +388,21 @@ Public Class ECC100Tests
     End Sub
 
     <Fact>
+    Public Sub MoveAmountTooLargeForATargetLeavesTheWindowWorking()
+        Connect()
+        Dim ctl = OpenControl()
+        Find(Of TextBox)(ctl, "TextBox_Move_0").Text = "9999999999"
+        ctl.ValidateChildren()
+        Record.Exception(Sub() Find(Of Button)(ctl, "Button_Right_0").PerformClick())
+        Assert.True(Find(Of Button)(ctl, "Button_Left_0").Enabled)
+        Find(Of TextBox)(ctl, "TextBox_Move_0").Text = "5"
+        ctl.ValidateChildren()
+        Dim start = Pos(0)
+        Find(Of Button)(ctl, "Button_Right_0").PerformClick()
+        Assert.True(Pos(0) > start)
+    End Sub
+
+    <Fact>
     Public Sub TimeoutWaitEndsAMoveThatNeverArrives()
         Connect()
         Dim ctl = OpenControl()
