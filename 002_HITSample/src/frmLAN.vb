@@ -107,7 +107,7 @@ Friend Class frmLAN
 	
 	Private Sub TextPort_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TextPort.Validating
 		Dim Cancel As Boolean = eventArgs.Cancel
-		If Not IsNumeric(TextPort.Text) Then
+		If Not IsNumeric(TextPort.Text) OrElse CDbl(TextPort.Text) < 1 OrElse CDbl(TextPort.Text) > 65535 Then
 			
 			If Language Then
 				MsgBox("ﾎﾟｰﾄ (数値)",MsgBoxStyle.Critical + MsgBoxStyle.OKOnly, My.Application.Info.Title)
@@ -122,7 +122,7 @@ Friend Class frmLAN
 
     Private Sub TextTimOut_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TextTimOut.Validating
         Dim Cancel As Boolean = eventArgs.Cancel
-        If Not IsNumeric(TextTimOut.Text) Or Val(TextTimOut.Text) < 0 Or Val(TextTimOut.Text) > 600 Then
+        If Not IsNumeric(TextTimOut.Text) OrElse CDbl(TextTimOut.Text) < 0 OrElse CDbl(TextTimOut.Text) > 600 Then
 
             If Language Then
                 MsgBox("ﾀｲﾑｱｳﾄ = 0 - 600", MsgBoxStyle.Critical + MsgBoxStyle.OKOnly, My.Application.Info.Title)
@@ -266,11 +266,11 @@ Err_FromMsg:
 	''' </summary>
 	Private Function RcvDataInfo(ByRef wTime As Short, ByRef StrBuf As String) As Boolean
 	    Dim d, i As Integer
-	    Dim StartTime As Single
+	    Dim StartTime As Double
 	
-	    StartTime = CSng(DateAndTime.Timer)              'タイム取得(単位は秒)
+	    StartTime = DateAndTime.Timer              'タイム取得(単位は秒)
 	
-		Do While DateAndTime.Timer < StartTime + wTime
+		Do While DateAndTime.Timer >= StartTime AndAlso DateAndTime.Timer < StartTime + wTime
 			System.Windows.Forms.Application.DoEvents()
 			Sleep(500)
 			System.Windows.Forms.Application.DoEvents()
