@@ -457,7 +457,7 @@ ErrTR:
             End If
             Cancel = True
         End If
-        pt = Val(TextL_pt.Text)
+        If IsNumeric(TextL_pt.Text) Then pt = CDbl(TextL_pt.Text)
         If pt < 0 Or pt > 65535 Then
             If Language = True Then
                 MsgBox("ポート番号エラー", MsgBoxStyle.Critical, My.Application.Info.Title)
@@ -522,7 +522,7 @@ ErrTR:
             End If
             ' Each part must be numeric and between 0 and 255. An empty part fails the IsNumeric
             ' test.
-            If Val(aIP(i)) < 0 Or Val(aIP(i)) > 255 Then
+            If CDbl(aIP(i)) < 0 Or CDbl(aIP(i)) > 255 Then
                 CheckAddress = False
                 Exit Function
             End If
@@ -547,9 +547,13 @@ ErrTR:
             Exit Function
         End If
 
-        ' Each octet must be one of the nine values a mask byte can take. The octets are checked
-        ' one at a time, not against each other.
+        ' Each octet must be one of the nine values a mask byte can take, and an octet that
+        ' follows one other than 255 must be 0.
         For i = 0 To 3
+            If i > 0 AndAlso aSm(i - 1) <> "255" AndAlso aSm(i) <> "0" Then
+                CheckMask = False
+                Exit Function
+            End If
             Select Case aSm(i)
                 Case "255"
                 Case "254"
@@ -568,14 +572,14 @@ ErrTR:
     End Function
 
     Private Function RcvData(ByRef wTime As Short) As Boolean
-        Dim wStartTime As Single
+        Dim wStartTime As Double
         Dim i As Integer
         Dim cmp_str As String
 
         wStartTime = VB.Timer
         ' The reply is polled every 500 ms for up to wTime seconds. A failed Telnet_Read ends the
         ' wait at once with False.
-        Do Until VB.Timer >= (wStartTime + wTime)
+        Do Until VB.Timer >= (wStartTime + wTime) Or VB.Timer < wStartTime
 
             System.Windows.Forms.Application.DoEvents()
             Sleep(500)
