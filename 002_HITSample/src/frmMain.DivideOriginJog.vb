@@ -74,9 +74,9 @@ Partial Friend Class frmMain
 		Dim Wpos As Integer
 		Dim Ipos As Integer
 		
-		If Check2Act = False Then Exit Sub
 		'試験中か試験準備完了でなければメソッドを抜ける
 		If std_IsTestable = False Then Exit Sub
+		If Check2Act = False Then Exit Sub
 		
 		TimerIOEnable(False)
 		CtlEnable(False)
@@ -125,9 +125,9 @@ Partial Friend Class frmMain
 		Dim Index As Short = Array.IndexOf(CommandJogL, eventSender)
 		Dim Wpos As Integer
 		
-		If Check2Act = False Then Exit Sub
 		'試験中か試験準備完了でなければメソッドを抜ける
 		If std_IsTestable = False Then Exit Sub
+		If Check2Act = False Then Exit Sub
 		
 		TimerIOEnable(False)
 		CtlEnable(False)
@@ -190,9 +190,9 @@ Partial Friend Class frmMain
 		Dim Index As Short = Array.IndexOf(CommandJogR, eventSender)
 		Dim Wpos As Integer
 		
-		If Check2Act = False Then Exit Sub
 		'試験中か試験準備完了でなければメソッドを抜ける
 		If std_IsTestable = False Then Exit Sub
+		If Check2Act = False Then Exit Sub
 		
 		TimerIOEnable(False)
 		CtlEnable(False)
