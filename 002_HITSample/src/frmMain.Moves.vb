@@ -40,22 +40,6 @@ Partial Friend Class frmMain
         ' position -300.
         Dim NewValue As Integer
 
-        If (Check2Act() = False) Then
-            Exit Sub
-        End If
-
-        '対象軸のInterface LibraryがHITでないならば何もしない
-        If (std_IsTestable = False) Then
-            Exit Sub
-        End If
-
-        ' Timers, inputs and menu stay off from here until the ready check below passes.
-        TimerIOEnable(False)              'Disable all timers
-        CtlEnable(False)                  '制御要素入力をすべてDisable
-        MenuEnable(False)
-        DispShapeReady(AxesNo, False)
-        TimerPositionEnable(False)         '前回現在位置更新用Timerはすべて止める
-
         'TextMove.Text => NewValue Unitにより分岐
         If (Unittype = 0) Then                    'pulse
             ' CInt rounds decimal text to the nearest even integer, so 2.5 becomes 2 and 3.5
@@ -69,6 +53,23 @@ Partial Friend Class frmMain
             ' the multiplication overflows Integer and throws OverflowException.
             NewValue = CInt(TextMove.Text) * 10000
         End If
+
+        If (Check2Act() = False) Then
+            Exit Sub
+        End If
+
+        '対象軸のInterface LibraryがHITでないならば何もしない
+        If (std_IsTestable = False) Then
+            Actflg = False
+            Exit Sub
+        End If
+
+        ' Timers, inputs and menu stay off from here until the ready check below passes.
+        TimerIOEnable(False)              'Disable all timers
+        CtlEnable(False)                  '制御要素入力をすべてDisable
+        MenuEnable(False)
+        DispShapeReady(AxesNo, False)
+        TimerPositionEnable(False)         '前回現在位置更新用Timerはすべて止める
 
         ''Speedの設定
         If (Mode_Ctl = True) Then
@@ -101,21 +102,6 @@ Partial Friend Class frmMain
         ' Right-button absolute move: the target is used with its sign unchanged.
         Dim NewValue As Integer
 
-        If (Check2Act() = False) Then
-            Exit Sub
-        End If
-
-        '対象軸のInterface LibraryがHITでないならば何もしない
-        If (std_IsTestable = False) Then
-            Exit Sub
-        End If
-
-        TimerIOEnable(False)              'Disable all timers
-        CtlEnable(False)                  '制御要素入力をすべてDisable
-        MenuEnable(False)
-        DispShapeReady(AxesNo, False)
-        TimerPositionEnable(False)         '前回現在位置更新用Timerはすべて止める
-
         'TextMove.Text => NewValue Unitにより分岐
         If (Unittype = 0) Then                    'pulse
             NewValue = CInt(TextMove.Text)
@@ -124,6 +110,22 @@ Partial Friend Class frmMain
         ElseIf (Unittype = 2) Then            'degree
             NewValue = CInt(TextMove.Text) * 10000
         End If
+
+        If (Check2Act() = False) Then
+            Exit Sub
+        End If
+
+        '対象軸のInterface LibraryがHITでないならば何もしない
+        If (std_IsTestable = False) Then
+            Actflg = False
+            Exit Sub
+        End If
+
+        TimerIOEnable(False)              'Disable all timers
+        CtlEnable(False)                  '制御要素入力をすべてDisable
+        MenuEnable(False)
+        DispShapeReady(AxesNo, False)
+        TimerPositionEnable(False)         '前回現在位置更新用Timerはすべて止める
 
         ''Speedの設定
         If (Mode_Ctl = True) Then
@@ -153,21 +155,6 @@ Partial Friend Class frmMain
         ' Left-button relative move: the distance is negated.
         Dim NewValue As Integer
 
-        If (Check2Act() = False) Then
-            Exit Sub
-        End If
-
-        '対象軸のInterface LibraryがHITでないならば何もしない
-        If (std_IsTestable = False) Then
-            Exit Sub
-        End If
-
-        TimerIOEnable(False)              'Disable all timers
-        CtlEnable(False)                  '制御要素入力をすべてDisable
-        MenuEnable(False)
-        DispShapeReady(AxesNo, False)
-        TimerPositionEnable(False)         '前回現在位置更新用Timerはすべて止める
-
         'TextMove.Text => NewValue Unitにより分岐
         If (Unittype = 0) Then                    'pulse
             NewValue = CInt(TextMove.Text)
@@ -176,6 +163,22 @@ Partial Friend Class frmMain
         ElseIf (Unittype = 2) Then            'degree
             NewValue = CInt(TextMove.Text) * 10000
         End If
+
+        If (Check2Act() = False) Then
+            Exit Sub
+        End If
+
+        '対象軸のInterface LibraryがHITでないならば何もしない
+        If (std_IsTestable = False) Then
+            Actflg = False
+            Exit Sub
+        End If
+
+        TimerIOEnable(False)              'Disable all timers
+        CtlEnable(False)                  '制御要素入力をすべてDisable
+        MenuEnable(False)
+        DispShapeReady(AxesNo, False)
+        TimerPositionEnable(False)         '前回現在位置更新用Timerはすべて止める
 
         ''Speedの設定
         If (Mode_Ctl = True) Then
@@ -205,21 +208,6 @@ Partial Friend Class frmMain
         ' Right-button relative move: the distance is used with its sign unchanged.
         Dim NewValue As Integer
 
-        If (Check2Act() = False) Then
-            Exit Sub
-        End If
-
-        '対象軸のInterface LibraryがHITでないならば何もしない
-        If (std_IsTestable = False) Then
-            Exit Sub
-        End If
-
-        TimerIOEnable(False)              'Disable all timers
-        CtlEnable(False)                  '制御要素入力をすべてDisable
-        MenuEnable(False)
-        DispShapeReady(AxesNo, False)
-        TimerPositionEnable(False)         '前回現在位置更新用Timerはすべて止める
-
         'TextMove.Text => NewValue Unitにより分岐
         If (Unittype = 0) Then                    'pulse
             NewValue = CInt(TextMove.Text)
@@ -228,6 +216,22 @@ Partial Friend Class frmMain
         ElseIf (Unittype = 2) Then            'degree
             NewValue = CInt(TextMove.Text) * 10000
         End If
+
+        If (Check2Act() = False) Then
+            Exit Sub
+        End If
+
+        '対象軸のInterface LibraryがHITでないならば何もしない
+        If (std_IsTestable = False) Then
+            Actflg = False
+            Exit Sub
+        End If
+
+        TimerIOEnable(False)              'Disable all timers
+        CtlEnable(False)                  '制御要素入力をすべてDisable
+        MenuEnable(False)
+        DispShapeReady(AxesNo, False)
+        TimerPositionEnable(False)         '前回現在位置更新用Timerはすべて止める
 
         ''Speedの設定
         If (Mode_Ctl = True) Then
@@ -263,6 +267,7 @@ Partial Friend Class frmMain
 
         '対象軸のInterface LibraryがHITでないならば何もしない
         If (std_IsTestable = False) Then
+            Actflg = False
             Exit Sub
         End If
 
@@ -307,6 +312,7 @@ Partial Friend Class frmMain
 
         '対象軸のInterface LibraryがHITでないならば何もしない
         If (std_IsTestable = False) Then
+            Actflg = False
             Exit Sub
         End If
 
