@@ -120,7 +120,7 @@ Friend Class frmProgram
             Por2 = InStr(Por1, RcvStr, CRLF)
             If Por2 = 0 Then Exit Do
             RowCnt = RowCnt + 1 '行数
-            Por1 = Por2 + 2
+            Por1 = Por2 + CRLFLen
         Loop
         ' An empty or unterminated reply stops here, before the grid is cleared.
         If RowCnt = 0 Then
@@ -259,6 +259,7 @@ EndSub:
             CmdSavePrg.Enabled = True
             CmdLoadPrg.Enabled = True
             CmdStopPrg.Enabled = False
+            FramePrgRun.Visible = False
         Else
             CmdNewPrg.Enabled = True
             CmdRunPrg.Enabled = True
@@ -582,8 +583,8 @@ EndSub:
     Public Sub mnuEditDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuEditDelete.Click
         Dim idx As Integer
 		
-        ' With exactly two rows the cut is skipped.
-        If DGVGrid.RowCount = 2 Then Exit Sub
+        ' With fewer than two rows the cut is skipped.
+        If DGVGrid.RowCount <= 1 Then Exit Sub
 
         '行を選択
         DGVGrid.CurrentRow.Selected = True
@@ -616,12 +617,12 @@ EndSub:
 
         'クリップボードからデータを取り出す
         Str = Clipboard.GetText() 'クリップボード内のテキストを取得
-        ' Tab-separated values are written from column 0 into the current row. A value past the
+        ' Tab-separated values are written from column 0 into the inserted row. A value past the
         ' last column throws.
         Strs = Split(Str, vbTab)
 
         For i3 = 0 To UBound(Strs)
-            DGVGrid.Item(i3, DGVGrid.CurrentCell.RowIndex).Value = Strs(i3)
+            DGVGrid.Item(i3, idx).Value = Strs(i3)
         Next i3
     End Sub
 	
@@ -742,13 +743,9 @@ EndSub:
         Loop
         FileClose(Ref1)
         ' The first line is the "[Plan]" header, so the data rows number one less than the lines
-        ' counted. A file holding only the header gives 0 and leaves the grid as it was.
+        ' counted. A file holding only the header, or an empty file, leaves the grid as it was.
         RowCnt = RowCnt - 1
-        If RowCnt = 0 Then Exit Sub
-		
-        ' The grid is resized and cleared before the header is checked, so a rejected file leaves
-        ' a blank grid.
-        ReadyDGVGrid(RowCnt)
+        If RowCnt <= 0 Then Exit Sub
 		
         ' The same file number is reused for the second pass, because the counting pass has
         ' already closed it.
@@ -763,6 +760,9 @@ EndSub:
             FileClose(Ref1)
             Exit Sub
         End If
+        ' The grid is resized and cleared after the header check, so a rejected file leaves the
+        ' grid as it was.
+        ReadyDGVGrid(RowCnt)
 		
         Ref2 = 0
         Do Until EOF(Ref1)
