@@ -844,7 +844,7 @@ MSGet_Error:
                 ' On USB each chunk waits 0.5 s before it is sent. DateAndTime.Timer counts
                 ' seconds, and this busy-wait does not pump messages.
                 Rtim = DateAndTime.Timer
-                Do While DateAndTime.Timer < (Rtim + 0.5)
+                Do While DateAndTime.Timer >= Rtim AndAlso DateAndTime.Timer < (Rtim + 0.5)
                 Loop
             End If
             nResult = SGWrite(RcvData)
@@ -867,7 +867,7 @@ MSGet_Error:
         ' There is a 1 s pause before the completion message is read. The reply must contain
         ' Const_data_stored exactly, with matching case.
         Rtim = DateAndTime.Timer
-        Do While DateAndTime.Timer < (Rtim + 1)
+        Do While DateAndTime.Timer >= Rtim AndAlso DateAndTime.Timer < (Rtim + 1)
         Loop
 
         System.Windows.Forms.Application.DoEvents()
@@ -1036,7 +1036,7 @@ PGGet_Error:
             i = SearchIndex + ClsSencrLength
             If Interface_Renamed = 2 Then
                 Rtim = DateAndTime.Timer
-                Do While DateAndTime.Timer < (Rtim + 0.5)
+                Do While DateAndTime.Timer >= Rtim AndAlso DateAndTime.Timer < (Rtim + 0.5)
                 Loop
             End If
             If SGWrite(SplitedData) = False Then GoTo PGSet_error
@@ -1061,7 +1061,7 @@ PGGet_Error:
 
         If Interface_Renamed = 2 Then
             Rtim = DateAndTime.Timer
-            Do While DateAndTime.Timer < (Rtim + 0.5)
+            Do While DateAndTime.Timer >= Rtim AndAlso DateAndTime.Timer < (Rtim + 0.5)
             Loop
         End If
         SplitedData = Chr(26)
@@ -1081,7 +1081,7 @@ PGGet_Error:
         If nResult = False Then GoTo PGSet_error
 
         Rtim = DateAndTime.Timer
-        Do While DateAndTime.Timer < (Rtim + 1)
+        Do While DateAndTime.Timer >= Rtim AndAlso DateAndTime.Timer < (Rtim + 1)
         Loop
 
         System.Windows.Forms.Application.DoEvents()
