@@ -149,7 +149,7 @@ L1:
 
             ' With a zero timeout the loop has no exit other than the delimiter, Rnum or TerminalEnd_Flg.
             If RspTimeOut <> 0 Then
-                If DateAndTime.Timer > (BeginTime + RspTimeOut) Then
+                If DateAndTime.Timer > (BeginTime + RspTimeOut) Or DateAndTime.Timer < BeginTime Then
                     If tmmsg = True Then
                         If Language = True Then
                             MsgStr = "通信タイムアウトです。"
