@@ -89,4 +89,23 @@ Public Class ProgramTests
         Assert.StartsWith("[Plan]", IO.File.ReadAllText(file))
     End Sub
 
+    <Fact>
+    Public Sub InsertPasteFillsTheInsertedRow()
+        Using dev As New Device, d As New Dialogs
+            Connect(dev, d)
+            d.OnShown(Of frmProgram)(Sub(p)
+                                         p.CmdNewPrg.PerformClick()
+                                         Fill(p, 0, "1", "A", "200")
+                                         Fill(p, 1, "2", "M", "-100")
+                                         ' Row text as Copy puts it on the clipboard.
+                                         Clipboard.SetText("3" & vbTab & "A" & vbTab & "400")
+                                         p.DGVGrid.CurrentCell = p.DGVGrid.Item(0, 1)
+                                         p.mnuEditInPaste.PerformClick()
+                                         Assert.Equal("400", p.DGVGrid.Item(2, 1).Value)
+                                         Assert.Equal("-100", p.DGVGrid.Item(2, 2).Value)
+                                     End Sub)
+            Start.ButtonProgram.PerformClick()
+        End Using
+    End Sub
+
 End Class
