@@ -20,6 +20,22 @@ Public Class StageTests
     End Sub
 
     <Fact>
+    Public Sub AMoveRefusedWhileNotTestableDoesNotBlockTheNextMove()
+        Using dev As New Device, d As New Dialogs
+            Connect(dev, d)
+            InStageControl(d, Sub(m)
+                                  m.TextMove.Text = "500"
+                                  std_IsTestable = False
+                                  m.CommandMoveR(0).PerformClick()
+                                  std_IsTestable = True
+                                  m.CommandMoveR(0).PerformClick()
+                                  Assert.Equal("500", m.LabelCurpos.Text)
+                              End Sub)
+            Assert.Empty(d.Messages)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AbsoluteMoveOnSecondAxisUsesThePresetSpeed()
         Using dev As New Device, d As New Dialogs
             Connect(dev, d)
