@@ -317,6 +317,7 @@ Partial Public Class frmMain
         ' the two must be kept in step. Unlike Ini, it leaves tDist and the DevCtl label bindings
         ' as they are.
         tf.ShowDialog()
+        tf.Dispose()
         For i As Integer = 0 To 7
             If CtlType = 2 Then
                 tLabelDev(i).Text = "SerialNo.:"            'USB接続
@@ -658,11 +659,11 @@ Partial Public Class frmMain
     '### 18)速度入力確定関数(速度 開始速度)
     '################################################################################
     Private Sub TextSpeed_S_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextSpeed_S.Validated
-        ' Blank or non-numeric text restores the last accepted value. CInt rounds halves to even,
-        ' so "12.5" is stored as 12 and "13.5" as 14.
+        ' Blank or non-numeric text restores the last accepted value. Halves round to even, so
+        ' "12.5" is stored as 12 and "13.5" as 14.
         If TextSpeed_S.Text Is Nothing OrElse TextSpeed_S.Text = "" OrElse Not IsNumeric(TextSpeed_S.Text) _
             Then TextSpeed_S.Text = tSpeed(0).ToString : Exit Sub
-        Dim n As Integer = CInt(TextSpeed_S.Text)
+        Dim n As Double = Math.Round(CDbl(TextSpeed_S.Text))
         ' Start speed accepts values from 1 to 800000.
         If n < 1 OrElse n > 800000 Then TextSpeed_S.Text = tSpeed(0).ToString : Exit Sub
         tSpeed(0) = n
@@ -672,7 +673,7 @@ Partial Public Class frmMain
     Private Sub TextSpeed_F_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextSpeed_F.Validated
         If TextSpeed_F.Text Is Nothing OrElse TextSpeed_F.Text = "" OrElse Not IsNumeric(TextSpeed_F.Text) _
             Then TextSpeed_F.Text = tSpeed(1).ToString : Exit Sub
-        Dim n As Integer = CInt(TextSpeed_F.Text)
+        Dim n As Double = Math.Round(CDbl(TextSpeed_F.Text))
         ' Top speed accepts values from 1 to 800000, with no check against the start speed.
         If n < 1 OrElse n > 800000 Then TextSpeed_F.Text = tSpeed(1).ToString : Exit Sub
         tSpeed(1) = n
@@ -682,7 +683,7 @@ Partial Public Class frmMain
     Private Sub TextSpeed_R_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextSpeed_R.Validated
         If TextSpeed_R.Text Is Nothing OrElse TextSpeed_R.Text = "" OrElse Not IsNumeric(TextSpeed_R.Text) _
             Then TextSpeed_R.Text = tSpeed(2).ToString : Exit Sub
-        Dim n As Integer = CInt(TextSpeed_R.Text)
+        Dim n As Double = Math.Round(CDbl(TextSpeed_R.Text))
         ' The rate accepts values from 1 to 1000.
         If n < 1 OrElse n > 1000 Then TextSpeed_R.Text = tSpeed(2).ToString : Exit Sub
         tSpeed(2) = n
@@ -702,7 +703,7 @@ Partial Public Class frmMain
         N = CInt(str.Split("_"c)(2))                        '入力文字列からNo獲得
         If tTextBoxDist(N).Text Is Nothing OrElse tTextBoxDist(N).Text = "" OrElse Not IsNumeric(tTextBoxDist(N).Text) _
             Then tTextBoxDist(N).Text = tDist(N).ToString : Exit Sub
-        Dim num As Integer = CInt(tTextBoxDist(N).Text)
+        Dim num As Double = Math.Round(CDbl(tTextBoxDist(N).Text))
         ' Zero is accepted. Direction comes from the button pressed, so the stored distance is
         ' never negative.
         If num < 0 OrElse num > 134217727 Then tTextBoxDist(N).Text = tDist(N).ToString : Exit Sub
