@@ -206,15 +206,14 @@ Public Class frmMemorySw2
     '==========================================================================
     Private Sub TextBox_Device_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Device.Validated
         ' The device number is committed only when it is numeric and within 1 to 99. Otherwise the
-        ' box reverts to the last accepted DevNo. CInt rounds a decimal, so "3.7" becomes device
-        ' 4.
-        Dim intDev As Integer
+        ' box reverts to the last accepted DevNo. A decimal is rounded, so "3.7" becomes device 4.
+        Dim intDev As Double
         If (TextBox_Device.Text Is Nothing) OrElse _
            (TextBox_Device.Text = "") OrElse _
            (IsNumeric(TextBox_Device.Text) = False) Then
             TextBox_Device.Text = DevNo.ToString
         Else
-            intDev = CInt(TextBox_Device.Text)
+            intDev = Math.Round(CDbl(TextBox_Device.Text))
             '範囲内でない場合、元の値に戻す
             If intDev < 1 OrElse intDev > 99 Then
                 TextBox_Device.Text = DevNo.ToString
