@@ -143,6 +143,6 @@ Partial Friend Class TerminalForm
 	
 	Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
 		' One count per 1000 ms tick.
-		TimCnt = TimCnt + 1
+		If TimCnt < Short.MaxValue Then TimCnt = TimCnt + 1
 	End Sub
 End Class
