@@ -68,6 +68,11 @@ Public Class RuleTests
                   r.Text = "1001"
                   Validate(r)
                   Assert.Equal("200", r.Text)
+                  ' a number beyond the Integer range
+                  Dim s = C(Of TextBox)(m, "TextSpeed_S")
+                  s.Text = "99999999999"
+                  Validate(s)
+                  Assert.Equal("2000", s.Text)
                   ' speed set with no axis selected
                   For i = 0 To 2
                       C(Of CheckBox)(m, "CheckBoxEnable_" & i).Checked = False
