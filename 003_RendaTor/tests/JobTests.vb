@@ -233,14 +233,17 @@ Public Class JobTests
     Public Sub OperationTypeReaddressesTheDevices()
         StartDevice()
         Control(Sub(m)
+                    Dim shown As Form = Nothing
                     Modal(Sub() Menu(m, "TypeToolStripMenuItem").PerformClick(),
                           Sub(dlg)
+                              shown = dlg
                               C(Of ComboBox)(dlg, "ComboType").SelectedIndex = 0
                               C(Of NumericUpDown)(dlg, "NumID_0").Value = 2
                               C(Of NumericUpDown)(dlg, "NumID_1").Value = 1
                               C(Of Button)(dlg, "OK_Button").PerformClick()
                           End Sub)
                     Assert.Equal("2", C(Of TextBox)(m, "TextBox_ID_0").Text)
+                    Assert.True(shown.IsDisposed)
                     Menu(m, "NoneToolStripMenuItem").PerformClick()
                     C(Of CheckBox)(m, "CheckBoxEnable_0").Checked = True
                     Dim p1 = Pos(1), p2 = Pos(2)
