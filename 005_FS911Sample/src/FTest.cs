@@ -229,6 +229,12 @@ namespace FS_911Sample
 				NGPicture.Visible = true;
 				TestCommand.Enabled = true;
 				ButtonDisconnect.Enabled = false;
+				// A failed test leaves no link open, so the next test opens it with the settings then chosen.
+				SGRS232C.SGClose();
+				if (SGLANC.TcpLan.Connected) {
+					SGLANC.TcpLan.Client.Disconnect(true);
+					SGLANC.TcpLan = new System.Net.Sockets.TcpClient();
+				}
 			}
 		}
 
