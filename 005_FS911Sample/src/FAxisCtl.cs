@@ -729,7 +729,7 @@ namespace FS_911Sample
       {                                                                 
       	MessageBox.Show(MsgStr, MsgTtl, MessageBoxButtons.OK, MessageBoxIcon.Error);
  
- 				x = (int)SGRS232C.ConvPulseToUnit(RateF);
+ 				x = SGRS232C.ConvPulseToUnit(RateF);
 				Label_Speed_0.Text = x.ToString();
 				e.Cancel = true;
       	return;
@@ -750,7 +750,7 @@ namespace FS_911Sample
 			{
 		      MessageBox.Show(MsgStr, MsgTtl, MessageBoxButtons.OK, MessageBoxIcon.Error);
 
- 				x = (int)SGRS232C.ConvPulseToUnit(RateF1);
+ 				x = SGRS232C.ConvPulseToUnit(RateF1);
 				Label_Speed_1.Text = x.ToString();
 				e.Cancel = true;
       	return;
@@ -761,7 +761,7 @@ namespace FS_911Sample
       {                                                                 
       	MessageBox.Show(MsgStr, MsgTtl, MessageBoxButtons.OK, MessageBoxIcon.Error);
  
- 				x = (int)SGRS232C.ConvPulseToUnit(RateF1);
+ 				x = SGRS232C.ConvPulseToUnit(RateF1);
 				Label_Speed_1.Text = x.ToString();
 				e.Cancel = true;
       	return;
