@@ -202,6 +202,10 @@ namespace FS_911Sample
             {
                 return false;
             }
+            finally
+            {
+                fl.Dispose();
+            }
         }
 
         /// <summary>
