@@ -92,6 +92,7 @@ namespace FS_911Sample
         void Open(Form dialog)
         {
             dialog.ShowDialog(this);
+            dialog.Dispose();
             Enabled = true;
         }
 
