@@ -73,6 +73,7 @@ namespace FS_911Sample
             this.Enabled = true;    // Mono leaves this window disabled when the dialog disposes itself
             SGRS232C.CalcMovePerPulse();    // a divide chosen there gives the quantity per pulse
             if (frm.DialogResult == DialogResult.OK) comboBox1.SelectedIndex = SGRS232C.Unit;    // the unit Set there, which OK keeps
+            frm.Dispose();
         }
 
         private void ButtonSetmpp_Ax2_Click(object sender, EventArgs e)
@@ -83,6 +84,7 @@ namespace FS_911Sample
             this.Enabled = true;    // Mono leaves this window disabled when the dialog disposes itself
             SGRS232C.CalcMovePerPulse();    // a divide chosen there gives the quantity per pulse
             if (frm.DialogResult == DialogResult.OK) comboBox1.SelectedIndex = SGRS232C.Unit;    // the unit Set there, which OK keeps
+            frm.Dispose();
         }
 
         private void RadioStage_Ax1_G_CheckedChanged(object sender, EventArgs e)
