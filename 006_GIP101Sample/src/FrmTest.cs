@@ -67,6 +67,8 @@ namespace GIP101Sample
 			else 
 			{
 				NGPicture.Visible = true;
+				// A failed test leaves the port closed, so the next test opens it with the settings then chosen.
+				StdClass.SGClose();
 			}
 			
 		}
