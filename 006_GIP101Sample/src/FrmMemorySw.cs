@@ -505,10 +505,9 @@ namespace GIP101Sample
                 toolStripStatusLabel1.Text = "During the MemorySwitch settings upload ...";
             }
 
-            // On failure this returns with ReadMemFlg still true. Cell edits are then not written
-            // to the switches until a later load or open succeeds.
             if (!CtlClass.GetMemorySwitch())
             {
+                ReadMemFlg = false;
                 if (StdClass.Language)
                 {
                     System.Windows.Forms.MessageBox.Show("メモリスイッチ呼び出しに失敗しました。", "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Hand);
