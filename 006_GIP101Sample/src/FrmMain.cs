@@ -693,6 +693,7 @@ public FrmMain()
 
 			FrmTest frmObj = new FrmTest();
 			frmObj.ShowDialog(this);
+			frmObj.Dispose();
 
 			//接続テストの実施結果表示
 			if(StdClass.std_IsTestable){
@@ -729,6 +730,7 @@ public FrmMain()
 			FrmStage frmObj = new FrmStage();
 			//ステージ
 			frmObj.ShowDialog(this);
+			frmObj.Dispose();
 
 			//ステージ設定 
 			StdClass.SetStageDetail();
@@ -787,6 +789,7 @@ public FrmMain()
 			//frmオブジェクトとインスタンス化		
 			FrmAxisCtl frmObj = new FrmAxisCtl();
 			frmObj.ShowDialog(this);
+			frmObj.Dispose();
 		}
 		#endregion
 
@@ -795,6 +798,7 @@ public FrmMain()
 			//frmオブジェクトとインスタンス化		
 			FrmTerminal frmObj = new FrmTerminal();
 			frmObj.ShowDialog(this);
+			frmObj.Dispose();
 		}
 		#region Excel指示
 		//Excel指示
@@ -804,6 +808,7 @@ public FrmMain()
 			this.Hide();
 			FrmExcel frmObj = new FrmExcel();
 			frmObj.ShowDialog(this);
+			frmObj.Dispose();
 			this.Show();
 		}
 		#endregion
@@ -815,6 +820,7 @@ public FrmMain()
 			//frmオブジェクトとインスタンス化		
 			FrmMemorySw frmObj = new FrmMemorySw();
 			frmObj.ShowDialog(this);
+			frmObj.Dispose();
 
 		}
 		#endregion
