@@ -220,11 +220,15 @@ namespace GIP101Sample
 			f2.LabelStr2.Text = LabelStr2.Text;
 			f2.ShowDialog();
 			if (!f2.Answer)
+			{
+				f2.Dispose();
 				return;
+			}
 
 			SlowS = (f2.SlowS);
 			FastS = (f2.FastS);
 			RateS = (f2.RateS);
+			f2.Dispose();
 			double vRet = StdClass.ConvPulseToUnit(FastS);
 			TextSpeed.Text = vRet.ToString();
 			ButtonOK.Select();
