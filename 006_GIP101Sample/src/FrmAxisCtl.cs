@@ -479,11 +479,13 @@ namespace GIP101Sample
             // previous speeds stay in effect.
             if (!speedForm.Answer)
             {
+                speedForm.Dispose();
                 return;
             }
             FastS = speedForm.FastS;
             SlowS = speedForm.SlowS;
             RateS = speedForm.RateS;
+            speedForm.Dispose();
             // The new speeds are sent at once. The label shows only the fast speed in user units.
             CtlClass.std_SetSpeed(SlowS, FastS, RateS);
             double speed = StdClass.ConvPulseToUnit(FastS);
