@@ -301,6 +301,7 @@ namespace GIP101Sample
 			// The dialog is modal, so the check below reads StdClass only after the dialog has
 			// closed.
 			frmPulseSet.ShowDialog(this);
+			frmPulseSet.Dispose();
 			// Travel per pulse is recalculated only when the pulse type left in StdClass is 0.
 			if (StdClass.PulseType == 0)
 			{
