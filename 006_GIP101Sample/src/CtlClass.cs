@@ -115,6 +115,10 @@ namespace GIP101Sample
 			{
 				return false;
 			}
+			finally
+			{
+				FrmT.Dispose();
+			}
 		}
 
 		///<summary>ＧＩＰ－１０１の動作が完了するのを待つメソッド</summary>
