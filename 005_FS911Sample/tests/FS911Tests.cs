@@ -623,6 +623,29 @@ namespace FS_911Sample.Tests
         }
 
         [Fact]
+        public void AFailedLanConnectTestLeavesNoLinkOpenSoTheNextTestPasses()
+        {
+            // First a port where something listens but never answers, then the controller's.
+            var silent = new TcpListener(IPAddress.Loopback, 0);
+            silent.Start();
+            SGLANC.Host = "127.0.0.1";
+            SGLANC.PortNum = ((IPEndPoint)silent.LocalEndpoint).Port;
+            main.RadioLAN.Checked = true;
+            Drive<FTest>(main.ButtonTest.PerformClick, f =>
+            {
+                f.TestCommand.PerformClick();
+                Assert.True(f.NGPicture.Visible);
+            });
+            Assert.False(SGRS232C.std_IsTestable);
+            SGLANC.PortNum = device.Port;
+            List<string> shown = null;
+            Drive<FTest>(main.ButtonTest.PerformClick, f => shown = Messages(f.TestCommand.PerformClick));
+            silent.Stop();
+            Assert.Empty(shown);
+            Assert.True(SGRS232C.std_IsTestable);
+        }
+
+        [Fact]
         public void EntriesOutOfRangeAreRefused()
         {
             Control(f =>
@@ -636,5 +659,6 @@ namespace FS_911Sample.Tests
                 Assert.Equal("100", Find<TextBox>(f, "TextBox_Move_1").Text);
             });
         }
+
     }
 }
