@@ -660,5 +660,30 @@ namespace FS_911Sample.Tests
             });
         }
 
+        [Fact]
+        public void ARefusedSpeedPutsBackTheFractionalSpeedGivenBefore()
+        {
+            Drive<FStages>(main.ButtonUnit.PerformClick, f =>
+            {
+                Drive<FPulseSetting>(f.ButtonSetmpp_Ax1.PerformClick, p =>
+                {
+                    Find<RadioButton>(p, "RadioPulseType_2").PerformClick();
+                    var unit = Find<ComboBox>(p, "ComboUnitType");
+                    unit.SelectedIndex = unit.FindStringExact("mm");
+                    Find<TextBox>(p, "TextMovePerPulse").Text = "0.000001";
+                    Click(p, "ButtonOK");
+                });
+                f.OKButton.PerformClick();
+            });
+            Control(f =>
+            {
+                var speed = Find<TextBox>(f, "Label_Speed_0");
+                speed.Text = "2.5";
+                Assert.Empty(Messages(() => f.ValidateChildren()));
+                speed.Text = "0";
+                Assert.Equal(new[] { "Error" }, Messages(() => f.ValidateChildren()));
+                Assert.Equal("2.5", speed.Text);
+            });
+        }
     }
 }
