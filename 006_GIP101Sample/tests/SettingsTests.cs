@@ -1,4 +1,6 @@
 // Steps 1 to 4 of the main window's Settings tab, and the program's start.
+using System.Diagnostics;
+using System.IO;
 using System.Linq;
 using System.Reflection;
 using System.Windows.Forms;
@@ -59,6 +61,31 @@ namespace GIP101Sample.Tests
             Assert.False(StdClass.std_IsTestable);
             Assert.True(Get<Button>(Main, "ButtonSetPC").Enabled);
             Assert.Contains(Messages, m => m.Contains("device open"));
+        }
+
+        [Fact]
+        public void AFailedConnectionTestLeavesThePortClosedSoTheNextTestTakesTheNewPort()
+        {
+            // COM2: a serial line with no controller on it, which only sends back what it gets.
+            string com2 = Path.Combine(Dev.Dir, "COM2");
+            var line = Process.Start(new ProcessStartInfo("socat", "pty,link=\"" + com2 + "\",raw,echo=0 EXEC:cat") { UseShellExecute = false });
+            for (int i = 0; i < 100 && !File.Exists(com2); i++) System.Threading.Thread.Sleep(50);
+            try
+            {
+                When<FrmComm>(d => { d.ComList.Text = "COM2"; d.OKButton.PerformClick(); });
+                Call(Main, "ButtonSetPC_Click");
+                When<FrmTest>(t => { Click(t, "TestCommand"); Click(t, "OKButton"); });
+                Call(Main, "ButtonTest_Click");
+                Assert.False(StdClass.std_IsTestable);
+                When<FrmComm>(d => { d.ComList.Text = "COM1"; d.OKButton.PerformClick(); });
+                Call(Main, "ButtonSetPC_Click");
+                Connect();
+                Assert.Equal("COM1", StdClass.SerialPort1.PortName);
+            }
+            finally
+            {
+                line.Kill();
+            }
         }
     }
 }
