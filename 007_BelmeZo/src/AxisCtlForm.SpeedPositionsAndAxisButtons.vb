@@ -191,12 +191,12 @@ Jump:
 		
 		If std_IsTestable = False Then Return
 		
+		If Check2Act = False Then Exit Sub
 		n = AxesNo
 		DisableControl(Me)
 		AxesNo = n
 		_Stop_0.Enabled = True
 		_Stop_0.Focus()
-		If Check2Act = False Then Exit Sub
 		If AxesCtl(AxesNo).MovePosition(2) = True Then
 			e = AxesCtl(AxesNo).StatusP(2)
 			If e Is Nothing Then GoTo Jump
@@ -217,12 +217,12 @@ Jump:
 		
 		If std_IsTestable = False Then Return
 		
+		If Check2Act = False Then Exit Sub
 		n = AxesNo
 		DisableControl(Me)
 		AxesNo = n
 		_Stop_0.Enabled = True
 		_Stop_0.Focus()
-		If Check2Act = False Then Exit Sub
 		If AxesCtl(AxesNo).MovePosition(3) = True Then
 			e = AxesCtl(AxesNo).StatusP(3)
 			If e Is Nothing Then GoTo Jump
@@ -243,12 +243,12 @@ Jump:
 		
 		If std_IsTestable = False Then Return
 		
+		If Check2Act = False Then Exit Sub
 		n = AxesNo
 		DisableControl(Me)
 		AxesNo = n
 		_Stop_0.Enabled = True
 		_Stop_0.Focus()
-		If Check2Act = False Then Exit Sub
 		If AxesCtl(AxesNo).MovePosition(4) = True Then
 			e = AxesCtl(AxesNo).StatusP(4)
 			If e Is Nothing Then GoTo Jump
@@ -269,12 +269,12 @@ Jump:
 		
 		If std_IsTestable = False Then Return
 		
+		If Check2Act = False Then Exit Sub
 		n = AxesNo
 		DisableControl(Me)
 		AxesNo = n
 		_Stop_0.Enabled = True
 		_Stop_0.Focus()
-		If Check2Act = False Then Exit Sub
 		If AxesCtl(AxesNo).MovePosition(5) = True Then
 			e = AxesCtl(AxesNo).StatusP(5)
 			If e Is Nothing Then GoTo Jump
@@ -432,8 +432,6 @@ Jump:
 	
 	
 	Private Sub Button_Speed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-		Dim speedDlg As frmSpeed = New frmSpeed()
-		
 		Dim k As Integer
 		'ver0.7.0
 		Dim MN2 As TORVORIO02A.MN2Range
@@ -451,6 +449,7 @@ Jump:
 			End If
 		Next k
 		
+		Using speedDlg As frmSpeed = New frmSpeed()
 		speedDlg.FastS = FastS(AxesNo)
 		speedDlg.SlowS = SlowS(AxesNo)
 		speedDlg.RateS = RateS(AxesNo) 'ver0.6.3
@@ -471,6 +470,7 @@ Jump:
 			RateS(AxesNo) = speedDlg.RateS
 			RangeS = speedDlg.RangeS
 		End If
+		End Using
 		
 		' Model 9 drives both axes in one range, which overrides RangeS from the dialog. If both
 		' fast speeds are at most 200, the range is 1. If axis 1 is at most 200 but axis 2 is
