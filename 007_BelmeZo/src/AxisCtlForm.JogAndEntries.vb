@@ -15,8 +15,8 @@ Partial Friend Class AxisCtlForm
                 Exit For
             End If
         Next
-        If Not Check2Act() Then Return
         If std_IsTestable = False Then Exit Sub
+        If Not Check2Act() Then Return
         WR_Move_Stp = False
         ' The jog is a long move that the MouseUp handler ends. The distance depends on the
         ' controller: ±999999, ±23000, or a distance clamped to the 16-bit range.
@@ -76,8 +76,8 @@ Partial Friend Class AxisCtlForm
                 Exit For
             End If
         Next
-        If Not Check2Act() Then Return
         If std_IsTestable = False Then Exit Sub
+        If Not Check2Act() Then Return
         For xPlus = 0 To 4
             tsSpd(xPlus) = SlowS(xPlus)
             tfSpd(xPlus) = FastS(xPlus)
@@ -210,8 +210,8 @@ Partial Friend Class AxisCtlForm
                 Exit For
             End If
         Next
-        If Not Check2Act() Then Return
         If std_IsTestable = False Then Exit Sub
+        If Not Check2Act() Then Return
         WR_Move_Stp = False
         If Controller = 10 Then
             AxesCtl(AxesNo).Move(999999)
@@ -266,8 +266,8 @@ Partial Friend Class AxisCtlForm
                 Exit For
             End If
         Next
-        If Not Check2Act() Then Return
         If std_IsTestable = False Then Exit Sub
+        If Not Check2Act() Then Return
         For xPlus = 0 To 4
             tsSpd(xPlus) = SlowS(xPlus)
             tfSpd(xPlus) = FastS(xPlus)
@@ -462,8 +462,8 @@ parserror:
                 Exit For
             End If
         Next
-        If Not Check2Act() Then Return
         If std_IsTestable = False Then Exit Sub
+        If Not Check2Act() Then Return
         ' The step count is sent through SetSpeed along with fixed speed values. A return of 0
         ' means the controller refused it, and an error is shown.
         chkPara = AxesCtl(AxesNo).SetSpeed(StepVal(AxesNo), 1, 1, 500, 5000, 200, 750, 7500, 200, 1000, 10000, 200, 2)
@@ -488,8 +488,8 @@ parserror:
             End If
         Next
 
-        If Not Check2Act() Then Return
         If std_IsTestable = False Then Exit Sub
+        If Not Check2Act() Then Return
 			volt = AxesCtl(AxesNo).GetVolt()
 			' Label_Volt is indexed from 0, so the axis number is reduced by one.
 			Label_Volt(AxesNo - 1).Text = volt
