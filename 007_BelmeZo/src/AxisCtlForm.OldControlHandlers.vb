@@ -318,8 +318,8 @@ ExitSub:
 
     Private Sub JogCmd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles JogCmd.Click
         '電源OFFチェック Ver2.3.8 2009.03.23
-        If Check2Act() = False Then Exit Sub
         If std_IsTestable = False Then Exit Sub 'ver2.3.5 2007.09.04
+        If Check2Act() = False Then Exit Sub
         ' 取り消しボタンにフォーカスを移す
         _Stop_0.Focus()
         AxesCtl(AxesNo).JogDrive(jogmode)
@@ -329,8 +329,8 @@ ExitSub:
     Private Sub Left_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Left_Renamed.Click
         Dim Index As Short = Left_Renamed.GetIndex(eventSender)
         '電源OFFチェック Ver2.3.8 2009.03.23
-        If Check2Act() = False Then Exit Sub
         If std_IsTestable = False Then Exit Sub 'ver2.3.5 2007.09.04
+        If Check2Act() = False Then Exit Sub
         ' 取り消しボタンにフォーカスを移す
         _Stop_0.Focus()
         AxesCtl(AxesNo).Move(pulsedata)
@@ -349,8 +349,8 @@ ExitSub:
         Dim datal As Integer
 
         '電源OFFチェック Ver2.3.8 2009.03.23
-        If Check2Act() = False Then Exit Sub
         If std_IsTestable = False Then Exit Sub 'ver2.3.5 2007.09.04
+        If Check2Act() = False Then Exit Sub
         'KDS(Normal)対策 2006.12.06
         '%P=10 EXPB 2006.09.25
         If Controller = 10 Then
@@ -618,8 +618,8 @@ err1:
     Private Sub ReturnOrigin_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ReturnOrigin.Click
         Dim Index As Short = ReturnOrigin.GetIndex(eventSender)
         '電源OFFチェック Ver2.3.8 2009.03.23
-        If Check2Act() = False Then Exit Sub
         If std_IsTestable = False Then Exit Sub 'ver2.3.5 2007.09.04
+        If Check2Act() = False Then Exit Sub
         ' 取り消しボタンにフォーカスを移す
         _Stop_0.Focus()
         AxesCtl(AxesNo).ReturnOrigin(False)
@@ -628,8 +628,8 @@ err1:
     Private Sub ReturnZero_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ReturnZero.Click
         Dim Index As Short = ReturnZero.GetIndex(eventSender)
         '電源OFFチェック Ver2.3.8 2009.03.23
-        If Check2Act() = False Then Exit Sub
         If std_IsTestable = False Then Exit Sub 'ver2.3.5 2007.09.04
+        If Check2Act() = False Then Exit Sub
         ' 取り消しボタンにフォーカスを移す
         _Stop_0.Focus()
         ' The current cached position is passed as an Integer.
@@ -639,8 +639,8 @@ err1:
     Private Sub Right_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Right_Renamed.Click
         Dim Index As Short = Right_Renamed.GetIndex(eventSender)
         '電源OFFチェック Ver2.3.8 2009.03.23
-        If Check2Act() = False Then Exit Sub
         If std_IsTestable = False Then Exit Sub 'ver2.3.5 2007.09.04
+        If Check2Act() = False Then Exit Sub
         ' 取り消しボタンにフォーカスを移す
         _Stop_0.Focus()
 
@@ -657,8 +657,8 @@ err1:
         Dim Index As Short = RightFF.GetIndex(eventSender)
         Dim datal As Integer
         '電源OFFチェック Ver2.3.8 2009.03.23
-        If Check2Act() = False Then Exit Sub
         If std_IsTestable = False Then Exit Sub 'ver2.3.5 2007.09.04
+        If Check2Act() = False Then Exit Sub
         'KDS(Normal)対策 2006.12.06
         '%P=10 EXPB 2006.09.25
         If Controller = 10 Then
