@@ -501,7 +501,7 @@ Module StdModule
                 res = My.Resources.ResourceManager.GetString("str" & GlobalVariables.ResId + 904) '操作ステージ通信
                 Title = My.Resources.ResourceManager.GetString("str" & GlobalVariables.ResId + 910) 'times不足
             End If
-            MsgBox(res, MsgBoxStyle.Exclamation, Title)
+            MsgBox(Title, MsgBoxStyle.Exclamation, res)
             MainForm.SerialPort1.Close()
             Exit Function
 
@@ -579,7 +579,7 @@ Module StdModule
                     If tmmsg Then
                         Title = My.Resources.ResourceManager.GetString("str" & Trim(GlobalVariables.ResId + 904)) 'times不足
                         res = My.Resources.ResourceManager.GetString("str" & Trim(GlobalVariables.ResId + 910)) '操作ステージ通信
-                        MsgBox(Title, MsgBoxStyle.Exclamation, res)
+                        MsgBox(res, MsgBoxStyle.Exclamation, Title)
                     End If
                     Rcmd = bufstr
                     Return False
