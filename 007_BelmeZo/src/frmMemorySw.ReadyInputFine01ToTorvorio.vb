@@ -767,7 +767,7 @@ Partial Friend Class frmMemorySw
                 CmbInput.Visible = True
 
             Case -11 * DataGridViewCellChangeEventEnable
-                CmbInput.Items.Add("1(Full step")
+                CmbInput.Items.Add("1(Full step)")
                 CmbInput.Items.Add("2(Half step)")
                 CmbInput.SelectedIndex = Setup_value_12        'Step　Resolution
                 CmbInput.Visible = True
