@@ -34,6 +34,34 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub ChooseStage_KeepsADivideChosenForAnAxis()
+        Dim failed As Boolean
+        [When](Of frmStage)(Sub(f)
+                                f.RadioStage_Ax1_A_2.Checked = True
+                                [When](Of frmPulseSet)(Sub(p)
+                                                           p.RadioPulseType_1.PerformClick()
+                                                           p.TextDivide.Text = "4"
+                                                           p.ButtonOK.PerformClick()
+                                                       End Sub)
+                                f.ButtonSetmpp_Ax1.PerformClick()
+                                [When](Of frmPulseSet)(Sub(p)
+                                                           Try
+                                                               p.ButtonOK.PerformClick()   ' Set again, unchanged
+                                                           Catch ex As Exception
+                                                               failed = True
+                                                               p.Close()
+                                                           End Try
+                                                       End Sub)
+                                f.ButtonSetmpp_Ax1.PerformClick()
+                                f.ButtonOK.PerformClick()
+                            End Sub)
+        Main.ButtonSetStage.PerformClick()
+        Assert.False(failed)
+        Assert.Equal(0S, PulseType(1))
+        Assert.Equal(4S, UnitDivide(1))
+    End Sub
+
+    <Fact>
     Public Sub CommSettings_SetThePortAndTheLink()
         [When](Of CommDialog)(Sub(f)
                                   f.Spd4800.Checked = True
