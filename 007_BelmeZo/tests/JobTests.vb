@@ -268,3 +268,18 @@ Public Class JapaneseTests
         Assert.Equal("ｽﾃｯﾌﾟ1  機種選択", Main.GroupBoxType.Text)
     End Sub
 End Class
+
+Public Class StoredControllerTests
+    Inherits Session
+
+    Public Sub New()
+        MyBase.New("/DEBUG")
+    End Sub
+
+    <Fact>
+    Public Sub Start_WithAnOptionButNoIdUsesTheStoredController()
+        Assert.Equal(CShort(GetSetting("BelmeZo", "IniData", "Controller", 23)), Controller)
+        Assert.NotEqual("", Main.LabelDrive.Text)
+        Assert.Equal(ControllerStr, Main.LabelDrive.Text)
+    End Sub
+End Class
