@@ -178,6 +178,7 @@ Public Class JobTests
         Main.ButtonControl.PerformClick()
         Assert.Equal("2000", shown)
         Assert.Matches("^S\d+F2000R\d+$", Dev.Ask("?:D2"))
+        Assert.Equal("S200F2000R200", Dev.Ask("?:D2"))      ' the minimum is a tenth, as the slider sets it
         Assert.Equal("S500F5000R200", Dev.Ask("?:D1"))
     End Sub
 
