@@ -1144,7 +1144,7 @@ ErrHandler:
 
     Private Sub ToolStripMenuItemEditDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemEditDelete.Click
         Dim DR As Integer
-        If DGVGrid.RowCount = 2 Then
+        If DGVGrid.RowCount <= 1 Then
             Exit Sub
         End If
         DGVGrid.CurrentRow.Selected = True
