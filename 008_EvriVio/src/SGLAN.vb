@@ -319,7 +319,9 @@ S_ERR:
         If Len(Rbuffer) <> 0 Then   'data left from the last read
             ' Buffered text skips the DataAvailable check. A complete reply already held is
             ' returned without touching the socket.
-            Start_Timer(TimeOut * 10)
+            If TimeOut Then
+                Start_Timer(TimeOut * 10)
+            End If
             GoTo Check_Data
         End If
         ' Nothing buffered and nothing waiting gives True with Rcmd empty, without waiting.
@@ -328,7 +330,9 @@ S_ERR:
             Rcmd = ""
             Return True
         End If
-        Start_Timer(TimeOut * 10)
+        If TimeOut Then
+            Start_Timer(TimeOut * 10)
+        End If
 
 Read_Loop:
         If IO_Read_DoEvents = True Then
@@ -453,7 +457,9 @@ S_ERR:
         Dim LAN_Stream As NetworkStream = TcpLan.GetStream
         Dim TimeOutFlag As Boolean = False
 
-        Start_Timer(TimeOut * 10)
+        If TimeOut Then
+            Start_Timer(TimeOut * 10)
+        End If
 
         Do
             If IO_Read_DoEvents = True Then
