@@ -82,7 +82,7 @@ Friend Class frmLAN
 		
         LAN_RemoteHost = TextHost.Text
         ' CInt and CShort throw on non-numeric text. The Validating handlers allow only a numeric
-        ' port and a timeout of 0 to 600, which fits in a Short.
+        ' port of 0 to 65535 and a timeout of 0 to 600, which fits in a Short.
         LAN_RemotePort = CInt(TextPort.Text)
         LAN_TimeOut = CShort(TextTimOut.Text)
         LANobj.Host = LAN_RemoteHost
@@ -108,7 +108,7 @@ Friend Class frmLAN
 	
 	Private Sub TextPort_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TextPort.Validating
 		Dim Cancel As Boolean = eventArgs.Cancel
-		If Not IsNumeric(TextPort.Text) Then
+		If Not IsNumeric(TextPort.Text) OrElse CDbl(TextPort.Text) < 0 OrElse CDbl(TextPort.Text) > 65535 Then
 			If Language Then
 				MsgBox("ﾎﾟｰﾄ (数値)", MsgBoxStyle.Critical, My.Application.Info.Title)
 			Else
