@@ -26,6 +26,17 @@ Public Class StageTests
     End Sub
 
     <Fact>
+    Public Sub AMoveWithAnEmptyEntryLeavesThePanelUsable()
+        Dim main = OpenStage()
+        main.TextMove_0.Text = ""
+        Fire(main._CommandMoveL_0_0)
+        Assert.True(main._CommandMoveR_0_0.Enabled)
+        main.TextMove_0.Text = "1"
+        Fire(main._CommandMoveR_0_0)
+        Assert.Equal(100000L, Dev.Position(1))
+    End Sub
+
+    <Fact>
     Public Sub JogRunsWhileHeldAndStopsOnRelease()
         Dim main = OpenStage()
         After(400, Sub() Fire(main._CommandJogR_0_1, "OnMouseUp"))
