@@ -71,6 +71,24 @@ Public Class FunctionTests
     End Sub
 
     <Fact>
+    Public Sub ProgramDownloadEndsAtTheYLineAlsoPastLineNine()
+        Dim p = OpenPrograms()
+        Fire(p.CmdNewPrg)                                        ' ten rows
+        For r = 0 To 8
+            Row(p, r, CStr(r + 1), "A", "1000")
+        Next
+        Row(p, 9, "10", "Y")
+        Raise(p, "mnuEditAdd_Click")
+        Row(p, 10, "11", "A", "5000")
+        Fire(p.CmdSavePrg)
+        Assert.Equal("Succeeded in downloading the program.", p.StsBar1.Items(0).Text)
+        Fire(p.CmdNewPrg)
+        Fire(p.CmdLoadPrg)
+        Assert.Equal(10, p.DGVGrid.RowCount)
+        Assert.Equal("Y", p.DGVGrid(1, 9).Value)
+    End Sub
+
+    <Fact>
     Public Sub ProgramStopEndsARunUnderWay()
         Dim p = OpenPrograms()
         Dev.Ask("D:1,1000,100000,100")                           ' 1 mm/s: the 100 mm line runs long
