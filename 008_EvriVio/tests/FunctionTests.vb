@@ -169,5 +169,10 @@ Public Class FunctionTests
         AnswerFileDialog(file)
         p.mnuFileOpen.PerformClick()
         Assert.Contains(Messages, Function(m) m.Contains("It is invalid file."))
+        Assert.Equal("3000", p.DGVGrid(4, 0).Value)              ' the grid keeps what it showed
+        IO.File.WriteAllText(file, "")
+        AnswerFileDialog(file)
+        p.mnuFileOpen.PerformClick()
+        Assert.Equal("3000", p.DGVGrid(4, 0).Value)
     End Sub
 End Class
