@@ -165,13 +165,13 @@ Partial Friend Class frmMain
         Next i
 
         ' 動作中シーケンス（アクティブシーケンス）
-        If Not (Check2Act) Then
-            ' Check2Act is tested before std_IsTestable. Both exits come before any timer or
-            ' control state is touched, so nothing needs restoring.
+        If Not std_IsTestable Then
             Exit Sub
         End If
 
-        If Not std_IsTestable Then
+        If Not (Check2Act) Then
+            ' std_IsTestable is tested before Check2Act. Both exits come before any timer or
+            ' control state is touched, so nothing needs restoring.
             Exit Sub
         End If
 
@@ -255,11 +255,11 @@ Partial Friend Class frmMain
         Next i
 
         ' 動作中シーケンス（アクティブシーケンス）
-        If Not (Check2Act) Then
+        If Not std_IsTestable Then
             Exit Sub
         End If
 
-        If Not std_IsTestable Then
+        If Not (Check2Act) Then
             Exit Sub
         End If
 
@@ -350,11 +350,11 @@ Partial Friend Class frmMain
         Next i
 
         ' 動作中シーケンス（アクティブシーケンス）
-        If Not (Check2Act) Then
+        If Not std_IsTestable Then
             Exit Sub
         End If
 
-        If Not std_IsTestable Then
+        If Not (Check2Act) Then
             Exit Sub
         End If
 
@@ -689,11 +689,11 @@ Partial Friend Class frmMain
         Next i
 
         ' 動作中シーケンス（アクティブシーケンス）
-        If Not (Check2Act) Then
+        If Not std_IsTestable Then
             Exit Sub
         End If
 
-        If Not std_IsTestable Then
+        If Not (Check2Act) Then
             Exit Sub
         End If
 
@@ -825,11 +825,11 @@ Partial Friend Class frmMain
         Next i
 
         ' 動作中シーケンス（アクティブシーケンス）
-        If Not (Check2Act) Then
+        If Not std_IsTestable Then
             Exit Sub
         End If
 
-        If Not std_IsTestable Then
+        If Not (Check2Act) Then
             Exit Sub
         End If
 
@@ -953,11 +953,11 @@ Partial Friend Class frmMain
         Next i
 
         ' 動作中シーケンス（アクティブシーケンス）
-        If Not (Check2Act) Then
+        If Not std_IsTestable Then
             Exit Sub
         End If
 
-        If Not std_IsTestable Then
+        If Not (Check2Act) Then
             Exit Sub
         End If
 
@@ -1081,11 +1081,11 @@ Partial Friend Class frmMain
         Next i
 
         ' 動作中シーケンス（アクティブシーケンス）
-        If Not (Check2Act) Then
+        If Not std_IsTestable Then
             Exit Sub
         End If
 
-        If Not std_IsTestable Then
+        If Not (Check2Act) Then
             Exit Sub
         End If
 
