@@ -29,10 +29,10 @@ Partial Friend Class frmMain
 				Exit For
 			End If
 		Next
-		'押されたJOG＆M/Cボタンの応答チェック
-		If Check2Act() = False Then Exit Sub
 		'各軸使用可能かチェック
 		If std_IsTestable = False Then Exit Sub
+		'押されたJOG＆M/Cボタンの応答チェック
+		If Check2Act() = False Then Exit Sub
 		' Speed slot index into the AxisSpeed tables. Each CommandJogR_n handler hard-codes its
 		' own n (0 to 3), and that is the only difference between the four handlers.
 		s = 0
@@ -133,8 +133,8 @@ Partial Friend Class frmMain
 				Exit For
 			End If
 		Next
-		If Check2Act() = False Then Exit Sub
 		If std_IsTestable = False Then Exit Sub
+		If Check2Act() = False Then Exit Sub
 		s = 1
 		Call TimerIOEnable(False)
 		Call CtlEnable(False)
@@ -197,8 +197,8 @@ Partial Friend Class frmMain
 				Exit For
 			End If
 		Next
-		If Check2Act() = False Then Exit Sub
 		If std_IsTestable = False Then Exit Sub
+		If Check2Act() = False Then Exit Sub
 		s = 2
 		Call TimerIOEnable(False)
 		Call CtlEnable(False)
@@ -261,8 +261,8 @@ Partial Friend Class frmMain
 				Exit For
 			End If
 		Next
-		If Check2Act() = False Then Exit Sub
 		If std_IsTestable = False Then Exit Sub
+		If Check2Act() = False Then Exit Sub
 		s = 3
 		Call TimerIOEnable(False)
 		Call CtlEnable(False)
