@@ -444,7 +444,7 @@ WriteError:
         ' Left-over text is searched first, without reading, because it may already hold a whole
         ' reply.
         If Len(Temp) <> 0 Then
-            Start_Timer(TimeOut * 10)
+            If TimeOut Then Start_Timer(TimeOut * 10)
             GoTo JmpTimkan
         End If
 
@@ -458,7 +458,7 @@ WriteError:
 
         ' TimeOut * 10 here and * 100 in Start_Timer give milliseconds, so the default 10 becomes
         ' 10000 ms.
-        Start_Timer(TimeOut * 10)
+        If TimeOut Then Start_Timer(TimeOut * 10)
 
         Do
 
@@ -499,6 +499,7 @@ JmpTimkan:
             If Rnum <> 0 Then
                 If Len(Temp) >= Rnum Then
                     Rcmd = Temp
+                    Temp = ""
                     GoTo REND
                 End If
             End If
@@ -594,7 +595,7 @@ ReadError:
 
         TimeOutFlg = False
 
-        Start_Timer(TimeOut * 10)
+        If TimeOut Then Start_Timer(TimeOut * 10)
 
         Do
 
