@@ -38,6 +38,20 @@ Public Class StageTests
     End Sub
 
     <Fact>
+    Public Sub AMoveWithTextForItsAmountLeavesTheWindowUsable()
+        Dim main = OpenStage()
+        main.TextMove_0.Text = "abc"
+        Try
+            main._CommandMoveR_0_0.PerformClick()
+        Catch ex As InvalidCastException
+        End Try
+        main.TextMove_0.Text = "100"
+        main._CommandMoveR_0_0.PerformClick()
+        Assert.Equal(100L, Dev.Position(1))
+        Assert.Equal("100", main.Label_Position_0.Text)
+    End Sub
+
+    <Fact>
     Public Sub SpeedTableThenAbsoluteMoveInMillimetres()
         Dev.Ask("Z:1")
         Dim main = OpenStage()
