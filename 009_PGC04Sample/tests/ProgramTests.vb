@@ -58,5 +58,6 @@ Public Class ProgramTests
         f.CmdRunPrg.PerformClick()
         Assert.Contains(Messages, Function(m) m.Contains("Error occurred at running the program."))
         Assert.Equal("Failed to run the program.", f.StsBar1.Items(0).Text)
+        Assert.False(f.FramePrgRun.Visible)
     End Sub
 End Class
