@@ -1204,11 +1204,12 @@ Public Class OBDETO203_M2_HIT
         Try
             _ControlMode = Str
             ' A Nothing Mode throws here and yields an empty string. Case is ignored, so manual
-            ' gives MODE:MANUAL. An unknown word leaves the bare prefix MODE: rather than an empty
-            ' string.
+            ' gives MODE:MANUAL. An unknown word gives an empty string as well.
             Dim u As String = Mode.ToUpper()
             If u = "HOST" Or u = "MANUAL" Or u = "REMOTE" Or u = "TEACHING" Or u = "EDIT" Or u = "LOAD" Or u = "TEST" Then
                 _ControlMode = _ControlMode & u
+            Else
+                Return ""
             End If
 
         Catch ex As Exception
