@@ -2,8 +2,7 @@ Imports ElvaLor.mdlCommon
 Imports ElvaLor.mdlMarkCOM
 
 ''' <summary>
-''' Each public method returns command text and sends nothing. Invalid input gives empty text,
-''' except _ControlMode, which returns "MODE:" for an unknown name.
+''' Each public method returns command text and sends nothing. Invalid input gives empty text.
 ''' </summary>
 Public Class OBDETO203_M2_GCODE
 
@@ -1066,13 +1065,15 @@ Public Class OBDETO203_M2_GCODE
 
         Try
             ' The match is case-insensitive, so "host" gives "MODE:HOST". An unknown name gives
-            ' the bare "MODE:", not empty text. A Nothing Mode throws on ToUpper, and the Catch
-            ' returns empty text.
+            ' empty text. A Nothing Mode throws on ToUpper, and the Catch returns empty text.
             s_ModeName = Mode.ToUpper
             Select Case s_ModeName
 
                 Case "HOST", "MANUAL", "REMOTE"
                     retv = retv & s_ModeName
+
+                Case Else
+                    retv = ""
 
             End Select
 
