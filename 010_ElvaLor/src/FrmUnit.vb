@@ -121,8 +121,7 @@ Public Class FrmUnit
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' AmountPerPulse is the travel per pulse, so Coeff is pulses per unit: 0.5 per pulse gives
-        ' 2. The 1.0 literal forces floating-point division, so zero gives infinity, not an
-        ' exception.
+        ' 2. The 1.0 literal forces floating-point division; the box refuses zero.
         Coeff = 1.0 / AmountPerPulse
         Me.Close()
     End Sub
@@ -140,10 +139,10 @@ Public Class FrmUnit
     ''' </summary>
     Private Sub TextBox_Pulse_Validated(sender As Object, e As EventArgs) Handles TextBox_Pulse.Validated
 
-        ' Empty or non-numeric text is reset to "1" on screen, but AmountPerPulse keeps its
-        ' previous value.
-        If ((True = (TextBox_Pulse.Text Is Nothing)) OrElse ("" = TextBox_Pulse.Text) OrElse (True <> IsNumeric(TextBox_Pulse.Text))) Then
+        ' Empty, non-numeric or zero text is reset to "1", and AmountPerPulse is set to match.
+        If ((True = (TextBox_Pulse.Text Is Nothing)) OrElse ("" = TextBox_Pulse.Text) OrElse (True <> IsNumeric(TextBox_Pulse.Text)) OrElse (CDbl(TextBox_Pulse.Text) = 0)) Then
             TextBox_Pulse.Text = "1"
+            AmountPerPulse = 1
         Else
             AmountPerPulse = TextBox_Pulse.Text
         End If
