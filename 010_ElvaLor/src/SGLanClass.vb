@@ -21,6 +21,7 @@ Public Class SGLANClass
     Public Msg_Show As Boolean = True
     Private WithEvents TimerTrack As New System.Windows.Forms.Timer
     Private Timer_Flag As Boolean
+    Private Timer_Watch As New System.Diagnostics.Stopwatch
 
     Public Sub New()
         ' TcpLan is created only here and SGIOClose disposes it, so a closed instance cannot
@@ -374,6 +375,7 @@ SGIORead_Error:
     Private Sub Start_Timer(ByVal Interval As Double)
         Timer_Flag = False
         TimerTrack.Interval = CInt(Interval * 100)
+        Timer_Watch.Restart()
         TimerTrack.Enabled = True
     End Sub
 
@@ -382,7 +384,7 @@ SGIORead_Error:
     End Sub
 
     Private Function Check_Timer() As Boolean
-        Return Timer_Flag
+        Return Timer_Flag OrElse (TimerTrack.Enabled AndAlso Timer_Watch.ElapsedMilliseconds >= TimerTrack.Interval)
     End Function
 
     ''' <summary>
