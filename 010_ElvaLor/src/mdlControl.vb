@@ -203,9 +203,11 @@ Module mdlControl
         Dim Buf As String
         Dim Len As Short
         Dim rt As Integer
+        Dim Owned As Boolean = False
         rt = -1
         Try
             If Check_2Act() = False Then Throw (New Exception)
+            Owned = True
             Buf = "?:FMT"
             If SGWrite(Buf) = False Then Throw (New Exception)
             Thread.Sleep(MS_General)
@@ -229,7 +231,7 @@ Module mdlControl
         Catch ex As Exception
             Return -1
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return rt
 
@@ -238,9 +240,11 @@ Module mdlControl
     Public Function InMemorySwitchm() As Boolean
         Dim Buf As String
         Dim Len As Short
+        Dim Owned As Boolean = False
 
         Try
             If (Check_2Act() = False) Then Throw (New Exception)
+            Owned = True
             Buf = "MS:ON"
             If SGWrite(Buf) = False Then Throw (New Exception)
             Thread.Sleep(MS_General)
@@ -254,16 +258,18 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
     Public Function OutMemorySwitchm() As Boolean
         Dim Buf As String
         Dim Len As Short
+        Dim Owned As Boolean = False
 
         Try
             If (Check_2Act() = False) Then Throw (New Exception)
+            Owned = True
             Buf = "MS:OFF"
             If SGWrite(Buf) = False Then Throw (New Exception)
             Thread.Sleep(MS_General)
@@ -275,7 +281,7 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
@@ -322,9 +328,11 @@ Module mdlControl
         Dim i As Integer
         Dim j As Integer
         Dim rt As Integer
+        Dim Owned As Boolean = False
 
         Try
             If (Check_2Act() = False) Then Throw (New Exception)
+            Owned = True
 
             For i = 0 To MS_Item
                 If i = 0 Then
@@ -375,7 +383,7 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
@@ -391,9 +399,11 @@ Module mdlControl
         Dim rt As Short
         Dim cmd As String
         Dim Ret As Boolean
+        Dim Owned As Boolean = False
 
         Try
             If (Check_2Act() = False) Then Return (False)
+            Owned = True
 
             For i = 0 To MS_Item
                 If i = 0 Then
@@ -445,7 +455,7 @@ Module mdlControl
         Catch ex As Exception
             Ret = False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return (Ret)
 
@@ -455,9 +465,11 @@ Module mdlControl
     Public Function ProgramNumber(ByVal Pnum As Integer) As Boolean
         Dim Buf As String
         Dim Len As Short
+        Dim Owned As Boolean = False
 
         Try
             If (Check_2Act() = False) Then Throw (New Exception)
+            Owned = True
             Buf = "P:P" + Pnum.ToString
             If SGWrite(Buf) = False Then Throw (New Exception)
             Thread.Sleep(MS_General)
@@ -469,16 +481,18 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
     Public Function InProgram() As Boolean
         Dim Buf As String
         Dim Len As Short
+        Dim Owned As Boolean = False
 
         Try
             If (Check_2Act() = False) Then Throw (New Exception)
+            Owned = True
             Buf = "P:R"
             If SGWrite(Buf) = False Then Throw (New Exception)
             Thread.Sleep(MS_General)
@@ -489,16 +503,18 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
     Public Function OutProgram() As Boolean
         Dim Buf As String
         Dim Len As Short
+        Dim Owned As Boolean = False
 
         Try
             If (Check_2Act() = False) Then Throw (New Exception)
+            Owned = True
             Buf = "P:H"
             If SGWrite(Buf) = False Then Throw (New Exception)
             Thread.Sleep(MS_General)
@@ -510,16 +526,18 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
     Public Function InEditProgram() As Boolean
         Dim Buf As String
         Dim Len As Short
+        Dim Owned As Boolean = False
 
         Try
             If (Check_2Act() = False) Then Throw (New Exception)
+            Owned = True
             Buf = "P:ON"
             If SGWrite(Buf) = False Then Throw (New Exception)
             Thread.Sleep(MS_General)
@@ -531,16 +549,18 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
     Public Function OutEditProgram() As Boolean
         Dim Buf As String
         Dim Len As Short
+        Dim Owned As Boolean = False
 
         Try
             If (Check_2Act() = False) Then Throw (New Exception)
+            Owned = True
             Buf = "P:OFF"
             If SGWrite(Buf) = False Then Throw (New Exception)
             Thread.Sleep(MS_General)
@@ -553,7 +573,7 @@ Module mdlControl
             Return False
 
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
@@ -561,9 +581,11 @@ Module mdlControl
     Public Function InEditProgram_ESP(ByVal c As Integer) As Boolean
         Dim Buf As String
         Dim Len As Short
+        Dim Owned As Boolean = False
 
         Try
             If (Check_2Act() = False) Then Throw (New Exception)
+            Owned = True
             ' In the ESP dialect a leading "0" in the reply means success, rather than OK.
             Buf = c.ToString + "EP" ''n E P(nはプログラムナンバー)
             If SGWrite(Buf) = False Then Throw (New Exception)
@@ -577,7 +599,7 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
@@ -585,9 +607,11 @@ Module mdlControl
     Public Function OutEditProgram_ESP() As Boolean
         Dim Buf As String
         Dim Len As Short
+        Dim Owned As Boolean = False
 
         Try
             If (Check_2Act() = False) Then Throw (New Exception)
+            Owned = True
             Buf = "QP"
             If SGWrite(Buf) = False Then Throw (New Exception)
             Thread.Sleep(MS_General)
@@ -600,7 +624,7 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
@@ -608,9 +632,11 @@ Module mdlControl
     Public Function InEditProgram_GCODE(ByVal c As Integer) As Boolean
         Dim Buf As String
         Dim Len As Short
+        Dim Owned As Boolean = False
 
         Try
             If (Check_2Act() = False) Then Throw (New Exception)
+            Owned = True
             Buf = "PG:O" + c.ToString
             If SGWrite(Buf) = False Then Throw (New Exception)
             Thread.Sleep(MS_General)
@@ -624,7 +650,7 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
@@ -632,9 +658,11 @@ Module mdlControl
     Public Function OutEditProgram_GCODE() As Boolean
         Dim Buf As String
         Dim Len As Short
+        Dim Owned As Boolean = False
 
         Try
             If (Check_2Act() = False) Then Throw (New Exception)
+            Owned = True
             Buf = "PG:F"
             If SGWrite(Buf) = False Then Throw (New Exception)
             Thread.Sleep(MS_General)
@@ -647,7 +675,7 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
@@ -658,6 +686,7 @@ Module mdlControl
         Dim Len As Short
         Dim Lencnt As Integer = 0
         Dim i As Integer
+        Dim Owned As Boolean = False
         tmp = ""
 
         Try
@@ -668,6 +697,7 @@ Module mdlControl
             ' than appended to.
             If PgBuf Is Nothing Then Throw (New Exception)
             If Check_2Act() = False Then Throw (New Exception)
+            Owned = True
             Lencnt = 0
 
             ' Lines are requested one at a time, from "P:GET,1" up to "P:GET,4000". The line
@@ -702,7 +732,7 @@ Module mdlControl
         Catch ex As Exception
             Return -1
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return -1
     End Function
@@ -713,9 +743,11 @@ Module mdlControl
         Dim i As Integer
         Dim prg() As String
         Dim prg_Max As Integer
+        Dim Owned As Boolean = False
 
         Try
             If Check_2Act() = False Then Throw (New Exception)
+            Owned = True
 
             ' Splitting on CR and then stripping a leading LF lets both CRLF and CR-only text
             ' work. An empty ProgramString gives one empty line and so returns True with nothing
@@ -748,7 +780,7 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
@@ -759,12 +791,14 @@ Module mdlControl
         Dim Len As Short
         Dim Lencnt As Integer = 0
         Dim i As Integer
+        Dim Owned As Boolean = False
         tmp = ""
 
         Try
             If ProgramNumber < 1 OrElse ProgramNumber > 100 Then Throw (New Exception)
             If PgBuf Is Nothing Then Throw (New Exception)
             If Check_2Act() = False Then Throw (New Exception)
+            Owned = True
             Lencnt = 0
             Buf = ProgramNumber.ToString + "LP"
             ' A single "nLP" request is followed by up to 4000 reads until one starts with END.
@@ -799,7 +833,7 @@ Module mdlControl
         Catch ex As Exception
             Return -1
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return -1
     End Function
@@ -809,9 +843,11 @@ Module mdlControl
         Dim i As Integer
         Dim prg() As String
         Dim prg_Max As Integer
+        Dim Owned As Boolean = False
 
         Try
             If Check_2Act() = False Then Throw (New Exception)
+            Owned = True
             prg = ProgramString.Split(CChar(vbCr))
             If prg Is Nothing Then Throw (New Exception)
             prg_Max = prg.Length
@@ -832,7 +868,7 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
@@ -843,12 +879,14 @@ Module mdlControl
         Dim Len As Short
         Dim Lencnt As Integer = 0
         Dim i As Integer
+        Dim Owned As Boolean = False
         tmp = ""
 
         Try
             If ProgramNumber < 1 OrElse ProgramNumber > 100 Then Throw (New Exception)
             If PgBuf Is Nothing Then Throw (New Exception)
             If Check_2Act() = False Then Throw (New Exception)
+            Owned = True
             Lencnt = 0
             Buf = "PG:G" + ProgramNumber.ToString ''(nはプログラムナンバー)
             ' As in the ESP download, one "PG:Gn" request is followed by reads until a reply
@@ -883,7 +921,7 @@ Module mdlControl
         Catch ex As Exception
             Return -1
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return -1
     End Function
@@ -893,9 +931,11 @@ Module mdlControl
         Dim i As Integer
         Dim prg() As String
         Dim prg_Max As Integer
+        Dim Owned As Boolean = False
 
         Try
             If Check_2Act() = False Then Throw (New Exception)
+            Owned = True
             prg = ProgramString.Split(CChar(vbCr))
             If prg Is Nothing Then Throw (New Exception)
             prg_Max = prg.Length
@@ -916,7 +956,7 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
@@ -924,6 +964,7 @@ Module mdlControl
         Dim Buf As String
         Dim Len As Short
         Dim Str() As String
+        Dim Owned As Boolean = False
 
         Try
             ' PG_Stp is cleared before the range check, so even a rejected start resets it. The
@@ -932,6 +973,7 @@ Module mdlControl
             If (ProgramNumber < 1 Or ProgramNumber > 8) Then Throw (New Exception)  ''8以外の数字が来る場合がある
 
             If (Check_2Act() = False) Then Return (False)
+            Owned = True
 
             ''m P:P ( m は プログラムナンバー)
             Buf = "P:P" + ProgramNumber.ToString ''(mはプログラムナンバー)
@@ -986,7 +1028,7 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
@@ -1021,12 +1063,14 @@ Module mdlControl
     Public Function StartProgram2_ESP(ByVal ProgramNumber As Short) As Boolean
         Dim Buf As String
         Dim Len As Short
+        Dim Owned As Boolean = False
 
         Try
             PG_Stp = False
             If (ProgramNumber < 1 Or ProgramNumber > 100) Then Throw (New Exception)
 
             If (Check_2Act() = False) Then Return (False)
+            Owned = True
 
             Thread.Sleep(MS_General)
 
@@ -1072,7 +1116,7 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
@@ -1080,8 +1124,10 @@ Module mdlControl
     Public Function StopProgram2_ESP() As Boolean
         Dim Buf As String
         Dim Len As Short
+        Dim Owned As Boolean = False
 
         Try
+            Owned = Check_2Act()
             Buf = "AP"
             If SGWrite(Buf) = False Then Throw (New Exception)
             Thread.Sleep(MS_General)
@@ -1094,7 +1140,7 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
@@ -1103,12 +1149,14 @@ Module mdlControl
         Dim Buf As String
         Dim Len As Short
         Dim Str() As String
+        Dim Owned As Boolean = False
 
         Try
             PG_Stp = False
             If (ProgramNumber < 1 Or ProgramNumber > 100) Then Throw (New Exception)
 
             If (Check_2Act() = False) Then Return (False)
+            Owned = True
 
             Thread.Sleep(MS_General)
 
@@ -1151,7 +1199,7 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
@@ -1159,8 +1207,10 @@ Module mdlControl
     Public Function StopProgram2_GCODE() As Boolean
         Dim Buf As String
         Dim Len As Short
+        Dim Owned As Boolean = False
 
         Try
+            Owned = Check_2Act()
             Buf = "PG:E"
             If SGWrite(Buf) = False Then Throw (New Exception)
             Thread.Sleep(MS_General)
@@ -1173,7 +1223,7 @@ Module mdlControl
         Catch ex As Exception
             Return False
         Finally
-            Act_Flg = False
+            If Owned Then Act_Flg = False
         End Try
         Return True
     End Function
