@@ -277,7 +277,7 @@ Friend Class FrmProgram
                 tStr = InStr(tInStr, ProData, tCrlf)
                 If (tStr = 0) Then Exit Do
                 StrBuf = Split(Mid(ProData, tInStr, tStr - tInStr), Delimiter)
-                For vCol = 0 To Me.DGVGrid.ColumnCount - 1
+                For vCol = 0 To Me.DGVGrid.ColumnCount - 2
                     If (vCol <= UBound(StrBuf)) Then
                         ' Fields are shifted one column right, so the first field lands in column
                         ' 1 and column 0 keeps the generated line number.
@@ -372,7 +372,7 @@ Friend Class FrmProgram
                 tStr = InStr(tInStr, ProData, tCrlf)
                 If (tStr = 0) Then Exit Do
                 StrBuf = Split(Mid(ProData, tInStr, tStr - tInStr), Delimiter)
-                For vCol = 0 To Me.DGVGrid.ColumnCount - 1
+                For vCol = 0 To Me.DGVGrid.ColumnCount - 2
                     If (vCol <= UBound(StrBuf)) Then
                         ' Field n goes to column n + 1. Column 0 keeps the line number from
                         ' ReadyDGVGrid.
@@ -1947,7 +1947,7 @@ mnuFileSave_Err:
     Private Sub ToolStripMenuItemEditDelete_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItemEditDelete.Click
         Dim i As Integer
 
-        If (Me.DGVGrid.RowCount = 2) Then
+        If (Me.DGVGrid.RowCount = 1) Then
         Else
             Me.DGVGrid.CurrentRow.Selected = True
 
@@ -1995,7 +1995,7 @@ mnuFileSave_Err:
         StrBuf = Split(System.Windows.Forms.Clipboard.GetText, vbTab)
 
         For sCol = 0 To UBound(StrBuf)
-            Me.DGVGrid.Item(sCol, Me.DGVGrid.CurrentCell.RowIndex).Value = StrBuf(sCol)
+            Me.DGVGrid.Item(sCol, tRow).Value = StrBuf(sCol)
         Next
     End Sub
 
