@@ -104,7 +104,7 @@ Public Class LAN_Settings
 
     End Sub
     Private Sub TimOutText_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TimOutText.Validating
-        If Not IsNumeric(TimOutText.Text) Or Val(TimOutText.Text) < 0 Or Val(TimOutText.Text) > 600 Then
+        If Not IsNumeric(TimOutText.Text) OrElse CDbl(TimOutText.Text) < 0 OrElse CDbl(TimOutText.Text) > 600 Then
             MsgBox("Invalid value! TimeOut = 0 <- -> 600", MsgBoxStyle.Critical, Assembly.GetExecutingAssembly().GetName().Name)
             e.Cancel = True
         Else
@@ -114,7 +114,7 @@ Public Class LAN_Settings
         End If
     End Sub
     Private Sub PortNumText_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles PortNumText.Validating
-        If Not IsNumeric(PortNumText.Text) Or Val(PortNumText.Text) < 0 Or Val(PortNumText.Text) > 65535 Then
+        If Not IsNumeric(PortNumText.Text) OrElse CDbl(PortNumText.Text) < 0 OrElse CDbl(PortNumText.Text) > 65535 Then
             MsgBox("Invalid value! PortNumber = 0 <- -> 65535", MsgBoxStyle.Critical, Assembly.GetExecutingAssembly().GetName().Name)
             e.Cancel = True
         Else
