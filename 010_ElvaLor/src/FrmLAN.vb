@@ -95,7 +95,7 @@ Friend Class FrmLAN
         Dim Cancel As Boolean = eventArgs.Cancel
 
         'check text for numeric'
-        If Not IsNumeric(TextPort.Text) Then
+        If Not IsNumeric(TextPort.Text) OrElse CDbl(TextPort.Text) < 0 OrElse CDbl(TextPort.Text) > 65535 Then
             'sorry, number'
             If Language Then
                 Call MsgBox("ﾎﾟｰﾄ (数値)", MsgBoxStyle.Critical, My.Application.Info.Title)
@@ -114,7 +114,7 @@ Friend Class FrmLAN
         Dim Cancel As Boolean = eventArgs.Cancel
 
         'check text for numeric and Range (0 - 600)'
-        If Not IsNumeric(TextTimOut.Text) Or Val(TextTimOut.Text) < 0 Or Val(TextTimOut.Text) > 600 Then
+        If Not IsNumeric(TextTimOut.Text) OrElse CDbl(TextTimOut.Text) < 0 OrElse CDbl(TextTimOut.Text) > 600 Then
             'sorry, number'
             If Language Then
                 Call MsgBox("ﾀｲﾑｱｳﾄ = 0 - 600", MsgBoxStyle.Critical, My.Application.Info.Title)
