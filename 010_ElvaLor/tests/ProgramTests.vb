@@ -50,6 +50,25 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub InsertPasteFillsTheNewRow()
+        Using dev As New StandIn("OBDETO-203-M2")
+            Programs(dev, ModeType.MODE_SHOT,
+                Sub(f)
+                    Create(f, "300", "100", "1")
+                    Dim rows = f.DGVGrid.RowCount
+                    Dim second = CStr(f.DGVGrid(1, 1).Value)
+                    Clipboard.SetText("9" & ControlChars.Tab & "99")
+                    ' Pasted above the second row: the copied line fills the new row, the second row moves down unchanged.
+                    f.DGVGrid.CurrentCell = f.DGVGrid(1, 1)
+                    f.mnuEditInPaste.PerformClick()
+                    Assert.Equal(rows + 1, f.DGVGrid.RowCount)
+                    Assert.Equal("99", CStr(f.DGVGrid(1, 1).Value))
+                    Assert.Equal(second, CStr(f.DGVGrid(1, 2).Value))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ProgramFileSaveAndOpen()
         Using dev As New StandIn("OBDETO-203-M2")
             Dim file = Path.Combine(Path.GetTempPath(), "elvalor-" & Guid.NewGuid().ToString("N") & ".csv")
