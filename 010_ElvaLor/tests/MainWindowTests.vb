@@ -80,6 +80,32 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub UnitDialogKeepsTheEspCodeOfAPulseAxis()
+        Using dev As New StandIn("OBDETO-203-M2-ESP")
+            Dim main = Session.Open(dev, ModeType.MODE_ESP)
+            Try
+                Drive(Sub() main.ButtonSetStage.PerformClick(),
+                      Sub(f)
+                          Dim u = CType(f, FrmUnit)
+                          u.ComboBox_Axis.SelectedIndex = 0
+                          u.RadioButton_MIlli.PerformClick()
+                          u.ComboBox_Axis.SelectedIndex = 1
+                          u.NumericUpDown1.Value = 8
+                          ' Back to axis 1 and again to axis 2, whose unit is pulse: its ESP code stays.
+                          u.ComboBox_Axis.SelectedIndex = 0
+                          u.ComboBox_Axis.SelectedIndex = 1
+                          Assert.Equal(8D, u.NumericUpDown1.Value)
+                          u.Button1.PerformClick()
+                      End Sub)
+                Assert.Equal(8, UnitType_ESP_Mode(1))
+            Finally
+                UnitStr(0) = "P" : Unittype(0) = 0 : UnitType_ESP_Mode(1) = 0
+                Session.Finish(main)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SettingsFileRegistryVersionAndEnd()
         Using dev As New StandIn("OBDETO-203-M2")
             Dim file = Path.Combine(Path.GetTempPath(), "elvalor-" & Guid.NewGuid().ToString("N") & ".shr")
