@@ -46,4 +46,24 @@ Public Class SettingsTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ZeroAmountPerPulseKeepsConversionsFinite()
+        Using dev As New StandIn("OBDETO-203-HIT")
+            Dim main = Session.Open(dev, False)
+            Try
+                Drive(Sub() main.ButtonUnit.PerformClick(),
+                      Sub(f)
+                          Dim u = CType(f, FrmUnit)
+                          Type(u.TextBox_Pulse, "0")
+                          Assert.Equal("1", u.TextBox_Pulse.Text)
+                          u.Button1.PerformClick()
+                      End Sub)
+                Assert.Equal(1.0, Coeff)
+            Finally
+                AmountPerPulse = 1 : Coeff = 1
+                Session.Finish(main)
+            End Try
+        End Using
+    End Sub
 End Class
