@@ -377,8 +377,6 @@ Friend Class IAxes
             If InStr(1, UCase(sDevice), "OK") = 0 Then Throw New Exception
         Catch ex As Exception
             Return False
-        Finally
-            Acc_Flg = False
         End Try
 
         Return True
@@ -406,8 +404,6 @@ Friend Class IAxes
             If InStr(1, UCase(sDevice), "OK") = 0 Then Throw New Exception
         Catch ex As Exception
             Return False
-        Finally
-            Acc_Flg = False
         End Try
         Return True
     End Function
@@ -491,8 +487,6 @@ Friend Class IAxes
 
         Catch ex As Exception
             Return False
-        Finally
-            Acc_Flg = False
         End Try
 
         Return True
@@ -931,8 +925,6 @@ Fail:
             tmp = outV(0) & "," & outV(1) & "," & outV(2)
         Catch ex As Exception
             Return ""
-        Finally
-            Acc_Flg = False
         End Try
 
         Return tmp
