@@ -362,8 +362,6 @@ Friend Class IAxesESP
             ' The caught exception is dropped, so callers see only a plain Exception with no
             ' detail.
             Throw New Exception
-        Finally
-            Acc_Flg = False
         End Try
     End Function
 
@@ -435,8 +433,6 @@ Friend Class IAxesESP
             MoveAbs = True
         Catch ex As Exception
             Throw New Exception
-        Finally
-            Acc_Flg = False
         End Try
     End Function
 
@@ -512,8 +508,6 @@ Friend Class IAxesESP
             JOG = True
         Catch ex As Exception
             Throw New Exception
-        Finally
-            Acc_Flg = False
         End Try
     End Function
 
@@ -848,8 +842,6 @@ Friend Class IAxesESP
             End If
         Catch ex As Exception
             Return False
-        Finally
-            Acc_Flg = False
         End Try
         Return True
     End Function
@@ -879,8 +871,6 @@ Friend Class IAxesESP
             End If
         Catch ex As Exception
             Return False
-        Finally
-            Acc_Flg = False
         End Try
         Return True
     End Function
@@ -1102,8 +1092,6 @@ Friend Class IAxesESP
             Next index
         Catch ex As Exception
             Return False
-        Finally
-            Acc_Flg = False
         End Try
         Return True
     End Function
