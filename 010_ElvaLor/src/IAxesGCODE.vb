@@ -241,8 +241,6 @@ Class IAxesGCODE
 
         Catch ex As Exception
             Throw New Exception
-        Finally
-            Acc_Flg = False
         End Try
 
         Return True
@@ -415,8 +413,6 @@ Class IAxesGCODE
 
         Catch ex As Exception
             Return False
-        Finally
-            Acc_Flg = False
         End Try
 
         Return True
@@ -445,8 +441,6 @@ Class IAxesGCODE
 
         Catch ex As Exception
             Return False
-        Finally
-            Acc_Flg = False
         End Try
 
         Return True
@@ -472,8 +466,6 @@ Class IAxesGCODE
 
         Catch ex As Exception
             Return False
-        Finally
-            Acc_Flg = False
         End Try
 
         Return True
