@@ -242,8 +242,6 @@ Class IAxesHIT
             If Not EndProc(SpdFlg) Then Throw New Exception
         Catch ex As Exception
             Throw New Exception
-        Finally
-            Acc_Flg = False
         End Try
         Move = True
     End Function
@@ -406,8 +404,6 @@ Class IAxesHIT
         Catch ex As Exception
             StopStage = False
             Exit Function
-        Finally
-            Acc_Flg = False
         End Try
         StopStage = True
 
@@ -441,8 +437,6 @@ Class IAxesHIT
         Catch ex As Exception
             StopStageEmergency = False
             Exit Function
-        Finally
-            Acc_Flg = False
         End Try
         StopStageEmergency = True
 
@@ -576,8 +570,6 @@ Class IAxesHIT
         Catch ex As Exception
             SetSpeed = False
             Exit Function
-        Finally
-            Acc_Flg = False
         End Try
         SetSpeed = True
 
