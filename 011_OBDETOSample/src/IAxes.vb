@@ -419,8 +419,6 @@ Friend Class IAxes
         Catch ex As Exception
             StopStage = False
             Exit Function
-        Finally
-            Me.Acc_Flg = False
         End Try
 
         StopStage = True
@@ -453,8 +451,6 @@ Friend Class IAxes
         Catch ex As Exception
             StopStageEmergency = False
             Exit Function
-        Finally
-            Me.Acc_Flg = False
         End Try
 
         StopStageEmergency = True
@@ -531,7 +527,7 @@ Friend Class IAxes
 
     ''' <summary>
     ''' SetSpeed does not call Check_2Acc, so EndProc can call it while Move or MoveAbs still hold
-    ''' Acc_Flg. Its Finally clears the flag all the same.
+    ''' Acc_Flg, which it leaves to them.
     ''' </summary>
     Function SetSpeed(ByVal Axis As Integer, ByVal Slow() As Integer, ByVal Fast() As Integer, ByVal Rate() As Integer) As Boolean
         '※P175 8.3.6 速度設定
@@ -550,8 +546,6 @@ Friend Class IAxes
         Catch ex As Exception
             SetSpeed = False
             Exit Function
-        Finally
-            Me.Acc_Flg = False
         End Try
 
         SetSpeed = True
@@ -1042,8 +1036,6 @@ Err1:
             TempStr = sWk(0) & "," & sWk(1) & "," & sWk(2)
         Catch ex As Exception
             Return ""
-        Finally
-            Acc_Flg = False
         End Try
         Return TempStr
     End Function
