@@ -266,8 +266,6 @@ Friend Class IAxesHIT
 		Catch ex As Exception
 			Move = False	'異常終了
 			Exit Function
-		Finally
-			Acc_Flg = False		'排他制御解除
 		End Try
 		Move = True			'正常終了
 	End Function
@@ -501,8 +499,6 @@ Friend Class IAxesHIT
 		Catch ex As Exception
 			StopStage = False		'異常
 			Exit Function
-		Finally
-			Acc_Flg = False		'排他制御解除
 		End Try
 		StopStage = True		'正常
 	End Function
@@ -539,8 +535,6 @@ Friend Class IAxesHIT
 		Catch ex As Exception
 			StopStageEmergency = False		'異常
 			Exit Function
-		Finally
-			Acc_Flg = False		'排他制御解除
 		End Try
 		StopStageEmergency = True		'正常
 	End Function
@@ -697,8 +691,6 @@ Friend Class IAxesHIT
 		Catch ex As Exception
 			SetSpeed = False	  '異常終了
 			Exit Function
-		Finally
-			Acc_Flg = False		'排他制御解除
 		End Try
 		SetSpeed = True		 '正常終了
 
