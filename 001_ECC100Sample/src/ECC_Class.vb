@@ -388,7 +388,7 @@ Err:
 
         ' With ECC_MoveType 0 no device call is made and ecc_ret stays 0, so this reports
         ' success.
-        If (ecc_ret = 0) Then
+        If (ecc_ret = NCB_Ok) Then
             ECC_MoveType = 0
             Return True
         End If
