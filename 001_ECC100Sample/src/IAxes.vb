@@ -39,7 +39,7 @@ Friend Class IAxes
         End Get
         Set(ByVal Value As IAxisNumber)
             ' Values whose magnitude exceeds 2 are clamped to Axis2, so 5 or -3 both store Axis2.
-            If CShort(System.Math.Abs(Value)) > 2 Then
+            If CShort(System.Math.Abs(Value)) > AXIS_MAX Then
                 m_AxisNumber = IAxisNumber.Axis2
             Else
                 m_AxisNumber = Value
