@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports VB = Microsoft.VisualBasic
 
 ''' <summary>
 ''' Control form for three positioner axes. Each axis row offers speed, amplitude, absolute,
