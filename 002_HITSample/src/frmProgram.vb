@@ -77,7 +77,7 @@ Friend Class frmProgram
         Dim StrBuf As String	 '演算用ﾊﾞｯﾌｧ
         Dim Pos As Short         '文字位置
         Dim RowCnt As Short	     '行数
-        Dim Por1, Por2, Por3, Por4 As Integer
+        Dim Por1, Por2, Por4 As Integer
         Dim CRLF, Values As String
         Dim CRLFLen As Short
 		
@@ -691,7 +691,7 @@ EndSub:
     '-------------------------------------------
     Public Sub mnuFileOpen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileOpen.Click
         Dim App_Path, T1, T2 As String
-        Dim Ref1, Ref2, Ref3, Ref4, Ref5, Ref6 As Short
+        Dim FileNo, GridRow, GridCol, FieldNo As Short
         Dim TempStr As String
         Dim RowCnt As Short
 
@@ -733,15 +733,15 @@ EndSub:
         ' The handler is set only after the dialog, so a cancel exits without a message.
         On Error GoTo EndSub
 		
-        Ref1 = FreeFile()
-        FileOpen(Ref1, CDl1Open.FileName, OpenMode.Input)
+        FileNo = FreeFile()
+        FileOpen(FileNo, CDl1Open.FileName, OpenMode.Input)
 		
         RowCnt = 0
-        Do Until EOF(Ref1)
-            TempStr = LineInput(Ref1)
+        Do Until EOF(FileNo)
+            TempStr = LineInput(FileNo)
             RowCnt = RowCnt + 1
         Loop
-        FileClose(Ref1)
+        FileClose(FileNo)
         ' The first line is the "[Plan]" header, so the data rows number one less than the lines
         ' counted. A file holding only the header, or an empty file, leaves the grid as it was.
         RowCnt = RowCnt - 1
@@ -749,70 +749,70 @@ EndSub:
 		
         ' The same file number is reused for the second pass, because the counting pass has
         ' already closed it.
-        FileOpen(Ref1, CDl1Open.FileName, OpenMode.Input)
-        TempStr = LineInput(Ref1)
+        FileOpen(FileNo, CDl1Open.FileName, OpenMode.Input)
+        TempStr = LineInput(FileNo)
         If Mid(TempStr, 1, 6) <> "[Plan]" Then
             If Language Then
                 MsgBox("無効なファイルです。", MsgBoxStyle.Critical, My.Application.Info.Title)
             Else
                 MsgBox("It is invalid file.", MsgBoxStyle.Critical, My.Application.Info.Title)
             End If
-            FileClose(Ref1)
+            FileClose(FileNo)
             Exit Sub
         End If
         ' The grid is resized and cleared after the header check, so a rejected file leaves the
         ' grid as it was.
         ReadyDGVGrid(RowCnt)
 		
-        Ref2 = 0
-        Do Until EOF(Ref1)
-            TempStr = LineInput(Ref1)
+        GridRow = 0
+        Do Until EOF(FileNo)
+            TempStr = LineInput(FileNo)
             Dim Str() As String
             Str = Split(TempStr, Delimiter)
 			
             If Mode_Ctl Then
                 'ch[0-5]
-                Ref4 = 0
+                FieldNo = 0
                 ' This is the same field-to-column mapping as the device upload, since the file is
                 ' written in the device layout.
-                For Ref3 = 0 To 5
-                    If Ref4 <= UBound(Str) Then
-                        DGVGrid.Item(Ref3, Ref2).Value = Str(Ref4)
-                        Ref4 = Ref4 + 1
+                For GridCol = 0 To 5
+                    If FieldNo <= UBound(Str) Then
+                        DGVGrid.Item(GridCol, GridRow).Value = Str(FieldNo)
+                        FieldNo = FieldNo + 1
                     End If
-                Next Ref3
+                Next GridCol
 
                 'ch[6-9]
-                Ref4 = 10
-                For Ref3 = 6 To 9
-                    If Ref4 <= UBound(Str) Then
-                        DGVGrid.Item(Ref3, Ref2).Value = Str(Ref4)
-                        Ref4 = Ref4 + 1
+                FieldNo = 10
+                For GridCol = 6 To 9
+                    If FieldNo <= UBound(Str) Then
+                        DGVGrid.Item(GridCol, GridRow).Value = Str(FieldNo)
+                        FieldNo = FieldNo + 1
                     End If
-                Next Ref3
+                Next GridCol
 
                 'ou[0-1]
-                Ref4 = 18
-                For Ref3 = 10 To 11
-                    If Ref4 <= UBound(Str) Then
-                        DGVGrid.Item(Ref3, Ref2).Value = Str(Ref4)
-                        Ref4 = Ref4 + 1
+                FieldNo = 18
+                For GridCol = 10 To 11
+                    If FieldNo <= UBound(Str) Then
+                        DGVGrid.Item(GridCol, GridRow).Value = Str(FieldNo)
+                        FieldNo = FieldNo + 1
                     End If
-                Next Ref3
+                Next GridCol
             Else
-                Ref4 = 0
+                FieldNo = 0
                 ' Field i goes to column i. Fields beyond the last column are dropped, and columns
                 ' with no field keep the "" set by ReadyDGVGrid.
-                For Ref3 = 0 To DGVGrid.ColumnCount - 1
-                    If Ref3 <= UBound(Str) Then
-                        DGVGrid.Item(Ref3, Ref2).Value = Str(Ref4)
-                        Ref4 = Ref4 + 1
+                For GridCol = 0 To DGVGrid.ColumnCount - 1
+                    If GridCol <= UBound(Str) Then
+                        DGVGrid.Item(GridCol, GridRow).Value = Str(FieldNo)
+                        FieldNo = FieldNo + 1
                     End If
-                Next Ref3
+                Next GridCol
             End If
-            Ref2 = Ref2 + 1
+            GridRow = GridRow + 1
         Loop
-        FileClose(Ref1)
+        FileClose(FileNo)
 
         mnuEdit.Enabled = True
         CmdSavePrg.Enabled = True
@@ -820,7 +820,7 @@ EndSub:
         Exit Sub
 
 EndSub: 
-        FileClose(Ref1)
+        FileClose(FileNo)
         MsgBox("[frmProgram mnuFileOpen_Click]" & vbCrLf & Err.Number & " " & Err.Description, MsgBoxStyle.Critical, My.Application.Info.Title)
     End Sub
 	
@@ -829,7 +829,7 @@ EndSub:
     '-------------------------------------------
     Public Sub mnuFileSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileSave.Click
         Dim App_Path, T1, T2 As String
-        Dim Ref1 As Short
+        Dim FileNo As Short
         Dim TRowCnt As Short
         Dim TempStr As String
         Dim TColumnCnt As Short
@@ -872,11 +872,11 @@ EndSub:
         ' Resume Next covers only the dialog setup.
         On Error GoTo EndSub
 		
-        Ref1 = FreeFile()
-        FileOpen(Ref1, CDl1Save.FileName, OpenMode.Output)
+        FileNo = FreeFile()
+        FileOpen(FileNo, CDl1Save.FileName, OpenMode.Output)
 		
         ' mnuFileOpen_Click rejects any file whose first line does not begin with this header.
-        PrintLine(Ref1, "[Plan]")
+        PrintLine(FileNo, "[Plan]")
         ' There is one file line per grid row. This relies on AllowUserToAddRows being False, so
         ' no empty placeholder row is written.
         For TRowCnt = 0 To DGVGrid.RowCount - 1
@@ -908,14 +908,14 @@ EndSub:
                 Next TColumnCnt
             End If
 
-            PrintLine(Ref1, TempStr)
+            PrintLine(FileNo, TempStr)
         Next 
-        FileClose(Ref1)
+        FileClose(FileNo)
 		
         Exit Sub
 		
 EndSub: 
-        FileClose(Ref1)
+        FileClose(FileNo)
         MsgBox("[frmProgram mnuFileSave_Click]" & vbCrLf & Err.Number & " " & Err.Description, MsgBoxStyle.Critical, My.Application.Info.Title)
     End Sub
 	
