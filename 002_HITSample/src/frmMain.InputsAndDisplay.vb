@@ -508,17 +508,17 @@ EventExitSub:
             ' minus-limit lamp and bit 2 the plus-limit lamp.
             If (ioval And &H40S) = &H40S Then
                 ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_ON)
-                LabelAlarmCode(Ano - 1).Text = 40
+                LabelAlarmCode(Ano - 1).Text = NO_ALARM_DRV
             ElseIf (ioval And &H20S) = &H20S Then
                 ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_ALARM_ON)
-                LabelAlarmCode(Ano - 1).Text = 20
+                LabelAlarmCode(Ano - 1).Text = NO_ALARM_SCALE
             End If
 
             ' This check runs after the alarm bits so that both limits at once replaces any alarm
             ' code. In that case the limit lamps keep whatever colour they had before.
             If (ioval And &H3S) = &H3S Then
                 ObjShapeAlarm(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_NOT_CONNECT)
-                LabelAlarmCode(Ano - 1).Text = 10
+                LabelAlarmCode(Ano - 1).Text = NO_ALARM_NOTCONNECT
             Else
                 If (ioval And &H1S) = &H1S Then
                     ObjShapeLimitM(Ano - 1).BackColor = System.Drawing.ColorTranslator.FromOle(COLOR_LIMIT_ON)
