@@ -22,26 +22,20 @@ Module NewLANModule
     '   Check Connect
     '----------------------------------------------------------------------------------------------------------
     Public Function Test_Connect(IPaddr As String) As Boolean
-        Dim RetStr As String = Nothing
-
         Test_Connect = Chk_Connect(IPaddr)
     End Function
     '----------------------------------------------------------------------------------------------------------
     '   Read - Current
     '----------------------------------------------------------------------------------------------------------
     Public Function Get_Current(IPaddr As String) As String
-        Dim result As String = Nothing
-
         ' vKind 3 selects the port number.
-        result = Get_CurrentValue(IPaddr, 3)
-        Return result
+        Return Get_CurrentValue(IPaddr, 3)
     End Function
     '----------------------------------------------------------------------------------------------------------
     '    LAN Write IP Address Gate Way Subnet Mask
     '----------------------------------------------------------------------------------------------------------
     Public Function Set_IP(ByVal IP As String, ByVal GW As String, ByVal MK As String) As Boolean
         Dim RetCode As Boolean
-        Dim RetStr As String = Nothing
         Dim IP1 As Byte, IP2 As Byte, IP3 As Byte, IP4 As Byte
         Dim GW1 As Byte, GW2 As Byte, GW3 As Byte, GW4 As Byte
         Dim MK1 As Byte, MK2 As Byte, MK3 As Byte, MK4 As Byte
@@ -85,7 +79,6 @@ Module NewLANModule
     '----------------------------------------------------------------------------------------------------------
     Public Function Set_Port(IP As String, Port As String) As Boolean
         Dim RetCode As Boolean
-        Dim RetStr As String = Nothing
 
         If IP Is Nothing OrElse IP = "" OrElse Port Is Nothing OrElse Port = "" Then Return False
 
