@@ -31,8 +31,8 @@ Friend Class frmTest
 		
 		Dim Ret As Boolean
 		Dim one_sec As Double
-		Dim iftype As Object
-		Dim iftype1 As String = ""
+		Dim IOobj As Object
+		Dim LanDelimiter As String = ""
         Dim Timeout, portnum As Integer
         Dim IPaddress As String = ""
 		
@@ -46,23 +46,23 @@ Friend Class frmTest
 		' steps between.
 		ProgressBar.Value = 1
 		
-		iftype = Nothing
+		IOobj = Nothing
 		If Interface_Renamed = 1 Then
-			iftype = RSobj
+			IOobj = RSobj
 			' CShort throws OverflowException for a timeout outside -32768 to 32767.
 			Comm_Timeout = CShort(RSobj.TimeOut)
 			Comm_Delimiter = RSobj.Delimiter
 		ElseIf Interface_Renamed = 2 Then 
-			iftype = USBobj
+			IOobj = USBobj
 			USB_TimeOut = CShort(USBobj.TimeOut)
 			USB_Delimiter = USBobj.Delimiter
 		ElseIf Interface_Renamed = 3 Then 
-			iftype = LANobj
+			IOobj = LANobj
 			LAN_TimeOut = CShort(LANobj.TimeOut)
 			LAN_Delimiter = LANobj.Delimiter
 			' These four LAN settings are kept so a new SGLAN can be built with them after a
 			' failed test.
-			iftype1 = LANobj.Delimiter
+			LanDelimiter = LANobj.Delimiter
 			Timeout = LANobj.TimeOut
 			portnum = LANobj.PortNum
 			IPaddress = LANobj.Host
@@ -82,17 +82,17 @@ Friend Class frmTest
                 Do While DateAndTime.Timer >= one_sec AndAlso DateAndTime.Timer < one_sec + 2
                     System.Windows.Forms.Application.DoEvents()
                 Loop
-                Ret = std_ConnectTest(iftype, 1)
+                Ret = std_ConnectTest(IOobj, 1)
             Else
                 Ret = False
             End If
         Else
-            Ret = std_ConnectTest(iftype, 1)
+            Ret = std_ConnectTest(IOobj, 1)
         End If
 		
 		
         If Ret = False Then
-            iftype.SGIOClose()
+            IOobj.SGIOClose()
 
 
 
@@ -101,7 +101,7 @@ Friend Class frmTest
                 ' LANobj is replaced by a new object; only delimiter, timeout, port and host carry
                 ' over from the old one.
                 LANobj = New SGLAN
-                LANobj.Delimiter = iftype1
+                LANobj.Delimiter = LanDelimiter
                 LANobj.TimeOut = Timeout
                 LANobj.PortNum = portnum
                 LANobj.Host = IPaddress
@@ -131,35 +131,35 @@ Friend Class frmTest
 		NGPicture.Visible = False
 		OFFPicture.Visible = False
 		ProgressBar.Visible = False
-		Dim iftype As Object = Nothing
-		Dim iftype1 As String = ""
+		Dim IOobj As Object = Nothing
+		Dim LanDelimiter As String = ""
         Dim Timeout, portnum As Integer
         Dim IPaddress As String = ""
 
 		If Interface_Renamed = 1 Then
-			iftype = RSobj
+			IOobj = RSobj
 		ElseIf Interface_Renamed = 2 Then 
-			iftype = USBobj
+			IOobj = USBobj
 		ElseIf Interface_Renamed = 3 Then 
-			iftype = LANobj
-			iftype1 = LANobj.Delimiter
+			IOobj = LANobj
+			LanDelimiter = LANobj.Delimiter
 			Timeout = LANobj.TimeOut
 			portnum = LANobj.PortNum
 			IPaddress = LANobj.Host
 		End If
 		
 		Ret = False
-        If Not iftype Is Nothing Then
+        If Not IOobj Is Nothing Then
             ' An interface that is already open is not reopened; Ret stays False and NG shows.
-            If iftype.IO_Open_State = False Then
-                Ret = iftype.SGIOOpen
-                iftype.IO_Read_DoEvents = True
+            If IOobj.IO_Open_State = False Then
+                Ret = IOobj.SGIOOpen
+                IOobj.IO_Read_DoEvents = True
             End If
         End If
 		
         If Interface_Renamed = 3 And LANobj.IO_Open_State = False Then
             LANobj = New SGLAN
-            LANobj.Delimiter = iftype1
+            LANobj.Delimiter = LanDelimiter
             LANobj.TimeOut = Timeout
             LANobj.PortNum = portnum
             LANobj.Host = IPaddress
@@ -185,34 +185,34 @@ Friend Class frmTest
 		
 		' Cleared before closing, so it stays false even if the close fails.
 		std_IsTestable = False
-		Dim iftype As Object = Nothing
-		Dim iftype1 As String = ""
+		Dim IOobj As Object = Nothing
+		Dim LanDelimiter As String = ""
         Dim Timeout, portnum As Integer
         Dim IPaddress As String = ""
 		
 		If Interface_Renamed = 1 Then
-			iftype = RSobj
+			IOobj = RSobj
 		ElseIf Interface_Renamed = 2 Then 
-			iftype = USBobj
+			IOobj = USBobj
 		ElseIf Interface_Renamed = 3 Then 
-			iftype = LANobj
-			iftype1 = LANobj.Delimiter
+			IOobj = LANobj
+			LanDelimiter = LANobj.Delimiter
 			Timeout = LANobj.TimeOut
 			portnum = LANobj.PortNum
 			IPaddress = LANobj.Host
 		End If
 		
 		Ret = False
-        If Not iftype Is Nothing Then
-            If iftype.IO_Open_State = True Then
-                Ret = iftype.SGIOClose
-                iftype.IO_Read_DoEvents = True
+        If Not IOobj Is Nothing Then
+            If IOobj.IO_Open_State = True Then
+                Ret = IOobj.SGIOClose
+                IOobj.IO_Read_DoEvents = True
             End If
         End If
 		
         If Interface_Renamed = 3 Then
             LANobj = New SGLAN
-            LANobj.Delimiter = iftype1
+            LANobj.Delimiter = LanDelimiter
             LANobj.TimeOut = Timeout
             LANobj.PortNum = portnum
             LANobj.Host = IPaddress
