@@ -88,10 +88,10 @@ Friend Class frmLANDetail
     Private Sub OKButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OKButton.Click
         Dim i As Short
         Dim ret, MSIP_ret As Boolean
-        Dim smask1 As String
+        Dim SetErrMsg As String
         Dim scom As String
         Dim ttl_str() As String
-        Dim sretTime As Short
+        Dim PrefixLen As Short
         Dim itmpPort As Integer
 
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -146,26 +146,26 @@ Friend Class frmLANDetail
         Else                    'HIT-M
             LANobj.Host = LAN_MAIN_IP
             ttl_str = Split(LAN_mask, ".")
-            sretTime = 0
+            PrefixLen = 0
             For i = 0 To 3
                 Select Case ttl_str(i)
-                    Case "255" : sretTime = sretTime + 8
-                    Case "254" : sretTime = sretTime + 7
-                    Case "252" : sretTime = sretTime + 6
-                    Case "248" : sretTime = sretTime + 5
-                    Case "240" : sretTime = sretTime + 4
-                    Case "224" : sretTime = sretTime + 3
-                    Case "192" : sretTime = sretTime + 2
-                    Case "128" : sretTime = sretTime + 1
-                    Case "0" : sretTime = sretTime + 0
+                    Case "255" : PrefixLen = PrefixLen + 8
+                    Case "254" : PrefixLen = PrefixLen + 7
+                    Case "252" : PrefixLen = PrefixLen + 6
+                    Case "248" : PrefixLen = PrefixLen + 5
+                    Case "240" : PrefixLen = PrefixLen + 4
+                    Case "224" : PrefixLen = PrefixLen + 3
+                    Case "192" : PrefixLen = PrefixLen + 2
+                    Case "128" : PrefixLen = PrefixLen + 1
+                    Case "0" : PrefixLen = PrefixLen + 0
                     Case Else
                 End Select
             Next i
 
             If Language = True Then
-                smask1 = "設定エラー"
+                SetErrMsg = "設定エラー"
             Else
-                smask1 = "Setting error"
+                SetErrMsg = "Setting error"
             End If
             ' Settings go over Telnet on port 23. The normal port is saved here and restored both
             ' after "save" and at ErrTR2.
@@ -187,14 +187,14 @@ Friend Class frmLANDetail
             'connect
             ret = Telnet_Connect()
             If ret = False Then
-                MsgBox(smask1 & " (Connect)", MsgBoxStyle.Critical, My.Application.Info.Title)
+                MsgBox(SetErrMsg & " (Connect)", MsgBoxStyle.Critical, My.Application.Info.Title)
                 GoTo ErrTR2
             End If
 
             'password request
             ret = Telnet_Pass()
             If ret = False Then
-                MsgBox(smask1 & " (Password)", MsgBoxStyle.Critical, My.Application.Info.Title)
+                MsgBox(SetErrMsg & " (Password)", MsgBoxStyle.Critical, My.Application.Info.Title)
                 GoTo ErrTR2
             End If
 
@@ -205,7 +205,7 @@ Friend Class frmLANDetail
             System.Windows.Forms.Application.DoEvents()
             ret = RcvData(5)    'res wait time 5sec
             If ret = False Then
-                MsgBox(smask1 & " (l_ip)", MsgBoxStyle.Critical, My.Application.Info.Title)
+                MsgBox(SetErrMsg & " (l_ip)", MsgBoxStyle.Critical, My.Application.Info.Title)
                 GoTo ErrTR2
             End If
 
@@ -213,12 +213,12 @@ Friend Class frmLANDetail
             LAN_bytesTotal = 0
             ' The device takes the mask as this prefix length, not in dotted form, so "mask=24" is
             ' sent for 255.255.255.0.
-            scom = "mask=" & CStr(sretTime) & vbCrLf
+            scom = "mask=" & CStr(PrefixLen) & vbCrLf
             LANobj.SGIOWrite(scom)
             System.Windows.Forms.Application.DoEvents()
             ret = RcvData(5)    'res wait time 5sec
             If ret = False Then
-                MsgBox(smask1 & " (mask)", MsgBoxStyle.Critical, My.Application.Info.Title)
+                MsgBox(SetErrMsg & " (mask)", MsgBoxStyle.Critical, My.Application.Info.Title)
                 GoTo ErrTR2
             End If
 
@@ -229,7 +229,7 @@ Friend Class frmLANDetail
             System.Windows.Forms.Application.DoEvents()
             ret = RcvData(5)    'res wait time 5sec
             If ret = False Then
-                MsgBox(smask1 & " (gwip)", MsgBoxStyle.Critical, My.Application.Info.Title)
+                MsgBox(SetErrMsg & " (gwip)", MsgBoxStyle.Critical, My.Application.Info.Title)
                 GoTo ErrTR2
             End If
 
@@ -240,7 +240,7 @@ Friend Class frmLANDetail
             System.Windows.Forms.Application.DoEvents()
             ret = RcvData(5)    'res wait time 5sec
             If ret = False Then
-                MsgBox(smask1 & " (l_pt)", MsgBoxStyle.Critical, My.Application.Info.Title)
+                MsgBox(SetErrMsg & " (l_pt)", MsgBoxStyle.Critical, My.Application.Info.Title)
                 GoTo ErrTR2
             End If
 
@@ -253,7 +253,7 @@ Friend Class frmLANDetail
                 System.Windows.Forms.Application.DoEvents()
                 ret = RcvData(5)    'res wait time 5sec
                 If ret = False Then
-                    MsgBox(smask1 & " (ip)", MsgBoxStyle.Critical, My.Application.Info.Title)
+                    MsgBox(SetErrMsg & " (ip)", MsgBoxStyle.Critical, My.Application.Info.Title)
                     GoTo ErrTR2
                 End If
             Next i
@@ -267,7 +267,7 @@ Friend Class frmLANDetail
             System.Windows.Forms.Application.DoEvents()
             ret = RcvData(5)    'res wait time 5sec
             If ret = False Then
-                MsgBox(smask1 & " (save)", MsgBoxStyle.Critical, My.Application.Info.Title)
+                MsgBox(SetErrMsg & " (save)", MsgBoxStyle.Critical, My.Application.Info.Title)
                 GoTo ErrTR2
             End If
 
