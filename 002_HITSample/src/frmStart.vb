@@ -14,7 +14,7 @@ Partial Public Class frmStart
         Dim Strtmp1 As String
         Dim Strtmp2 As String
         Dim BackAddr As String
-        Dim Linter As Short
+        Dim UsbWait As Short
         Dim LAxs As Short
         Dim LAddr As Short
 
@@ -95,9 +95,9 @@ Partial Public Class frmStart
         End If
 
         If (Val(BackAddr) >= 10) And (Val(BackAddr) <= 30) Then
-            Linter = CShort(Val(BackAddr))
+            UsbWait = CShort(Val(BackAddr))
         Else    '範囲外の時
-            Linter = 20
+            UsbWait = 20
         End If
 
         'LANコントロールの応答タイマを設定
@@ -143,7 +143,7 @@ Partial Public Class frmStart
         'USBコントロールの親ハンドルの設定
         MainForm_hWnd = Me.Handle.ToInt32
 
-        USBReadWait = Linter
+        USBReadWait = UsbWait
         InitUSBSetting()
 
         'シリアルポートのインスタンスの保持
