@@ -12,7 +12,7 @@ Partial Friend Class frmMain
 		'   (入) なし
 		'   (戻) なし
 
-		Dim Ag As String
+		Dim CmdArgs As String
 		Dim IX As Short
 		Dim wcomsw As String
 		Dim comsw As Short
@@ -20,15 +20,15 @@ Partial Friend Class frmMain
 		Dim k As Short
 
         '--- Command文
-        Ag = VB.Command()
-		Dim Work As String = Ag
+        CmdArgs = VB.Command()
+		Dim Work As String = CmdArgs
 		' Switches are matched on an upper-cased copy, so "/jp" and "/JP" both work. InStr finds a
 		' switch anywhere, so "/USBWAIT=15" on its own also contains "/USB" and makes the USB menu
 		' visible.
-		Ag = UCase(Ag)
+		CmdArgs = UCase(CmdArgs)
 
 		'日本語の判定
-		If InStr(Ag, "/JP") <> 0 Then
+		If InStr(CmdArgs, "/JP") <> 0 Then
 			' True selects Japanese. Only the non-Japanese path calls Set_Language, and only the
 			' Japanese path sets fonts.
 			Language = True
@@ -240,7 +240,7 @@ Partial Friend Class frmMain
 		'USBが使用可能かどうかのチェック
 		' ----------------------------------------------
 
-		If InStr(Ag, "/USB") <> 0 Then
+		If InStr(CmdArgs, "/USB") <> 0 Then
 			'USB
 			USBUseFlg = True
 		Else
@@ -256,14 +256,14 @@ Partial Friend Class frmMain
 		' ----------------------------------------------
 
 		'/USBWAIT=は2文字
-		k = InStr(Ag, "/USBWAIT=")
+		k = InStr(CmdArgs, "/USBWAIT=")
 		If k = 0 Then
 			wcomsw = "20"
 		Else
 			' "/USBWAIT=" is 9 characters, so k + 9 is the first character after "=". Only two
 			' characters are read: "/USBWAIT=15" gives 15, "/USBWAIT=100" gives 10, and
 			' "/USBWAIT=5" gives 5, which the range check turns into 20.
-			wcomsw = Mid(Ag, k + 9, 2)
+			wcomsw = Mid(CmdArgs, k + 9, 2)
 			If IsNumeric(wcomsw) = False Then
 				wcomsw = "20"
 			End If
@@ -280,14 +280,14 @@ Partial Friend Class frmMain
 		' ----------------------------------------------
 
 		'/LANWAIT=は3文字
-		k = InStr(Ag, "/LANWAIT=")
+		k = InStr(CmdArgs, "/LANWAIT=")
 		If k = 0 Then
 			wcomsw = "200"
 		Else
 			' Three characters are read after "/LANWAIT=": "/LANWAIT=50" gives 50 and
 			' "/LANWAIT=1500" gives 150. A negative such as "-50" passes IsNumeric but fails the
 			' range check and falls back to 200.
-			wcomsw = Mid(Ag, k + 9, 3)
+			wcomsw = Mid(CmdArgs, k + 9, 3)
 			If IsNumeric(wcomsw) = False Then
 				wcomsw = "200"
 			End If
@@ -300,14 +300,14 @@ Partial Friend Class frmMain
 		End If
 
 		'メーカーモード時の確認
-		If InStr(Ag, "/MAKER") <> 0 Then
+		If InStr(CmdArgs, "/MAKER") <> 0 Then
 			MSMaker = True
 		Else
 			MSMaker = False
 		End If
 
         'モニタ更新しない
-        If InStr(Ag, "/NOMONITOR") <> 0 Then
+        If InStr(CmdArgs, "/NOMONITOR") <> 0 Then
             MonitorFlg = False
         Else
             MonitorFlg = True
