@@ -103,7 +103,6 @@ Partial Friend Class TerminalForm
                 System.Windows.Forms.Application.DoEvents()
                 If Rcv_Loop = False Then Exit Do 'ruden exit
 
-                Dim strLen As Integer = Len(IOobj.Delimiter)
                 IOobj.Msg_Show = False
 
                 Dim strRecive As String = ""
