@@ -6,8 +6,6 @@ Public Class frmMemorySw2
     Const MS_Cnt = 19 'DataGridView行数
     Private MS(20) As String '最大項目数
     Private DevNo As Integer    'デバイスNo
-    Private CDl1Open As OpenFileDialog
-    Private CDl1Save As SaveFileDialog
 
     '==========================================================================
     '   機能：画面ロード
