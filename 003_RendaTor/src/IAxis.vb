@@ -6,7 +6,6 @@ Imports System.Threading
 ''' </summary>
 Public Class IAxis
 
-    Dim SGobj As New TORVOVIA
     Dim m_DevNumber As Integer          ' 軸番号（m_DevNumber）
     Dim m_Unit As String                ' 単位(Unit)
     Dim m_Dev() As Integer              ' 軸番号範囲指定
