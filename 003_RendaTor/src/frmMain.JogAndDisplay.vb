@@ -1,8 +1,5 @@
 Option Strict On
 
-Imports System
-Imports Microsoft.VisualBasic
-
 Partial Public Class frmMain
 
     Inherits System.Windows.Forms.Form
