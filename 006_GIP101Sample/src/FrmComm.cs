@@ -13,7 +13,7 @@ namespace GIP101Sample
 		private System.ComponentModel.IContainer components = null;
 		public ComboBox ComList, BaudList, DataList, ParityList, StopList, FlowList, DlmList;
 		public TextBox TimOut, TxtCmdTimeout, TxtStpTimeout;
-		public Button OKButton, CancelButton_Renamed;
+		public Button OKButton, ButtonCancel;
 		private Label[] Labels = new Label[10];
 
 		private static readonly int[] Bauds = { 1200, 2400, 4800, 9600, 19200, 38400, 57600 };
@@ -71,16 +71,16 @@ namespace GIP101Sample
 			OKButton.TabIndex = 10;
 			OKButton.Text = "OK";
 			OKButton.Click += new EventHandler(this.OKButton_Click);
-			CancelButton_Renamed = new Button();
-			CancelButton_Renamed.Location = new System.Drawing.Point(110, 300);
-			CancelButton_Renamed.Size = new System.Drawing.Size(75, 28);
-			CancelButton_Renamed.TabIndex = 11;
-			CancelButton_Renamed.Text = "Cancel";
-			CancelButton_Renamed.DialogResult = DialogResult.Cancel;
+			ButtonCancel = new Button();
+			ButtonCancel.Location = new System.Drawing.Point(110, 300);
+			ButtonCancel.Size = new System.Drawing.Size(75, 28);
+			ButtonCancel.TabIndex = 11;
+			ButtonCancel.Text = "Cancel";
+			ButtonCancel.DialogResult = DialogResult.Cancel;
 			this.Controls.Add(OKButton);
-			this.Controls.Add(CancelButton_Renamed);
+			this.Controls.Add(ButtonCancel);
 			this.AcceptButton = OKButton;
-			this.CancelButton = CancelButton_Renamed;
+			this.CancelButton = ButtonCancel;
 			this.AutoScaleDimensions = new System.Drawing.SizeF(6F, 12F);
 			this.AutoScaleMode = AutoScaleMode.Font;
 			this.ClientSize = new System.Drawing.Size(284, 340);
@@ -115,7 +115,7 @@ namespace GIP101Sample
 				{
 					Labels[i].Text = names[i];
 				}
-				CancelButton_Renamed.Text = "ｷｬﾝｾﾙ";
+				ButtonCancel.Text = "ｷｬﾝｾﾙ";
 			}
 			foreach (string s in SerialPort.GetPortNames())
 			{

@@ -12,7 +12,7 @@ namespace GIP101Sample
 		public System.Windows.Forms.ProgressBar ProgressBar;
 		public System.Windows.Forms.PictureBox OKPicture;
 		public System.Windows.Forms.PictureBox NGPicture;
-		public System.Windows.Forms.Button CancelButton_Renamed;
+		public System.Windows.Forms.Button ButtonCancel;
 		public System.Windows.Forms.Button OKButton;
 		private System.ComponentModel.IContainer components; 
 		public System.Windows.Forms.Button ButtonDisconnect;
@@ -27,7 +27,7 @@ namespace GIP101Sample
 		/// <summary>
 		/// OK and Cancel both just dispose the form.
 		/// </summary>
-		private void CancelButton_Renamed_Click(Object eventSender, EventArgs eventArgs)
+		private void ButtonCancel_Click(Object eventSender, EventArgs eventArgs)
 		{
 			// 画面を閉じる
 			Close();
@@ -110,7 +110,7 @@ namespace GIP101Sample
 				Frame1.Text = "結果";
 				
 				OKButton.Text = "設定";
-				CancelButton_Renamed.Text = "ｷｬﾝｾﾙ";
+				ButtonCancel.Text = "ｷｬﾝｾﾙ";
 				
 				OKPicture.Visible = false;
 				NGPicture.Visible = false;
@@ -143,7 +143,7 @@ namespace GIP101Sample
 			this.OKPicture = new System.Windows.Forms.PictureBox();
 			this.NGPicture = new System.Windows.Forms.PictureBox();
 			this.TestCommand = new System.Windows.Forms.Button();
-			this.CancelButton_Renamed = new System.Windows.Forms.Button();
+			this.ButtonCancel = new System.Windows.Forms.Button();
 			this.OKButton = new System.Windows.Forms.Button();
 			this.Frame1.SuspendLayout();
 			((System.ComponentModel.ISupportInitialize)(this.OFFPicture)).BeginInit();
@@ -246,19 +246,19 @@ namespace GIP101Sample
 			this.TestCommand.UseVisualStyleBackColor = false;
 			this.TestCommand.Click += new System.EventHandler(this.TestCommand_Click);
 			// 
-			// CancelButton_Renamed
+			// ButtonCancel
 			// 
-			this.CancelButton_Renamed.BackColor = System.Drawing.SystemColors.Control;
-			this.CancelButton_Renamed.Cursor = System.Windows.Forms.Cursors.Default;
-			this.CancelButton_Renamed.ForeColor = System.Drawing.SystemColors.ControlText;
-			this.CancelButton_Renamed.Location = new System.Drawing.Point(183, 201);
-			this.CancelButton_Renamed.Name = "CancelButton_Renamed";
-			this.CancelButton_Renamed.RightToLeft = System.Windows.Forms.RightToLeft.No;
-			this.CancelButton_Renamed.Size = new System.Drawing.Size(81, 25);
-			this.CancelButton_Renamed.TabIndex = 7;
-			this.CancelButton_Renamed.Text = "Cansel";
-			this.CancelButton_Renamed.UseVisualStyleBackColor = false;
-			this.CancelButton_Renamed.Click += new System.EventHandler(this.CancelButton_Renamed_Click);
+			this.ButtonCancel.BackColor = System.Drawing.SystemColors.Control;
+			this.ButtonCancel.Cursor = System.Windows.Forms.Cursors.Default;
+			this.ButtonCancel.ForeColor = System.Drawing.SystemColors.ControlText;
+			this.ButtonCancel.Location = new System.Drawing.Point(183, 201);
+			this.ButtonCancel.Name = "ButtonCancel";
+			this.ButtonCancel.RightToLeft = System.Windows.Forms.RightToLeft.No;
+			this.ButtonCancel.Size = new System.Drawing.Size(81, 25);
+			this.ButtonCancel.TabIndex = 7;
+			this.ButtonCancel.Text = "Cansel";
+			this.ButtonCancel.UseVisualStyleBackColor = false;
+			this.ButtonCancel.Click += new System.EventHandler(this.ButtonCancel_Click);
 			// 
 			// OKButton
 			// 
@@ -282,7 +282,7 @@ namespace GIP101Sample
 			this.Controls.Add(this.ButtonDisconnect);
 			this.Controls.Add(this.Frame1);
 			this.Controls.Add(this.TestCommand);
-			this.Controls.Add(this.CancelButton_Renamed);
+			this.Controls.Add(this.ButtonCancel);
 			this.Controls.Add(this.OKButton);
 			this.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog;
 			this.Icon = ((System.Drawing.Icon)(resources.GetObject("$this.Icon")));
