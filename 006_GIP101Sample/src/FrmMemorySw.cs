@@ -68,9 +68,9 @@ namespace GIP101Sample
                 SSTab1.TabPages[5].Text = "Expansion1";
             }
 
-            // 30 is the total of the grid rows built in ReadyDispMemorySw and the number of lines
+            // MSNEWGIP101 (30) is the total of the grid rows built in ReadyDispMemorySw and the number of lines
             // mnuFileSave_Click writes after the header.
-            CtlClass.MemorySwitchCount = 30;
+            CtlClass.MemorySwitchCount = CtlClass.MSNEWGIP101;
             if (CtlClass.MSMaker == false)
             {
                 _SSTab1_TabPage5.Text = "";
