@@ -358,13 +358,12 @@ namespace GIP101Sample
             {
                 return;
             }
-            int rate = RateS;
             // Manual slow jog runs at half the stored speeds, e.g. 5000/10000 becomes 2500/5000
             // with the rate left at 200. Integer division drops odd remainders, so 10001 gives
             // 5000.
             int fast = FastS / 2;
             int slow = SlowS / 2;
-            CtlClass.std_SetSpeed(slow, fast, rate);
+            CtlClass.std_SetSpeed(slow, fast, RateS);
             CtlClass.WR_Move_Stp = false;
             AxesCtl.Move(-999999);
             // The stored speeds are restored only after Wait_Ready returns, so the halved speeds
@@ -390,10 +389,9 @@ namespace GIP101Sample
             {
                 return;
             }
-            int rate = RateS;
             int fast = FastS / 2;
             int slow = SlowS / 2;
-            CtlClass.std_SetSpeed(slow, fast, rate);
+            CtlClass.std_SetSpeed(slow, fast, RateS);
             CtlClass.WR_Move_Stp = false;
             AxesCtl.Move(999999);
             CtlClass.Wait_Ready();
