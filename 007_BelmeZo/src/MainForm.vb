@@ -69,7 +69,7 @@ Friend Class MainForm
 		Dim cl As Short
 		Dim Msg As String
 		Dim tmpCmd As String
-		Dim Parature As Integer
+		Dim CommaPos As Integer
 		Dim OpeMode As String
 		Dim jj As Short
 
@@ -340,13 +340,13 @@ Friend Class MainForm
         ' then stop bits. For "9600,N,8,1" the first comma is at 5, so baud is chars 1-4 (9600),
         ' parity is char 6 (N), data bits char 8 (8) and stop bits everything from char 10 (1).
         ' With no comma the baud Mid gets a length of -1 and throws.
-        Parature = InStr(1, Comm_Settings, ",")
+        CommaPos = InStr(1, Comm_Settings, ",")
         ' Keeps the port name at COM1 or above.
         If Comm_Port < 1 Then Comm_Port = 1
         SerialPort1.PortName = "COM" & Comm_Port
-        SerialPort1.BaudRate = CInt(Mid(Comm_Settings, 1, Parature - 1))
-        SerialPort1.DataBits = CInt(Mid(Comm_Settings, Parature + 3, 1))
-        Msg = Mid(Comm_Settings, Parature + 1, 1)
+        SerialPort1.BaudRate = CInt(Mid(Comm_Settings, 1, CommaPos - 1))
+        SerialPort1.DataBits = CInt(Mid(Comm_Settings, CommaPos + 3, 1))
+        Msg = Mid(Comm_Settings, CommaPos + 1, 1)
 
         If UCase(Msg) = "M" Then
             SerialPort1.Parity = IO.Ports.Parity.Mark
@@ -360,7 +360,7 @@ Friend Class MainForm
             SerialPort1.Parity = IO.Ports.Parity.None
         End If
 
-        Msg = Mid(Comm_Settings, Parature + 5)
+        Msg = Mid(Comm_Settings, CommaPos + 5)
         If Msg = "2" Then
             SerialPort1.StopBits = IO.Ports.StopBits.Two
         ElseIf Msg = "1.5" Then
