@@ -10,7 +10,7 @@ Partial Friend Class frmMemorySw
     ''' </summary>
     Private Sub LoadShot702(ByRef FileNum As Short)
 
-        Dim DummyStr As String
+        Dim LineText As String
         Dim Cell As Short
         Dim Col As Short
         Dim Data As Integer
@@ -19,14 +19,14 @@ Partial Friend Class frmMemorySw
         ' is written as 5, and unknown text becomes 1, the same as "2".
         Col = 1
         While EOF(FileNum) = 0
-            DummyStr = LineInput(FileNum)
+            LineText = LineInput(FileNum)
             Select Case Col
                 ' These switches are stored as plain numbers and not shown in the grid. Text that
                 ' is not numeric makes CInt throw.
                 Case 14, 18, 26, 27, 30, 31, 59 To 68, 71 To 72, 87
-                    Data = CInt(DummyStr)
+                    Data = CInt(LineText)
                 Case 15
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "RS232C"
                             Data = 0
                         Case "USB"
@@ -37,7 +37,7 @@ Partial Friend Class frmMemorySw
                             Data = 0
                     End Select
                 Case 16
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "4800"
                             Data = 0
                         Case "9600"
@@ -52,7 +52,7 @@ Partial Friend Class frmMemorySw
                             Data = 3
                     End Select
                 Case 17
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "CR"
                             Data = 0
                         Case "LF"
@@ -65,7 +65,7 @@ Partial Friend Class frmMemorySw
                             Data = 2
                     End Select
                 Case 19
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "MAIN"
                             Data = 0
                         Case "SUB"
@@ -73,10 +73,10 @@ Partial Friend Class frmMemorySw
                         Case Else
                             Data = 0
                     End Select
-                    DGVMem.Item(2, Cell).Value = DummyStr
+                    DGVMem.Item(2, Cell).Value = LineText
                     Cell = Cell + 1
                 Case 20, 21
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "PULSE"
                             Data = 0
                         Case "MICRO"
@@ -86,12 +86,12 @@ Partial Friend Class frmMemorySw
                         Case Else
                             Data = 0
                     End Select
-                    DGVMem.Item(2, Cell).Value = DummyStr
+                    DGVMem.Item(2, Cell).Value = LineText
                     Cell = Cell + 1
                 ' Same mapping as switches 20 and 21, but these values are only written and not
                 ' shown.
                 Case 22, 23
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "PULSE"
                             Data = 0
                         Case "MICRO"
@@ -102,7 +102,7 @@ Partial Friend Class frmMemorySw
                             Data = 0
                     End Select
                 Case 24, 25
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "1"
                             Data = 0
                         Case "2"
@@ -136,12 +136,12 @@ Partial Friend Class frmMemorySw
                         Case Else
                             Data = 1
                     End Select
-                    DGVMem.Item(2, Cell).Value = DummyStr
+                    DGVMem.Item(2, Cell).Value = LineText
                     Cell = Cell + 1
                 ' Unknown text defaults to "Normal Close" here, whereas switches 36–43 default to
                 ' "Normal Open".
                 Case 32, 33
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "Normal Open"
                             Data = 0
                         Case "Normal Close"
@@ -149,10 +149,10 @@ Partial Friend Class frmMemorySw
                         Case Else
                             Data = 1
                     End Select
-                    DGVMem.Item(2, Cell).Value = DummyStr
+                    DGVMem.Item(2, Cell).Value = LineText
                     Cell = Cell + 1
                 Case 34, 35
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "Normal Open"
                             Data = 0
                         Case "Normal Close"
@@ -161,7 +161,7 @@ Partial Friend Class frmMemorySw
                             Data = 1
                     End Select
                 Case 36, 37, 40, 41
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "Normal Open"
                             Data = 0
                         Case "Normal Close"
@@ -169,10 +169,10 @@ Partial Friend Class frmMemorySw
                         Case Else
                             Data = 0
                     End Select
-                    DGVMem.Item(2, Cell).Value = DummyStr
+                    DGVMem.Item(2, Cell).Value = LineText
                     Cell = Cell + 1
                 Case 38, 39, 42, 43
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "Normal Open"
                             Data = 0
                         Case "Normal Close"
@@ -181,7 +181,7 @@ Partial Friend Class frmMemorySw
                             Data = 0
                     End Select
                 Case 44, 45
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "POS"
                             Data = 0
                         Case "NEG"
@@ -189,10 +189,10 @@ Partial Friend Class frmMemorySw
                         Case Else
                             Data = 0
                     End Select
-                    DGVMem.Item(2, Cell).Value = DummyStr
+                    DGVMem.Item(2, Cell).Value = LineText
                     Cell = Cell + 1
                 Case 46, 47
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "POS"
                             Data = 0
                         Case "NEG"
@@ -201,7 +201,7 @@ Partial Friend Class frmMemorySw
                             Data = 0
                     End Select
                 Case 48
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "Host"
                             Data = 0
                         Case "Manual"
@@ -210,7 +210,7 @@ Partial Friend Class frmMemorySw
                             Data = 0
                     End Select
                 Case 49, 50
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "MINI"
                             Data = 0
                         Case "MARK"
@@ -224,10 +224,10 @@ Partial Friend Class frmMemorySw
                         Case Else
                             Data = 0
                     End Select
-                    DGVMem.Item(2, Cell).Value = DummyStr
+                    DGVMem.Item(2, Cell).Value = LineText
                     Cell = Cell + 1
                 Case 51, 52
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "MINI"
                             Data = 0
                         Case "MARK"
@@ -242,7 +242,7 @@ Partial Friend Class frmMemorySw
                             Data = 0
                     End Select
                 Case 73, 74
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "Linear"
                             Data = 0
                         Case "S Curve"
@@ -250,10 +250,10 @@ Partial Friend Class frmMemorySw
                         Case Else
                             Data = 1
                     End Select
-                    DGVMem.Item(2, Cell).Value = DummyStr
+                    DGVMem.Item(2, Cell).Value = LineText
                     Cell = Cell + 1
                 Case 75, 76
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "Linear"
                             Data = 0
                         Case "S Curve"
@@ -262,7 +262,7 @@ Partial Friend Class frmMemorySw
                             Data = 1
                     End Select
                 Case 77, 78
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "On"
                             Data = 0
                         Case "Off"
@@ -270,10 +270,10 @@ Partial Friend Class frmMemorySw
                         Case Else
                             Data = 0
                     End Select
-                    DGVMem.Item(2, Cell).Value = DummyStr
+                    DGVMem.Item(2, Cell).Value = LineText
                     Cell = Cell + 1
                 Case 79, 80
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "On"
                             Data = 0
                         Case "Off"
@@ -284,7 +284,7 @@ Partial Friend Class frmMemorySw
                 ' Unknown text defaults to "Off" (1), unlike switches 77–80 and 88, which default
                 ' to "On" (0).
                 Case 81 To 84
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "On"
                             Data = 0
                         Case "Off"
@@ -293,7 +293,7 @@ Partial Friend Class frmMemorySw
                             Data = 1
                     End Select
                 Case 85
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "Out"
                             Data = 0
                         Case "Trigger"
@@ -304,7 +304,7 @@ Partial Friend Class frmMemorySw
                 ' Unlike the other two-way switches, the first listed text maps to 1: "Normal
                 ' High" is 1 and "Normal Low" is 0.
                 Case 86
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "Normal High"
                             Data = 1
                         Case "Normal Low"
@@ -312,10 +312,10 @@ Partial Friend Class frmMemorySw
                         Case Else
                             Data = 0
                     End Select
-                    DGVMem.Item(2, Cell).Value = DummyStr
+                    DGVMem.Item(2, Cell).Value = LineText
                     Cell = Cell + 1
                 Case 88
-                    Select Case DummyStr
+                    Select Case LineText
                         Case "On"
                             Data = 0
                         Case "Off"
@@ -323,13 +323,13 @@ Partial Friend Class frmMemorySw
                         Case Else
                             Data = 0
                     End Select
-                    DGVMem.Item(2, Cell).Value = DummyStr
+                    DGVMem.Item(2, Cell).Value = LineText
                     Cell = Cell + 1
                 ' Every switch not listed above is numeric and is shown in the grid. Non-numeric
                 ' text throws here too.
                 Case Else
-                    Data = CInt(DummyStr)
-                    DGVMem.Item(2, Cell).Value = DummyStr
+                    Data = CInt(LineText)
+                    DGVMem.Item(2, Cell).Value = LineText
                     Cell = Cell + 1
             End Select
             WriteMemorySwitch(Col, Data)
