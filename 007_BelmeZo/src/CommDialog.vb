@@ -107,7 +107,7 @@ Friend Class CommDialog
             ' each. For "9600,N,8,1" the first comma is at 5, so baud is characters 1-4, parity is
             ' at 6, data bits at 8, and stop bits run from 10 to the end.
             Len_Settings = InStr(1, Comm_Settings, ",")
-            MainForm.SerialPort1.PortName = CStr("COM" & Comm_Port)
+            MainForm.SerialPort1.PortName = "COM" & Comm_Port
             MainForm.SerialPort1.BaudRate = CInt(Mid(Comm_Settings, 1, Len_Settings - 1))
             MainForm.SerialPort1.DataBits = CInt(Mid(Comm_Settings, Len_Settings + 3, 1))
             ' This dialog only builds N, O or E. The M and S cases are never produced here.

@@ -1694,7 +1694,7 @@ AcsErr:
         Dim tmpDAT As Double
         ' Returns "0" on every failure, so a real reading of 0 volts looks the same as a failed
         ' exchange.
-        GetVolt = CStr("0")
+        GetVolt = "0"
 
         If Not Check_2Acc() Then                      ' 電文発生、動作に必要、電文発生有効データチェックのため
             Exit Function

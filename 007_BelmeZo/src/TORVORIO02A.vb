@@ -219,7 +219,7 @@ Friend Class TORVORIO02A
 
             MoveRelativity = "M:" & "W" & MarkCOM.GetAxisDir(Value1) & "P" & Math.Abs(Value1) & MarkCOM.GetAxisDir(value2) & "P" & Math.Abs(value2)
         Else
-            MoveRelativity = "M:" & CStr(Axis) & MarkCOM.GetAxisDir(Value1) & "P" & Math.Abs(CInt(Value1))
+            MoveRelativity = "M:" & CStr(Axis) & MarkCOM.GetAxisDir(Value1) & "P" & Math.Abs(Value1)
         End If
     End Function
 
