@@ -31,7 +31,7 @@ Partial Friend Class frmMemorySw
         Dim val As String = DGVMem.Item(e.ColumnIndex, e.RowIndex).Value
 
         Select Case Controller
-            Case 28
+            Case ctlName.PK_AID_02
                 Select Case e.RowIndex
                     Case 0, 1
                         If CheckFREQ_PKA(val) = False Then Exit Sub
@@ -39,7 +39,7 @@ Partial Friend Class frmMemorySw
                         If CheckDEGREE_PKA(val) = False Then Exit Sub
                 End Select
 
-            Case 41
+            Case ctlName.PD_MID
                 Select Case e.RowIndex
                     Case 0, 1, 2
                         If CheckSTEP_PDM(val) = False Then
@@ -64,10 +64,10 @@ Partial Friend Class frmMemorySw
                     Case 4
                 End Select
 
-            Case 29
+            Case ctlName.SHOT_702
                 ' For these models the row number is not the switch number, so it is mapped.
                 Idx = RowToIdx(e.RowIndex + 1)
-            Case 42
+            Case ctlName.SHOT_702H
                 Idx = RowToIdx_702H(e.RowIndex + 1)
 
                 If InputChk_SHOT702H(Idx, val) = False Then
@@ -86,7 +86,7 @@ Partial Friend Class frmMemorySw
                     Exit Sub
                 End If
 
-            Case 45
+            Case ctlName.TORVORIO_02A
                 Select Case e.RowIndex + 1
                     Case 15
                         ' Rows 15-20 sit at grid rows 14-19. The cached Setup_value_N is updated
@@ -184,7 +184,7 @@ Partial Friend Class frmMemorySw
 
                 ' For controller 45 the rejected value stays in the grid. It is never sent from
                 ' here either.
-                If Controller = 45 Then
+                If Controller = ctlName.TORVORIO_02A Then
                 Else
                 DGVMem.Item(e.ColumnIndex, e.RowIndex).Value = CStr(MS_Data(Idx))
                 End If
@@ -195,14 +195,14 @@ Partial Friend Class frmMemorySw
             ' Maps rows to switch numbers. For 28, rows 0,1 → 1,2 and rows 2,3 → 5,6. For 41, rows
             ' 0-2 → 1-3, row 3 → 6 and row 4 → 14. For row 4, "ON" is sent as "80" and anything
             ' else as "100".
-            If Controller = 28 Then
+            If Controller = ctlName.PK_AID_02 Then
                 Select Case e.RowIndex
                     Case 0, 1
                         Idx = e.RowIndex + 1
                     Case 2, 3
                         Idx = e.RowIndex + 3
                 End Select
-            ElseIf Controller = 41 Then
+            ElseIf Controller = ctlName.PD_MID Then
                 Select Case e.RowIndex
                     Case 0, 1, 2
                         Idx = e.RowIndex + 1
@@ -218,7 +218,7 @@ Partial Friend Class frmMemorySw
                             val = "100"
                         End If
                 End Select
-            ElseIf Controller <> 29 AndAlso Controller <> 42 Then
+            ElseIf Controller <> ctlName.SHOT_702 AndAlso Controller <> ctlName.SHOT_702H Then
                 Idx = e.RowIndex + 1
 
             End If
@@ -232,7 +232,7 @@ Partial Friend Class frmMemorySw
         '   データの変更をコントローラへ送信
         '--------------------------------------------------------------
         If val <> "" Then
-            If Controller = 45 Then
+            If Controller = ctlName.TORVORIO_02A Then
             Else
                 WriteMemorySwitch(Idx, val)
             End If
