@@ -15,14 +15,12 @@ Module NewLANModule
 
     '   Ethernet TCP/IP 通信の接続確認コマンド函数
     Public Function Test_Connect(ByVal IPaddr As String) As Boolean
-        Dim retStr As String = Nothing
         ' Only checks that a connection opens.
         Return Chk_Connect(IPaddr)
     End Function
 
     '   Ethernet現在設定値(DHCP)を取得する函数
     Public Function Get_Current(ByVal IPaddr As String) As String
-        Dim retStr As String = Nothing
         ' Asks for kind 3, the channel port text, and returns an empty string on any failure.
         Return Get_CurrentValue(IPaddr, 3) 'DHCPの場合'
     End Function
@@ -38,7 +36,6 @@ Module NewLANModule
         Dim FGW1, FGW2, FGW3, FGW4 As Byte
         Dim FMK1, FMK2, FMK3, FMK4 As Byte
         Dim ret As Boolean
-        Dim retStr1 As String = Nothing
         Dim IP_1 As String = Nothing
         Dim IP_2 As String = Nothing
         Dim IP_3 As String = Nothing
@@ -77,7 +74,6 @@ Module NewLANModule
 
     '   Portを設定する函数
     Public Function Set_Port(ByVal IP As String, ByVal Port As String) As Boolean
-        Dim Ret As String = Nothing
         Dim ret_bool As Boolean
         If IP Is Nothing OrElse IP = "" OrElse Port Is Nothing OrElse Port = "" Then Return False
         ' Throws if Port is not a whole number that fits UInt32. No other range is checked here.
@@ -95,9 +91,7 @@ Module NewLANModule
         '******************************************************************************
 
         Dim o_P As SGLANClass = New SGLANClass()
-        Dim IP_SET_D2In As String 'データを検索、突合する
-        Dim IP_SET_5131, IP_SET_65535, IP_SET_65535_0, IP_SET_Port_In As String 'IPアドレス、GW、NetマスクもPortNoを検索するデータ、
-        Dim IP_SET_Port_OUT As String 'IPアドレス、GW、NetマスクもPortNo
+        Dim IP_SET_65535_0 As String 'IPアドレス、GW、NetマスクもPortNoを検索するデータ、
         Dim Ketugou As Boolean
         Dim Kaisuu, iLoop, LoopKai As Integer
         Dim TagKind As Byte
@@ -535,7 +529,6 @@ GetCVErr:
     Public Function Chk_Connect(ByVal IPaddr As String) As Boolean
         Dim o_P As SGLANClass = New SGLANClass()
         Dim Ret As Boolean
-        Dim Tmp_Obj As String = Nothing
         With o_P
             .Host = IPaddr
             .PortNum = 9999
