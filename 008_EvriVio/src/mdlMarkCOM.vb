@@ -187,7 +187,6 @@ Module mdlMarkCOM
 	Public Function in4Get_SlaveStatus_Value(ByVal Qstatus As String, ByVal Axis As Short) As String
 		
 		Dim pos As Short
-		Dim Rets As String
 		Dim Ret() As String '//返値格納変数
 		Dim Del As String '//解析用デリミタ
 		Dim Deltmp As String '//解析用作業変数
@@ -240,7 +239,6 @@ Module mdlMarkCOM
 	'8軸用　マスター、スレーブ状態  Qステータス解析ロジック
 	Public Function in8Get_SlaveStatus_Value(ByVal Qstatus As String, ByVal Axis As Short) As String
 		Dim pos As Short
-		Dim Rets As String
 		Dim Ret() As String '//返値格納変数
 		Dim Del As String '//解析用デリミタ
 		Dim Deltmp As String '//解析用作業変数
@@ -290,7 +288,6 @@ Module mdlMarkCOM
 	Public Function in8Get_HITCoordinate_Value(ByVal Qstatus As String, ByVal Axes As Short) As String
 		
 		Dim pos As Short
-		Dim Rets As String
 		Dim Ret() As String '//返値格納変数
 		Dim Del As String '//解析用デリミタ
 		Dim Deltmp As String '//解析用作業変数
@@ -342,7 +339,6 @@ Module mdlMarkCOM
 	'8軸用　In-Positionコマンド　Qステータス解析ロジック
 	Public Function in8Get_HITStage_ReadyBusy(ByVal Status As String, ByVal Axes As Short) As String
 		Dim pos As Short
-		Dim Rets As String
 		Dim Ret() As String '//返値格納変数
 		Dim Del As String '//解析用デリミタ
 		Dim Deltmp As String '//解析用作業変数

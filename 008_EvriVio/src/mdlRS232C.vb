@@ -218,7 +218,7 @@ InputError:
 	Public Function Div_Port_Str(ByRef Settings As String, ByRef Div As Short) As String
 		Dim Pt As Short
 		Dim SetSize As Short
-		Dim Timbuf, Posbuf, Netbuf, InIObuf, OutoIObuf As String
+		Dim Timbuf, Posbuf, Netbuf, InIObuf As String
 		Dim pStart As Short
 		
 		'各デリミッタのサイズの読みとり
@@ -272,8 +272,6 @@ InputError:
 	Private Function DelGarbage(ByRef buf As String) As String
 		Dim Bufsize As Short
 		Dim I As Short
-		Dim doutsbuf As String
-		Dim TBuf As String
 		Dim Tasc As Short
 		
 		'ゴミ文字の削除
