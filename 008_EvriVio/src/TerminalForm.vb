@@ -42,7 +42,6 @@ Friend Class TerminalForm
     Private Sub TerminalForm_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As CloseReason = eventArgs.CloseReason
         Timer1.Enabled = False
 
         ' 1 selects the serial object and 3 the network object. Any other value stops neither.
@@ -73,7 +72,6 @@ Friend Class TerminalForm
     Private Sub SendText_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles SendText.KeyDown
 
         Dim KeyCode As Short = eventArgs.KeyCode
-        Dim Shift As Short = eventArgs.KeyData \ &H10000
 
         If KeyCode = 13 Then
 

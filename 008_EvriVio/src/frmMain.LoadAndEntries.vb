@@ -165,7 +165,6 @@ Partial Friend Class frmMain
 
 	Private Sub frmMain_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 		Dim Cancel As Boolean = eventArgs.Cancel
-		Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 
 		' Cancel is written back unchanged, so closing is never cancelled here. Both timers are
 		' stopped so no tick runs while the form closes.

@@ -985,7 +985,7 @@ ErrHandler:
         End With
     End Sub
     Private Sub CreatePrg()
-        Dim Vi, Vj, Vk As Short
+        Dim Vi, Vk As Short
         Dim Ti As String
         Dim Data_Max As Short
         'ウェイト
