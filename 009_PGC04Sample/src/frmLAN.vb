@@ -55,7 +55,7 @@ Friend Class frmLAN
     End Sub
     Private Sub OKButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OKButton.Click
 
-        LAN_RemoteHost = CStr(TextHost.Text)
+        LAN_RemoteHost = TextHost.Text
         ' The Validating handlers have already accepted only numeric text; CInt rounds a
         ' fractional entry such as "1.5" to 2.
         LAN_RemotePort = CInt((TextPort.Text))

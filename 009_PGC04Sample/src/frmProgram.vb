@@ -143,7 +143,7 @@ Friend Class frmProgram
                     If u > UBound(TmpStrArray) Then
                         Exit For
                     Else
-                        DGVGrid.Item(I, RowCnt).Value = CType(TmpStrArray(u), Object)
+                        DGVGrid.Item(I, RowCnt).Value = TmpStrArray(u)
                     End If
                     u = u + 1
                 Next
@@ -153,7 +153,7 @@ Friend Class frmProgram
                     If u > UBound(TmpStrArray) Then
                         Exit For
                     Else
-                        DGVGrid.Item(I, RowCnt).Value = CType(TmpStrArray(u), Object)
+                        DGVGrid.Item(I, RowCnt).Value = TmpStrArray(u)
                     End If
                     u = u + 1
                 Next
@@ -164,7 +164,7 @@ Friend Class frmProgram
                     If u > UBound(TmpStrArray) Then
                         Exit For
                     Else
-                        DGVGrid.Item(I, RowCnt).Value = CType(TmpStrArray(u), Object)
+                        DGVGrid.Item(I, RowCnt).Value = TmpStrArray(u)
                     End If
                     u = u + 1
                 Next
@@ -176,7 +176,7 @@ Friend Class frmProgram
                     If u > UBound(TmpStrArray) Then
                         Exit For
                     Else
-                        DGVGrid.Item(I, RowCnt).Value = CType(TmpStrArray(u), Object)
+                        DGVGrid.Item(I, RowCnt).Value = TmpStrArray(u)
                     End If
                     u = u + 1
                 Next
@@ -771,7 +771,7 @@ EventErrorTrap:
                     If u > UBound(TmpStrArray) Then
                         Exit For
                     Else
-                        DGVGrid.Item(I, RowCnt).Value = CType(TmpStrArray(u), Object)
+                        DGVGrid.Item(I, RowCnt).Value = TmpStrArray(u)
                     End If
                     u = u + 1
                 Next
@@ -781,7 +781,7 @@ EventErrorTrap:
                     If u > UBound(TmpStrArray) Then
                         Exit For
                     Else
-                        DGVGrid.Item(I, RowCnt).Value = CType(TmpStrArray(u), Object)
+                        DGVGrid.Item(I, RowCnt).Value = TmpStrArray(u)
                     End If
                     u = u + 1
                 Next
@@ -791,7 +791,7 @@ EventErrorTrap:
                     If u > UBound(TmpStrArray) Then
                         Exit For
                     Else
-                        DGVGrid.Item(I, RowCnt).Value = CType(TmpStrArray(u), Object)
+                        DGVGrid.Item(I, RowCnt).Value = TmpStrArray(u)
                     End If
                     u = u + 1
                 Next
@@ -803,7 +803,7 @@ EventErrorTrap:
                     If u > UBound(TmpStrArray) Then
                         Exit For
                     Else
-                        DGVGrid.Item(I, RowCnt).Value = CType(TmpStrArray(u), Object)
+                        DGVGrid.Item(I, RowCnt).Value = TmpStrArray(u)
                     End If
                     u = u + 1
                 Next
