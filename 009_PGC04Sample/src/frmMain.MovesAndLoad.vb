@@ -389,11 +389,11 @@ Partial Friend Class frmMain
         ' Interface 1 polls every 500 ms, and interfaces 2 and 3 every 1000 ms. Any other value
         ' keeps the designer interval.
         Select Case Interface_Renamed
-            Case 1
+            Case SGInterfaceType.SGRS232C
                 TimerPosition.Interval = 500
-            Case 2
+            Case SGInterfaceType.SGFIFO
                 TimerPosition.Interval = 1000
-            Case 3
+            Case SGInterfaceType.SGLAN
                 TimerPosition.Interval = 1000
         End Select
 
