@@ -608,7 +608,7 @@ Public Class AxisCtlForm2
     ''' </summary>
     Private Sub TextBox_Dist_Validated(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim Num As Integer
-        Dim kari As Double
+        Dim entered As Double
 
 
         ' The axis index is read from the control name: "TextBox_Dist_2".Split("_")(2) gives "2".
@@ -617,9 +617,9 @@ Public Class AxisCtlForm2
         Num = CInt(CType(sender, TextBox).Name.Split("_")(2))
 
         If (tTextBoxDist(Num).Text IsNot Nothing) AndAlso (tTextBoxDist(Num).Text <> "") AndAlso (IsNumeric(tTextBoxDist(Num).Text)) Then
-            kari = tTextBoxDist(Num).Text
+            entered = tTextBoxDist(Num).Text
 
-            If ((kari >= 0) And (kari <= 134217727)) = False Then
+            If ((entered >= 0) And (entered <= 134217727)) = False Then
                 tTextBoxDist(Num).Text = tDist(Num).ToString
                 Exit Sub
             End If
@@ -668,14 +668,14 @@ Public Class AxisCtlForm2
     ''' last accepted tSpeed(0).
     ''' </summary>
     Private Sub TextSpeed_S_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextSpeed_S.Validated
-        Dim kari As Long
-        Dim katd As Double
+        Dim entered As Long
+        Dim enteredReal As Double
 
         If (Mode_Ctl = ModeType.MODE_GCODE) Then
             If (TextSpeed_S.Text IsNot Nothing) AndAlso (TextSpeed_S.Text <> "") AndAlso (IsNumeric(TextSpeed_S.Text)) Then
-                katd = CDbl(TextSpeed_S.Text)
+                enteredReal = CDbl(TextSpeed_S.Text)
 
-                If ((katd >= 0.006) And (katd <= 600)) = False Then
+                If ((enteredReal >= 0.006) And (enteredReal <= 600)) = False Then
                     TextSpeed_S.Text = tSpeed(0).ToString("F")
                     Exit Sub
                 End If
@@ -688,9 +688,9 @@ Public Class AxisCtlForm2
             tSpeed(0) = CDbl(TextSpeed_S.Text)
         ElseIf (Mode_Ctl = ModeType.MODE_ESP) Then
             If (TextSpeed_S.Text IsNot Nothing) AndAlso (TextSpeed_S.Text <> "") AndAlso (IsNumeric(TextSpeed_S.Text)) Then
-                katd = CDbl(TextSpeed_S.Text)
+                enteredReal = CDbl(TextSpeed_S.Text)
 
-                If ((katd >= 0.006) And (katd <= 1000000)) = False Then
+                If ((enteredReal >= 0.006) And (enteredReal <= 1000000)) = False Then
                     TextSpeed_S.Text = tSpeed(0).ToString("F")
                     Exit Sub
                 End If
@@ -705,9 +705,9 @@ Public Class AxisCtlForm2
             If (TextSpeed_S.Text IsNot Nothing) AndAlso (TextSpeed_S.Text <> "") AndAlso (IsNumeric(TextSpeed_S.Text)) Then
                 ' CLng rounds to the nearest whole number, halves to even: "2.5" becomes 2 and
                 ' "3.5" becomes 4. The rounded value is what gets stored.
-                kari = CLng(TextSpeed_S.Text)
+                entered = CLng(TextSpeed_S.Text)
 
-                If ((kari >= 1) And (kari <= 1000000)) = False Then
+                If ((entered >= 1) And (entered <= 1000000)) = False Then
                     TextSpeed_S.Text = tSpeed(0).ToString
                     Exit Sub
                 End If
@@ -722,15 +722,15 @@ Public Class AxisCtlForm2
     End Sub
 
     Private Sub TextSpeed_F_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextSpeed_F.Validated
-        Dim kari As Double
+        Dim entered As Double
 
         If (Mode_Ctl = ModeType.MODE_GCODE) Then
             If (TextSpeed_F.Text IsNot Nothing) AndAlso (TextSpeed_F.Text <> "") AndAlso (IsNumeric(TextSpeed_F.Text)) Then
-                ' kari is a Double, so the range test sees the value as typed. "0.3" passes
+                ' entered is a Double, so the range test sees the value as typed. "0.3" passes
                 ' and "2.7" is tested and stored as 2.7 in tSpeed(1).
-                kari = CDbl(TextSpeed_F.Text)
+                entered = CDbl(TextSpeed_F.Text)
 
-                If ((kari >= 0.0001) And (kari <= 500000)) = False Then
+                If ((entered >= 0.0001) And (entered <= 500000)) = False Then
                     TextSpeed_F.Text = tSpeed(1).ToString("F")
                     Exit Sub
                 End If
@@ -744,9 +744,9 @@ Public Class AxisCtlForm2
         ElseIf (Mode_Ctl = ModeType.MODE_ESP) Then
             If (TextSpeed_F.Text IsNot Nothing) AndAlso (TextSpeed_F.Text <> "") AndAlso (IsNumeric(TextSpeed_F.Text)) Then
                 ' The value is tested unrounded here as well, against the 0.0001 lower bound.
-                kari = CDbl(TextSpeed_F.Text)
+                entered = CDbl(TextSpeed_F.Text)
 
-                If ((kari >= 0.0001) And (kari <= 1000000)) = False Then
+                If ((entered >= 0.0001) And (entered <= 1000000)) = False Then
                     TextSpeed_F.Text = tSpeed(1).ToString("F")
                     Exit Sub
                 End If
@@ -759,9 +759,9 @@ Public Class AxisCtlForm2
             tSpeed(1) = CDbl(TextSpeed_F.Text)
         Else
             If (TextSpeed_F.Text IsNot Nothing) AndAlso (TextSpeed_F.Text <> "") AndAlso (IsNumeric(TextSpeed_F.Text)) Then
-                kari = CInt(TextSpeed_F.Text)
+                entered = CInt(TextSpeed_F.Text)
 
-                If ((kari >= 1) And (kari <= 1000000)) = False Then
+                If ((entered >= 1) And (entered <= 1000000)) = False Then
                     TextSpeed_F.Text = tSpeed(1).ToString
                     Exit Sub
                 End If
@@ -780,12 +780,12 @@ Public Class AxisCtlForm2
     ''' restored. Only HIT and SHOT show this box.
     ''' </summary>
     Private Sub TextSpeed_R_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextSpeed_R.Validated
-        Dim kari As Integer
+        Dim entered As Integer
 
         If (TextSpeed_R.Text IsNot Nothing) AndAlso (TextSpeed_R.Text <> "") AndAlso (IsNumeric(TextSpeed_R.Text)) Then
-            kari = CInt(TextSpeed_R.Text)
+            entered = CInt(TextSpeed_R.Text)
 
-            If ((kari >= 1) And (kari <= 1000)) = False Then
+            If ((entered >= 1) And (entered <= 1000)) = False Then
                 TextSpeed_R.Text = tSpeed(2).ToString
                 Exit Sub
             End If
@@ -1338,16 +1338,16 @@ Public Class AxisCtlForm2
                 Dim a(2) As Double
 
                 If (Mode_Ctl = ModeType.MODE_ESP) Then
-                    Dim katst As String
-                    Dim kataa As String
+                    Dim speedPart As String
+                    Dim accelPart As String
 
                     For n = 0 To 2
 
-                        Call Get_SA(tLabelSpeed(n).Text, katst, kataa)
+                        Call Get_SA(tLabelSpeed(n).Text, speedPart, accelPart)
 
                         ' CDbl keeps any fraction in the label parts, as in Ini, so an S part of
                         ' "5000.5" is stored as 5000.5.
-                        Call Set_CurSpeedAcceralate(n, CDbl(katst), CDbl(kataa))
+                        Call Set_CurSpeedAcceralate(n, CDbl(speedPart), CDbl(accelPart))
                     Next n
                 ElseIf (Mode_Ctl = ModeType.MODE_GCODE) Then
                     Dim ff As String
