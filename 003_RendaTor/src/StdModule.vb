@@ -26,7 +26,8 @@ Module StdModule
     ''' Guards against re-entry. Application.DoEvents runs during the waits in std_ConnectTest2 and
     ''' std_Check_OKNG, so a UI event can call another std_ function while one is still talking to
     ''' the port. That second call gets False and fails instead of mixing its traffic into the open
-    ''' exchange. Each caller clears the flag in its Finally block.
+    ''' exchange. A refused caller returns before its Try, so only the call holding the flag clears it
+    ''' in its Finally block.
     ''' </summary>
     Private Function std_Check_2Acc() As Boolean
 
@@ -50,8 +51,8 @@ Module StdModule
         Dim Send_Data As String = ""
         Dim stArray() As String
 
+        If std_Check_2Acc() = False Then Return False
         Try
-            If std_Check_2Acc() = False Then Throw New Exception
 
             ' The progress bar steps through 1, 3, 5, 7, 9 and finally 10 as each stage succeeds.
             If (tProgBer IsNot Nothing) Then tProgBer.Value = 1
@@ -153,8 +154,8 @@ Module StdModule
     Public DevCtl() As IAxis
     Public DB_Tbl As DevBlockClass = New DevBlockClass()
     ''' <summary>
-    ''' Set by std_ConnectTest2 and reset to 0 when it fails. Commands addressed to unit or block 0
-    ''' wait for this many replies.
+    ''' Set by std_ConnectTest2 and reset to 0 when it fails (not when it is refused as a re-entry).
+    ''' Commands addressed to unit or block 0 wait for this many replies.
     ''' </summary>
     Public Dev_Num As Integer
     Public Command As TORVOVIA = New TORVOVIA()
@@ -243,8 +244,8 @@ Module StdModule
 
         Dim Send_Data As String = ""
 
+        If std_Check_2Acc() = False Then Return ""
         Try
-            If std_Check_2Acc() = False Then Throw New Exception
 
             ' コマンド作成
             Send_Data = Command.InsideInformation(DevNo, PrmStr, 0)
@@ -290,8 +291,8 @@ Module StdModule
 
         Dim Send_Data As String = ""
 
+        If std_Check_2Acc() = False Then Return False
         Try
-            If std_Check_2Acc() = False Then Throw New Exception
 
             ' コマンド作成
             Send_Data = Command.BS(2, Block, BlockDevice, Num)
@@ -337,8 +338,8 @@ Module StdModule
         Dim Rtn As Integer
         Dim Num As Integer
 
+        If std_Check_2Acc() = False Then Return False
         Try
-            If std_Check_2Acc() = False Then Throw New Exception
 
             ' コマンド作成
             Send_Data = Command.BC(Block)
@@ -393,8 +394,8 @@ Module StdModule
         Dim Rtn As Integer
         Dim Num As Integer
 
+        If std_Check_2Acc() = False Then Return False
         Try
-            If std_Check_2Acc() = False Then Throw New Exception
 
             ' コマンド作成
             Send_Data = Command.CR(Block, Value)
@@ -447,8 +448,8 @@ Module StdModule
         Dim Rtn As Integer
         Dim Num As Integer
 
+        If std_Check_2Acc() = False Then Return False
         Try
-            If std_Check_2Acc() = False Then Throw New Exception
 
             ' コマンド作成
             Send_Data = Command.MS(Dev, Mode)
@@ -500,8 +501,8 @@ Module StdModule
         Dim Send_Data As String = ""
         Dim Rtn As Integer
 
+        If std_Check_2Acc() = False Then Return False
         Try
-            If std_Check_2Acc() = False Then Throw New Exception
 
             ' コマンド作成
             Send_Data = Command.RD(Dev, Mode)
@@ -545,8 +546,8 @@ Module StdModule
         Dim Send_Data As String = ""
         Dim Rtn As Integer
 
+        If std_Check_2Acc() = False Then Return False
         Try
-            If std_Check_2Acc() = False Then Throw New Exception
 
             ' コマンド作成
             Send_Data = Command.LD(Dev, Mode)
@@ -592,8 +593,8 @@ Module StdModule
         Dim Rtn As Integer
         Dim pData(2) As Integer
 
+        If std_Check_2Acc() = False Then Return False
         Try
-            If std_Check_2Acc() = False Then Throw New Exception
 
             ' コマンド作成
             pData(0) = Slow
@@ -642,8 +643,8 @@ Module StdModule
         Dim Rtn As Integer
         Dim pData(2) As Integer
 
+        If std_Check_2Acc() = False Then Return False
         Try
-            If std_Check_2Acc() = False Then Throw New Exception
 
             ' コマンド作成
             pData(0) = Slow
@@ -690,8 +691,8 @@ Module StdModule
         Dim Send_Data As String = ""
         Dim Rtn As Integer
 
+        If std_Check_2Acc() = False Then Return False
         Try
-            If std_Check_2Acc() = False Then Throw New Exception
 
             ' コマンド作成
             Send_Data = Command.SM(Dev, Value)
@@ -735,8 +736,8 @@ Module StdModule
         Dim Send_Data As String = ""
         Dim Rtn As Integer
 
+        If std_Check_2Acc() = False Then Return False
         Try
-            If std_Check_2Acc() = False Then Throw New Exception
 
             ' コマンド作成
             Send_Data = Command.ORGM(Dev, Value)
@@ -780,8 +781,8 @@ Module StdModule
         Dim Send_Data As String = ""
         Dim Rtn As Integer
 
+        If std_Check_2Acc() = False Then Return False
         Try
-            If std_Check_2Acc() = False Then Throw New Exception
 
             ' コマンド作成
             Send_Data = Command.OPM(Dev, Value)
@@ -825,8 +826,8 @@ Module StdModule
         Dim Send_Data As String = ""
         Dim Rtn As Integer
 
+        If std_Check_2Acc() = False Then Return False
         Try
-            If std_Check_2Acc() = False Then Throw New Exception
 
             ' コマンド作成
             Send_Data = Command.EB(CBool(Mode))

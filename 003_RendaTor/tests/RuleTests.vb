@@ -38,6 +38,29 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub ACallRefusedWhileTheConnectionTestRunsLeavesThatTestItsPort()
+        Dim w = Start()
+        Dim refused As Object = Nothing
+        Modal(Sub() C(Of Button)(w, "ConnectionTest").PerformClick(),
+              Sub(t)
+                  ' a handler that the test's wait lets run calls the connection test again
+                  Dim again As New Timer With {.Interval = 1}
+                  AddHandler again.Tick, Sub()
+                                             again.Stop()
+                                             refused = App.GetType("RendaTor.StdModule").GetMethod("std_ConnectTest2").Invoke(Nothing, {G("IOobj"), Nothing})
+                                         End Sub
+                  again.Start()
+                  C(Of Button)(t, "TestCommand").PerformClick()
+                  again.Dispose()
+                  Assert.Equal(False, refused)
+                  Assert.True(C(Of PictureBox)(t, "OKPicture").Visible)
+              End Sub)
+        Assert.Equal(3, G("Dev_Num"))
+        Assert.True(C(Of Button)(w, "StageControl").Enabled)
+        w.Close()
+    End Sub
+
+    <Fact>
     Public Sub WaitGivesUpAfterTheTimeoutInSeconds()
         Dim w = Start()
         ControlWindow(w, Sub(m)
