@@ -1117,6 +1117,7 @@ Friend Class AxisCtlForm
                     End If
                     EnableControl(Me)
                     Actflg = False
+                    Timer1.Enabled = True
                     Exit Sub
                 End If
 

@@ -304,6 +304,15 @@ Public Class ECC100Tests
         Find(Of RadioButton)(ctl, "Radio_StepDirM_0").PerformClick()
         Find(Of Button)(ctl, "Button_Step_0").PerformClick()
         Assert.Equal(start, Pos(0))
+        ' A step the controller fails (it is unplugged) shows its error and leaves the window working and polling.
+        ECC_Function.ECC_Close(CInt(GetType(ECC_Class).GetField("ECC_Handle", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ECCObj)))
+        Dim polling As Boolean
+        Assert.Equal(1, Messages(Sub()
+                                     Find(Of Button)(ctl, "Button_Step_0").PerformClick()
+                                     polling = ctl.Timer1.Enabled
+                                 End Sub))
+        Assert.True(polling)
+        Assert.True(Find(Of Button)(ctl, "Button_Right_0").Enabled)
     End Sub
 
     <Fact>
