@@ -268,8 +268,7 @@ Err_Step:
     Public Function GetFrequency(ByRef Hz As Integer) As Boolean
         Dim Success As Boolean
         Dim Lhz As Integer
-        ' Starting at True means a refused call while busy still reports success, leaving the
-        ' ByRef argument unchanged.
+        ' A call refused while busy reports failure and leaves the ByRef argument unchanged.
         Success = True
         '2008/1/17 加速中の場合、コマンド操作を無効にする
         If Check_2Acc = True Then
@@ -282,6 +281,8 @@ Err_Step:
                 Acc_Flg = False
                 Success = False
             End If
+        Else
+            Success = False
         End If
         GetFrequency = Success
     End Function
@@ -300,6 +301,8 @@ Err_Step:
                 Acc_Flg = False
                 Success = False
             End If
+        Else
+            Success = False
         End If
         SetFrequency = Success
     End Function
@@ -319,6 +322,8 @@ Err_Step:
                 Acc_Flg = False
                 Success = False
             End If
+        Else
+            Success = False
         End If
         GetAmplitude = Success
     End Function
@@ -374,6 +379,8 @@ Err_GetPosition:
                 Acc_Flg = False
                 Success = False
             End If
+        Else
+            Success = False
         End If
         ControlOutput = Success
     End Function

@@ -234,6 +234,19 @@ Public Class ECC100Tests
         Dim mV As Integer
         ECC_Function.ECC_controlAmplitude(Device, 1, mV, 0)
         Assert.Equal(40000, mV)
+        ' While a jog holds the axis, a setting sent or read is refused, and that is reported as a failure.
+        Dim shown As Integer
+        Dim results As New List(Of Boolean)
+        Hold(Find(Of Button)(ctl, "Button_RightFF_1"), 400,
+             Sub()
+                 shown = Messages(Sub() SetValue(ctl, "Text_Speed_1", "3000", "Button_Speed_1"))
+                 Dim ax = CType(GetType(AxisCtlForm).GetField("AxesCtl", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ctl), IAxes())(1)
+                 Dim v As Integer
+                 results.AddRange({ax.GetFrequency(v), ax.GetAmplitude(v), ax.ControlOutput(1)})
+             End Sub)
+        Assert.Equal(1, shown)
+        Assert.Equal(4000000, Frequency(1))
+        Assert.Equal({False, False, False}, results)
     End Sub
 
     <Fact>
