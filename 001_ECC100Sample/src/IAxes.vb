@@ -342,6 +342,8 @@ Err_Step:
                 Acc_Flg = False
                 Success = False
             End If
+        Else
+            Success = False
         End If
         SetAmplitude = Success
     End Function

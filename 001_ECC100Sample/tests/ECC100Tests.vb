@@ -242,11 +242,13 @@ Public Class ECC100Tests
                  shown = Messages(Sub() SetValue(ctl, "Text_Speed_1", "3000", "Button_Speed_1"))
                  Dim ax = CType(GetType(AxisCtlForm).GetField("AxesCtl", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ctl), IAxes())(1)
                  Dim v As Integer
-                 results.AddRange({ax.GetFrequency(v), ax.GetAmplitude(v), ax.ControlOutput(1)})
+                 results.AddRange({ax.SetAmplitude(30), ax.GetFrequency(v), ax.GetAmplitude(v), ax.ControlOutput(1)})
              End Sub)
         Assert.Equal(1, shown)
         Assert.Equal(4000000, Frequency(1))
-        Assert.Equal({False, False, False}, results)
+        Assert.Equal({False, False, False, False}, results)
+        ECC_Function.ECC_controlAmplitude(Device, 1, mV, 0)
+        Assert.Equal(40000, mV)
     End Sub
 
     <Fact>
