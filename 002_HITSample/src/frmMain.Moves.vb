@@ -46,12 +46,12 @@ Partial Friend Class frmMain
             ' becomes 4. Text that is not numeric throws.
             NewValue = CInt(TextMove.Text)
         ElseIf (Unittype = 1) Then            'micron
-            ' One micron is 100 units, so 15 becomes 1500.
-            NewValue = CInt(TextMove.Text) * 100
+            ' One micron is 100 units, so 15 becomes 1500 and 1.5 becomes 150.
+            NewValue = CInt(CDbl(TextMove.Text) * 100)
         ElseIf (Unittype = 2) Then            'degree
-            ' One degree is 10000 units, so 2.5 becomes CInt 2 and then 20000. Above 214748 degrees
-            ' the multiplication overflows Integer and throws OverflowException.
-            NewValue = CInt(TextMove.Text) * 10000
+            ' One degree is 10000 units, so 2.5 becomes 25000. Above 214748 degrees the result
+            ' overflows Integer and throws OverflowException.
+            NewValue = CInt(CDbl(TextMove.Text) * 10000)
         End If
 
         If (Check2Act() = False) Then
@@ -106,9 +106,9 @@ Partial Friend Class frmMain
         If (Unittype = 0) Then                    'pulse
             NewValue = CInt(TextMove.Text)
         ElseIf (Unittype = 1) Then            'micron
-            NewValue = CInt(TextMove.Text) * 100
+            NewValue = CInt(CDbl(TextMove.Text) * 100)
         ElseIf (Unittype = 2) Then            'degree
-            NewValue = CInt(TextMove.Text) * 10000
+            NewValue = CInt(CDbl(TextMove.Text) * 10000)
         End If
 
         If (Check2Act() = False) Then
@@ -159,9 +159,9 @@ Partial Friend Class frmMain
         If (Unittype = 0) Then                    'pulse
             NewValue = CInt(TextMove.Text)
         ElseIf (Unittype = 1) Then            'micron
-            NewValue = CInt(TextMove.Text) * 100
+            NewValue = CInt(CDbl(TextMove.Text) * 100)
         ElseIf (Unittype = 2) Then            'degree
-            NewValue = CInt(TextMove.Text) * 10000
+            NewValue = CInt(CDbl(TextMove.Text) * 10000)
         End If
 
         If (Check2Act() = False) Then
@@ -212,9 +212,9 @@ Partial Friend Class frmMain
         If (Unittype = 0) Then                    'pulse
             NewValue = CInt(TextMove.Text)
         ElseIf (Unittype = 1) Then            'micron
-            NewValue = CInt(TextMove.Text) * 100
+            NewValue = CInt(CDbl(TextMove.Text) * 100)
         ElseIf (Unittype = 2) Then            'degree
-            NewValue = CInt(TextMove.Text) * 10000
+            NewValue = CInt(CDbl(TextMove.Text) * 10000)
         End If
 
         If (Check2Act() = False) Then

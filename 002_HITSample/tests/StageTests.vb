@@ -20,6 +20,28 @@ Public Class StageTests
     End Sub
 
     <Fact>
+    Public Sub AMoveInMicrometresKeepsItsFraction()
+        Using dev As New Device, d As New Dialogs
+            Disconnected()
+            d.OnShown(Of FrmUnit)(Sub(u)
+                                      u.ComboBox1.SelectedIndex = 1
+                                      u.Button1.PerformClick()
+                                  End Sub)
+            Start.ButtonSetStage.PerformClick()
+            Try
+                Connect(dev, d)
+                InStageControl(d, Sub(m)
+                                      m.TextMove.Text = "1.5"
+                                      m.CommandMoveR(0).PerformClick()
+                                      Assert.Equal("150", m.LabelCurpos.Text)
+                                  End Sub)
+            Finally
+                Unittype = 0
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AMoveRefusedWhileNotTestableDoesNotBlockTheNextMove()
         Using dev As New Device, d As New Dialogs
             Connect(dev, d)
