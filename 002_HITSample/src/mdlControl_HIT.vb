@@ -207,7 +207,7 @@ WR_error:
                 Wait_Stop = True
                 WR_Stp = False
                 WR_Doing = False
-                Exit Do
+                Exit Function
             End If
 
             If WR_Move_Stp Then

@@ -127,6 +127,15 @@ Public Class StageTests
     End Sub
 
     <Fact>
+    Public Sub AStopAskedForWhileTheStopIsConfirmedIsASuccess()
+        Using dev As New Device, d As New Dialogs
+            Connect(dev, d)
+            Start.BeginInvoke(Sub() WR_Stp = True)
+            Assert.True(Wait_Stop())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SpeedPresetIsStoredAndAFastBelowTheStartIsRefused()
         Using dev As New Device, d As New Dialogs
             Connect(dev, d)
