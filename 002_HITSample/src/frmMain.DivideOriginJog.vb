@@ -46,9 +46,11 @@ Partial Friend Class frmMain
 		TimerPositionEnable(False)
 		
 		' Option Strict is off, so the combo text is converted to Short implicitly. Text that is
-		' not numeric, or is outside the Short range, throws here while the controls and timers
-		' are still locked.
+		' not numeric, or is outside the Short range, sends nothing and goes to DivideUnlock,
+		' which unlocks the controls and timers.
+		On Error GoTo DivideUnlock
 		Wcmb = ComboDivide.Text
+		On Error GoTo 0
 		' Mode_Ctl chooses between the AxesCtl and AxesHit sets, and both are indexed by AxesNo.
 		If Mode_Ctl Then
 			AxesCtl(AxesNo).SetStepDivision(Wcmb)
@@ -60,6 +62,7 @@ Partial Friend Class frmMain
 		
 		DispAlarmCondition(AxesNo)
 		
+DivideUnlock:
 		Actflg = False
 		
 		TimerIOEnable(True)

@@ -77,6 +77,21 @@ Public Class StageTests
     End Sub
 
     <Fact>
+    Public Sub ADivideThatIsNotANumberLeavesTheFormUsable()
+        Using dev As New Device, d As New Dialogs
+            Connect(dev, d)
+            InStageControl(d, Sub(m)
+                                  m.ComboDivide.Text = "abc"
+                                  Raise(m.CommandDivide, "OnClick", EventArgs.Empty)
+                                  Assert.True(m.CommandMoveR(0).Enabled)
+                                  m.TextMove.Text = "500"
+                                  m.CommandMoveR(0).PerformClick()
+                                  Assert.Equal("500", m.LabelCurpos.Text)
+                              End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub JogRunsWhileTheButtonIsHeld()
         Using dev As New Device, d As New Dialogs
             Connect(dev, d)
