@@ -33,11 +33,16 @@ namespace FS_911Sample
 
 		private void OKButton_Click(Object eventSender, EventArgs eventArgs)
 		{
+			int port, timeOut;
+			// Empty or non-numeric text stores nothing: the dialog says so and stays open.
+			if (!int.TryParse(TextPort.Text, out port) || !int.TryParse(TextTimOut.Text, out timeOut))
+			{
+				MessageBox.Show("Please enter a number.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error);
+				return;
+			}
 			SGLANC.LAN_RemoteHost = TextHost.Text;
-			// Convert.ToInt32 throws on empty or non-numeric text; the host set above stays stored
-			// and the dialog stays open.
-			SGLANC.LAN_RemotePort = System.Convert.ToInt32(TextPort.Text);
-			SGLANC.LAN_TimeOut = System.Convert.ToInt32(TextTimOut.Text);
+			SGLANC.LAN_RemotePort = port;
+			SGLANC.LAN_TimeOut = timeOut;
 			SGLANC.TimeOut = SGLANC.LAN_TimeOut;
 			// Host and PortNum are kept equal to the LAN values just stored.
 			SGLANC.Host = SGLANC.LAN_RemoteHost;

@@ -256,8 +256,16 @@ namespace FS_911Sample.Tests
         public void LanSettingsPointTheLanConnectTestAtTheController()
         {
             var relay = new Relay(device.Port);
+            string host = SGLANC.LAN_RemoteHost;
             Drive<FLanSetting>(main.ButtonLan.PerformClick, f =>
             {
+                // A port that is not a number is refused as a whole: nothing is stored and the window stays open.
+                f.TextHost.Text = "10.0.0.9";
+                f.TextPort.Text = "abc";
+                Assert.Equal(new[] { "Error" }, Messages(f.OKButton.PerformClick));
+                Assert.True(f.Visible);
+                Assert.Equal(host, SGLANC.LAN_RemoteHost);
+                Assert.Equal(host, SGLANC.Host);
                 f.TextHost.Text = "127.0.0.1";
                 f.TextPort.Text = relay.Port.ToString();
                 f.TextTimOut.Text = "7";
