@@ -625,14 +625,14 @@ namespace GIP101Sample
 
         private void ButtonPG1_Click(object sender, EventArgs e)
         {
-            DisableControl(this);
-            Button_Stop_0.Enabled = true;
-            Button_Stop_0.Focus();
-            CtlClass.WR_Move_Stp = false;
             if (!Check2Act())
             {
                 return;
             }
+            DisableControl(this);
+            Button_Stop_0.Enabled = true;
+            Button_Stop_0.Focus();
+            CtlClass.WR_Move_Stp = false;
             if (!AxesCtl.MovePosition(1))
             {
                 Actflg = false;
@@ -657,14 +657,14 @@ namespace GIP101Sample
 
         private void ButtonPG2_Click(object sender, EventArgs e)
         {
-            DisableControl(this);
-            Button_Stop_0.Enabled = true;
-            Button_Stop_0.Focus();
-            CtlClass.WR_Move_Stp = false;
             if (!Check2Act())
             {
                 return;
             }
+            DisableControl(this);
+            Button_Stop_0.Enabled = true;
+            Button_Stop_0.Focus();
+            CtlClass.WR_Move_Stp = false;
             if (!AxesCtl.MovePosition(2))
             {
                 Actflg = false;
@@ -687,14 +687,14 @@ namespace GIP101Sample
 
         private void ButtonPG3_Click(object sender, EventArgs e)
         {
-            DisableControl(this);
-            Button_Stop_0.Enabled = true;
-            Button_Stop_0.Focus();
-            CtlClass.WR_Move_Stp = false;
             if (!Check2Act())
             {
                 return;
             }
+            DisableControl(this);
+            Button_Stop_0.Enabled = true;
+            Button_Stop_0.Focus();
+            CtlClass.WR_Move_Stp = false;
             if (!AxesCtl.MovePosition(3))
             {
                 Actflg = false;
@@ -717,14 +717,14 @@ namespace GIP101Sample
 
         private void ButtonPG4_Click(object sender, EventArgs e)
         {
-            DisableControl(this);
-            Button_Stop_0.Enabled = true;
-            Button_Stop_0.Focus();
-            CtlClass.WR_Move_Stp = false;
             if (!Check2Act())
             {
                 return;
             }
+            DisableControl(this);
+            Button_Stop_0.Enabled = true;
+            Button_Stop_0.Focus();
+            CtlClass.WR_Move_Stp = false;
             if (!AxesCtl.MovePosition(4))
             {
                 Actflg = false;
@@ -747,14 +747,14 @@ namespace GIP101Sample
 
         private void ButtonPG5_Click(object sender, EventArgs e)
         {
-            DisableControl(this);
-            Button_Stop_0.Enabled = true;
-            Button_Stop_0.Focus();
-            CtlClass.WR_Move_Stp = false;
             if (!Check2Act())
             {
                 return;
             }
+            DisableControl(this);
+            Button_Stop_0.Enabled = true;
+            Button_Stop_0.Focus();
+            CtlClass.WR_Move_Stp = false;
             if (!AxesCtl.MovePosition(5))
             {
                 Actflg = false;

@@ -185,6 +185,13 @@ namespace GIP101Sample.Tests
             Click(f, "ButtonPG3");
             Assert.Equal(1200, Dev.Position());
             Assert.True(Get<Button>(f, "ButtonPG1").Enabled);
+            // Go to pressed while a held jog still runs is refused and leaves the window usable.
+            After(300, () => Click(f, "ButtonPG3"));
+            After(600, () => Call(f, "Button_RightFF_0_MouseUp"));
+            Call(f, "Button_RightFF_0_MouseDown");
+            Assert.InRange(Dev.Position(), 1500, 30000);
+            Assert.True(Get<Button>(f, "ButtonPG1").Enabled);
+            Assert.True(Get<TextBox>(f, "TextBox_Move_0").Enabled);
         }
 
         [Fact]
