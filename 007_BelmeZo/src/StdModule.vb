@@ -489,7 +489,8 @@ Module StdModule
         Try
 
             ''書き込み時のTimeoutを取得
-            MainForm.SerialPort1.ReadTimeout = Comm_Timeout * 1000
+            ' A timeout of 0 means none, as in SGRead.
+            MainForm.SerialPort1.WriteTimeout = If(Comm_Timeout = 0, SerialPort.InfiniteTimeout, Comm_Timeout * 1000)
             MainForm.SerialPort1.Write(Wcmd)        '送信
 
         Catch tmout_e As TimeoutException

@@ -87,6 +87,7 @@ Public Class RuleTests
         Main.ButtonControl.PerformClick()
         Assert.Equal("B", busy)
         Assert.Contains(Messages, Function(m) m.Contains("Command is timeout."))
+        Assert.Equal(Comm_Timeout * 1000, Main.SerialPort1.WriteTimeout)     ' a write the device does not take ends too
     End Sub
 
     <Fact>
