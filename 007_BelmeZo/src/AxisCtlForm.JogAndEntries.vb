@@ -401,11 +401,14 @@ Partial Friend Class AxisCtlForm
             Dim pmov As Integer
             ' When OpenClose is 1, the typed value is multiplied by 1000 instead of being
             ' converted through the axis units. For example, 2.5 becomes 2500 pulses.
+            ' A value too large for an Integer overflows here and is refused like one out of range.
+            On Error GoTo parserror
             If OpenClose(AxesNo) = 1 Then
                 pmov = mov * 1000
             Else
                 pmov = ConvUnitToPulse(AxesNo, mov)
             End If
+            On Error GoTo 0
             ' Values outside ±99999999 pulses are rejected and the stored value is left unchanged.
             If pmov < -99999999 Or pmov > 99999999 Then GoTo parserror
             pulsedataT(AxesNo) = pmov

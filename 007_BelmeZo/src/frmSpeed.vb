@@ -224,7 +224,10 @@ Public Class frmSpeed
             Speed = CDbl(TextSpeed.Text)
             '　テキストボックスに入力された速度で範囲内の速度かをチェックし、
             '　範囲外の場合は入力エラーとする
+            ' A speed too large for an Integer overflows here and is refused like one out of range.
+            On Error GoTo jmp_ErrorHandle
             RetSpeed = ConvUnitToPulse(AxesNo, Speed)
+            On Error GoTo 0
             ' The range check is done in pulses, inclusive at both ends, against the FastMin and
             ' FastMax chosen in Load.
             If Not (RetSpeed < FastMin Or RetSpeed > FastMax) Then
@@ -304,6 +307,7 @@ Public Class frmSpeed
 
         End If
 
+jmp_ErrorHandle:
         '-- 速度入力範囲チェックエラー --
         '
         msg = My.Resources.ResourceManager.GetString("str" & CStr(GlobalVariables.ResId + 901))

@@ -182,7 +182,9 @@ Public Class frmSpeedDetail
         ' Non-numeric text leaves without a message or e.Cancel, so the box keeps that text while
         ' SlowS keeps its old value. CDbl parses with the current culture.
         V_Dbl = CDbl(TextS.Text)
+        On Error GoTo jmp_ErrorHandle
         V_Int = ConvUnitToPulse(AxesNo, V_Dbl)
+        On Error GoTo 0
 
         '種類別にレンジチェック
         If Controller = 9 Then
@@ -256,7 +258,9 @@ jmp_ErrorHandle:
         ' 数値チェック
         If IsNumeric(TextF.Text) = False Then Exit Sub
         V_Dbl = CDbl(TextF.Text)
+        On Error GoTo jmp_ErrorHandle
         V_Int = ConvUnitToPulse(AxesNo, V_Dbl)
+        On Error GoTo 0
 
         '種類別にレンジチェック
         If Controller = 9 Then

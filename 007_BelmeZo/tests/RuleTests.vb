@@ -30,18 +30,42 @@ Public Class RuleTests
         Assert.Contains(Messages, Function(m) m.Contains("Command Timeout (1->600)"))
 
         Assert.True(LinkTest())
+        Dim refused As New List(Of String)      ' box and text after a value too large for an Integer
+        Dim tooLarge = Sub(box As TextBox, form As Form, handler As String)
+                           Dim before = box.Text, c As New CancelEventArgs()
+                           box.Text = "3000000000"
+                           Try
+                               Raise(form, handler, box, c)
+                           Catch ex As Exception
+                               box.Text = before            ' the handler threw: put the text back, so the dialogs still close
+                           End Try
+                           refused.Add(box.Name & If(c.Cancel, " refused ", " taken ") & box.Text)
+                       End Sub
         [When](Of AxisCtlForm)(Sub(f)
                                    f.TextBox_Move_0.Text = "abc"
                                    Dim e As New CancelEventArgs()
                                    Raise(f, "TextBox_Move_Validating", f.TextBox_Move_0, e)
                                    moveCancel = e.Cancel
                                    moveText = f.TextBox_Move_0.Text
+                                   tooLarge(f.TextBox_Move_0, f, "TextBox_Move_Validating")
+                                   [When](Of frmSpeed)(Sub(s)
+                                                           tooLarge(s.TextSpeed, s, "TextSpeed_Validating")
+                                                           [When](Of frmSpeedDetail)(Sub(d)
+                                                                                         tooLarge(d.TextS, d, "TextS_Validating")
+                                                                                         tooLarge(d.TextF, d, "TextF_Validating")
+                                                                                         d.ButtonCancel.PerformClick()
+                                                                                     End Sub)
+                                                           s.ButtonDetail.PerformClick()
+                                                           s.ButtonCancel.PerformClick()
+                                                       End Sub)
+                                   Fire(f.Button_Speed_0)
                                    f.EndCmd.PerformClick()
                                End Sub)
         Main.ButtonControl.PerformClick()
         Assert.True(moveCancel)
         Assert.Equal("100", moveText)
         Assert.Contains(Messages, Function(m) m.Contains("The value is out of range."))
+        Assert.Equal({"TextBox_Move_0 refused 100", "TextSpeed refused 5000", "TextS refused 500", "TextF refused 5000"}, refused)
     End Sub
 
     <Fact>
