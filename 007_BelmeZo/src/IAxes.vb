@@ -1657,6 +1657,7 @@ AcsErr:
                 Acc_Flg = False
                 Return True
 AcsErr:
+                Acc_Flg = False
             End If
         End If
         Return False
