@@ -1482,10 +1482,10 @@ AcsErr:
                     ' raises OverflowException.
                     If Controller = 1 Then
                         ' 1パルス移動量取得
-                        m_StepPerPulse = CShort(MS_Data(23 + ((AxisNumber) - 1)))
+                        m_StepPerPulse = CShort(MS_Data(27 + ((AxisNumber) - 1)))
                     ElseIf Controller = 2 Then
                         ' 1パルス移動量取得
-                        m_StepPerPulse = CShort(MS_Data(35 + ((AxisNumber) - 1)))
+                        m_StepPerPulse = CShort(MS_Data(23 + ((AxisNumber) - 1)))
                     ElseIf Controller = 3 Then
                         ' 1パルス移動量取得
                         m_StepPerPulse = CShort(MS_Data(35 + ((AxisNumber) - 1)))
