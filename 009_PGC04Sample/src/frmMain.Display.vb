@@ -230,9 +230,15 @@ InputError:
 
     Private Sub DispAxisSet()
 
-        TextSpeedS.Text = CStr(AxisSpeed(AxesNo).SlowS(SpeedNo))
-        TextSpeedF.Text = CStr(AxisSpeed(AxesNo).FastS(SpeedNo))
-        TextSpeedR.Text = CStr(AxisSpeed(AxesNo).RateS(SpeedNo))
+        If Mode_Ctl = True Then
+            TextSpeedS.Text = CStr(AxisSpeed(AxesNo).SlowS(SpeedNo))
+            TextSpeedF.Text = CStr(AxisSpeed(AxesNo).FastS(SpeedNo))
+            TextSpeedR.Text = CStr(AxisSpeed(AxesNo).RateS(SpeedNo))
+        Else
+            TextSpeedS.Text = CStr(AxisSpeed(AxesNo).SlowS(SpeedNo) / 100000.0)
+            TextSpeedF.Text = CStr(AxisSpeed(AxesNo).FastS(SpeedNo) / 100000.0)
+            TextSpeedR.Text = CStr(AxisSpeed(AxesNo).RateS(SpeedNo))
+        End If
 
         ' The cases must stay in the same order as the ComboDivide items. A divide value not
         ' listed leaves the current selection unchanged.
