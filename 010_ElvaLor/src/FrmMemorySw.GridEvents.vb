@@ -144,9 +144,9 @@ Partial Class FrmMemorySw
                     Call ConvRowtoMSIdx(Idx, e.RowIndex)
                     ' For row 2 of this grid only, the entered text is lowered by one before it is
                     ' written. For example, "5" is sent as "4". The other rows and the other grids
-                    ' send the text unchanged. This row must hold an integer, because CInt raises
-                    ' an exception on text it cannot convert.
-                    If stInput <> "" Then
+                    ' send the text unchanged. Text in this row that is not a number is not written,
+                    ' because CInt raises an exception on text it cannot convert.
+                    If stInput <> "" AndAlso (e.RowIndex <> 2 OrElse IsNumeric(stInput)) Then
                         '999UPD
                         If e.RowIndex = 2 Then stInput = CStr(CInt(stInput) - 1)
 

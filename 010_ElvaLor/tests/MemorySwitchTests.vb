@@ -21,9 +21,18 @@ Public Class MemorySwitchTests
                           Raise(m.DGV_0, "OnCellClick", New DataGridViewCellEventArgs(2, 1))
                           Assert.True(m.CmbInput.Visible)
                           m.CmbInput.SelectedIndex = 2
+                          ' Table 1, switch 2 is typed one above its stored value; text that is no number is not stored.
+                          Dim stored = ReadmemorySwitch3(1, 2)
+                          m.SSTab1.SelectedIndex = 1
+                          m.DGV_1.CurrentCell = m.DGV_1(2, 2)
+                          Raise(m.DGV_1, "OnCellClick", New DataGridViewCellEventArgs(2, 2))
+                          m.DGV_1(2, 2).Value = "abc"
+                          Assert.Equal(stored, ReadmemorySwitch3(1, 2))
+                          m.DGV_1(2, 2).Value = "5"
                           m.CmdSaveMemorySw.PerformClick()
                           Assert.Equal("Succeeded in downloading MemorySwitch.", m.StsBar1.Items(0).Text)
                           Assert.Equal("2", dev.Ask("MS:GET,0,1"))
+                          Assert.Equal("4", dev.Ask("MS:GET,1,2"))
                           Assert.Equal("7", dev.Ask("MS:GET,3,5"))
                           ' File save and open: [MEMSW] and one line per switch.
                           Dim file = Path.Combine(Path.GetTempPath(), "elvalor-" & Guid.NewGuid().ToString("N") & ".csv")
