@@ -1123,6 +1123,7 @@ Friend Class IAxesESP
             Return False
         End If
         If Wait_Ready_ESP() = False Then
+            Acc_Flg = False
             Throw New Exception
         End If
         TMPdta = Cmd_ESP.ResetAlarm(Axis)
@@ -1136,9 +1137,11 @@ Friend Class IAxesESP
                 Return False
             End If
             If ESPdta.Chars(0) <> "0" Then
+                Acc_Flg = False
                 Throw New Exception
             End If
             If Wait_Ready_ESP() = False Then
+                Acc_Flg = False
                 Throw New Exception
             End If
             Acc_Flg = False
@@ -1159,6 +1162,7 @@ Friend Class IAxesESP
             Return ""
         End If
         If Wait_Ready_ESP() = False Then
+            Acc_Flg = False
             Throw New Exception
         End If
         TMPdta = Cmd_ESP._Status3()

@@ -491,7 +491,7 @@ Class IAxesGCODE
         End If
 
         ' This throws out of the method instead of returning "".
-        If Wait_Ready_GCODE() = False Then Throw New Exception
+        If Wait_Ready_GCODE() = False Then Acc_Flg = False : Throw New Exception
         If SGWrite(Cmd_GCODE.Status3) = True Then
             If SGRead(RdStr, 0, True) = False Then
                 Acc_Flg = False

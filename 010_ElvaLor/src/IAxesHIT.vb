@@ -601,7 +601,7 @@ Class IAxesHIT
         ' Returns False at once when another call holds Acc_Flg, without clearing that call's
         ' flag.
         If Not Check_2Acc Then ResetAlarm = False : Exit Function
-        If Not Wait_Ready_HIT() Then Throw New Exception
+        If Not Wait_Ready_HIT() Then Acc_Flg = False : Throw New Exception
 
         SendCmd = Cmd_HIT.ResetAlarm(Axis)
 
@@ -611,7 +611,7 @@ Class IAxesHIT
             If SGRead(Value, CM, Flg) Then
                 ' InStr returns the match position, so any nonzero result means "OK" was found.
                 If InStr(1, UCase(Value), "OK") Then
-                    If Not Wait_Ready_HIT() Then Throw New Exception
+                    If Not Wait_Ready_HIT() Then Acc_Flg = False : Throw New Exception
                     Acc_Flg = False
                     ResetAlarm = True
                     Exit Function
@@ -630,7 +630,7 @@ Class IAxesHIT
         Value = ""
         WR_Stp = True
         If Not Check_2Acc Then GetAxisStatus = "" : Exit Function
-        If Not Wait_Ready_HIT() Then Throw New Exception
+        If Not Wait_Ready_HIT() Then Acc_Flg = False : Throw New Exception
         SendCmd = Cmd_HIT._Status3()
 
         If SGWrite(SendCmd) Then
@@ -684,7 +684,7 @@ Class IAxesHIT
             Dim CM As Short = 0
             Dim Flg As Boolean = True
             If SGRead(Value, CM, Flg) Then
-                If Not Wait_Ready_HIT() Then Throw New Exception
+                If Not Wait_Ready_HIT() Then Acc_Flg = False : Throw New Exception
                 Acc_Flg = False
                 IO_Input = Value
                 Exit Function
@@ -712,7 +712,7 @@ Class IAxesHIT
             Dim Flg As Boolean = True
             If SGRead(Value, CM, Flg) Then
                 If InStr(1, UCase(Value), "OK") Then
-                    If Not Wait_Ready_HIT() Then Throw New Exception
+                    If Not Wait_Ready_HIT() Then Acc_Flg = False : Throw New Exception
                     Acc_Flg = False
                     IO_Output = True
                     Exit Function
