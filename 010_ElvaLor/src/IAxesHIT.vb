@@ -884,8 +884,8 @@ Class IAxesHIT
 
     ''' <summary>
     ''' Waits for the stop status after a move and shows any alarm. The loop repeats only while the
-    ''' position query returns "". The first non-empty reply ends it, either with True or with an
-    ''' alarm.
+    ''' "SRQ:" status query returns "". The first non-empty reply ends it, either with True or with
+    ''' an alarm.
     ''' </summary>
     Public Function Wait_Stop_HIT() As Boolean
 
@@ -962,6 +962,14 @@ Class IAxesHIT
                         Application.DoEvents()
                     End If
                 End If
+
+                ' The position reply holds three fields only; the alarm words come from "SRQ:".
+                RSBuf_Clear()
+                If Not SGWrite("SRQ:") Then Throw New Exception
+                Value = ""
+                CM = 0
+                Flg = True
+                If Not SGRead(Value, CM, Flg) Then Throw New Exception
 
                 If Not Value = "" Then
                     Value = Value.TrimEnd

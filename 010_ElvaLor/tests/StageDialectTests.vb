@@ -49,6 +49,23 @@ Public Class StageDialectTests
     End Sub
 
     <Fact>
+    Public Sub HitStopWaitSucceedsWithoutAlarm()
+        Using dev As New StandIn("OBDETO-203-M2-HIT")
+            StageShotTests.Stage(dev, ModeType.MODE_HIT,
+                Sub(f)
+                    f.RadioButton_Abs.PerformClick()
+                    f.TextBox_Dist_0.Text = "10"
+                    f.TextBox_Dist_1.Text = "20"
+                    f.TextBox_Dist_2.Text = "30"
+                    f.Button_Right.PerformClick()
+                    Assert.Equal("10,20,30", dev.Ask("Q:"))
+                    ' No axis at a limit or at the origin: the stop wait reads no alarm.
+                    Assert.True(DevCtl_HIT.Wait_Stop_HIT())
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EspMovesZeroesHomesAndHolds()
         Using dev As New StandIn("OBDETO-203-M2-ESP")
             StageShotTests.Stage(dev, ModeType.MODE_ESP,
