@@ -1083,6 +1083,8 @@ Err1:
             TempStr = CInt(Mid(R_DATA, 1, 1))
         Catch ex As Exception
             Return -1
+        Finally
+            Acc_Flg = False
         End Try
         Return TempStr
     End Function

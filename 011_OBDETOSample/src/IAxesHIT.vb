@@ -729,6 +729,7 @@ Friend Class IAxesHIT
 		End If
 		'停止確認
 		If (Not Wait_Ready_HIT()) Then
+			Acc_Flg = False
 			Throw (New Exception())
 		End If
 
@@ -741,6 +742,7 @@ Friend Class IAxesHIT
 				If (InStr(1, UCase(tmpRSBuf), "OK")) Then
 					'待機
 					If (Not Wait_Ready_HIT()) Then
+						Acc_Flg = False
 						Throw (New Exception())
 					End If
 					Acc_Flg = False
@@ -767,6 +769,7 @@ Friend Class IAxesHIT
 		End If
 		'待機
 		If (Not Wait_Ready_HIT()) Then
+			Acc_Flg = False
 			Throw (New Exception())
 		End If
 		Dim tout = Cmd_HIT._Status3()
@@ -847,6 +850,7 @@ Friend Class IAxesHIT
 				'ステータス取得成功
 				'待機
 				If (Not Wait_Ready_HIT()) Then
+					Acc_Flg = False
 					Throw (New Exception())
 				End If
 				Acc_Flg = False
@@ -880,6 +884,7 @@ Friend Class IAxesHIT
 					'WR完了
 					'待機
 					If (Not Wait_Ready_HIT()) Then
+						Acc_Flg = False
 						Throw (New Exception())
 					End If
 					Acc_Flg = False

@@ -26,6 +26,8 @@ Public Class StageTests
                     ' The speed and Free/Hold of each axis, as the controller has them, show when the screen opens.
                     Assert.Equal("S500F5000R200", f.LabelSpeed1.Text)
                     Assert.Equal("Hold", f.LabelHold3.Text)
+                    ' The axis count query gives the guard back, so the moves below still run.
+                    Assert.Equal(6, DevCtl_SHOT.GetAxisCnt())
                     OnlyAxis1(f)
                     f.TextDist.Text = "250"
                     f.ButtonPlus.PerformClick()
@@ -108,6 +110,19 @@ Public Class StageTests
                     t.Dispose()
                     Assert.Equal("0,0,0", dev.Ask("!:"))
                     Assert.InRange(CInt(dev.Ask("Q:").Split(","c)(1)), 1, 49999)
+                    ' An alarm reset that times out waiting for a jogging axis fails and gives the guard back.
+                    Dim was = CmdTimOut
+                    CmdTimOut = 1
+                    Boxes.Clear()
+                    Assert.Equal("OK", dev.Ask("J:+,,"))
+                    Try
+                        Assert.ThrowsAny(Of Exception)(Sub() DevCtl_HIT.ResetAlarm(1))
+                    Finally
+                        CmdTimOut = was
+                        dev.Ask("L:1,1,1")
+                    End Try
+                    Assert.Contains(Boxes, Function(b) b.Contains("Command is timeout."))
+                    Assert.StartsWith("1,1,1", DevCtl_HIT.GetFreeHold(0))
                 End Sub)
         End Using
     End Sub
