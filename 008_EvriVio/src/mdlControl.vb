@@ -350,7 +350,7 @@ L1:
                 Wait_Stop = True
                 WR_Stp = False
                 WR_Doing = False
-                Exit Do
+                Exit Function
             End If
 			'移動中に実行を中断する
             If WR_Move_Stp Then

@@ -58,6 +58,13 @@ Public Class StageTests
     End Sub
 
     <Fact>
+    Public Sub AStopAskedForWhileTheStopIsConfirmedIsASuccess()
+        Dim main = OpenStage()
+        main.BeginInvoke(Sub() mdlControl.WR_Stp = True)       ' runs in the wait's first DoEvents
+        Assert.True(mdlControl.Wait_Stop())
+    End Sub
+
+    <Fact>
     Public Sub SetZeroReturnToZeroAndOrigin()
         Dim main = OpenStage()
         Dev.Ask("M:+300000,,")
