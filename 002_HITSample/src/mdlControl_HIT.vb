@@ -1494,10 +1494,12 @@ De_PG2:
         For i = 0 To 3
             m_Buf = "?:I" & (i + 1)
             bResult = SGWrite(m_Buf)
+            If bResult = False Then GoTo MSGet_Error
 
             System.Threading.Thread.Sleep(300)  ' Add 1Waite 220ms min.
 
             bResult = SGRead(RcvBuf, 0, True)                    'Terminate TimeCheck No Check 20ms
+            If bResult = False Then GoTo MSGet_Error
 
             ' Trailing CR and LF are trimmed from each reply before joining.
             m_IP(i) = RcvBuf.TrimEnd(ControlChars.Cr, ControlChars.Lf)
