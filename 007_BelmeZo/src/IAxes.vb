@@ -1713,12 +1713,12 @@ AcsErr:
             GoTo AcsErr
         End If
         tmpResult = sResult
-        ' The reply itself is the voltage, with no OK check. CDbl raises an exception if the reply
-        ' is not a number.
-        tmpDAT = CDbl(tmpResult)
-        If Not IsNumeric(tmpDAT) Then
+        ' The reply itself is the voltage, with no OK check. A reply that is not a number fails
+        ' like a lost reply.
+        If Not IsNumeric(tmpResult) Then
             GoTo AcsErr
         End If
+        tmpDAT = CDbl(tmpResult)
         Acc_Flg = False
         GetVolt = CStr(tmpDAT)
         Exit Function

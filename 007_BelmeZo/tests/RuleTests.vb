@@ -115,6 +115,16 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub Volt_AReplyThatIsNoNumberFailsAndLeavesTheAxisFree()
+        Assert.True(LinkTest())
+        SGobj = New VoltQuery()
+        Dim ax As New IAxes()
+        Assert.Equal("0", ax.GetVolt())         ' this device answers the query NG
+        Assert.True(ax.Move(100))               ' the failed query has not left the axis held
+        Assert.Equal(100L, Dev.Position(1))
+    End Sub
+
+    <Fact>
     Public Sub Setup_OriginSpeedWithFBelowSIsNotWritten()
         Assert.True(LinkTest())
         [When](Of frmMemorySw)(Sub(f)
@@ -144,4 +154,13 @@ Public Class RuleTests
         Assert.Equal(0S, GlobalVariables.System_type)
         Assert.Equal("A||", cells)
     End Sub
+End Class
+
+''' <summary>The device's commands with a voltage query added, as a controller that has one is driven.</summary>
+Friend Class VoltQuery
+    Inherits TORVORIO02A
+
+    Public Function Volt(axis As Short) As String
+        Return "V:" & axis
+    End Function
 End Class
