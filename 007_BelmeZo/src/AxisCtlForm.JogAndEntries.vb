@@ -468,7 +468,7 @@ parserror:
         If std_IsTestable = False Then Exit Sub
         If Not Check2Act() Then Return
         ' The step count is sent through SetSpeed along with fixed speed values. A return of 0
-        ' means the controller refused it, and an error is shown.
+        ' means the controller refused it or the axis was busy, and an error is shown.
         chkPara = AxesCtl(AxesNo).SetSpeed(StepVal(AxesNo), 1, 1, 500, 5000, 200, 750, 7500, 200, 1000, 10000, 200, 2)
         If chkPara = 0 Then
             Message = My.Resources.Resources.ResourceManager.GetString("str" & ResId + 921)

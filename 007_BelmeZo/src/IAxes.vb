@@ -1798,6 +1798,7 @@ AcsErr:
 
         SetSpeed = True
         If Not Check_2Acc() Then                      ' 電文発生、動作に必要、電文発生有効データチェックのため
+            SetSpeed = False
             Exit Function
         End If
 

@@ -115,6 +115,26 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub StageControl_ASettingRefusedWhileTheAxisMovesIsAFailure()
+        Assert.True(LinkTest())
+        Dim results As New List(Of Boolean)
+        [When](Of AxisCtlForm)(Sub(f)
+                                   Dim ax = CType(GetType(AxisCtlForm).GetField("AxesCtl", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), IAxes())(1)
+                                   f.TextBox_Move_0.Text = "100000"
+                                   Raise(f, "TextBox_Move_Validating", f.TextBox_Move_0, New CancelEventArgs())
+                                   After(400, Sub()
+                                                  results.Add(ax.SetSpeed(100, 1000, 100))
+                                                  Fire(f.Button_Stop_0)
+                                              End Sub)
+                                   Fire(f.Button_Right_0)
+                                   f.EndCmd.PerformClick()
+                               End Sub)
+        Main.ButtonControl.PerformClick()
+        Assert.Equal({False}, results)
+        Assert.Equal("S500F5000R200", Dev.Ask("?:D1"))
+    End Sub
+
+    <Fact>
     Public Sub Volt_AReplyThatIsNoNumberFailsAndLeavesTheAxisFree()
         Assert.True(LinkTest())
         SGobj = New VoltQuery()
