@@ -1747,6 +1747,7 @@ AcsErr:
         KTrackMode = True
         ' No axis is passed to TrackMode. The mode switch applies to the controller as a whole.
         If Not Check_2Acc() Then                      ' 電文発生、動作に必要、電文発生有効データチェックのため
+            KTrackMode = False
             Exit Function
         End If
 

@@ -124,13 +124,14 @@ Public Class RuleTests
                                    Raise(f, "TextBox_Move_Validating", f.TextBox_Move_0, New CancelEventArgs())
                                    After(400, Sub()
                                                   results.Add(ax.SetSpeed(100, 1000, 100))
+                                                  results.Add(ax.KTrackMode(True))
                                                   Fire(f.Button_Stop_0)
                                               End Sub)
                                    Fire(f.Button_Right_0)
                                    f.EndCmd.PerformClick()
                                End Sub)
         Main.ButtonControl.PerformClick()
-        Assert.Equal({False}, results)
+        Assert.Equal({False, False}, results)
         Assert.Equal("S500F5000R200", Dev.Ask("?:D1"))
     End Sub
 
