@@ -202,10 +202,10 @@ Friend Class IAxes
         Dim sCmd As String
         Dim swUD As Short
         Dim swDoing As Boolean
+        WR_Stp = True
+        If Not Check_2Acc() Then Throw New Exception
         Try
             Dim sDevice As String = ""
-            WR_Stp = True
-            If Not Check_2Acc() Then Throw New Exception
 
             'コマンドセットアップ
             sCmd = Cmd_SHOT.MoveRelativity(Axis, Vdata)
@@ -242,10 +242,10 @@ Friend Class IAxes
         Dim sCmd As String
         Dim swUD As Short
         Dim swDoing As Boolean
+        WR_Stp = True
+        If Not Check_2Acc() Then Throw New Exception
         Try
             Dim sDevice As String = ""
-            WR_Stp = True
-            If Not Check_2Acc() Then Throw New Exception
 
             'コマンドセットアップ
             sCmd = Cmd_SHOT.MoveAbsolutely(Axis, Vdata)
@@ -281,10 +281,10 @@ Friend Class IAxes
     Public Function ResetPosition(ByVal Axis As Integer) As Boolean
         Dim swUD As Short
         Dim swDoing As Boolean
+        WR_Stp = True
+        If Not Check_2Acc() Then Return False
         Try
             Dim sDevice As String = ""
-            WR_Stp = True
-            If Not Check_2Acc() Then Throw New Exception
             If Wait_Ready(Axis) = False Then Throw New Exception
             If SGWrite(Cmd_SHOT.ReturnLogicalOrigin(Axis)) = False Then Throw New Exception
             swUD = 0
@@ -304,10 +304,10 @@ Friend Class IAxes
     Public Function ReturnLogicalOrigin(ByVal Axis As Integer) As Boolean
         Dim swUD As Short
         Dim swDoing As Boolean
+        WR_Stp = True
+        If Not Check_2Acc() Then Return False
         Try
             Dim sDevice As String = ""
-            WR_Stp = True
-            If Not Check_2Acc() Then Throw New Exception
 
             If Wait_Ready(Axis) = False Then Throw New Exception
             If SGWrite(Cmd_SHOT.ClearOrigin(Axis)) = False Then Throw New Exception
@@ -330,9 +330,9 @@ Friend Class IAxes
     Public Function ReturnOrigin(ByVal Axis As Integer) As Boolean
         Dim swDoing As Boolean
         Dim sRet As String = ""
+        WR_Stp = True
+        If Not Check_2Acc() Then Return False
         Try
-            WR_Stp = True
-            If Not Check_2Acc() Then Throw New Exception
 
             If Wait_Ready(Axis) = False Then Throw New Exception
             If SGWrite(Cmd_SHOT.ReturnOrigin(Axis, -1)) = False Then Throw New Exception
@@ -412,10 +412,10 @@ Friend Class IAxes
         Dim sCmd As String
         Dim swUD As Short
         Dim swDoing As Boolean
+        WR_Stp = True
+        If Not Check_2Acc() Then Return False
         Try
             Dim sDevice As String = ""
-            WR_Stp = True
-            If Not Check_2Acc() Then Throw New Exception
             If Wait_Ready(Axis) = False Then Throw New Exception
             sCmd = Cmd_SHOT.FreeHold(Axis, Mode)
             If SGWrite(sCmd) = False Then Throw New Exception
@@ -440,10 +440,10 @@ Friend Class IAxes
         Dim sCmd As String
         Dim swUD As Short
         Dim swDoing As Boolean
+        WR_Stp = True
+        If Not Check_2Acc() Then Throw New Exception
         Try
             Dim sDevice As String = ""
-            WR_Stp = True
-            If Not Check_2Acc() Then Throw New Exception
             'コマンドセットアップ
             sCmd = Cmd_SHOT.Jog(Axis, tDir)
             If SGWrite(sCmd) = False Then Throw New Exception
@@ -938,8 +938,8 @@ Fail:
         Dim ch As String() = {"W", "1", "2", "3", "A", "B", "C", "D"}
         Dim sRet As String
         Dim tmp As String
+        If Check_2Acc() = False Then Return ""
         Try
-            If Check_2Acc() = False Then Throw New Exception
             sRet = "?:C" & ch(Axis)
             If sRet Is Nothing OrElse sRet = "" Then Throw New Exception
             If SGWrite(sRet) = False Then Throw New Exception
@@ -966,8 +966,8 @@ Fail:
     Public Function GetAxisCnt() As Integer
         Dim sRet As String
         Dim tmp As Integer
+        If Check_2Acc() = False Then Return -1
         Try
-            If Check_2Acc() = False Then Throw New Exception
             sRet = Cmd_SHOT.InsideInformation("AXIS", "", "", "")
             If sRet Is Nothing OrElse sRet = "" Then Throw New Exception
             If Not SGWrite(sRet) Then Throw New Exception
@@ -996,8 +996,8 @@ Fail:
         Dim sRet As String
         Dim vRet() As String
         Dim ii As Integer
+        If Check_2Acc() = False Then Return False
         Try
-            If Check_2Acc() = False Then Throw New Exception
             If tSpeed Is Nothing OrElse tSpeed.Length < 3 Then Throw New Exception
             sRet = Cmd_SHOT.InsideInformation("D", "", "", "")
             If sRet Is Nothing OrElse sRet = "" Then Throw New Exception

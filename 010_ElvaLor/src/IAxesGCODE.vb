@@ -248,12 +248,12 @@ Class IAxesGCODE
     Public Function [MoveAbs](ByVal Axis As Integer, ByRef Vdata() As Double, Optional ByVal SpdFlg As Boolean = False) As Boolean
         Dim WStr As String
         Dim RdStr As String
+        WR_Stp = True
+        If Check_2Acc() = False Then
+            Throw New Exception
+        End If
         Try
             RdStr = ""
-            WR_Stp = True
-            If Check_2Acc() = False Then
-                Throw New Exception
-            End If
 
             Dim CMDArr() As String = Cmd_GCODE._MoveAbsolutely(Axis, Vdata).Split(";")
             For j As Integer = 0 To CMDArr.Length - 1
@@ -282,12 +282,12 @@ Class IAxesGCODE
     Public Function [ResetPosition](ByVal Axis As Integer) As Boolean
         Dim WStr As String
         Dim RdStr As String
+        WR_Stp = True
+        If Check_2Acc() = False Then
+            Return False
+        End If
         Try
             RdStr = ""
-            WR_Stp = True
-            If Check_2Acc() = False Then
-                Throw New Exception
-            End If
 
             ' Waits for all axes to be ready before the origin is reset.
             If Wait_Ready_GCODE() = False Then Throw New Exception
@@ -318,12 +318,12 @@ Class IAxesGCODE
     Public Function [ReturnLogicalOrigin](ByVal Axis As Integer) As Boolean
         Dim WStr As String
         Dim RdStr As String
+        WR_Stp = True
+        If Check_2Acc() = False Then
+            Return False
+        End If
         Try
             RdStr = ""
-            WR_Stp = True
-            If Check_2Acc() = False Then
-                Throw New Exception
-            End If
 
             If Wait_Ready_GCODE() = False Then Throw New Exception
             Dim CMDArr() As String = Cmd_GCODE._ReturnLogicalOrigin(Axis).Split(";")
@@ -356,11 +356,11 @@ Class IAxesGCODE
         Dim WStr As String
         Dim RdStr As String = ""
 
+        WR_Stp = True
+        If Check_2Acc() = False Then
+            Return False
+        End If
         Try
-            WR_Stp = True
-            If Check_2Acc() = False Then
-                Throw New Exception
-            End If
 
             ' The -1 argument is passed through to the command builder unchanged.
             Dim WStr1 As String = Cmd_GCODE._ReturnOrigin(Axis, -1)
@@ -724,10 +724,10 @@ GoTO_SPDFLG:
         Dim WStr As String
         Dim RdStr As String
         Dim ret As Integer
+        If Check_2Acc() = False Then
+            Return -1
+        End If
         Try
-            If Check_2Acc() = False Then
-                Throw New Exception
-            End If
             WStr = "GET_AXIS:"
             If WStr Is Nothing OrElse WStr = "" Then Throw New Exception
             If SGWrite(WStr) = False Then Throw New Exception
@@ -741,7 +741,6 @@ GoTO_SPDFLG:
             ret = RdStr
 
         Catch ex As Exception
-            ' -1 also covers the case where another operation holds Acc_Flg.
             Return -1
         Finally
             Acc_Flg = False
