@@ -167,11 +167,11 @@ Friend Class IAxes
         Dim sRet As String
         Dim vRet() As String
         Dim sRetSub As Double
+        ' Every command sets WR_Stp before taking the guard. Any wait loop running under
+        ' DoEvents then returns on its next pass.
+        WR_Stp = True
+        If Not Check_2Acc() Then Return 0
         Try
-            ' Every command sets WR_Stp before taking the guard. Any wait loop running under
-            ' DoEvents then returns on its next pass.
-            WR_Stp = True
-            If Not Check_2Acc() Then Throw New Exception
             If Axis < 1 Or Axis > 3 Then Throw New Exception
             sRet = StatusQ_Unit(UnitStr) ' Q:S ステータス取得してCurrentPositionを更新  
             If sRet = "" Then Throw New Exception

@@ -174,14 +174,13 @@ Class IAxesGCODE
         Dim RdStr As String
         Dim StatArr() As String
         Dim RVal As Double
+        ' Setting WR_Stp makes any Wait_Ready_GCODE loop already running under DoEvents
+        ' return before this command uses the port.
+        WR_Stp = True
+        If Check_2Acc() = False Then
+            Return 0
+        End If
         Try
-
-            ' Setting WR_Stp makes any Wait_Ready_GCODE loop already running under DoEvents
-            ' return before this command uses the port.
-            WR_Stp = True
-            If Check_2Acc() = False Then
-                Throw New Exception
-            End If
 
             ' Axis is 1-based here and picks field Axis - 1 of the status reply.
             If Axis < 1 OrElse Axis > 3 Then

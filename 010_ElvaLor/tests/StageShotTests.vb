@@ -121,14 +121,14 @@ Public Class StageShotTests
     End Sub
 
     <Fact>
-    Public Sub AMoveRefusedDuringAMoveLeavesTheRunningMoveItsGuard()
+    Public Sub CommandsRefusedDuringAMoveLeaveTheRunningMoveItsGuard()
         Using dev As New StandIn("OBDETO-203-M2")
             Stage(dev, ModeType.MODE_SHOT,
                   Sub(f)
                       OnlyAxis1(f)
                       f.TextBox_Dist_0.Text = "5000"
-                      ' A second move while the first waits is refused, and so are queries after it.
-                      Dim refused = False, counts As New List(Of Integer)
+                      ' A second move or a position read while the first waits is refused, and so are queries after it.
+                      Dim refused = False, counts As New List(Of Integer), pos = -1.0
                       Dim t = After(300, Sub()
                                              Try
                                                  DevCtl_SHOT.Move(1, {100.0, 0, 0})
@@ -137,11 +137,15 @@ Public Class StageShotTests
                                              End Try
                                              counts.Add(DevCtl_SHOT.GetAxisCnt())
                                              counts.Add(DevCtl_SHOT.GetAxisCnt())
+                                             pos = DevCtl_SHOT.GetPosition(1)
+                                             counts.Add(DevCtl_SHOT.GetAxisCnt())
+                                             counts.Add(DevCtl_SHOT.GetAxisCnt())
                                          End Sub)
                       f.Button_Right.PerformClick()
                       t.Dispose()
                       Assert.True(refused)
-                      Assert.Equal({-1, -1}, counts)
+                      Assert.Equal(0.0, pos)
+                      Assert.Equal({-1, -1, -1, -1}, counts)
                   End Sub)
         End Using
     End Sub
