@@ -212,9 +212,12 @@ Class IAxesGCODE
         Dim WStr As String
         Dim RdStr As String
 
+        WR_Stp = True
+        If Check_2Acc() = False Then
+            Throw New Exception
+        End If
         Try
             RdStr = ""
-            WR_Stp = True
             ' The builder can return several commands joined by ";". Empty pieces, such as the
             ' one after a trailing ";", are skipped.
             Dim CMDArr() As String = Cmd_GCODE._MoveRelativity(Axis, Vdata).Split(";")
@@ -240,6 +243,8 @@ Class IAxesGCODE
 
         Catch ex As Exception
             Throw New Exception
+        Finally
+            Acc_Flg = False
         End Try
 
         Return True
@@ -518,7 +523,6 @@ Class IAxesGCODE
         ' Fields 3 to 5 are passed with a trailing comma.
         If SGWrite(Cmd_GCODE.Status2) = True Then
             If SGRead(RdStr, 0, True) = False Then
-                Acc_Flg = False
                 Return ""
             End If
 

@@ -146,6 +146,32 @@ Public Class StageDialectTests
     End Sub
 
     <Fact>
+    Public Sub GcodeCommandsRefusedDuringAMoveLeaveTheRunningMoveItsGuard()
+        Using dev As New StandIn("OBDETO-203-M2-GCODE")
+            StageShotTests.Stage(dev, ModeType.MODE_GCODE,
+                Sub(f)
+                    StageShotTests.OnlyAxis1(f)
+                    f.TextBox_Dist_0.Text = "2"
+                    ' An absolute move while the relative one waits is refused, and so are queries after it.
+                    Dim refused = False, counts As New List(Of Integer)
+                    Dim t = After(300, Sub()
+                                           Try
+                                               DevCtl_GCode.MoveAbs(1, {1.0, 0, 0})
+                                           Catch
+                                               refused = True
+                                           End Try
+                                           counts.Add(DevCtl_GCode.GetAxisCnt())
+                                           counts.Add(DevCtl_GCode.GetAxisCnt())
+                                       End Sub)
+                    f.Button_Right.PerformClick()
+                    t.Dispose()
+                    Assert.True(refused)
+                    Assert.Equal({-1, -1}, counts)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GcodeFractionalMoveUnderACommaCulture()
         Dim culture = Threading.Thread.CurrentThread.CurrentCulture
         Using dev As New StandIn("OBDETO-203-M2-GCODE")
