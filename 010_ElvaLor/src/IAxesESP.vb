@@ -1442,7 +1442,7 @@ Friend Class IAxesESP
                 For n = 0 To 2
                     If AxisUsed(n) = 1 Then
                         Dim tmpESP5 As String
-                        tmpESP5 = Cmd_ESP.Esp_SetST(CurPos_Axis)
+                        tmpESP5 = Cmd_ESP.Esp_SetST(n + 1)
                         If SGWrite(tmpESP5) = False Then
                             Throw New Exception
                         End If

@@ -112,6 +112,23 @@ Public Class StageDialectTests
     End Sub
 
     <Fact>
+    Public Sub EspStopWaitStopsTheTickedAxis()
+        Using dev As New StandIn("OBDETO-203-M2-ESP")
+            StageShotTests.Stage(dev, ModeType.MODE_ESP,
+                Sub(f)
+                    ' Axis 2 alone (code 1) is on a long move when a stop is asked for in the stop wait.
+                    Assert.Equal("0", dev.Ask("2PR50000"))
+                    Axis_Flg = 1
+                    DevCtl_ESP.WR_Move_Stp = True
+                    DevCtl_ESP.Wait_Stop_ESP()
+                    Dim stopped = dev.Ask("2TP")
+                    Threading.Thread.Sleep(300)
+                    Assert.Equal(stopped, dev.Ask("2TP"))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GcodeMovesInMillimetresZeroesAndHomes()
         Using dev As New StandIn("OBDETO-203-M2-GCODE")
             StageShotTests.Stage(dev, ModeType.MODE_GCODE,
