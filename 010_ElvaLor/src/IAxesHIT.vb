@@ -898,7 +898,7 @@ Class IAxesHIT
         Dim ChangeAxisValue As String
         Dim Value As String
         Dim Unit_Array() As String = Nothing
-        Dim ResetFlg As Short
+        Dim ResetFlg As Integer
         Dim a_Flg As Integer
         a_Flg = Axis_Flg
 
@@ -980,7 +980,7 @@ Class IAxesHIT
                     ' and anything else counts as an alarm. A reply with fewer than six fields
                     ' throws here, and the wait returns False.
                     For ChangeAxisNo = 3 To 5
-                        ResetFlg = CShort("&H" & Unit_Array(ChangeAxisNo))
+                        ResetFlg = CInt("&H" & Unit_Array(ChangeAxisNo))
                         If ResetFlg = 0 Then
                             StopFlg = False
                         ElseIf ResetFlg = 1 Then

@@ -65,6 +65,26 @@ Public Class StageDialectTests
         End Using
     End Sub
 
+    ''' <summary>One axis runs fast onto its limit (status word &amp;H80000), the others stop off the origin.</summary>
+    Private Shared Sub HitStopWaitNamesLimit(axis As Integer, absMove As String)
+        Using dev As New StandIn("OBDETO-203-M2-HIT")
+            StageShotTests.Stage(dev, ModeType.MODE_HIT,
+                Sub(f)
+                    Assert.Equal("OK", dev.Ask("D:" & axis & ",500,1000000,200"))
+                    Assert.Equal("OK", dev.Ask(absMove))
+                    Threading.Thread.Sleep(500)
+                    Boxes.Clear()
+                    Assert.False(DevCtl_HIT.Wait_Stop_HIT())
+                    Assert.Contains(Boxes, Function(b) b.Contains("(0x80000)"))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HitStopWaitNamesALimitAboveBit15()
+        HitStopWaitNamesLimit(3, "A:+10,+20,+100000")
+    End Sub
+
     <Fact>
     Public Sub EspMovesZeroesHomesAndHolds()
         Using dev As New StandIn("OBDETO-203-M2-ESP")
