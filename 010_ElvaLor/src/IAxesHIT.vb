@@ -977,8 +977,9 @@ Class IAxesHIT
 
 
                     ' Fields 3 to 5 are read as hexadecimal. The values 0 and 1 count as no alarm,
-                    ' and anything else counts as an alarm. A reply with fewer than six fields
-                    ' throws here, and the wait returns False.
+                    ' and anything else counts as an alarm; the first alarm ends the scan, and its
+                    ' word is listed. A reply that ends before an alarm or a sixth field throws
+                    ' here, and the wait returns False.
                     For ChangeAxisNo = 3 To 5
                         ResetFlg = CInt("&H" & Unit_Array(ChangeAxisNo))
                         If ResetFlg = 0 Then
@@ -987,6 +988,7 @@ Class IAxesHIT
                             StopFlg = False
                         Else
                             StopFlg = True
+                            Exit For
                         End If
                     Next
 

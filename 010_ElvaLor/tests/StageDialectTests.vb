@@ -86,6 +86,11 @@ Public Class StageDialectTests
     End Sub
 
     <Fact>
+    Public Sub HitStopWaitNamesALimitOnTheFirstAxis()
+        HitStopWaitNamesLimit(1, "A:+100000,+20,+30")
+    End Sub
+
+    <Fact>
     Public Sub EspMovesZeroesHomesAndHolds()
         Using dev As New StandIn("OBDETO-203-M2-ESP")
             StageShotTests.Stage(dev, ModeType.MODE_ESP,
