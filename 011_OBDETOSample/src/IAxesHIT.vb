@@ -1153,7 +1153,7 @@ Friend Class IAxesHIT
 
 				'軸対応のHIT-時エラー要求
 				RSBuf_Clear()
-				Tout = Cmd_HIT._Status3()
+				Tout = "SRQ:"
 
 				If (Not SGWrite(Tout)) Then
 					Throw (New Exception())
@@ -1172,7 +1172,7 @@ Friend Class IAxesHIT
 
 					'軸番号3の"0x00000113"は軸(1)
 					For L = 3 To 5
-						' Fields 3 to 5 of the Status3 reply are read as hexadecimal. The values 0
+						' Fields 3 to 5 of the SRQ: reply are read as hexadecimal. The values 0
 						' and 1 count as clear; any other value counts as an alarm. A field that
 						' does not parse, or a reply with fewer than six fields, throws, and the
 						' method returns False.

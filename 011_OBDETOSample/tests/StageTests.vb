@@ -128,6 +128,22 @@ Public Class StageTests
     End Sub
 
     <Fact>
+    Public Sub HitStopWaitReadsEveryAxisAlarm()
+        Using dev As New StandIn("OBDETO-203-HIT", serial:=True)
+            Stage(dev, False,
+                Sub(f)
+                    For i = 1 To 3
+                        Assert.Equal("OK", dev.Ask("D:" & i & ",1,1000000,1"))
+                    Next
+                    ' Off the origin and the limits, the stop wait reads no alarm.
+                    Assert.Equal("OK", dev.Ask("A:+10,+20,+30"))
+                    Threading.Thread.Sleep(300)
+                    Assert.True(DevCtl_HIT.Wait_Stop_HIT())
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UnitsChangeTheMoveAndThePosition()
         Using dev As New StandIn("OBDETO-203")
             Dim main = Session.Open(dev, True)
