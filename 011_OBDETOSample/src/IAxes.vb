@@ -706,7 +706,7 @@ Err1:
 
     Function Wait_Stop() As Boolean
         Dim R_DATA As String
-        Dim EndStatus As Short
+        Dim EndStatus As Integer
         Dim SrqFlg As Boolean = False
         Dim n As Short
         Dim sWk() As String = Nothing

@@ -1070,7 +1070,7 @@ Friend Class IAxesHIT
 	'================================================================
 	Public Function Wait_Stop_HIT() As Boolean
 		Dim tmpRSBuf As String
-		Dim alm As Short
+		Dim alm As Integer
 		Dim L As Short
 		Dim Sbusy As Boolean	'ステージステータス
 		Dim tmpstr() As String = Nothing
@@ -1176,7 +1176,7 @@ Friend Class IAxesHIT
 						' and 1 count as clear; any other value counts as an alarm. A field that
 						' does not parse, or a reply with fewer than six fields, throws, and the
 						' method returns False.
-						alm = CShort("&H" & tmpstr(L))
+						alm = CInt("&H" & tmpstr(L))
 						If alm = &H0 Then
 							Sbusy = False
 						ElseIf alm = &H1 Then

@@ -139,6 +139,12 @@ Public Class StageTests
                     Assert.Equal("OK", dev.Ask("A:+10,+20,+30"))
                     Threading.Thread.Sleep(300)
                     Assert.True(DevCtl_HIT.Wait_Stop_HIT())
+                    ' An alarm word of 0x8000 or more (axis 3 at a limit) is shown, not lost.
+                    Boxes.Clear()
+                    Assert.Equal("OK", dev.Ask("A:+10,+20,+200000"))
+                    Threading.Thread.Sleep(300)
+                    Assert.False(DevCtl_HIT.Wait_Stop_HIT())
+                    Assert.Contains(Boxes, Function(b) b.Contains("CCW limit(0x80000)"))
                 End Sub)
         End Using
     End Sub
