@@ -779,6 +779,7 @@ Err1:
                             SrqFlg = False
                         Else
                             SrqFlg = True
+                            Exit For
                         End If
 
                     Next

@@ -1183,6 +1183,7 @@ Friend Class IAxesHIT
 							Sbusy = False
 						Else
 							Sbusy = True
+							Exit For
 						End If
 					Next
 					' On an alarm, a message lists the bits set in alm and the method returns

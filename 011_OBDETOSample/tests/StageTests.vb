@@ -145,6 +145,12 @@ Public Class StageTests
                     Threading.Thread.Sleep(300)
                     Assert.False(DevCtl_HIT.Wait_Stop_HIT())
                     Assert.Contains(Boxes, Function(b) b.Contains("CCW limit(0x80000)"))
+                    ' An alarm on axis 1 counts though axis 3 is clear.
+                    Boxes.Clear()
+                    Assert.Equal("OK", dev.Ask("A:+200000,+20,+30"))
+                    Threading.Thread.Sleep(300)
+                    Assert.False(DevCtl_HIT.Wait_Stop_HIT())
+                    Assert.Contains(Boxes, Function(b) b.Contains("CCW limit(0x80000)"))
                 End Sub)
         End Using
     End Sub
