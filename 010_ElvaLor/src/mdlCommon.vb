@@ -244,11 +244,11 @@ Module mdlCommon
 
         For i As Integer = 0 To 3
             strMsg = "?:I" & (i + 1)
-            mdlRS232C.SGWrite(strMsg)
+            If Not mdlRS232C.SGWrite(strMsg) Then Act_Flg = False : Return False
             ' This waits 300 ms before each read so the reply has time to arrive, and 300 ms after
             ' it before the next query.
             System.Threading.Thread.Sleep(300)
-            mdlRS232C.SGRead(strTmp, 0, True)
+            If Not mdlRS232C.SGRead(strTmp, 0, True) Then Act_Flg = False : Return False
             ' The reply carries its CR/LF terminator, which must not end up inside the dotted
             ' address.
             strIP(i) = strTmp.TrimEnd(vbCr, vbLf)
@@ -258,8 +258,8 @@ Module mdlCommon
         strMsg = strIP(0) & "." & strIP(1) & "." & strIP(2) & "." & strIP(3)
         MemIP = strMsg
         GetIP = True
-        ' Act_Flg is cleared only on the path that did the reads; the early exit leaves it as it
-        ' was.
+        ' Act_Flg is cleared on every path that took it; the refused early exit leaves it as it
+        ' was. A failed write or read returns False.
         Act_Flg = False
     End Function
 #End Region

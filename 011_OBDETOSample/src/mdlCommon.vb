@@ -270,13 +270,13 @@ Module mdlCommon
             control = "?:I" & i + 1
 
             '命令の送信
-            SGWrite(control)
+            If Not SGWrite(control) Then Act_Flg = False : Exit Function
             ' With one pause before each read and one after, the four queries block the calling
             ' thread for about 2.4 seconds.
             Call System.Threading.Thread.Sleep(300)
 
             'データの読み込み
-            SGRead(returnstr, 0, True)
+            If Not SGRead(returnstr, 0, True) Then Act_Flg = False : Exit Function
             ' The line delimiter has to be stripped here, or it would end up inside the dotted
             ' address.
             arrIP(i) = returnstr.TrimEnd(ControlChars.Cr, ControlChars.Lf)
@@ -285,8 +285,8 @@ Module mdlCommon
         Next i
 
         control = arrIP(0) & "." & arrIP(1) & "." & arrIP(2) & "." & arrIP(3)
-        ' MemIP is only written once all four reads have run. When Check_2Act fails, the caller's
-        ' value is left as it was.
+        ' MemIP is only written once all four reads have run. When Check_2Act, a write or a read
+        ' fails, the caller's value is left as it was.
         MemIP = control
 
         GetIP = True
