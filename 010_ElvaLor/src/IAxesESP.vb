@@ -520,12 +520,12 @@ Friend Class IAxesESP
         Dim ESPdta, TMPESP As String
         Dim AxisUsed(2) As Integer
         Dim msg(2) As String
+        WR_Stp = True
+        If Check_2Acc() = False Then
+            Return False
+        End If
         Try
             ESPdta = ""
-            WR_Stp = True
-            If Check_2Acc() = False Then
-                Throw New Exception
-            End If
             If Wait_Ready_ESP() = False Then
                 Throw New Exception
             End If
@@ -587,14 +587,14 @@ Friend Class IAxesESP
     Public Function ReturnLogicalOrigin(ByVal Axis As Integer) As Boolean
         Dim ESPdta As String
         Dim AxisUsed(2) As Integer
+        WR_Stp = True
+        If Check_2Acc() = False Then
+            Return False
+        End If
         Try
             Dim i As Integer
             Dim TMPESP As String
             ESPdta = ""
-            WR_Stp = True
-            If Check_2Acc() = False Then
-                Throw New Exception
-            End If
             If Wait_Ready_ESP() = False Then
                 Throw New Exception
             End If
@@ -662,12 +662,12 @@ Friend Class IAxesESP
         Dim TMPESP, ESPdta As String
         Dim tmpi As Integer
         Dim AxisUsed(2) As Integer
+        WR_Stp = True
+        If Check_2Acc() = False Then
+            Return False
+        End If
         Try
             ESPdta = ""
-            WR_Stp = True
-            If Check_2Acc() = False Then
-                Throw New Exception
-            End If
             If Axis < 0 Or Axis > 7 Then
                 Throw New Exception
             End If
@@ -884,12 +884,12 @@ Friend Class IAxesESP
         Dim ESPdta, TMPESP As String
         ESPdta = ""
         Dim msg(2) As String
+        WR_Stp = True
+        If Check_2Acc() = False Then
+            Return False
+        End If
         Try
             TMPESP = ""
-            WR_Stp = True
-            If Check_2Acc() = False Then
-                Throw New Exception
-            End If
             If Wait_Ready_ESP() = False Then
                 Throw New Exception
             End If
@@ -996,12 +996,12 @@ Friend Class IAxesESP
 
     Public Function JogDrive(ByVal Axis As Integer, ByVal tDir() As Boolean) As Boolean
         Dim ESPdta, TMPESP As String
+        WR_Stp = True
+        If Check_2Acc() = False Then
+            Return False
+        End If
         Try
             ESPdta = ""
-            WR_Stp = True
-            If Check_2Acc() = False Then
-                Throw New Exception
-            End If
             TMPESP = Cmd_ESP.Jog(Axis, tDir)
             If SGWrite(TMPESP) = False Then
                 Throw New Exception
@@ -1196,7 +1196,6 @@ Friend Class IAxesESP
             End If
             Dim n As Short = 0
             If SGRead(TMPdta, n, True) = False Then
-                Acc_Flg = False
                 Return ""
             End If
             TMPdta = TMPdta.TrimEnd()
@@ -1761,10 +1760,10 @@ Friend Class IAxesESP
     ''' </summary>
     Public Function GetFreeHold() As String
         Dim TMPdta, TMPESP, ESPdta As String
+        If Check_2Acc() = False Then
+            Return ""
+        End If
         Try
-            If Check_2Acc() = False Then
-                Throw New Exception
-            End If
             TMPESP = Cmd_ESP.Esp_GetTX(1)
             If TMPESP Is Nothing Then
                 Throw New Exception
@@ -1805,10 +1804,10 @@ Friend Class IAxesESP
     Public Function GetAxisCnt() As Integer
         Dim TMPdta, TMPESP As String
         Dim TMPint As Integer
+        If Check_2Acc() = False Then
+            Return -1
+        End If
         Try
-            If Check_2Acc() = False Then
-                Throw New Exception
-            End If
             TMPESP = "GET_AXIS:"
             If TMPESP Is Nothing Then
                 Throw New Exception
@@ -1881,10 +1880,10 @@ Friend Class IAxesESP
             AxisUsed(2) = 1
         End If
 
+        If Check_2Acc() = False Then
+            Return False
+        End If
         Try
-            If Check_2Acc() = False Then
-                Throw New Exception
-            End If
             If tSpeed Is Nothing Then
                 Throw New Exception
             End If

@@ -251,12 +251,12 @@ Class IAxesHIT
     ''' </summary>
     Public Function MoveAbs(Axis As Integer, ByRef Vdata() As Double, Optional SpdFlg As Boolean = False) As Boolean
         Dim Value As String
+        WR_Stp = True
+        If Not Check_2Acc Then Throw New Exception
         Try
             Value = ""
-            WR_Stp = True
 
 
-            If Not Check_2Acc Then Throw New Exception
             Dim SendCmd As String
             SendCmd = Cmd_HIT._MoveAbsolutely(Axis, Vdata)
 
@@ -280,10 +280,10 @@ Class IAxesHIT
     Public Function ResetPosition(Axis As Integer) As Boolean
         Dim Value As String
 
+        WR_Stp = True
+        If Not Check_2Acc Then ResetPosition = False : Exit Function
         Try
             Value = ""
-            WR_Stp = True
-            If Not Check_2Acc Then Throw New Exception
             ' Waits for the controller to be ready both before sending and after the reply, so the
             ' origin is never reset during motion.
             If Not Wait_Ready_HIT() Then Throw New Exception
@@ -315,10 +315,10 @@ Class IAxesHIT
     Public Function ReturnLogicalOrigin(ByVal Axis As Integer) As Boolean
         Dim Value As String
 
+        WR_Stp = True
+        If Not Check_2Acc Then ReturnLogicalOrigin = False : Exit Function
         Try
             Value = ""
-            WR_Stp = True
-            If Not Check_2Acc Then Throw New Exception
             If Not Wait_Ready_HIT() Then Throw New Exception
             Dim SendCmd As String
             SendCmd = Cmd_HIT._ReturnLogicalOrigin(Axis)
@@ -349,9 +349,9 @@ Class IAxesHIT
         Dim Value As String
 
         Value = ""
+        WR_Stp = True
+        If Not Check_2Acc Then ReturnOrigin = False : Exit Function
         Try
-            WR_Stp = True
-            If Not Check_2Acc Then Throw New Exception
             SendCmd = Cmd_HIT._ReturnOrigin(Axis, -1)
 
             If Not SGWrite(SendCmd) Then Throw New Exception
@@ -449,9 +449,9 @@ Class IAxesHIT
 
         Value = ""
 
+        WR_Stp = True
+        If Not Check_2Acc Then FreeHold = False : Exit Function
         Try
-            WR_Stp = True
-            If Not Check_2Acc Then Throw New Exception
             If Not Wait_Ready_HIT() Then Throw New Exception
 
             SendCmd = Cmd_HIT._FreeHold(Axis, Mode)
@@ -479,9 +479,9 @@ Class IAxesHIT
         Dim SendCmd As String, Value As String
 
         Value = ""
+        WR_Stp = True
+        If Not Check_2Acc Then JogDrive = False : Exit Function
         Try
-            WR_Stp = True
-            If Not Check_2Acc Then Throw New Exception
 
             SendCmd = Cmd_HIT._Jog(Axis, tDir)
 
@@ -661,7 +661,7 @@ Class IAxesHIT
         If SGWrite(SendCmd) Then
             Dim CM As Short = 0
             Dim Flg As Boolean = True
-            If Not SGRead(Value, CM, Flg) Then GetAxisReadyBusy = "" : Acc_Flg = False : Exit Function
+            If Not SGRead(Value, CM, Flg) Then GetAxisReadyBusy = "" : Exit Function
             Value = Value.TrimEnd
             GetAxisReadyBusy = In8Get_HITStage_ReadyBusy(Value, AxisNumber)
             Exit Function
@@ -1135,8 +1135,8 @@ Class IAxesHIT
         Dim SendCmd As String
         Dim sLimit As String
 
+        If Not Check_2Acc Then xGetLimit = "" : Exit Function
         Try
-            If Not Check_2Acc Then Throw New Exception
             ' The limit fields come from positions 3 to 5 of the "SRQ:" reply. Fewer than six
             ' fields returns "".
             SendCmd = "SRQ:"
@@ -1204,8 +1204,8 @@ Class IAxesHIT
         Dim SendCmd As String
         Dim sResult As String
 
+        If Not Check_2Acc Then GetFreeHold = "" : Exit Function
         Try
-            If Not Check_2Acc Then Throw New Exception
             SendCmd = "?:C"
             If SendCmd Is Nothing OrElse SendCmd = "" Then Throw New Exception
             If Not SGWrite(SendCmd) Then Throw New Exception
@@ -1236,8 +1236,8 @@ Class IAxesHIT
     Public Function GetAxisCnt() As Integer
         Dim Values As String
         Dim AxisCnt As Integer
+        If Not Check_2Acc Then GetAxisCnt = -1 : Exit Function
         Try
-            If Not Check_2Acc Then Throw New Exception
             Values = Cmd_SHOT.InsideInformation("AXIS", "", "", "")
             If Values Is Nothing OrElse Values = "" Then Throw New Exception
 
@@ -1275,8 +1275,8 @@ Class IAxesHIT
         Dim i As Integer
 
 
+        If Not Check_2Acc Then GetSpeed = False : Exit Function
         Try
-            If Not Check_2Acc Then Throw New Exception
             If tSpeed Is Nothing OrElse tSpeed.GetLength(0) < 3 OrElse tSpeed.GetLength(1) < 3 Then Throw New Exception
             Value = Cmd_HIT._InsideInformation("D", "", "", "")
             If Value Is Nothing OrElse Value = "" Then Throw New Exception

@@ -214,6 +214,52 @@ Public Class StageDialectTests
     End Sub
 
     <Fact>
+    Public Sub HitCommandsRefusedDuringAMoveLeaveTheRunningMoveItsGuard()
+        Using dev As New StandIn("OBDETO-203-M2-HIT")
+            StageShotTests.Stage(dev, ModeType.MODE_HIT,
+                Sub(f)
+                    StageShotTests.OnlyAxis1(f)
+                    f.RadioButton_Abs.PerformClick()
+                    f.TextBox_Dist_0.Text = "5000"
+                    ' A zeroing while the absolute move waits is refused, and so are queries after it.
+                    Dim zeroed = True, counts As New List(Of Integer)
+                    Dim t = After(300, Sub()
+                                           zeroed = DevCtl_HIT.ResetPosition(1)
+                                           counts.Add(DevCtl_HIT.GetAxisCnt())
+                                           counts.Add(DevCtl_HIT.GetAxisCnt())
+                                       End Sub)
+                    f.Button_Right.PerformClick()
+                    t.Dispose()
+                    Assert.False(zeroed)
+                    Assert.Equal({-1, -1}, counts)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EspCommandsRefusedDuringAReturnLeaveTheRunningReturnItsGuard()
+        Using dev As New StandIn("OBDETO-203-M2-ESP")
+            StageShotTests.Stage(dev, ModeType.MODE_ESP,
+                Sub(f)
+                    Assert.Equal("0", dev.Ask("1PR5000"))
+                    StageShotTests.OnlyAxis1(f)
+                    ' A zeroing while the return to zero waits is refused, and so are queries after it.
+                    Dim zeroed = True, counts As New List(Of Integer)
+                    Dim t = After(300, Sub()
+                                           zeroed = DevCtl_ESP.ResetPosition(1)
+                                           counts.Add(DevCtl_ESP.GetAxisCnt())
+                                           counts.Add(DevCtl_ESP.GetAxisCnt())
+                                       End Sub)
+                    f.Button_Return0_0.PerformClick()
+                    t.Dispose()
+                    Assert.False(zeroed)
+                    Assert.Equal({-1, -1}, counts)
+                    Assert.Equal("0.000", dev.Ask("1TP"))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GcodeFractionalMoveUnderACommaCulture()
         Dim culture = Threading.Thread.CurrentThread.CurrentCulture
         Using dev As New StandIn("OBDETO-203-M2-GCODE")
