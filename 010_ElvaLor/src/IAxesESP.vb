@@ -198,13 +198,13 @@ Friend Class IAxesESP
     ''' 0 cannot be told apart from a failure.
     ''' </summary>
     Public Function GetPosition(ByVal Axis As Integer) As Double
+        ' WR_Stp = True asks any Wait_Ready_ESP loop in progress to end on its next pass.
+        ' Wait_Ready_ESP clears it on entry, so waits started later are not cut short.
+        WR_Stp = True
+        If Check_2Acc() = False Then
+            Return 0
+        End If
         Try
-            ' WR_Stp = True asks any Wait_Ready_ESP loop in progress to end on its next pass.
-            ' Wait_Ready_ESP clears it on entry, so waits started later are not cut short.
-            WR_Stp = True
-            If Check_2Acc() = False Then
-                Throw New Exception
-            End If
             If Axis < 1 Or 3 < Axis Then
                 Throw New Exception
             End If

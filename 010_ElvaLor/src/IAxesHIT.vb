@@ -190,9 +190,9 @@ Class IAxesHIT
         Dim Result As Double
         Dim Pos_Array() As String
 
+        WR_Stp = True
+        If Not Check_2Acc() Then GetPosition = 0 : Exit Function
         Try
-            WR_Stp = True
-            If Not Check_2Acc() Then Throw New Exception
             If Axis < 1 OrElse Axis > 3 Then Throw New Exception
 
             Dim FreePos As String

@@ -221,17 +221,21 @@ Public Class StageDialectTests
                     StageShotTests.OnlyAxis1(f)
                     f.RadioButton_Abs.PerformClick()
                     f.TextBox_Dist_0.Text = "5000"
-                    ' A zeroing while the absolute move waits is refused, and so are queries after it.
-                    Dim zeroed = True, counts As New List(Of Integer)
+                    ' A zeroing or a position read while the absolute move waits is refused, and so are queries after it.
+                    Dim zeroed = True, counts As New List(Of Integer), pos = -1.0
                     Dim t = After(300, Sub()
                                            zeroed = DevCtl_HIT.ResetPosition(1)
+                                           counts.Add(DevCtl_HIT.GetAxisCnt())
+                                           counts.Add(DevCtl_HIT.GetAxisCnt())
+                                           pos = DevCtl_HIT.GetPosition(1)
                                            counts.Add(DevCtl_HIT.GetAxisCnt())
                                            counts.Add(DevCtl_HIT.GetAxisCnt())
                                        End Sub)
                     f.Button_Right.PerformClick()
                     t.Dispose()
                     Assert.False(zeroed)
-                    Assert.Equal({-1, -1}, counts)
+                    Assert.Equal(0.0, pos)
+                    Assert.Equal({-1, -1, -1, -1}, counts)
                 End Sub)
         End Using
     End Sub
@@ -243,17 +247,21 @@ Public Class StageDialectTests
                 Sub(f)
                     Assert.Equal("0", dev.Ask("1PR5000"))
                     StageShotTests.OnlyAxis1(f)
-                    ' A zeroing while the return to zero waits is refused, and so are queries after it.
-                    Dim zeroed = True, counts As New List(Of Integer)
+                    ' A zeroing or a position read while the return to zero waits is refused, and so are queries after it.
+                    Dim zeroed = True, counts As New List(Of Integer), pos = -1.0
                     Dim t = After(300, Sub()
                                            zeroed = DevCtl_ESP.ResetPosition(1)
+                                           counts.Add(DevCtl_ESP.GetAxisCnt())
+                                           counts.Add(DevCtl_ESP.GetAxisCnt())
+                                           pos = DevCtl_ESP.GetPosition(1)
                                            counts.Add(DevCtl_ESP.GetAxisCnt())
                                            counts.Add(DevCtl_ESP.GetAxisCnt())
                                        End Sub)
                     f.Button_Return0_0.PerformClick()
                     t.Dispose()
                     Assert.False(zeroed)
-                    Assert.Equal({-1, -1}, counts)
+                    Assert.Equal(0.0, pos)
+                    Assert.Equal({-1, -1, -1, -1}, counts)
                     Assert.Equal("0.000", dev.Ask("1TP"))
                 End Sub)
         End Using
