@@ -235,9 +235,9 @@ Friend Class IAxes
         '*指定軸 指定座標へ移動
         '************************************
         Dim R_DATA As String = ""
+        WR_Stp = True
+        If Not Check_2Acc() Then Return False
         Try
-            WR_Stp = True
-            If Not Check_2Acc() Then Throw New Exception
             Dim str As String = Cmd_SHOT._MoveRelativity(Axis, Vdata)
 
             If Not SGWrite(str) Then Throw New Exception
@@ -272,9 +272,9 @@ Friend Class IAxes
     ''' </summary>
     Function MoveAbs(ByVal Axis As Integer, ByRef Vdata() As Double, Optional SpdFlg As Boolean = False) As Boolean
         Dim R_DATA As String = ""
+        WR_Stp = True
+        If Not Check_2Acc() Then Return False
         Try
-            WR_Stp = True
-            If Not Check_2Acc() Then Throw New Exception
 
             Dim str As String = Cmd_SHOT._MoveAbsolutely(Axis, Vdata)
             If Not SGWrite(str) Then Throw New Exception
@@ -309,9 +309,9 @@ Friend Class IAxes
         '************************************
         Dim R_DATA As String = ""
 
+        WR_Stp = True
+        If Not Check_2Acc() Then Return False
         Try
-            WR_Stp = True
-            If Not Check_2Acc() Then Throw New Exception
             ' Waiting for ready first means the command goes only to a stage that has finished its
             ' previous motion. A timeout here aborts before anything is sent.
             If Not Wait_Ready(Axis) Then Throw New Exception
@@ -338,9 +338,9 @@ Friend Class IAxes
 
         Dim R_DATA As String = ""
 
+        WR_Stp = True
+        If Not Check_2Acc() Then Return False
         Try
-            WR_Stp = True
-            If Not Check_2Acc() Then Throw New Exception
             If Not Wait_Ready(Axis) Then Throw New Exception
 
             Dim str As String = Cmd_SHOT._ClearOrigin(Axis)
@@ -370,9 +370,9 @@ Friend Class IAxes
         Dim R_DATA As String = ""
         Dim Str As String = ""
 
+        WR_Stp = True
+        If Not Check_2Acc() Then Return False
         Try
-            WR_Stp = True
-            If Not Check_2Acc() Then Throw New Exception
             If Not Wait_Ready(Axis) Then Throw New Exception
 
             Str = Cmd_SHOT._ReturnOrigin(Axis, -1)
@@ -460,9 +460,9 @@ Friend Class IAxes
         '※P173 8.3.5 モータの励磁／解除
         Dim R_DATA As String = ""
 
+        WR_Stp = True
+        If Not Check_2Acc() Then Return False
         Try
-            WR_Stp = True
-            If Not Check_2Acc() Then Throw New Exception
             If Not Wait_Ready(Axis) Then Throw New Exception
 
             Dim str As String = Cmd_SHOT._FreeHold(Axis, Mode)
@@ -497,9 +497,9 @@ Friend Class IAxes
         '*****************************************************
         Dim R_DATA As String = ""
 
+        WR_Stp = True
+        If Not Check_2Acc() Then Return False
         Try
-            WR_Stp = True
-            If Not Check_2Acc() Then Throw New Exception
 
             Dim str As String = Cmd_SHOT._Jog(Axis, tDir)
             ' //ジョグ信号送信
@@ -1048,8 +1048,8 @@ Err1:
     Function GetFreeHold(ByVal Axis As Integer) As String
         Dim R_DATA As String
         Dim TempStr As String
+        If Not Check_2Acc() Then Return ""
         Try
-            If Not Check_2Acc() Then Throw New Exception
             R_DATA = "?:C" & Axis.ToString
             If R_DATA Is Nothing OrElse R_DATA = "" Then Throw New Exception
             If Not SGWrite(R_DATA) Then Throw New Exception
@@ -1070,8 +1070,8 @@ Err1:
         '軸数を返す
         Dim R_DATA As String
         Dim TempStr As Integer = -1
+        If Not Check_2Acc() Then Return -1
         Try
-            If Not Check_2Acc() Then Throw New Exception
             R_DATA = Cmd_SHOT._InsideInformation("AXIS", "", "", "")
             If R_DATA Is Nothing OrElse R_DATA = "" Then Throw New Exception
             If Not SGWrite(R_DATA) Then Throw New Exception
@@ -1095,8 +1095,8 @@ Err1:
         Dim R_DATA As String
         Dim Data_() As String
         Dim i As Integer
+        If Not Check_2Acc() Then Return False
         Try
-            If Not Check_2Acc() Then Throw New Exception
             ' tSpeed needs at least three entries and room for every reply field. A reply with
             ' more fields than tSpeed makes the copy fail, and the call returns False after
             ' earlier entries were already written.

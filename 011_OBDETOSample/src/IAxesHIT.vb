@@ -278,11 +278,11 @@ Friend Class IAxesHIT
 	'================================================================
 	Public Function MoveAbs(ByVal Axis As Integer, ByRef Vdata As Double(), Optional ByVal SpdFlg As Boolean = False) As Boolean
 		Dim tmpRSBuf As String = ""
+		WR_Stp = True
+		If (Not Check_2Acc()) Then
+			Return (False)
+		End If
 		Try
-			WR_Stp = True
-			If (Not Check_2Acc()) Then
-				Throw (New Exception())
-			End If
 			Dim tout = Cmd_HIT._MoveAbsolutely(Axis, Vdata)
 
 			'コマンドテイクアウト
@@ -326,11 +326,11 @@ Friend Class IAxesHIT
 	'================================================================
 	Public Function ResetPosition(ByVal Axis As Integer) As Boolean
 		Dim tmpRSBuf As String = ""
+		WR_Stp = True
+		If (Not Check_2Acc()) Then	   	'他で使用されてる
+			Return (False)
+		End If
 		Try
-			WR_Stp = True
-			If (Not Check_2Acc()) Then	   	'他で使用されてる
-				Throw (New Exception())
-			End If
 			'待機
 			If (Not Wait_Ready_HIT) Then
 				Throw (New Exception())
@@ -370,11 +370,11 @@ Friend Class IAxesHIT
 	End Function
 	Public Function ReturnLogicalOrigin(ByVal Axis As Integer) As Boolean
 		Dim tmpRSBuf As String = ""
+		WR_Stp = True
+		If (Not Check_2Acc()) Then	   	'他で使用されてる
+			Return (False)
+		End If
 		Try
-			WR_Stp = True
-			If (Not Check_2Acc()) Then	   	'他で使用されてる
-				Throw (New Exception())
-			End If
 			'待機
 			If (Not Wait_Ready_HIT()) Then
 				Throw (New Exception())
@@ -425,11 +425,11 @@ Friend Class IAxesHIT
 	Public Function ReturnOrigin(ByVal Axis As Integer) As Boolean
 		Dim tmpRSBuf As String = ""
 		Dim tout As String = ""
+		WR_Stp = True
+		If (Not Check_2Acc()) Then
+			Return (False)
+		End If
 		Try
-			WR_Stp = True
-			If (Not Check_2Acc()) Then
-				Throw (New Exception())
-			End If
 			tout = Cmd_HIT._ReturnOrigin(Axis, -1)
 			If (Not SGWrite(tout)) Then
 				Throw (New Exception())
@@ -548,12 +548,12 @@ Friend Class IAxesHIT
 	Public Function FreeHold(ByVal Axis As Integer, ByVal Mode As Boolean) As Boolean
 		Dim tout As String = ""
 		Dim tmpRSBuf As String = ""
+		WR_Stp = True
+		'排他制御確認
+		If (Not Check_2Acc()) Then
+			Return (False)
+		End If
 		Try
-			WR_Stp = True
-			'排他制御確認
-			If (Not Check_2Acc()) Then
-				Throw (New Exception())
-			End If
 			'待機
 			If (Not Wait_Ready_HIT) Then
 				Throw (New Exception())
@@ -589,12 +589,12 @@ Friend Class IAxesHIT
 	Public Function JogDrive(ByVal Axis As Integer, ByVal tDir As Boolean()) As Boolean
 		Dim tout As String = ""
 		Dim tmpRSBuf As String = ""
+		WR_Stp = True
+		'排他制御確認
+		If (Not Check_2Acc()) Then
+			Return (False)
+		End If
 		Try
-			WR_Stp = True
-			'排他制御確認
-			If (Not Check_2Acc()) Then
-				Throw (New Exception())
-			End If
 
 			'コマンドテイクアウト
 			tout = Cmd_HIT._Jog(CInt(Axis), tDir)
@@ -811,7 +811,6 @@ Friend Class IAxesHIT
 			Dim iNo As Short = 0
 			If (Not SGRead(RSBuf, iNo, True)) Then
 				GetAxisReadyBusy = ""
-				Acc_Flg = False
 				Exit Function
 			End If
 
@@ -1336,10 +1335,10 @@ Friend Class IAxesHIT
 		Dim RSBuf_Limit() As String = Nothing
 		Dim RSBuf_Limit_All As String
 
+		If (Not Check_2Acc()) Then
+			Return ""
+		End If
 		Try
-			If (Not Check_2Acc()) Then
-				Throw (New Exception())
-			End If
 
 			Dim tmpIN = "SRQ:"
 			'コマンドテイクアウト
@@ -1438,10 +1437,10 @@ Friend Class IAxesHIT
 		Dim RSBuf_Free() As String = Nothing
 		Dim RSBuf_Free_All As String = ""
 
+		If (Not Check_2Acc()) Then
+			Return ""
+		End If
 		Try
-			If (Not Check_2Acc()) Then
-				Throw (New Exception())
-			End If
 
 			Dim tmpIN = "?:C"
 			'コマンドテイクアウト
@@ -1487,10 +1486,10 @@ Friend Class IAxesHIT
 	'================================================================
 	Public Function GetAxisCnt() As Integer
 		Dim xAxis As Integer = -1
+		If (Not Check_2Acc()) Then
+			Return -1
+		End If
 		Try
-			If (Not Check_2Acc()) Then
-				Throw (New Exception())
-			End If
 
 
 			' This command comes from Cmd_SHOT, unlike the rest of the class.
@@ -1534,10 +1533,10 @@ Friend Class IAxesHIT
 	'機能説明：
 	'================================================================
 	Public Function GetSpeed(ByVal tSpeed As String(,)) As Boolean
+		If (Not Check_2Acc()) Then	   	'他で使用されてる
+			Return (False)
+		End If
 		Try
-			If (Not Check_2Acc()) Then	   	'他で使用されてる
-				Throw (New Exception())
-			End If
 
 			If (tSpeed Is Nothing OrElse tSpeed.GetLength(0) < 3 OrElse tSpeed.GetLength(1) < 3) Then
 				Throw (New Exception())

@@ -66,6 +66,28 @@ Public Class StageTests
     End Sub
 
     <Fact>
+    Public Sub ShotCommandsRefusedDuringAMoveLeaveTheMoveItsGuard()
+        Using dev As New StandIn("OBDETO-203", serial:=True)
+            Stage(dev, True,
+                Sub(f)
+                    OnlyAxis1(f)
+                    f.TextDist.Text = "5000"
+                    ' A second move while the first waits is refused, and so are queries after it.
+                    Dim moved = True, counts As New List(Of Integer)
+                    Dim t = After(300, Sub()
+                                           moved = DevCtl_SHOT.Move(1, {100.0, 0, 0})
+                                           counts.Add(DevCtl_SHOT.GetAxisCnt())
+                                           counts.Add(DevCtl_SHOT.GetAxisCnt())
+                                       End Sub)
+                    f.ButtonPlus.PerformClick()
+                    t.Dispose()
+                    Assert.False(moved)
+                    Assert.Equal({-1, -1}, counts)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub HitMovesZeroesAndReturns()
         Using dev As New StandIn("OBDETO-203-HIT", serial:=True)
             Stage(dev, False,
@@ -123,6 +145,29 @@ Public Class StageTests
                     End Try
                     Assert.Contains(Boxes, Function(b) b.Contains("Command is timeout."))
                     Assert.StartsWith("1,1,1", DevCtl_HIT.GetFreeHold(0))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HitCommandsRefusedDuringAMoveLeaveTheMoveItsGuard()
+        Using dev As New StandIn("OBDETO-203-HIT", serial:=True)
+            Stage(dev, False,
+                Sub(f)
+                    OnlyAxis1(f)
+                    f.RadioAbs.PerformClick()
+                    f.TextDist.Text = "5000"
+                    ' A second move while the first waits is refused, and so are queries after it.
+                    Dim moved = True, counts As New List(Of Integer)
+                    Dim t = After(300, Sub()
+                                           moved = DevCtl_HIT.MoveAbs(1, {100.0, 0, 0})
+                                           counts.Add(DevCtl_HIT.GetAxisCnt())
+                                           counts.Add(DevCtl_HIT.GetAxisCnt())
+                                       End Sub)
+                    f.ButtonPlus.PerformClick()
+                    t.Dispose()
+                    Assert.False(moved)
+                    Assert.Equal({-1, -1}, counts)
                 End Sub)
         End Using
     End Sub
