@@ -189,14 +189,14 @@ Friend Class IAxesHIT
 	Public Function GetPosition(ByVal Axis As Integer) As Integer
 		Dim tmpStr() As String = Nothing
 		Dim tOut As Integer = 0
+		' WR_Stp is set before taking Acc_Flg. A Wait_Ready_HIT or Wait_Stop_HIT loop already
+		' running through DoEvents sees it on its next pass and returns True, even when this
+		' call then fails to take the flag.
+		WR_Stp = True
+		If (Not Check_2Acc()) Then
+			Return 0
+		End If
 		Try
-			' WR_Stp is set before taking Acc_Flg. A Wait_Ready_HIT or Wait_Stop_HIT loop already
-			' running through DoEvents sees it on its next pass and returns True, even when this
-			' call then fails to take the flag.
-			WR_Stp = True
-			If (Not Check_2Acc()) Then
-				Throw (New Exception())
-			End If
 			If (Axis < 1 Or Axis > 3) Then
 				Throw (New Exception())
 			End If
@@ -212,8 +212,8 @@ Friend Class IAxesHIT
 			' fractional part fails the parse and gives 0.
 			tOut = Integer.Parse(CStr(CDbl(tmpStr(Axis - 1).Replace(" ", "")) * Coeff))
 		Catch ex As Exception
-			' Every failure returns 0, the same value as a position of zero. This includes Acc_Flg
-			' already being held, Axis outside 1 to 3 and an empty reply.
+			' Every failure returns 0, the same value as a position of zero, as a refusal above does.
+			' This includes Axis outside 1 to 3 and an empty reply.
 			GetPosition = 0
 			Exit Function
 		Finally

@@ -72,16 +72,18 @@ Public Class StageTests
                 Sub(f)
                     OnlyAxis1(f)
                     f.TextDist.Text = "5000"
-                    ' A second move while the first waits is refused, and so are queries after it.
-                    Dim moved = True, counts As New List(Of Integer)
+                    ' A second move or a position read while the first waits is refused, and so are queries after it.
+                    Dim moved = True, counts As New List(Of Integer), pos = -1
                     Dim t = After(300, Sub()
                                            moved = DevCtl_SHOT.Move(1, {100.0, 0, 0})
                                            counts.Add(DevCtl_SHOT.GetAxisCnt())
+                                           pos = DevCtl_SHOT.GetPosition(1)
                                            counts.Add(DevCtl_SHOT.GetAxisCnt())
                                        End Sub)
                     f.ButtonPlus.PerformClick()
                     t.Dispose()
                     Assert.False(moved)
+                    Assert.Equal(0, pos)
                     Assert.Equal({-1, -1}, counts)
                 End Sub)
         End Using
@@ -157,16 +159,18 @@ Public Class StageTests
                     OnlyAxis1(f)
                     f.RadioAbs.PerformClick()
                     f.TextDist.Text = "5000"
-                    ' A second move while the first waits is refused, and so are queries after it.
-                    Dim moved = True, counts As New List(Of Integer)
+                    ' A second move or a position read while the first waits is refused, and so are queries after it.
+                    Dim moved = True, counts As New List(Of Integer), pos = -1
                     Dim t = After(300, Sub()
                                            moved = DevCtl_HIT.MoveAbs(1, {100.0, 0, 0})
                                            counts.Add(DevCtl_HIT.GetAxisCnt())
+                                           pos = DevCtl_HIT.GetPosition(1)
                                            counts.Add(DevCtl_HIT.GetAxisCnt())
                                        End Sub)
                     f.ButtonPlus.PerformClick()
                     t.Dispose()
                     Assert.False(moved)
+                    Assert.Equal(0, pos)
                     Assert.Equal({-1, -1}, counts)
                 End Sub)
         End Using
