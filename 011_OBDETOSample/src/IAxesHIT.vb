@@ -230,8 +230,11 @@ Friend Class IAxesHIT
 	'================================================================
 	Public Function Move(ByVal Axis As Integer, ByRef Vdata As Double(), Optional ByVal SpdFlg As Boolean = False) As Boolean
 		Dim tmpRSBuf As String = ""
+		WR_Stp = True
+		If (Not Check_2Acc()) Then
+			Return (False)
+		End If
 		Try
-			WR_Stp = True
 			Dim tout = Cmd_HIT._MoveRelativity(Axis, Vdata)
 
 			'コマンドテイクアウト
@@ -266,6 +269,8 @@ Friend Class IAxesHIT
 		Catch ex As Exception
 			Move = False	'異常終了
 			Exit Function
+		Finally
+			Acc_Flg = False		'排他制御解除
 		End Try
 		Move = True			'正常終了
 	End Function

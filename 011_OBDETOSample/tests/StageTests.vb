@@ -172,6 +172,12 @@ Public Class StageTests
                     Assert.False(moved)
                     Assert.Equal(0, pos)
                     Assert.Equal({-1, -1}, counts)
+                    ' So is a query while a relative move waits.
+                    f.RadioRel.PerformClick()
+                    t = After(300, Sub() counts.Add(DevCtl_HIT.GetAxisCnt()))
+                    f.ButtonPlus.PerformClick()
+                    t.Dispose()
+                    Assert.Equal({-1, -1, -1}, counts)
                 End Sub)
         End Using
     End Sub
