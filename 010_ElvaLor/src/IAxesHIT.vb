@@ -223,9 +223,10 @@ Class IAxesHIT
     ''' </summary>
     Public Function Move(Axis As Integer, ByRef Vdata() As Double, Optional SpdFlg As Boolean = False) As Boolean
         Dim Value As String
+        WR_Stp = True
+        If Not Check_2Acc Then Throw New Exception
         Try
             Value = ""
-            WR_Stp = True
             Dim SendCmd As String
             SendCmd = Cmd_HIT._MoveRelativity(Axis, Vdata)
             If Not SGWrite(SendCmd) Then Throw New Exception
@@ -242,6 +243,8 @@ Class IAxesHIT
             If Not EndProc(SpdFlg) Then Throw New Exception
         Catch ex As Exception
             Throw New Exception
+        Finally
+            Acc_Flg = False
         End Try
         Move = True
     End Function

@@ -236,6 +236,14 @@ Public Class StageDialectTests
                     Assert.False(zeroed)
                     Assert.Equal(0.0, pos)
                     Assert.Equal({-1, -1, -1, -1}, counts)
+                    ' A query while a relative move waits is refused too.
+                    StageShotTests.OnlyAxis1(f)
+                    f.RadioButton_Rel.PerformClick()
+                    counts.Clear()
+                    t = After(300, Sub() counts.Add(DevCtl_HIT.GetAxisCnt()))
+                    f.Button_Right.PerformClick()
+                    t.Dispose()
+                    Assert.Equal({-1}, counts)
                 End Sub)
         End Using
     End Sub
