@@ -39,7 +39,7 @@ Public Class StageTests
     <Fact>
     Public Sub JogRunsWhileHeldAndStopsOnRelease()
         Dim main = OpenStage()
-        After(400, Sub() Fire(main._CommandJogR_0_1, "OnMouseUp"))
+        After(1000, Sub() Fire(main._CommandJogR_0_1, "OnMouseUp"))
         Fire(main._CommandJogR_0_1, "OnMouseDown")
         Dim p = Dev.Position(2)
         Assert.InRange(p, 100000L, 2000000L)

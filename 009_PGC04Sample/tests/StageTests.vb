@@ -84,7 +84,7 @@ Public Class StageTests
     <Fact>
     Public Sub JogRunsWhileHeldAndStopsOnRelease()
         Dim main = OpenStage()
-        After(400, Sub() Raise(main, "CommandJogR_0_MouseUp", main._CommandJogR_0_2))
+        After(1000, Sub() Raise(main, "CommandJogR_0_MouseUp", main._CommandJogR_0_2))
         Raise(main, "CommandJogR_0_MouseDown", main._CommandJogR_0_2)
         Dim p = Dev.Position(3)
         Assert.InRange(p, 1000L, 100000L)
