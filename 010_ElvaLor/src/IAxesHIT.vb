@@ -543,11 +543,11 @@ Class IAxesHIT
             End If
 
             For i = 1 To tMax
-                ' An entry is sent only when slow, fast and rate are all nonzero, and the axis
-                ' counter advances only after a send.
-                If Not Slow(i - 1) = 0 AndAlso
-                   Not Fast(i - 1) = 0 AndAlso
-                   Not Rate(i - 1) = 0 Then
+                ' An axis is sent only when its slow, fast and rate entries are all nonzero, and the
+                ' axis counter advances for each axis of the group, sent or not.
+                If Not Slow(tAxisNuber - 1) = 0 AndAlso
+                   Not Fast(tAxisNuber - 1) = 0 AndAlso
+                   Not Rate(tAxisNuber - 1) = 0 Then
 
                     SendCmd = Cmd_HIT._SetSpeed2(tAxisNuber, Slow(tAxisNuber - 1), Fast(tAxisNuber - 1), Rate(tAxisNuber - 1), "")
 
@@ -558,14 +558,14 @@ Class IAxesHIT
 
                     If InStr(1, UCase(Value), "OK") = 0 Then Throw New Exception
 
-                    ' Axis code 5 covers axes 1 and 3, so the counter steps by 2 instead of 1.
-                    If Axis = 5 Then
-                        tAxisNuber += 2
-                    Else
-                        tAxisNuber += 1
-                    End If
                     System.Threading.Thread.Sleep(10)
 
+                End If
+                ' Axis code 5 covers axes 1 and 3, so the counter steps by 2 instead of 1.
+                If Axis = 5 Then
+                    tAxisNuber += 2
+                Else
+                    tAxisNuber += 1
                 End If
             Next i
 

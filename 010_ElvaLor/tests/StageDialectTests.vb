@@ -36,6 +36,9 @@ Public Class StageDialectTests
                     f.Button_SpeedSet_0.PerformClick()
                     Assert.StartsWith("500,8000,200,500,5000,200", dev.Ask("?:D"))
                     Assert.Equal("S500F8000R200", f.Label_Speed_0.Text)
+                    ' Axes 2 and 3 (code 6) take their own entries; the entry of axis 1, left out, is 0.
+                    Assert.True(DevCtl_HIT.SetSpeed(6, {0, 300, 400}, {0, 6000, 7000}, {0, 100, 150}))
+                    Assert.Equal("500,8000,200,300,6000,100,400,7000,150", dev.Ask("?:D"))
                     ' Axis 2 alone freed: ?:C answers every axis, and its own field makes its label.
                     f.CheckBoxEnable_0.Checked = False
                     f.CheckBoxEnable_1.Checked = True
