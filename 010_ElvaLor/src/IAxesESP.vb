@@ -1058,7 +1058,7 @@ Friend Class IAxesESP
             End If
             Dim index As Integer
             For index = 1 To AxisCnt
-                If Speed(index - 1) <> 0 And Acceralate(index - 1) <> 0 Then
+                If Speed(CalcAxis - 1) <> 0 And Acceralate(CalcAxis - 1) <> 0 Then
                     Dim TMPESP As String
                     TMPESP = Cmd_ESP.Esp_SetVA(CalcAxis, Speed(CalcAxis - 1).ToString(Globalization.CultureInfo.InvariantCulture))
                     If SGWrite(TMPESP) = False Then
@@ -1082,12 +1082,12 @@ Friend Class IAxesESP
                     If ESPdta.Chars(0) <> "0" Then
                         Throw New Exception
                     End If
-                    If Axis = 5 Then
-                        CalcAxis = CalcAxis + 2
-                    Else
-                        CalcAxis = CalcAxis + 1
-                    End If
                     Threading.Thread.Sleep(10)
+                End If
+                If Axis = 5 Then
+                    CalcAxis = CalcAxis + 2
+                Else
+                    CalcAxis = CalcAxis + 1
                 End If
             Next index
         Catch ex As Exception

@@ -125,6 +125,9 @@ Public Class StageDialectTests
                     StageShotTests.OnlyAxis1(f)
                     f.Button_SpeedSet_0.PerformClick()
                     Assert.Equal("7000", dev.Ask("1VA?"))
+                    ' Axes 2 and 3 (code 6) take their own entries; the entry of axis 1, left out, is 0.
+                    Assert.True(DevCtl_ESP.SetSpeed(6, {0, 6000, 8000}, {0, 40000, 30000}))
+                    Assert.Equal("6000,40000,8000,30000", String.Join(",", dev.Ask("2VA?"), dev.Ask("2AC?"), dev.Ask("3VA?"), dev.Ask("3AC?")))
                     StageShotTests.OnlyAxis1(f)
                     f.CheckBox_Hold_0.Checked = False
                     Assert.Equal("Free", f.Label_FreeHold_0.Text)
