@@ -235,8 +235,9 @@ Friend Class IAxesESP
     ''' Packs the reply characters into one integer with Data(0) as the lowest byte. For example,
     ''' "AB" gives 65 + 66 * 256 = &amp;H4241. Bit &amp;H400 &lt;&lt; i belongs to axis i + 1, which
     ''' is bits 2, 3 and 4 of the second character. Returns True only when every axis selected by
-    ''' the zero-based code has its bit set (0-2 single, 3 = 1+2, 4 = 1+3, 5 = 2+3, 6 = all). An
-    ''' empty Data or an unknown code returns False.
+    ''' the zero-based code has its bit set (0-2 single, 3 = 1+2, 4 = 1+3, 5 = 2+3, 6 = all, and -1
+    ''' = all, which Move, MoveAbs and JOG pass for their all-axes code 0). An empty Data or an
+    ''' unknown code returns False.
     ''' </summary>
     Private Function IsFreeHold(ByVal Axis As Integer, ByVal Data As String) As Boolean
         Dim kadou As Integer = 0
@@ -246,7 +247,7 @@ Friend Class IAxesESP
             kadou += Asc(kindata)
         Next
         Dim AxisUsed As Integer() = New Integer(2) {}
-        If Axis = 6 Then
+        If Axis = 6 Or Axis = -1 Then
             AxisUsed(0) = 1
             AxisUsed(1) = 1
             AxisUsed(2) = 1

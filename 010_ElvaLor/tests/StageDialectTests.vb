@@ -107,6 +107,9 @@ Public Class StageDialectTests
                     Assert.Equal("250.000,0.000,0.000", dev.Ask("TP"))
                     ' Two units a pulse (Step 2): the move sends the typed value, and the label shows the device's.
                     Assert.Equal("250", f.Label_Position_0.Text)
+                    ' Axis code 0 moves all three axes.
+                    Assert.True(DevCtl_ESP.Move(0, {10.0, 20.0, 30.0}))
+                    Assert.Equal("260.000,20.000,30.000", dev.Ask("TP"))
                     StageShotTests.OnlyAxis1(f)
                     f.Button_Set0_0.PerformClick()
                     Assert.Equal("0.000", dev.Ask("1TP"))
