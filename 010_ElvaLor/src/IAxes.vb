@@ -702,13 +702,15 @@ Fail:
                     vRet = sRet.Split(",")
                     For ii = 3 To 5
                         swError = CShort("&H" & vRet(ii))
-                        ' A code of 0 or 1 counts as no alarm; any other value sets Rtn.
+                        ' A code of 0 or 1 counts as no alarm; any other value sets Rtn, and the
+                        ' first alarm ends the scan, so its code is the one listed.
                         If swError = 0 Then
                             Rtn = False
                         ElseIf swError = 1 Then
                             Rtn = False
                         Else
                             Rtn = True
+                            Exit For
                         End If
                     Next
 
