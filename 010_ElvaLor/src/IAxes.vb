@@ -645,7 +645,7 @@ Fail:
     ''' </summary>
     Public Function Wait_Stop() As Boolean
         Dim ret As String
-        Dim swError As Short
+        Dim swError As Integer
         Dim ii As Short
         Dim sCmd As String
         Dim sRet As String
@@ -701,7 +701,7 @@ Fail:
                     sRet = sRet.TrimEnd
                     vRet = sRet.Split(",")
                     For ii = 3 To 5
-                        swError = CShort("&H" & vRet(ii))
+                        swError = CInt("&H" & vRet(ii))
                         ' A code of 0 or 1 counts as no alarm; any other value sets Rtn, and the
                         ' first alarm ends the scan, so its code is the one listed.
                         If swError = 0 Then
