@@ -1213,7 +1213,7 @@ Err1:
                     For i = 0 To 2
                         If sPos(i) Is Nothing OrElse sPos(i) = "" Then
                             U_Unit(i) = ""
-                        ElseIf sWk(i) Is Nothing OrElse sWk(i) = "" OrElse sWk(i) = "P" Then
+                        ElseIf Q_Unit(i) Is Nothing OrElse Q_Unit(i) = "" OrElse Q_Unit(i) = "P" Then
                             U_Unit(i) = sPos(i)
                         Else
                             U_Unit(i) = sPos(i).Substring(1)

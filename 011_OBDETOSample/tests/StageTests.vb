@@ -232,9 +232,16 @@ Public Class StageTests
                           s.ButtonPlus.PerformClick()
                           Assert.StartsWith("2500,", dev.Ask("Q:S"))
                           Assert.Equal("2.5", s.LabelPos1.Text)
+                          ' With the same unit on all three axes, each axis's position shows without its unit letter.
+                          UnitStr(1) = "M" : UnitStr(2) = "M"
+                          s.CheckAxis3.Checked = True
+                          s.ButtonPlus.PerformClick()
+                          Assert.StartsWith("5000,0,2500,", dev.Ask("Q:S"))
+                          Assert.Equal("5", s.LabelPos1.Text)
+                          Assert.Equal("2.5", s.LabelPos3.Text)
                       End Sub)
             Finally
-                UnitStr(0) = "P"
+                UnitStr(0) = "P" : UnitStr(1) = "P" : UnitStr(2) = "P"
                 Session.Finish(main)
             End Try
         End Using
