@@ -200,11 +200,11 @@ Friend Class IAxes
         'ステージ情報「(位置パルス)」返すself.datas
         Dim sDatas() As String
         Dim iPos As Integer
-        ' Setting WR_Stp before Check_2Acc ends any Wait_Ready or Wait_Stop loop that is
-        ' pumping messages underneath this call on that loop's next pass, even when Check_2Acc
-        ' then refuses this call.
-        WR_Stp = True
+        ' Setting WR_Stp after Check_2Acc ends any Wait_Ready or Wait_Stop loop that is pumping
+        ' messages underneath this call on that loop's next pass, but only when this call is not
+        ' refused, so a refused read leaves a running move waiting for the stage.
         If Not Check_2Acc() Then Return 0
+        WR_Stp = True
         Try
             If Axis < 1 OrElse 3 < Axis Then Throw New Exception
             Dim st As String = Me.StatusQ_Unit(UnitStr)
