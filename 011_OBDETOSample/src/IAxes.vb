@@ -598,9 +598,9 @@ Err1:
         GetAxisStatus = ""
         Dim R_DATA As String = ""
 
-        WR_Stp = True
-        ' A refused call returns "" without touching Acc_Flg.
+        ' A refused call returns "" without touching Acc_Flg or WR_Stp.
         If Not Check_2Acc() Then Exit Function
+        WR_Stp = True
 
         Dim Str As String = Cmd_SHOT._Status3()
 

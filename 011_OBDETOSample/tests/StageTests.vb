@@ -72,12 +72,16 @@ Public Class StageTests
                 Sub(f)
                     OnlyAxis1(f)
                     f.TextDist.Text = "5000"
-                    ' A position read while a move waits is refused, and the move still waits for the stage.
-                    Dim read = -1
-                    Dim poll = After(300, Sub() read = DevCtl_SHOT.GetPosition(1))
+                    ' A position or status read while a move waits is refused, and the move still waits for the stage.
+                    Dim read = -1, status = "-"
+                    Dim poll = After(300, Sub()
+                                              read = DevCtl_SHOT.GetPosition(1)
+                                              status = DevCtl_SHOT.GetAxisStatus()
+                                          End Sub)
                     f.ButtonPlus.PerformClick()
                     poll.Dispose()
                     Assert.Equal(0, read)
+                    Assert.Equal("", status)
                     Assert.StartsWith("5000,0,0,", dev.Ask("Q:S"))
                     Assert.Equal("5000", f.LabelPos1.Text)
                     ' A second move or a position read while the first waits is refused, and so are queries after it.
