@@ -193,8 +193,8 @@ Friend Class IAxes
     End Sub
 
     ''' <summary>
-    ''' Returns the position of axis 1 to 3 from StatusQ_Unit, multiplied by Coeff. An axis outside
-    ''' 1 to 3 returns 0.
+    ''' Returns the position of axis 1 to 3 from StatusQ_Unit, multiplied by Coeff and rounded. An
+    ''' axis outside 1 to 3 returns 0.
     ''' </summary>
     Function GetPosition(ByVal Axis As Integer) As Integer
         'ステージ情報「(位置パルス)」返すself.datas
@@ -214,7 +214,7 @@ Friend Class IAxes
             ' Fewer than three fields would break sDatas(Axis - 1). Any failure returns 0, so 0
             ' cannot be told apart from a real position of 0.
             If sDatas Is Nothing OrElse sDatas.Length < 3 Then Throw New Exception
-            iPos = Integer.Parse(sDatas(Axis - 1).Replace(" ", "") * Coeff)
+            iPos = CInt(sDatas(Axis - 1).Replace(" ", "") * Coeff)
         Catch ex As Exception
             GetPosition = 0
             Exit Function

@@ -33,6 +33,13 @@ Public Class StageTests
                     f.ButtonPlus.PerformClick()
                     Assert.StartsWith("250,0,0,", dev.Ask("Q:S"))
                     Assert.Equal("250", f.LabelPos1.Text)
+                    ' The position read times a fractional Coeff (3 per pulse) is rounded, not lost as 0.
+                    Coeff = 1 / 3
+                    Try
+                        Assert.Equal(83, DevCtl_SHOT.GetPosition(1))
+                    Finally
+                        Coeff = 1
+                    End Try
                     f.RadioAbs.PerformClick()
                     f.TextDist.Text = "100"
                     f.ButtonMinus.PerformClick()
