@@ -669,8 +669,8 @@ Friend Class IAxesHIT
 
 			Dim Tout As String
 			For i = 1 To CmdCnt
-				' A command is sent only when Slow, Fast and Rate at index i-1 are all nonzero.
-				If ((Slow(i - 1) <> 0) AndAlso (Fast(i - 1) <> 0) AndAlso (Rate(i - 1) <> 0)) Then
+				' A command is sent only when Slow, Fast and Rate at index wAxis-1 are all nonzero.
+				If ((Slow(wAxis - 1) <> 0) AndAlso (Fast(wAxis - 1) <> 0) AndAlso (Rate(wAxis - 1) <> 0)) Then
 					' The values sent are taken at index wAxis-1, the axis being set.
 					Tout = Cmd_HIT._SetSpeed2(CInt(wAxis), Slow(wAxis - 1), Fast(wAxis - 1), Rate(wAxis - 1), "")
 					If (Not SGWrite(Tout)) Then
@@ -685,12 +685,12 @@ Friend Class IAxesHIT
 					If (InStr(1, UCase(tmpRSBuf), "OK") = 0) Then	'0オーケー,0xでない
 						Throw (New Exception())
 					End If
-					If (Axis = 5) Then
-						wAxis = wAxis + 2
-					Else
-						wAxis = wAxis + 1
-					End If
 					Threading.Thread.Sleep(10)
+				End If
+				If (Axis = 5) Then
+					wAxis = wAxis + 2
+				Else
+					wAxis = wAxis + 1
 				End If
 			Next
 		Catch ex As Exception

@@ -139,6 +139,9 @@ Public Class StageTests
                     f.ButtonSpeed.PerformClick()
                     Assert.Equal("100,7000,50,500,5000,200,100,7000,50", dev.Ask("?:D"))
                     Assert.Equal("100,7000,50", f.LabelSpeed3.Text)
+                    ' Axes 2 and 3 with zero speeds for axis 2: axis 3 alone takes its own speeds.
+                    Assert.True(DevCtl_HIT.SetSpeed(6, {0, 0, 300}, {0, 0, 6000}, {0, 0, 100}))
+                    Assert.Equal("100,7000,50,500,5000,200,300,6000,100", dev.Ask("?:D"))
                     ' A speed the controller refuses is reported.
                     Boxes.Clear()
                     f.TextS.Text = "9000" : f.TextF.Text = "10"
