@@ -208,9 +208,8 @@ Friend Class IAxesHIT
 			If ((tmpStr Is Nothing) OrElse (tmpStr.Length < 3)) Then
 				Throw (New Exception())
 			End If
-			' The scaled value passes through CStr and Integer.Parse, so a product with a
-			' fractional part fails the parse and gives 0.
-			tOut = Integer.Parse(CStr(CDbl(tmpStr(Axis - 1).Replace(" ", "")) * Coeff))
+			' The scaled value is rounded to a whole number.
+			tOut = CInt(CDbl(tmpStr(Axis - 1).Replace(" ", "")) * Coeff)
 		Catch ex As Exception
 			' Every failure returns 0, the same value as a position of zero, as a refusal above does.
 			' This includes Axis outside 1 to 3 and an empty reply.

@@ -123,6 +123,13 @@ Public Class StageTests
                     Assert.Equal("250,0,0", dev.Ask("Q:"))
                     Assert.Equal("Status: ----", f.LabelLimit1.Text)
                     Assert.Equal("250", f.LabelPos1.Text)
+                    ' The position read times a fractional Coeff (3 per pulse) is rounded, not lost as 0.
+                    Coeff = 1 / 3
+                    Try
+                        Assert.Equal(83, DevCtl_HIT.GetPosition(1))
+                    Finally
+                        Coeff = 1
+                    End Try
                     ' Set 0 sets the counter to zero (R:), return 0 moves back to it (Z:).
                     f.ButtonSet0.PerformClick()
                     Assert.Equal("0,0,0", dev.Ask("Q:"))
