@@ -189,13 +189,13 @@ Friend Class IAxesHIT
 	Public Function GetPosition(ByVal Axis As Integer) As Integer
 		Dim tmpStr() As String = Nothing
 		Dim tOut As Integer = 0
-		' WR_Stp is set before taking Acc_Flg. A Wait_Ready_HIT or Wait_Stop_HIT loop already
-		' running through DoEvents sees it on its next pass and returns True, even when this
-		' call then fails to take the flag.
-		WR_Stp = True
+		' WR_Stp is set after taking Acc_Flg. A Wait_Ready_HIT or Wait_Stop_HIT loop already
+		' running through DoEvents sees it on its next pass and returns True, but only when this
+		' call is not refused, so a refused read leaves a running move waiting for the stage.
 		If (Not Check_2Acc()) Then
 			Return 0
 		End If
+		WR_Stp = True
 		Try
 			If (Axis < 1 Or Axis > 3) Then
 				Throw (New Exception())
@@ -767,10 +767,10 @@ Friend Class IAxesHIT
 	Public Function GetAxisStatus() As String
 		Dim RSBuf As String = ""
 		GetAxisStatus = ""
-		WR_Stp = True
 		If (Not Check_2Acc()) Then
 			Return ""
 		End If
+		WR_Stp = True
 		'待機
 		If (Not Wait_Ready_HIT()) Then
 			Acc_Flg = False

@@ -188,7 +188,20 @@ Public Class StageTests
                     OnlyAxis1(f)
                     f.RadioAbs.PerformClick()
                     f.TextDist.Text = "5000"
+                    ' A position or status read while a move waits is refused, and the move still waits for the stage.
+                    Dim read = -1, status = "-"
+                    Dim poll = After(300, Sub()
+                                              read = DevCtl_HIT.GetPosition(1)
+                                              status = DevCtl_HIT.GetAxisStatus()
+                                          End Sub)
+                    f.ButtonPlus.PerformClick()
+                    poll.Dispose()
+                    Assert.Equal(0, read)
+                    Assert.Equal("", status)
+                    Assert.Equal("5000,0,0", dev.Ask("Q:"))
+                    Assert.Equal("5000", f.LabelPos1.Text)
                     ' A second move or a position read while the first waits is refused, and so are queries after it.
+                    f.TextDist.Text = "10000"
                     Dim moved = True, counts As New List(Of Integer), pos = -1
                     Dim t = After(300, Sub()
                                            moved = DevCtl_HIT.MoveAbs(1, {100.0, 0, 0})
